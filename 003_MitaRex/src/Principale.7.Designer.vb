@@ -1,0 +1,55 @@
+Partial Class Principale
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents c_tool_cad_ruotamodello As System.Windows.Forms.ToolStripButton
+    Friend WithEvents c_tool_cad_ruotavista As System.Windows.Forms.ToolStripButton
+    Friend WithEvents c_tter_svu As System.Windows.Forms.Button
+    Friend WithEvents c_tter_agg As System.Windows.Forms.Button
+    Friend WithEvents c_tter_eli As System.Windows.Forms.Button
+    Friend WithEvents c_tter As MideVan.CtrGriStringhe
+    Friend WithEvents c_vver_svu As System.Windows.Forms.Button
+    Friend WithEvents c_vver_agg As System.Windows.Forms.Button
+    Friend WithEvents c_vver_eli As System.Windows.Forms.Button
+    Friend WithEvents c_vver As MideVan.CtrGriStringhe
+    Friend WithEvents c_aprifile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents c_salvafile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents c_msg_box As MideVan.AppMsgMessageBox
+    Friend WithEvents m_dati_impstlasc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents m_dati_assterpq As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents c_ten3_ana As MideVan.CtrPanTendina
+    Friend WithEvents c_pan3_ana As System.Windows.Forms.Panel
+    Friend WithEvents c_ten4_ana As MideVan.CtrPanTendina
+    Friend WithEvents c_pan4_ana As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_De_sdv As MideVan.CtrNumero
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_De As MideVan.CtrNumero
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_Rt_sdv As MideVan.CtrNumero
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_Rn_sdv As MideVan.CtrNumero
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_Rt As MideVan.CtrNumero
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents c_bar_Rn As MideVan.CtrNumero
+    Friend WithEvents c_bar_tipo_2 As System.Windows.Forms.RadioButton
+    Friend WithEvents c_bar_tipo_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents c_bar_tipo_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents c_oc_stopXentrambi As System.Windows.Forms.RadioButton
+    Friend WithEvents c_oc_stopXvel As System.Windows.Forms.RadioButton
+    Friend WithEvents c_oc_stopXvel_val As MideVan.CtrNumero
+    Friend WithEvents c_oc_stopXen_val As MideVan.CtrNumero
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents c_oc_stopXen As System.Windows.Forms.RadioButton
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents c_oc_scivXvel As MideVan.CtrNumero
+    Friend WithEvents c_oc_scivXdis As MideVan.CtrNumero
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents c_oc_scivXtem As MideVan.CtrNumero
+    Friend WithEvents c_oc_scartoNul As System.Windows.Forms.RadioButton
+    Friend WithEvents c_oc_scartoFis As System.Windows.Forms.RadioButton
+End Class

@@ -1,0 +1,57 @@
+Partial Class Principale
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents c_oc_scartoAle As System.Windows.Forms.RadioButton
+    Friend WithEvents c_an_st_play As System.Windows.Forms.Button
+    Friend WithEvents c_an_st_pause As System.Windows.Forms.Button
+    Friend WithEvents c_an_st_turtle As System.Windows.Forms.Button
+    Friend WithEvents c_an_st_ffo As System.Windows.Forms.Button
+    Friend WithEvents c_an_st_snail As System.Windows.Forms.Button
+    Friend WithEvents c_an_st_rew As System.Windows.Forms.Button
+    Friend WithEvents c_an_cam_stop As System.Windows.Forms.Button
+    Friend WithEvents c_an_cam_play As System.Windows.Forms.Button
+    Friend WithEvents c_an_st As MideVan.CtrNumero
+    Friend WithEvents c_an_mas_stop As System.Windows.Forms.Button
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents c_an_mas_play As System.Windows.Forms.Button
+    Friend WithEvents c_an_calc As System.Windows.Forms.Button
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents c_odis_velini As System.Windows.Forms.CheckBox
+    Friend WithEvents c_odis_vertrasp As System.Windows.Forms.CheckBox
+    Friend WithEvents c_odis_assGlo As System.Windows.Forms.CheckBox
+    Friend WithEvents c_odis_estFron As System.Windows.Forms.CheckBox
+    Friend WithEvents c_odis_disgaggio As System.Windows.Forms.CheckBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents c_odis_traiett As System.Windows.Forms.CheckBox
+    Friend WithEvents c_odis_vertipo As System.Windows.Forms.ComboBox
+    Friend WithEvents c_odis_quoFron As System.Windows.Forms.CheckBox
+    Friend WithEvents c_od_dtra_dori As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dtra_vel As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dtra_ene As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dtra_null As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dpro_nfer As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dpro_nimp As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dpro_vel As System.Windows.Forms.RadioButton
+    Friend WithEvents c_od_dpro_ene As System.Windows.Forms.RadioButton
+    Friend WithEvents c_tter_asspq As System.Windows.Forms.Button
+    Friend WithEvents c_vver_impasc As System.Windows.Forms.Button
+    Friend WithEvents c_vver_impstlasc As System.Windows.Forms.Button
+    Friend WithEvents c_ten2_dat As MideVan.CtrPanTendina
+    Friend WithEvents c_pan2_dat As System.Windows.Forms.Panel
+    Friend WithEvents c_ma_p1 As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_z1 As MideVan.CtrNumero
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_x1 As MideVan.CtrNumero
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_y1 As MideVan.CtrNumero
+    Friend WithEvents c_ma_p0 As System.Windows.Forms.Button
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_z0 As MideVan.CtrNumero
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_x0 As MideVan.CtrNumero
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents c_ma_y0 As MideVan.CtrNumero
+    Friend WithEvents c_ma_dispun As System.Windows.Forms.CheckBox
+End Class

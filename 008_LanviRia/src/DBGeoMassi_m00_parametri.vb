@@ -1,0 +1,8 @@
+Imports Microsoft.VisualBasic
+Imports System
+Imports Ambiente
+Imports MideVan
+
+Partial Class DBGeoMassi
+
+End Class

@@ -1,0 +1,62 @@
+Partial Class Principale
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents c_gri_dy As MideVan.CtrNumero
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents c_gri_dx As MideVan.CtrNumero
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents c_gri_oy As MideVan.CtrNumero
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents c_gri_ox As MideVan.CtrNumero
+    Friend WithEvents cb_griglia As System.Windows.Forms.CheckBox
+    Friend WithEvents rb_mensF_tipo_0 As System.Windows.Forms.RadioButton
+    Friend WithEvents cb_muro_att_magr As System.Windows.Forms.CheckBox
+    Friend WithEvents rb_mensF_tipo_2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rb_mensF_tipo_1 As System.Windows.Forms.RadioButton
+    Friend WithEvents AzioniToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txt_valoreComando As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents GeometriaMuroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpaccaConcioAQuotaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lb_comando As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents AllargaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InteroConcioToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InteroMuroToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents c_muro_mens_dsm As MideVan.CtrNumero
+    Friend WithEvents lb1 As System.Windows.Forms.Label
+    Friend WithEvents lb7 As System.Windows.Forms.Label
+    Friend WithEvents c_muro_mens_dsv As MideVan.CtrNumero
+    Friend WithEvents lb3 As System.Windows.Forms.Label
+    Friend WithEvents lb9 As System.Windows.Forms.Label
+    Friend WithEvents cmb_comando As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents RidefinisciToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LarghezzaSezioneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents c_muro_mens_dmv As MideVan.CtrNumero
+    Friend WithEvents lb13 As System.Windows.Forms.Label
+    Friend WithEvents lb14 As System.Windows.Forms.Label
+    Friend WithEvents InfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InfoQuotaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZoomInversoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SpostaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MisuraAreaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RidisegnaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cm_chiudiFunz As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SalvaDXFToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bt_visualizza As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cb_vis_pianta As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_vis_sezione As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_vis_prospetto As System.Windows.Forms.CheckBox
+    Friend WithEvents cm_sep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cm_concioElim As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class Principale
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents bt_vin_agg As System.Windows.Forms.Button
+    Friend WithEvents cmb_vin_listafile As System.Windows.Forms.ComboBox
+    Friend WithEvents c_pali_cls_bnu As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label320 As System.Windows.Forms.Label
+    Friend WithEvents Label319 As System.Windows.Forms.Label
+    Friend WithEvents Label318 As System.Windows.Forms.Label
+    Friend WithEvents c_pali_cls_spa As MideVan.CtrNumero
+    Friend WithEvents Label317 As System.Windows.Forms.Label
+    Friend WithEvents Label316 As System.Windows.Forms.Label
+    Friend WithEvents Label160 As System.Windows.Forms.Label
+    Friend WithEvents c_pali_cls_bcf As MideVan.CtrNumero
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents c_pali_cls_bfi As MideVan.CtrNumero
+    Friend WithEvents Label88 As System.Windows.Forms.Label
+    Friend WithEvents c_pali_cls_sfi As MideVan.CtrNumero
+    Friend WithEvents cb_ris_pal_mom_fs As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ris_pal_tag_fs As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ris_pal_M As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ris_pal_T As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_ris_pal_N As System.Windows.Forms.CheckBox
+    Friend WithEvents AltreOpzioniToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_lunganc_lm As MideVan.CtrNumero
+    Friend WithEvents cb_opzcal_lunganc_nd As MideVan.CtrNumero
+    Friend WithEvents cb_opzcal_vermom_nfo As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_opzcal_vermom_nfu As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_opzcal_vertag_tamu As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_opzcal_vertag_ivpa As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_opzcal_vertag_ivfo As System.Windows.Forms.CheckBox
+    Friend WithEvents cb_opzcal_vertag_ivfu As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Panel16 As System.Windows.Forms.Panel
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents cb_opzcal_verfes_dfe As System.Windows.Forms.ComboBox
+    Friend WithEvents Label84 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_verfes_fk4 As MideVan.CtrNumero
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_verfes_fk3 As MideVan.CtrNumero
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_verfes_fk2 As MideVan.CtrNumero
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_verfes_fk1 As MideVan.CtrNumero
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents cb_opzcal_verfes_fkt As MideVan.CtrNumero
+End Class

@@ -1,0 +1,4 @@
+Partial Class DlgNormaN08
+    Inherits System.Windows.Forms.Form
+
+End Class
