@@ -1,5 +1,6 @@
 Imports System.IO
 Imports p_genPar
+Imports System.Windows.Forms
 Imports Xunit
 
 Public Class GenParTests
@@ -71,6 +72,37 @@ Public Class GenParTests
         gp3_leggidati(pr, nomfil, numErrori)
         Assert.Equal(2, numErrori)
         Assert.Equal(9, pr.VuteI(8))
+    End Sub
+
+    <Fact>
+    Public Sub EditorShowsSubmenuAndDependencies()
+        Dim ritorno As Integer
+        Dim pr As New parametri_database
+        Dim numErrori As Integer
+
+        Riempi(pr, numErrori)
+        gp3_InserisciIntero(pr, 0, 0, 99, 0, "Catene ferri: disegno linea di separazione", 3, ritorno)
+        gp3_InserisciIntero(pr, 0, 0, 100, 16711680, "Catene ferri: colore linea di separazione", 1, ritorno, 0, 0, 0, 0, 99)
+        gp3_copiaDataBase(pr, gp2_dt)
+        gp2_accettato = 1
+
+        Using fin As New FinPar
+            fin.costruisciTutto(0, 1, ritorno)
+            Assert.Equal(0, ritorno)
+            fin.costruisciTutto(0, 0, ritorno)
+            Assert.Equal(1, ritorno)
+            Assert.Equal(0, gp2_accettato)
+
+            Dim editori = fin.Controls.OfType(Of TableLayoutPanel)().Single().Controls.Cast(Of Control)().Where(Function(c) TypeOf c.Tag Is gp1_voce).ToList()
+            Assert.Equal(5, editori.Count)
+            Dim colore = editori.Single(Function(c) CType(c.Tag, gp1_voce).indice = 100)
+            Dim disegno = CType(editori.Single(Function(c) CType(c.Tag, gp1_voce).indice = 99), CheckBox)
+            Assert.False(colore.Enabled)
+            disegno.Checked = True
+            Assert.True(colore.Enabled)
+            Assert.Equal(1, gp2_dt.VuteI(99))
+            Assert.Equal(0, pr.VuteI(99))
+        End Using
     End Sub
 
 End Class
