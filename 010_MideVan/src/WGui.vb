@@ -19,17 +19,22 @@ Public NotInheritable Class WGui
       dpi = gr.DpiY
     End Using
     If dpi <= 0 OrElse dpi = dpirif Then Return
-    ScalaFont(ctl, dpirif / dpi, Nothing)
+    ' The fonts are read before any is changed: a control whose font is the one of its
+    ' container follows the container and is not scaled twice.
+    Dim fnt As New List(Of KeyValuePair(Of Control, Font))
+    RaccogliFont(ctl, Nothing, fnt)
+    Dim f As Single = dpirif / dpi
+    For Each cf As KeyValuePair(Of Control, Font) In fnt
+      Dim ft As Font = cf.Value
+      cf.Key.Font = New Font(ft.FontFamily, ft.Size * f, ft.Style, ft.Unit, ft.GdiCharSet, ft.GdiVerticalFont)
+    Next
   End Sub
 
-  ''' <summary>A control's font is scaled unless it is the one of its container, scaled already.</summary>
-  Private Shared Sub ScalaFont(ByVal ctl As Control, ByVal f As Single, ByVal ftpad As Font)
+  Private Shared Sub RaccogliFont(ByVal ctl As Control, ByVal ftpad As Font, ByVal fnt As List(Of KeyValuePair(Of Control, Font)))
     Dim ft As Font = ctl.Font
-    If ftpad Is Nothing OrElse Not ft.Equals(ftpad) Then
-      ctl.Font = New Font(ft.FontFamily, ft.Size * f, ft.Style, ft.Unit, ft.GdiCharSet, ft.GdiVerticalFont)
-    End If
+    If ftpad Is Nothing OrElse Not ft.Equals(ftpad) Then fnt.Add(New KeyValuePair(Of Control, Font)(ctl, ft))
     For Each c As Control In ctl.Controls
-      ScalaFont(c, f, ft)
+      RaccogliFont(c, ft, fnt)
     Next
   End Sub
 
