@@ -1,7 +1,7 @@
 ''' <summary>
 ''' A paragraph of the report: text runs, each with an optional style, and line breaks.
 ''' </summary>
-Public Class RelEParagrafo : Inherits RelElemento
+Partial Public Class RelEParagrafo : Inherits RelElemento
   Private ReadOnly m_par As New RelParti
   Friend Centrato As Boolean
   Friend SaltoPagina As Boolean

@@ -179,6 +179,7 @@ Friend NotInheritable Class RelScrittoreRtf
           Continue For
         End If
         m_sb.Append("{")
+        Dim ini As Integer = m_sb.Length
         If s.Grassetto Then m_sb.Append("\b")
         If s.Corsivo OrElse s.Tipo = RelStileTes.RelCarTipo.Corsiva Then m_sb.Append("\i")
         If Not s.CarColore.IsEmpty Then m_sb.Append("\cf").Append(Colore(s.CarColore))
@@ -186,7 +187,8 @@ Friend NotInheritable Class RelScrittoreRtf
         If s.Posizione = RelStileTes.RelPosTesto.Apice Then m_sb.Append("\super")
         If s.Posizione = RelStileTes.RelPosTesto.Pedice OrElse s.Tipo = RelStileTes.RelCarTipo.Pedice Then m_sb.Append("\sub")
         If s.Tipo = RelStileTes.RelCarTipo.Greco Then tes = Greco(tes)
-        m_sb.Append(" ").Append(Escapa(tes)).Append("}")
+        If m_sb.Length > ini Then m_sb.Append(" ")
+        m_sb.Append(Escapa(tes)).Append("}")
       End If
     Next
   End Sub

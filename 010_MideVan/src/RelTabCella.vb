@@ -2,7 +2,7 @@
 ''' A cell of a table row, appended to the row it is built on. It holds text runs, line breaks and
 ''' pictures, and may span several columns.
 ''' </summary>
-Public Class RelTabCella
+Partial Public Class RelTabCella
   Private ReadOnly m_par As New RelParti
   Private m_sti As RelStileCel
   Private m_int As Integer = 1

@@ -65,7 +65,7 @@ Public Class RelTests
     par.Inserisci("2", RelStileTes.RelPosTesto.ApiceNumero)
     Dim rtf As String = Scrivi(rl)
     Assert.Contains("\{a\}\\b citt\u224?\u-1279?", rtf)
-    Assert.Contains("{ \u956?}", rtf)
+    Assert.Contains("{\u956?}", rtf)
     Assert.Contains("{\super 2}", rtf)
   End Sub
 
