@@ -17,9 +17,9 @@ Public Class RelRelazione
   Private m_par As New RelStilePar("Normale", "Times New Roman", 12, RelStilePar.RelAllTesto.Predefinito)
   Private m_tab As New RelStileTab("Tabella", "Times New Roman", 10, RelStileTab.RelAllTabella.Centrato)
   Private m_img As New RelStileImg("Immagine", "Times New Roman", 10, RelStileImg.RelAllImmagine.Centrato)
-  Public ReadOnly Property Elementi() As IList(Of RelElemento)
+  Friend ReadOnly Property Elementi() As List(Of RelElemento)
     Get
-      Return m_ele.AsReadOnly
+      Return m_ele
     End Get
   End Property
   ''' <summary>
