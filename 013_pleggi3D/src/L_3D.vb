@@ -188,6 +188,10 @@ Public Class LegSpo
         ritorno = 0
     End Function
 
+    Public Sub LegSpo(ByVal dirlav As String, ByVal tipo As Byte, ByVal nome As Integer, Optional ByRef ritorno As Integer = 1)
+        f(dirlav, tipo, nome, ritorno)
+    End Sub
+
     Public Sub f(ByVal dirlav As String, ByVal tipo As Byte, ByVal nome As Integer, Optional ByRef ritorno As Integer = 1)
         ' è identico a leggebin a parte i nomi di file
         'legge il file degli spostamenti nodali

@@ -66,6 +66,10 @@ Public Class LegAst
     ''' Records are stored member by member, then by progressive, then by sextet. punpro and punses
     ''' are not in the file; they are rebuilt from this order.
     ''' </summary>
+    Public Sub LegAst(ByVal dirlav As String, ByVal tipo As Byte, ByVal nome As Integer, Optional ByRef ritorno As Integer = 1)
+        leggiast(dirlav, tipo, nome, ritorno)
+    End Sub
+
     Public Sub leggiast(ByVal dirlav As String, ByVal tipo As Byte, ByVal nome As Integer, Optional ByRef ritorno As Integer = 1)
         Dim nas, npr, nes, pos, npt As Integer
         Dim rb As System.IO.BinaryReader
