@@ -61,8 +61,7 @@ Public Class materiali08_dati
         'resistenza caratteristica cubica
         If pcla < 0 Then pcla = m81_puncla
         If pcla < 0 OrElse pcla >= module1.m81_NROCLA Then Return m81_ClAfck / 0.83
-        Dim nome As String = module1.m85_NomCla_(pcla)
-        Return 10.0 * Val(Mid(nome, InStr(nome, "/") + 1))
+        Return module1.m85_rck_(pcla)
     End Function
 
     Public Function m82_DesCls_() As String
