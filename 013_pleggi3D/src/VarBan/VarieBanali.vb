@@ -18,7 +18,6 @@ Public Module VarieBanali
     Public Const XUKO As Integer = 0    'esito negativo
     Public Const GX_SI As Integer = 1
     Public Const GX_NO As Integer = 0
-    Public Const vbMagenta As Integer = &HFF00FF    'colore magenta come intero RGB (255, 0, 255)
 
     Private Const TITOLOMSG As String = "VARIE BANALI"
     Private Const SEPREC As String = "="      'separatore fra nome e valore nei record dei file dati
