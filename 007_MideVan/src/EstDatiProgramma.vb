@@ -5,7 +5,7 @@ Imports System.IO
 ''' locali, unita' di misura, e le procedure comuni per nuovo/apri/salva/esci, relazione, manuali,
 ''' informazioni e moduli esterni. Un programma la crea in Sub Main e chiama AvvioProgramma.
 ''' </summary>
-Public Class EstDatiProgramma
+Partial Public Class EstDatiProgramma
 
   Private ReadOnly m_dirbase As String
   Private ReadOnly m_prot As Est.LivelloProtezione
