@@ -14,10 +14,46 @@ Public Module App
   Public Const VersioneIS As String = "1.0"
 
   ''' <summary>
+  ''' Chiave di installazione passata dai programmi il cui livello di protezione non chiede chiavi:
+  ''' vuota, perche' non e' mai verificata.
+  ''' </summary>
+  Public Const DirettiveCompresse As String = ""
+
+  ''' <summary>
   ''' Funzione del programma che crea i parametri predefiniti della categoria nomcat, o Nothing se
   ''' la categoria non e' sua.
   ''' </summary>
   Public Delegate Function GeneraParametriDefault(ByVal nomcat As String) As PrmParametri
+
+  ''' <summary>
+  ''' Telefono e dominio internet del produttore, per la riga pubblicitaria delle relazioni della
+  ''' versione dimostrativa. I recapiti del produttore non sono in questo codice: restano vuoti.
+  ''' </summary>
+  Public Const TelefonoOmnia As String = ""
+  Public Const DominioOmnia As String = ""
+
+  ''' <summary>
+  ''' Logo del produttore da disegnare quando il lavoro non ne indica uno: un'immagine vuota, che il
+  ''' chiamante libera.
+  ''' </summary>
+  Public Function LogoOmnia() As Image
+    Return New Bitmap(16, 16)
+  End Function
+
+  ''' <summary>
+  ''' Logo della relazione quando il lavoro non ne indica uno: un'immagine vuota, che il chiamante
+  ''' libera.
+  ''' </summary>
+  Public Function LogoCalrara() As Image
+    Return New Bitmap(16, 16)
+  End Function
+
+  ''' <summary>
+  ''' Scrive la relazione come documento RTF in nomefile e, con apri, la apre.
+  ''' </summary>
+  Public Sub RelGeneraRtf(ByVal relazione As RelRelazione, ByVal nomefile As String, ByVal apri As Boolean)
+    MideVan.Rel.GeneraRtf(relazione, nomefile, apri)
+  End Sub
 
   ''' <summary>
   ''' Avvia la calcolatrice del sistema.
