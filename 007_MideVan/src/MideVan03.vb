@@ -29,7 +29,7 @@ Namespace Global.MideVan03
     ''' <summary>
     ''' Cerca nel testo la coppia chiave/valore "chiave" &amp; sep &amp; "valore" (le coppie sono
     ''' separate da "|" o da spazi, come in "|sn=3|pn=1|" o "fileinp=c:\a.gms") e ne restituisce il
-    ''' valore in res. Un valore tra virgolette puo' contenere spazi. Restituisce False, lasciando res
+    ''' valore in res. Un valore o una coppia tra virgolette puo' contenere spazi. Restituisce False, lasciando res
     ''' invariato, se la chiave non c'e'. Il confronto della chiave non distingue le maiuscole.
     ''' </summary>
     Public Function EstraiStringaDaTesto(ByVal testo As String, ByVal chiave As String, ByRef res As String, ByVal sep As String) As Boolean
@@ -43,8 +43,13 @@ Namespace Global.MideVan03
         If i = 0 OrElse testo(i - 1) = "|"c OrElse Char.IsWhiteSpace(testo(i - 1)) OrElse testo(i - 1) = """"c Then
           Dim ini As Integer = i + cerca.Length
           Dim fin As Integer
-          If ini < testo.Length AndAlso testo(ini) = """"c Then
+          ' tra virgolette la coppia intera ("fileinp=c:\a b.gms") o il solo valore
+          Dim tra As Boolean = i > 0 AndAlso testo(i - 1) = """"c
+          If Not tra AndAlso ini < testo.Length AndAlso testo(ini) = """"c Then
             ini += 1
+            tra = True
+          End If
+          If tra Then
             fin = testo.IndexOf(""""c, ini)
             If fin < 0 Then fin = testo.Length
           Else

@@ -83,6 +83,17 @@ Public Class DatiProgrammaTests
     End Using
   End Sub
 
+  <Fact>
+  Public Sub EstraiStringaDaTesto_TrovaLaCoppiaIntera()
+    Dim res As String = "x"
+    Assert.False(MideVan03.FunzioniBanali.EstraiStringaDaTesto("|sn=3|pn=12|", "n", res, "="))
+    Assert.Equal("x", res)
+    Assert.True(MideVan03.FunzioniBanali.EstraiStringaDaTesto("|sn=3|pn=12|", "PN", res, "="))
+    Assert.Equal("12", res)
+    Assert.True(MideVan03.FunzioniBanali.EstraiStringaDaTesto("-a ""fileinp=c:\a b\x.gms"" -b", "fileinp", res, "="))
+    Assert.Equal("c:\a b\x.gms", res)
+  End Sub
+
   Private Shared Function Trova(Of T As Control)(ByVal c As Control) As T
     For Each s As Control In c.Controls
       If TypeOf s Is T Then Return DirectCast(s, T)
