@@ -68,8 +68,11 @@ Public Class DatiProgrammaTests
   <Fact>
   Public Sub EditorParametri_AccettaValoriNeiLimitiERifiutaGliAltri()
     Dim par As PrmParametri = Genera("Generali")
-    Using ctl As New AppCtrParametri
-      ctl.Parametri = par
+    ' the parameter window, as ApriGestioneParametriGlobali opens it
+    Using frm As New EstFrmParametri
+      frm.CodiceLingua = "en"
+      frm.InfoParametri = par
+      Dim ctl As AppCtrParametri = Trova(Of AppCtrParametri)(frm)
       Dim gri As DataGridView = Trova(Of DataGridView)(ctl)
       Assert.Equal(4, gri.Rows.Count)
       gri.Rows(3).Cells(1).Value = (1.25).ToString(Globalization.CultureInfo.CurrentCulture)
