@@ -134,9 +134,7 @@
       Return AggiungiStileRetino(String.Empty, protetto)
    End Function
    Public Function AggiungiStileRetino(ByVal nome As String, ByVal protetto As Boolean) As CadStileRetino
-      Dim s As CadStileRetino = CType(NuovoStile(CadStile.TipologiaStile.Retino, nome, protetto), CadStileRetino)
-      s.UsaRiempimento = True
-      Return s
+      Return CType(NuovoStile(CadStile.TipologiaStile.Retino, nome, protetto), CadStileRetino)
    End Function
    Public Function AggiungiStileQuota(ByVal altezza As Double, ByVal nomefont As String, Optional ByVal protetto As Boolean = False) As CadStileQuota
       Dim s As CadStileQuota = CType(NuovoStile(CadStile.TipologiaStile.Quota, String.Empty, protetto), CadStileQuota)
