@@ -97,7 +97,8 @@ Public Class CadDisegno
       SegnalaCambiato()
       Return ele
    End Function
-   Private Function Aggiungi(ByVal ele As CadElemento, ByVal colore As Color, ParamArray stili() As KeyValuePair(Of CadStile.TipologiaStile, Integer)) As CadElemento
+   Private Function Aggiungi(ByVal ele As CadElemento, ByVal nome As String, ByVal colore As Color, ParamArray stili() As KeyValuePair(Of CadStile.TipologiaStile, Integer)) As CadElemento
+      ele.Chiave = nome
       ele.Colore = If(colore.IsEmpty, Color.Black, colore)
       For Each s In stili
          ele.StileAssegna(s.Key, If(s.Value >= 0, s.Value, m_sti.IndiceAttivo(s.Key)))
@@ -112,34 +113,34 @@ Public Class CadDisegno
    End Function
 
    Public Function AggiungiSegmento(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiSegmento
-      Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2})), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
+      Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2})), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
    Public Function AggiungiRetta(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiRetta
-      Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2}), True), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
+      Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2}), True), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
    Public Function AggiungiPolilinea(ByVal pl As G2dPolilinea, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiPolilinea
-      Return Aggiungi(New CadLinea(pl.Clone()), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
+      Return Aggiungi(New CadLinea(pl.Clone()), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
    Public Function AggiungiPoligono(ByVal pg As G2dPoligono, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1, Optional ByVal indRetino As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiPoligono
-      Return Aggiungi(New CadLinea(pg.Clone()), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto), Sti(CadStile.TipologiaStile.Retino, indRetino))
+      Return Aggiungi(New CadLinea(pg.Clone()), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto), Sti(CadStile.TipologiaStile.Retino, indRetino))
    End Function
    Public Function AggiungiCerchio(ByVal centro As G2dPunto, ByVal raggio As Double, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1, Optional ByVal indRetino As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiCerchio
-      Return Aggiungi(New CadCerchio(centro, raggio), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto), Sti(CadStile.TipologiaStile.Retino, indRetino))
+      Return Aggiungi(New CadCerchio(centro, raggio), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto), Sti(CadStile.TipologiaStile.Retino, indRetino))
    End Function
    Public Function AggiungiArco(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, ByVal p3 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiArco
-      Return Aggiungi(New CadArco(p1, p2, p3), colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
+      Return Aggiungi(New CadArco(p1, p2, p3), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
    Public Function AggiungiTesto(ByVal p As G2dPunto, ByVal testo As String, Optional ByVal angolo As Double = 0, Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTesto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiTesto
-      Return Aggiungi(New CadTesto(p, testo, angolo, all), colore, Sti(CadStile.TipologiaStile.Testo, indTesto))
+      Return Aggiungi(New CadTesto(p, testo, angolo, all), nome, colore, Sti(CadStile.TipologiaStile.Testo, indTesto))
    End Function
    Public Function AggiungiCasellaTesto(ByVal p As G2dPunto, ByVal base As Double, ByVal altezza As Double, ByVal testo As String, Optional ByVal angolo As Double = 0, Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal adt As Cad.MCAdattamento = Cad.MCAdattamento.Nessuno, Optional ByVal margini As G2d.MarginiRett = Nothing, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTesto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiCasellaTesto
-      Return Aggiungi(New CadCasellaTesto(p, base, altezza, testo, angolo, all, adt, margini), colore, Sti(CadStile.TipologiaStile.Testo, indTesto))
+      Return Aggiungi(New CadCasellaTesto(p, base, altezza, testo, angolo, all, adt, margini), nome, colore, Sti(CadStile.TipologiaStile.Testo, indTesto))
    End Function
    Public Function AggiungiQuota(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, ByVal p3 As G2dPunto, Optional ByVal tipo As Cad.TipoQuota = Cad.TipoQuota.Lineare, Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal testo As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indQuota As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiQuota
-      Return Aggiungi(New CadQuota(p1, p2, p3, tipo, all, testo), colore, Sti(CadStile.TipologiaStile.Quota, indQuota))
+      Return Aggiungi(New CadQuota(p1, p2, p3, tipo, all, testo), String.Empty, colore, Sti(CadStile.TipologiaStile.Quota, indQuota))
    End Function
    Public Function AggiungiVettore(ByVal p As G2dPunto, ByVal v As G2dVettore, Optional ByVal inCoda As Boolean = True, Optional ByVal testo As String = "", Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indVettore As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiVettore
-      Return Aggiungi(New CadVettore(p, v, inCoda, testo, all), colore, Sti(CadStile.TipologiaStile.Vettore, indVettore))
+      Return Aggiungi(New CadVettore(p, v, inCoda, testo, all), nome, colore, Sti(CadStile.TipologiaStile.Vettore, indVettore))
    End Function
 
    '

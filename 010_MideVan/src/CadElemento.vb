@@ -9,6 +9,7 @@
    Private m_col As Color = Color.Black
    Private m_all As G2d.Allineamento = G2d.Allineamento.Centrato
    Private m_liv As Integer
+   Private m_chi As String = String.Empty
    '  indici degli stili usati dall'elemento (-1: stile attivo)
    Private m_sti As New Dictionary(Of CadStile.TipologiaStile, Integer)
 
@@ -19,6 +20,16 @@
       End Get
       Set(ByVal value As Integer)
          m_liv = value
+      End Set
+   End Property
+
+   '  Nome dato all'elemento quando e' stato aggiunto al disegno (le informazioni che lo identificano)
+   Public Property Chiave As String
+      Get
+         Return m_chi
+      End Get
+      Set(ByVal value As String)
+         m_chi = If(value, String.Empty)
       End Set
    End Property
 
@@ -241,6 +252,7 @@
       c.m_col = m_col
       c.m_all = m_all
       c.m_liv = m_liv
+      c.m_chi = m_chi
       c.m_sti = New Dictionary(Of CadStile.TipologiaStile, Integer)(m_sti)
       Return c
    End Function

@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.IO
+Imports System.Windows.Forms
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports MideVan
 Imports Xunit
@@ -71,5 +72,51 @@ Public Class CadTests
       Assert.Equal(New Single() {2.0F, 1.0F}, c.Linea.Tratteggio)
       c.Testo.Altezza = 5
       Assert.False(st.Equals(c))
+   End Sub
+
+   '  Il comando che sposta i nodi, avviato dalla coda su un CtrMiniCad, cambia il disegno
+   <Fact>
+   Public Sub SpostaNodiSuCtrMiniCadCambiaIlDisegno()
+      Using f As New Form(), cad As New CtrMiniCad(), coda As New AppCodaComandi()
+         cad.Size = New Size(400, 300)
+         f.Controls.Add(cad)
+         Dim seg As CadLinea = CType(cad.CadAggiungiSegmento(New G2dPunto(0, 0), New G2dPunto(100, 0), "lato", Color.Black), CadLinea)
+         cad.CadVistaOttimizza()
+         cad.CadNodiAttivi = True
+         cad.CadNodiAttivaTutti()
+         Dim eseguiti As Integer = 0
+         AddHandler coda.IsCmdEseguito, Sub(s, e) If Not e.Annullato Then eseguiti += 1
+
+         '  il clic vicino all'estremo blocca il nodo e avvia lo spostamento
+         Dim pc As G2dPunto = cad.CadNodiBlocca(New G2dPunto(99.9, 0.1))
+         Assert.Equal(1, cad.CadNodiBloccati)
+         coda.Avvia(New AppComandiStandard.CadSpostaNodi(cad, pc.x, pc.y))
+         Assert.Equal(1, coda.Numero)
+         Dim pm As Point = cad.CadPuntoFormDaReale(100, 50)
+         coda.DatiCadMouseMove(cad, New CtrMiniCad.ISCadMouseEventArgs(pm, New G2dPunto(100, 50), New G2dPunto(100, 50), MouseButtons.None))
+         coda.DatiCadMouseClick(cad, New CtrMiniCad.ISCadMouseEventArgs(pm, New G2dPunto(100, 50), New G2dPunto(100, 50), MouseButtons.Left))
+
+         Assert.Equal(0, coda.Numero)
+         Assert.Equal(1, eseguiti)
+         Assert.Equal(New G2dPunto(100, 50), seg.Linea.Vertice(1))
+         Assert.Equal(New G2dPunto(0, 0), seg.Linea.Vertice(0))
+
+         '  annullato a meta', il nodo torna dov'era
+         cad.CadNodiBlocca(New G2dPunto(0, 0))
+         coda.Avvia(New AppComandiStandard.CadSpostaNodi(cad, 0, 0))
+         coda.DatiCadMouseMove(cad, New CtrMiniCad.ISCadMouseEventArgs(pm, New G2dPunto(-30, -30), New G2dPunto(-30, -30), MouseButtons.None))
+         Assert.Equal(New G2dPunto(-30, -30), seg.Linea.Vertice(0))
+         coda.ChiudiOAnnulla(True)
+         Assert.Equal(New G2dPunto(0, 0), seg.Linea.Vertice(0))
+
+         '  un comando di vista sospende quello in corso solo se la coda ha posto
+         coda.NumeroMax = 2
+         cad.CadNodiBlocca(New G2dPunto(0, 0))
+         coda.Avvia(New AppComandiStandard.CadSpostaNodi(cad, 0, 0))
+         Dim z As Double = cad.CadZoom
+         coda.Avvia(New AppComandiStandard.CadZoomIn(cad))
+         Assert.Equal(2 * z, cad.CadZoom, 9)
+         Assert.Equal(1, coda.Numero)
+      End Using
    End Sub
 End Class
