@@ -10,7 +10,7 @@ Public Interface ICadDisegno
 
    Function AggiungiElemento(ByVal ele As CadElemento) As CadElemento
    Function AggiungiSegmento(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
-   Function AggiungiRetta(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
+   Function AggiungiRetta(ByVal p As G2dPunto, ByVal direzione As G2dVettore, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
    Function AggiungiPolilinea(ByVal pl As G2dPolilinea, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
    Function AggiungiPoligono(ByVal pg As G2dPoligono, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1, Optional ByVal indRetino As Integer = -1) As CadElemento
    Function AggiungiCerchio(ByVal centro As G2dPunto, ByVal raggio As Double, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1, Optional ByVal indRetino As Integer = -1) As CadElemento
@@ -20,6 +20,7 @@ Public Interface ICadDisegno
    Function AggiungiQuota(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, ByVal p3 As G2dPunto, Optional ByVal tipo As Cad.TipoQuota = Cad.TipoQuota.Lineare, Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal testo As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indQuota As Integer = -1) As CadElemento
    Function AggiungiVettore(ByVal p As G2dPunto, ByVal v As G2dVettore, Optional ByVal inCoda As Boolean = True, Optional ByVal testo As String = "", Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indVettore As Integer = -1) As CadElemento
 
+   Function LunghezzaRealeDaStile(ByVal lunghezza As Double, ByVal ds As Cad.DimensioniStile) As Double
    Sub SvuotaLivelloAttivo()
    Sub SvuotaTutto()
    Function ImmagineBitmap(ByVal dimpix As Integer) As Bitmap
@@ -115,8 +116,9 @@ Public Class CadDisegno
    Public Function AggiungiSegmento(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiSegmento
       Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2})), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
-   Public Function AggiungiRetta(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiRetta
-      Return Aggiungi(New CadLinea(New G2dPolilinea({p1, p2}), True), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
+   '  Retta per p con la direzione data
+   Public Function AggiungiRetta(ByVal p As G2dPunto, ByVal direzione As G2dVettore, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiRetta
+      Return Aggiungi(New CadLinea(New G2dPolilinea({p, p + direzione}), True), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
    End Function
    Public Function AggiungiPolilinea(ByVal pl As G2dPolilinea, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiPolilinea
       Return Aggiungi(New CadLinea(pl.Clone()), nome, colore, Sti(CadStile.TipologiaStile.Tratteggio, indTratto))
@@ -141,6 +143,24 @@ Public Class CadDisegno
    End Function
    Public Function AggiungiVettore(ByVal p As G2dPunto, ByVal v As G2dVettore, Optional ByVal inCoda As Boolean = True, Optional ByVal testo As String = "", Optional ByVal all As G2d.Allineamento = Nothing, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indVettore As Integer = -1) As CadElemento Implements ICadDisegno.AggiungiVettore
       Return Aggiungi(New CadVettore(p, v, inCoda, testo, all), nome, colore, Sti(CadStile.TipologiaStile.Vettore, indVettore))
+   End Function
+
+   '  Lunghezza reale che corrisponde alla lunghezza di uno stile con dimensioni ds (la vista e' il
+   '  foglio che contiene tutto il disegno; le dimensioni grafiche valgono come mm del foglio)
+   Public Function LunghezzaRealeDaStile(ByVal lunghezza As Double, ByVal ds As Cad.DimensioniStile) As Double Implements ICadDisegno.LunghezzaRealeDaStile
+      Select Case ds
+         Case Cad.DimensioniStile.Assolute
+            Return lunghezza
+         Case Cad.DimensioniStile.PercentualeVista
+            Dim rf As G2dRett
+            Using bm As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(bm)
+               rf = LimitiFoglio(New WGdiDisegnatore(g), True)
+            End Using
+            If rf.EsNullo Then Return 0
+            Return lunghezza / 100.0 * Math.Sqrt(rf.Base ^ 2 + rf.Altezza ^ 2) / m_sca
+         Case Else
+            Return lunghezza / m_sca
+      End Select
    End Function
 
    '

@@ -131,8 +131,8 @@ Public Class CtrMiniCad
    Public Function CadAggiungiSegmento(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
       Return m_dis.AggiungiSegmento(p1, p2, nome, colore, indTratto)
    End Function
-   Public Function CadAggiungiRetta(ByVal p1 As G2dPunto, ByVal p2 As G2dPunto, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
-      Return m_dis.AggiungiRetta(p1, p2, nome, colore, indTratto)
+   Public Function CadAggiungiRetta(ByVal p As G2dPunto, ByVal direzione As G2dVettore, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
+      Return m_dis.AggiungiRetta(p, direzione, nome, colore, indTratto)
    End Function
    Public Function CadAggiungiPolilinea(ByVal pl As G2dPolilinea, Optional ByVal nome As String = "", Optional ByVal colore As Color = Nothing, Optional ByVal indTratto As Integer = -1) As CadElemento
       Return m_dis.AggiungiPolilinea(pl, nome, colore, indTratto)
