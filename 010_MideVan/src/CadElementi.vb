@@ -425,6 +425,20 @@ End Class
       m_p = tr.Trasforma(m_p)
       m_v = tr.Trasforma(m_v)
    End Sub
+   '  Limiti sul foglio: il punto d'applicazione e l'altro estremo dell'asta
+   Public Overrides Function Limiti(ByVal dis As WGdiDisegnatore, ByVal tr_rf As G2dTrasf, ByVal ist As CadInsStili) As G2dRett
+      Dim r As G2dRett = MyBase.Limiti(dis, tr_rf, ist)
+      Dim st As CadStileVettore = CType(StileDa(ist, CadStile.TipologiaStile.Vettore), CadStileVettore)
+      If st Is Nothing OrElse m_v.Modulo = 0 Then Return r
+      Dim la As Double = m_v.Modulo * st.ScalaAstaDaModulo
+      If st.UsaLunghezzaMinAsta Then la = Math.Max(la, st.LunghezzaMinAsta)
+      If st.UsaLunghezzaMaxAsta Then la = Math.Min(la, st.LunghezzaMaxAsta)
+      la = Cad.Px(st, la, tr_rf, New G2dTrasf, Nothing)
+      Dim d As G2dVettore = tr_rf.Trasforma(m_v).Versore()
+      Dim pf As G2dPunto = tr_rf.Trasforma(m_p)
+      r.Includi(If(m_coda, pf + New G2dVettore(d.u * la, d.v * la), pf - New G2dVettore(d.u * la, d.v * la)))
+      Return r
+   End Function
    Public Overrides Function Clone() As CadElemento
       Return CopiaBase(New CadVettore(m_p, m_v, m_coda, m_tes, Allineamento))
    End Function
