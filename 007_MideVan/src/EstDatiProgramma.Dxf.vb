@@ -12,13 +12,22 @@ Partial Public Class EstDatiProgramma
     sfd.FileName = Path.GetFileNameWithoutExtension(m_nomefile) & ".dxf"
     If sfd.ShowDialog() <> DialogResult.OK Then Return False
     Try
-      Cad.EsportaDxf(sfd.FileName, dis, opz)
+      Using tw As New StreamWriter(sfd.FileName)
+        dis.ScriviDxf(tw, opz)
+      End Using
     Catch ex As Exception
       MessageBox.Show(T("Impossibile salvare il file ", "Cannot save the file ") & sfd.FileName & Environment.NewLine & ex.Message,
                       m_titolo, MessageBoxButtons.OK, MessageBoxIcon.Error)
       Return False
     End Try
     Return True
+  End Function
+
+  ''' <summary>
+  ''' Salva come file DXF il disegno mostrato dal controllo cad.
+  ''' </summary>
+  Public Function ProgSalvaDXF(ByVal sfd As SaveFileDialog, ByVal cad As CtrMiniCad, ByVal opz As Cad.OpzEsportaDxf) As Boolean
+    Return ProgSalvaDXF(sfd, cad.CadDisegno, opz)
   End Function
 
   ''' <summary>
@@ -31,7 +40,9 @@ Partial Public Class EstDatiProgramma
     ofd.FileName = String.Empty
     If ofd.ShowDialog() <> DialogResult.OK Then Return False
     Try
-      lettore.Leggi(ofd.FileName)
+      Using sr As New StreamReader(ofd.FileName)
+        lettore.Leggi(sr)
+      End Using
     Catch ex As Exception
       MessageBox.Show(T("Impossibile aprire il file ", "Cannot open the file ") & ofd.FileName & Environment.NewLine & ex.Message,
                       m_titolo, MessageBoxButtons.OK, MessageBoxIcon.Error)
