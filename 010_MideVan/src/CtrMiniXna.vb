@@ -16,7 +16,7 @@ Imports DisplayOrientation = Microsoft.Xna.Framework.DisplayOrientation
 ''' ordinati per profondità, segmenti e testi. Le texture registrate sono conservate ma non
 ''' applicate alle facce, che sono disegnate col loro colore.
 ''' </remarks>
-Public Class CtrMiniXna
+Partial Public Class CtrMiniXna
     Inherits UserControl
 
     ''' <summary>Azione del trascinamento col mouse.</summary>
@@ -86,7 +86,14 @@ Public Class CtrMiniXna
     Public Sub New()
         Me.DoubleBuffered = True
         Me.ResizeRedraw = True
-        AddHandler m_timer.Tick, Sub(s, e) Me.Invalidate()
+        AddHandler m_timer.Tick, Sub(s, e)
+                                     FotogrammaCamera()
+                                     Me.Invalidate()
+                                 End Sub
+    End Sub
+
+    ''' <summary>Aggiorna la camera animata, a ogni fotogramma.</summary>
+    Partial Private Sub FotogrammaCamera()
     End Sub
 
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
@@ -303,6 +310,68 @@ Public Class CtrMiniXna
         Return True
     End Function
 
+    ''' <summary>Origine e versore del raggio di vista che passa per il pixel (ex, ey).</summary>
+    Friend Sub Raggio(ByVal ex As Integer, ByVal ey As Integer, ByRef o As Vector3, ByRef d As Vector3)
+        Dim dx, su, av As Vector3
+        AssiCamera(dx, su, av)
+        Dim w As Integer = Math.Max(1, Me.ClientSize.Width)
+        Dim h As Integer = Math.Max(1, Me.ClientSize.Height)
+        Dim s As Single = CSng(0.5 * h / Math.Tan(0.5 * m_fov))
+        o = m_pos
+        d = Vector3.Normalize(av * s + dx * (ex - 0.5F * w) + su * (0.5F * h - ey))
+    End Sub
+
+    ''' <summary>
+    ''' Il punto p più vicino alla camera, sotto il pixel (ex, ey), delle facce degli elementi che
+    ''' passano filtro (tutti se Nothing), o dei loro segmenti entro toll pixel; info è l'IdRif
+    ''' dell'elemento trovato. False se nessuno.
+    ''' </summary>
+    Friend Function Ricerca(ByVal ex As Integer, ByVal ey As Integer, ByVal toll As Single, ByVal filtro As Predicate(Of XnaElemento), ByRef p As Vector3, ByRef info As String) As Boolean
+        Dim o, d As Vector3
+        Raggio(ex, ey, o, d)
+        Dim w As Integer = Math.Max(1, Me.ClientSize.Width)
+        Dim h As Integer = Math.Max(1, Me.ClientSize.Height)
+        Dim t As Double = Tempo()
+        Dim migliore As Single = Single.MaxValue
+        For Each el As XnaElemento In m_scena
+            If (filtro IsNot Nothing AndAlso Not filtro(el)) Then Continue For
+            Dim lista As New XnaPrimitive
+            el.Primitive(Me, t, 0.0R, lista)
+            For Each tr As XnaPrimitive.Triangolo In lista.Triangoli
+                ' intersezione raggio-triangolo (Moller-Trumbore)
+                Dim e1 As Vector3 = tr.B - tr.A, e2 As Vector3 = tr.C - tr.A
+                Dim pv As Vector3 = Vector3.Cross(d, e2)
+                Dim det As Single = Vector3.Dot(e1, pv)
+                If (Math.Abs(det) < 0.000000000001F) Then Continue For
+                Dim tv As Vector3 = o - tr.A
+                Dim u As Single = Vector3.Dot(tv, pv) / det
+                If (u < 0.0F OrElse u > 1.0F) Then Continue For
+                Dim qv As Vector3 = Vector3.Cross(tv, e1)
+                Dim v As Single = Vector3.Dot(d, qv) / det
+                If (v < 0.0F OrElse u + v > 1.0F) Then Continue For
+                Dim dist As Single = Vector3.Dot(e2, qv) / det
+                If (dist > 0.0F AndAlso dist < migliore) Then
+                    migliore = dist : p = o + d * dist : info = el.IdRif
+                End If
+            Next
+            For Each sg As XnaPrimitive.Segmento In lista.Segmenti
+                Dim pa, pb As PointF, za, zb As Single
+                If (Not (Proietta(sg.A, w, h, pa, za) AndAlso Proietta(sg.B, w, h, pb, zb))) Then Continue For
+                Dim lx As Single = pb.X - pa.X, ly As Single = pb.Y - pa.Y
+                Dim l2 As Single = lx * lx + ly * ly
+                Dim u As Single = If(l2 > 0.0F, Math.Max(0.0F, Math.Min(1.0F, ((ex - pa.X) * lx + (ey - pa.Y) * ly) / l2)), 0.0F)
+                Dim qx As Single = pa.X + u * lx - ex, qy As Single = pa.Y + u * ly - ey
+                If (qx * qx + qy * qy > toll * toll) Then Continue For
+                Dim q As Vector3 = sg.A + (sg.B - sg.A) * u
+                Dim dist As Single = Vector3.Distance(q, o)
+                If (dist < migliore) Then
+                    migliore = dist : p = q : info = el.IdRif
+                End If
+            Next
+        Next
+        Return migliore < Single.MaxValue
+    End Function
+
     ''' <summary>Il vettore v ruotato di ang radianti attorno all'asse (versore) a.</summary>
     Private Shared Function Ruota(ByVal v As Vector3, ByVal a As Vector3, ByVal ang As Double) As Vector3
         Dim c As Single = CSng(Math.Cos(ang))
@@ -320,6 +389,10 @@ Public Class CtrMiniXna
             m_trascina = True
             m_mouse0 = e.Location
             m_pos0 = m_pos : m_dir0 = m_dir : m_su0 = m_su
+            If (XnaModoPivotEventi = ModoPivotEventi.CasellaCliccata) Then
+                Dim p As Vector3, info As String = Nothing
+                m_perno = If(Ricerca(e.X, e.Y, 0.0F, Nothing, p, info), p, 0.5F * (m_min + m_max))
+            End If
         End If
     End Sub
 

@@ -84,4 +84,24 @@ Public Class XnaTests
     End Try
   End Sub
 
+  <Fact>
+  Public Sub Ricerca_TrovaLaFacciaPiuVicinaSottoIlMouse()
+    Dim dir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Try
+      Using ctr As CtrMiniXna = Vista(dir)
+        ctr.XnaVistaOttimizza(XnaBase.VistaStandard.Front)
+        Dim ps As PointF, prof As Single, p As Vector3, info As String = Nothing
+        ctr.Proietta(New Vector3(10, 0, 0), 400, 300, ps, prof)
+        Assert.True(ctr.Ricerca(CInt(ps.X), CInt(ps.Y), 0.001F, Nothing, p, info))
+        ' the front face (y = -1) of the first cube, not its back face
+        Assert.Equal("|sn=0|", info)
+        Assert.Equal(-1.0F, p.Y, 3)
+        Assert.False(ctr.Ricerca(2, 2, 0.001F, Nothing, p, info))
+        Assert.False(ctr.Ricerca(CInt(ps.X), CInt(ps.Y), 0.001F, Function(e) e.IdRif = "|sn=1|", p, info))
+      End Using
+    Finally
+      If Directory.Exists(dir) Then Directory.Delete(dir, True)
+    End Try
+  End Sub
+
 End Class
