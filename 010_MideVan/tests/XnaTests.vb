@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.IO
+Imports System.Windows.Forms
 Imports MideVan
 Imports Microsoft.Xna.Framework
 Imports Xunit
@@ -102,6 +103,37 @@ Public Class XnaTests
     Finally
       If Directory.Exists(dir) Then Directory.Delete(dir, True)
     End Try
+  End Sub
+
+  Private Class VistaMouse
+    Inherits CtrMiniXna
+    Public Sub Trascina(ByVal x0 As Integer, ByVal y0 As Integer, ByVal x1 As Integer, ByVal y1 As Integer)
+      OnMouseDown(New MouseEventArgs(MouseButtons.Left, 1, x0, y0, 0))
+      OnMouseMove(New MouseEventArgs(MouseButtons.Left, 0, x1, y1, 0))
+      OnMouseUp(New MouseEventArgs(MouseButtons.Left, 1, x1, y1, 0))
+    End Sub
+  End Class
+
+  <Fact>
+  Public Sub Mouse_TraslaSegueIlPuntatore_RuotaAttornoAlCentro()
+    Using ctr As New VistaMouse With {.Size = New Size(400, 300)}
+      ctr.XnaScenaAggiungi(New List(Of XnaElemento))
+      ctr.XnaVistaOttimizza(XnaBase.VistaStandard.Front)
+      Dim c As Vector3 = 0.5F * (ctr.ScenaMin + ctr.ScenaMax)
+      Dim ps As PointF, prof0 As Single, prof As Single
+      ctr.XnaModoMouse = CtrMiniXna.ModoMouse.Trasla
+      ctr.Trascina(200, 150, 230, 110)
+      ctr.Proietta(c, 400, 300, ps, prof0)
+      Assert.Equal(230.0F, ps.X, 2)
+      Assert.Equal(110.0F, ps.Y, 2)
+      ctr.XnaVistaOttimizza(XnaBase.VistaStandard.Front)
+      ctr.XnaModoMouse = CtrMiniXna.ModoMouse.RuotaVista
+      ctr.Trascina(200, 150, 300, 180)
+      ctr.Proietta(c, 400, 300, ps, prof)
+      Assert.Equal(200.0F, ps.X, 2)
+      Assert.Equal(150.0F, ps.Y, 2)
+      Assert.Equal(prof0, prof, 2)
+    End Using
   End Sub
 
 End Class
