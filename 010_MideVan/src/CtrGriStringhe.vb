@@ -200,6 +200,7 @@ Partial Public Class CtrGriStringhe
   Private m_irs As Integer = -1
   ''' <summary>While True, rows are added or taken one by one and the grid follows at the end.</summary>
   Private m_sos As Boolean
+  Private m_rid As Boolean
 
   Public Sub New()
     m_col = New TabColonne(Me)
@@ -527,7 +528,7 @@ Partial Public Class CtrGriStringhe
     m_dat(iRig)(iCol) = v
     If iRig >= m_dgv.RowCount Then Return
     If m_err.Remove(New Point(iCol, iRig)) Then m_dgv(iCol, iRig).ErrorText = String.Empty
-    m_dgv.InvalidateCell(iCol, iRig)
+    Ridisegna()
   End Sub
 
   Private Shared Function ValorePredefinito(ByVal tc As TabColonna) As Object
@@ -707,7 +708,22 @@ Partial Public Class CtrGriStringhe
   Private Sub Sincronizza()
     If m_sos Then Return
     Dim n As Integer = If(m_dgv.ColumnCount > 0, m_dat.Count, 0)
-    If m_dgv.RowCount <> n Then m_dgv.RowCount = n
+    If n < m_dgv.RowCount Then
+      ' Rows are taken away all at once, much faster than one by one; the active cell stays
+      ' if its row does.
+      Dim cr As Integer = GriSelRig
+      Dim cc As Integer = If(cr < 0, -1, m_dgv.CurrentCell.ColumnIndex)
+      m_sos = True
+      Try
+        m_dgv.Rows.Clear()
+        m_dgv.RowCount = n
+        If cr >= 0 AndAlso cr < n Then m_dgv.CurrentCell = m_dgv(cc, cr)
+      Finally
+        m_sos = False
+      End Try
+    ElseIf n > m_dgv.RowCount Then
+      m_dgv.RowCount = n
+    End If
     VerificaSelezione()
     m_dgv.Invalidate()
   End Sub
@@ -773,9 +789,22 @@ Partial Public Class CtrGriStringhe
     m_dgv.TopLeftHeaderCell.Value = u
   End Sub
 
+  ''' <summary>The title or the colours of a row were changed.</summary>
   Friend Sub ApplicaRiga(ByVal tr As TabRiga)
-    Dim i As Integer = m_rig.IndexOf(tr)
-    If i >= 0 AndAlso i < m_dgv.RowCount Then m_dgv.InvalidateRow(i)
+    Ridisegna()
+  End Sub
+
+  ''' <summary>
+  ''' The grid is drawn again once the program is done: programs set the values and titles of
+  ''' many cells one after the other.
+  ''' </summary>
+  Private Sub Ridisegna()
+    If m_rid OrElse Not IsHandleCreated Then Return
+    m_rid = True
+    BeginInvoke(New Action(Sub()
+                             m_rid = False
+                             m_dgv.Invalidate()
+                           End Sub))
   End Sub
 
 #End Region
@@ -851,6 +880,7 @@ Partial Public Class CtrGriStringhe
   End Sub
 
   Private Sub m_dgv_CurrentCellChanged(ByVal sender As Object, ByVal e As EventArgs) Handles m_dgv.CurrentCellChanged
+    If m_sos Then Return
     VerificaSelezione()
   End Sub
 

@@ -91,6 +91,8 @@ Public Class CtrTests
                                           If e.ValoreNumeroNuovo < 0 Then e.ConsentiModifica = False
                                         End Sub
       AddHandler gri.ISGriTextChanged, Sub(s, e) fat.Add(New Point(e.ICol, e.IRig))
+      Dim sel As New List(Of Integer)
+      AddHandler gri.ISGriSelectedIndexChanged, Sub(s, e) sel.Add(e.IRig)
       frm.Show()
       Dim dgv As DataGridView = DirectCast(gri.Controls(0), DataGridView)
       Assert.Equal("50.00", dgv(1, 2).FormattedValue)
@@ -107,6 +109,7 @@ Public Class CtrTests
       scrivi(0, 0, "sabbia")
       Assert.Equal({"1,1:1.5", "2,1:-0.2", "0,0:0"}, cam)
       Assert.Equal({New Point(1, 1), New Point(0, 0)}, fat)
+      Assert.Equal({1, 2, 0}, sel.Skip(sel.Count - 3))
       Assert.Equal(1.5, gri.GriValoreNumero(1, 1), 12)
       Assert.Equal(0.5, gri.GriValoreNumero(2, 1), 12)
       Assert.Equal("sabbia", gri.GriValoreStringa(0, 0))
