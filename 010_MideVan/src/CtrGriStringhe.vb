@@ -1,4 +1,3 @@
-Imports System.Collections.ObjectModel
 Imports System.ComponentModel
 Imports System.Drawing
 Imports System.Windows.Forms
