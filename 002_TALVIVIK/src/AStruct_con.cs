@@ -458,7 +458,7 @@ namespace TALVIVIK
 
 	//==========================================================================================
 	
-	public class Macrogusci{
+	public class Macrogusci : Macroele {
 
 		public delegate bool Confronto(Gusci guscio1, Gusci guscio2);
 
@@ -470,7 +470,7 @@ namespace TALVIVIK
 		public tipzglo			legge_asseZ;	//>> da settare
 		public double[]			perzloc;		//perpendicolare all'elemento in direzione 0horiz
 	
-		public Macrogusci(int nome, string des, double[][] sys)
+		public Macrogusci(int nome, string des, double[][] sys) : base(tipelco.macroguscio, nome, des)
 		{
 			nomeID = nome;
 			descri = des;
@@ -643,6 +643,12 @@ namespace TALVIVIK
 					sysloc[0][i]+= pp*sysloc[3][i];
 			return sysloc;
 		}//RifLocZinf
+
+		/// <summary>Frame of the group: that of its first shell, with the group's rule for local z.</summary>
+		public double[][] Sysloc()
+		{
+			return RifLoc(eleguscio(0));
+		}
 
 		public int GetID()		{return nomeID;}
 		public string GetDescri()			{return descri;}

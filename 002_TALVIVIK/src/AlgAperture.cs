@@ -120,6 +120,53 @@ namespace TALVIVIK
 			return tipiapert.schedetipi[ptipo];
 		}
 		
+		/// <summary>
+		/// True when the part below or above the opening is thinner than the wall, so a recess
+		/// is cut into the wall there.
+		/// </summary>
+		public bool Recess(double spessore)
+		{
+			TipoAperture tip = Tipo();
+			return (tip.speinf > 0.001 && tip.speinf < spessore - TipoAperture.toll)
+				|| (tip.spesup > 0.001 && tip.spesup < spessore - TipoAperture.toll);
+		}
+
+		/// <summary>
+		/// The recesses of the opening in the wall of thickness spessore with mid surface supipia:
+		/// per piece its four corners on the recess's mid plane and its thickness. The recess is
+		/// cut from the face on the side of versecc.
+		/// </summary>
+		public void GeoRecess(double spessore, double[][] supipia, double[] versecc, ref double[][][] punti, ref double[] spess)
+		{
+			TipoAperture tip = Tipo();
+			double[] isop = MyGeomUtil.Versore(supipia[0], supipia[1]);
+			int nv = supipia.Length;
+			double[] veaux = MyGeomUtil.Versore(supipia[nv-1], supipia[nv-2]);
+			System.Collections.ArrayList pezzi = new System.Collections.ArrayList();
+			System.Collections.ArrayList spessori = new System.Collections.ArrayList();
+			for (int parte = 0; parte < 2; parte++)
+			{
+				double spep = parte == 0 ? tip.speinf : tip.spesup;
+				if (spep <= 0.001 || spep >= spessore - TipoAperture.toll) continue;
+				double[][] pz = MyUtil.IniMat(4, 3);
+				for (int id = 0; id < 3; id++)
+				{
+					double b0 = supipia[0][id] + ascisse[0]*isop[id], b1 = supipia[0][id] + ascisse[1]*isop[id];
+					double t0 = supipia[nv-1][id] + ascisse[0]*veaux[id], t1 = supipia[nv-1][id] + ascisse[1]*veaux[id];
+					pz[0][id] = b0; pz[1][id] = b1;
+					pz[3][id] = parte == 0 ? b0 : t0; pz[2][id] = parte == 0 ? b1 : t1;
+				}
+				if (parte == 0) { pz[3][2] += tip.hinf; pz[2][2] += tip.hinf; }
+				else { pz[0][2] += tip.hsup; pz[1][2] += tip.hsup; }
+				for (int k = 0; k < 4; k++)
+					for (int id = 0; id < 3; id++) pz[k][id] += 0.5 * spep * versecc[id];
+				pezzi.Add(pz);
+				spessori.Add(spessore - spep);
+			}
+			punti = (double[][][])pezzi.ToArray(typeof(double[][]));
+			spess = (double[])spessori.ToArray(typeof(double));
+		}
+
 		public int Nomepia()
 		{ return idpia; }
 		

@@ -6,6 +6,10 @@ using MyUtils;
 
 namespace TALVIVIK
 {
+	public enum tipzglo { vett, centro };
+	public enum leggetaglio { sezparz, seznonparz, bothver }
+	public enum tipelbid { Slab, Wall, piastra };
+
 	/// <summary>
 	/// A band between storeys, a quadrilateral given by four global coordinate indices. The static
 	/// tables are shared by all bands and set by HookMyWorld.
@@ -307,6 +311,16 @@ namespace TALVIVIK
 			return false;
 		}
 		
+		/// <summary>
+		/// Index of the first band that holds the beam, -1 when none does.
+		/// </summary>
+		public static int InterpianoParent(Aste asta, Interpiani[] bande)
+		{
+			for (int i = 0; i < bande.Length; i++)
+				if (bande[i].MiaAsta(asta)) return i;
+			return -1;
+		}
+
 		/// <summary>
 		/// Returns an empty list when no opening names this band.
 		/// </summary>

@@ -6,10 +6,6 @@ namespace TALVIVIK
 {
 	public class Macroele
 	{
-	/// <summary>
-	///  including pilasters
-	/// </summary>
-		public enum tipelco {cordolo, macroguscio, pilastro}
 		protected tipelco tipele;
 		protected string nomedescri;
 		protected int nomeID; //primario
@@ -101,7 +97,7 @@ namespace TALVIVIK
             int idreal = 0;
 
             //assume an order that is direct as array (IMPORTANT)
-            tipelco[] cosacerco = { tipelco.cordolo, tipelco.pilastro, tipelco.macroguscio };
+            tipelco[] cosacerco = { tipelco.trave, tipelco.pilastro, tipelco.macroguscio };
             // Paired by index with cosacerco: .trc files link beams, .pls pilasters, .ebd shells.
             // Reordering either array, or moving shells off the last slot, breaks the ia < 2 test
             // below.

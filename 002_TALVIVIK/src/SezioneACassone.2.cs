@@ -33,6 +33,12 @@ namespace TALVIVIK
             return bb.ToString() + " x " + (Altezza * 10).ToString();
         }
 
+        /// <summary>All four walls of the same thickness, within toll.</summary>
+        public bool SpessoriUguali()
+        {
+            return Math.Abs(spe1 - spe2) < toll && Math.Abs(spe1 - spe3) < toll && Math.Abs(spe1 - spe4) < toll;
+        }
+
         public double SpeSup
         {
             get

@@ -193,6 +193,40 @@ namespace TALVIVIK {
 			return true;
 			}
 		/// <summary>
+		/// The local frame in one of two orders. asseprimo true: origin, bar axis, section height
+		/// axis, section base axis. False: origin, section base axis, section height axis, bar axis
+		/// reversed, which is the order of an extrusion placement.
+		/// </summary>
+		public bool SistemaLocale (ref double[] v0, ref double[] v1, ref double[] v2, ref double[] v3, bool asseprimo) {
+			double[] ori = new double[3], xl = new double[3], yl = new double[3], zl = new double[3];
+			if (!SistemaLocale(ref ori, ref xl, ref yl, ref zl)) return false;
+			for (int i=0; i<3; i++) {
+				v0[i] = ori[i];
+				if (asseprimo) { v1[i] = xl[i]; v2[i] = zl[i]; v3[i] = yl[i]; }
+				else { v1[i] = yl[i]; v2[i] = zl[i]; v3[i] = -xl[i]; }
+				}
+			return true;
+			}
+		/// <summary>
+		/// The two displaced ends: the node coordinates plus the bar's end offsets.
+		/// </summary>
+		public double[][] CoordEstre () {
+			double[][] ce = new double[2][];
+			for (int i=0; i<2; i++) {
+				ce[i] = new double[3];
+				for (int k=0; k<3; k++) ce[i][k] = Cornodo(i)[k] + spoingo[i][k];
+				}
+			return ce;
+			}
+		public double[] SpoIngoFin { get { return spoingo[1]; } }
+		/// <summary>Height of the bar's section.</summary>
+		public double AltsezG () { return sezioni.schedetipi[punsez].Altezza; }
+		public bool IsHor (double toll) { return MyGeomUtil.IsOrizz (Corini(), Corfin(), toll); }
+		/// <summary>Length between the two nodes, offsets left out.</summary>
+		public double Lunghezza () { return MyGeomUtil.Distanza (Corini(), Corfin()); }
+		/// <summary>Name of the start node, -1 when no node stands on it.</summary>
+		public int Nome1Nodo (Nodo[] nodi) { return Nodo.NomeSuCoord (corini, nodi); }
+		/// <summary>
 		/// Fills puntingo[component][0 = start face, 1 = end face][polygon][point] with 3D
 		/// coordinates; on failure numrep is 0 and puntingo is null.
 		/// </summary>
