@@ -4,7 +4,6 @@ using System.Collections;
 using System.Windows.Forms;
 using Lui = MyUtils.MyStringUtil;
 using MyUtils;
-using AStruct;
 using TALVIVIK;
 
 namespace IFCImport

@@ -4,9 +4,7 @@ using System.IO;
 using System.Windows.Forms;
 using Lui = MyUtils.MyStringUtil;
 using MyUtils;
-using AStruct;
 using TALVIVIK;
-using AUtils;
 
 namespace IFCImport
 {

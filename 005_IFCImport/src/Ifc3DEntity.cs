@@ -1,7 +1,6 @@
 using System.IO;
 using System.Collections;
 using MyUtils;
-using AUtils;
 
 namespace IFCImport
 {

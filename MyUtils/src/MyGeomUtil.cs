@@ -88,6 +88,12 @@ namespace MyUtils
 			return Distaori(p1, p2) / l < toll;
 		}
 
+		/// <summary>True when the vector v is vertical: its plan length over its length is below toll.</summary>
+		public static bool IsVert(double[] v, double toll)
+		{
+			return IsVert(new double[3], v, toll);
+		}
+
 		/// <summary>True when the segment p1-p2 is horizontal: its rise over its length is below toll.</summary>
 		public static bool IsOrizz(double[] p1, double[] p2, double toll)
 		{

@@ -1,0 +1,103 @@
+using System;
+using System.Globalization;
+using System.IO;
+using System.Threading;
+using IFCImport;
+using Xunit;
+
+public class ImportTests
+{
+	// Millimetre units; a 300 x 300 column 3 m high on the origin, and a 300 x 500 beam 4 m long
+	// at its top along global x.
+	const string Modello = @"ISO-10303-21;
+HEADER;
+FILE_DESCRIPTION(('ViewDefinition [CoordinationView]'),'2;1');
+FILE_NAME('prova.ifc','2026-01-01T00:00:00',(''),(''),'','','');
+FILE_SCHEMA(('IFC2X3'));
+ENDSEC;
+DATA;
+#1=IFCSIUNIT(*,.LENGTHUNIT.,.MILLI.,.METRE.);
+#2=IFCSIUNIT(*,.PLANEANGLEUNIT.,$,.RADIAN.);
+#3=IFCUNITASSIGNMENT((#1,#2));
+#5=IFCOWNERHISTORY($,$,$,.ADDED.,$,$,$,0);
+#6=IFCGEOMETRICREPRESENTATIONCONTEXT($,'Model',3,1.E-05,#13,$);
+#10=IFCCARTESIANPOINT((0.,0.,0.));
+#11=IFCDIRECTION((0.,0.,1.));
+#12=IFCDIRECTION((1.,0.,0.));
+#13=IFCAXIS2PLACEMENT3D(#10,#11,#12);
+#14=IFCLOCALPLACEMENT($,#13);
+#20=IFCCARTESIANPOINT((0.,0.));
+#21=IFCAXIS2PLACEMENT2D(#20,$);
+#22=IFCRECTANGLEPROFILEDEF(.AREA.,'300x300',#21,300.,300.);
+#23=IFCEXTRUDEDAREASOLID(#22,#13,#11,3000.);
+#24=IFCSHAPEREPRESENTATION(#6,'Body','SweptSolid',(#23));
+#25=IFCPRODUCTDEFINITIONSHAPE($,$,(#24));
+#26=IFCCOLUMN('2O2Fr$t4X7Zf8NOew3FLOH',#5,'P1',$,$,#14,#25,$);
+#30=IFCCARTESIANPOINT((0.,0.,3000.));
+#31=IFCDIRECTION((0.,1.,0.));
+#32=IFCAXIS2PLACEMENT3D(#30,#12,#31);
+#33=IFCLOCALPLACEMENT($,#32);
+#34=IFCRECTANGLEPROFILEDEF(.AREA.,'300x500',#21,300.,500.);
+#35=IFCEXTRUDEDAREASOLID(#34,#13,#11,4000.);
+#36=IFCSHAPEREPRESENTATION(#6,'Body','SweptSolid',(#35));
+#37=IFCPRODUCTDEFINITIONSHAPE($,$,(#36));
+#38=IFCBEAM('3vB2YO$MX4xv5uCqZZG05x',#5,'T1',$,$,#33,#37,$);
+#40=IFCMATERIAL('C25/30');
+#41=IFCRELASSOCIATESMATERIAL('1x3Ab$2Xj0d8Pq0Rz3y4Bc',#5,$,$,(#26,#38),#40);
+ENDSEC;
+END-ISO-10303-21;
+";
+
+	static string Traduci(Action<ImportForm> scelta)
+	{
+		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
+		Directory.CreateDirectory(dir);
+		try
+		{
+			string ifc = Path.Combine(dir, "prova.ifc");
+			File.WriteAllText(ifc, Modello);
+			// The job folder's user-section library, empty; named as the program names it.
+			File.WriteAllText(dir + "\\sezio_ut", "0\n");
+			using (ImportForm f = new ImportForm())
+			{
+				Assert.True(f.LeggiIfc(ifc));
+				scelta(f);
+				Assert.True(f.Traduci(Path.Combine(dir, "struttur.str")));
+			}
+			return File.ReadAllText(Path.Combine(dir, "struttur.str"));
+		}
+		finally
+		{
+			foreach (string f in new string[] { dir + "\\sezio_ut", dir + "\\sezio_ut.tmp" })
+				if (File.Exists(f)) File.Delete(f);
+			Directory.Delete(dir, true);
+		}
+	}
+
+	[Fact]
+	public void TraveEPilastroNelFileStruttura()
+	{
+		string[] r = Traduci(f => { }).Replace("\r", "").Split('\n');
+		Assert.Equal("  16     [RELEASE]", r[0]);
+		Assert.Equal("3              [coordinate]", r[1]);
+		Assert.Equal(new[] { "0   0   0", "0   0   300", "400   0   300" }, new[] { r[2], r[3], r[4] });
+		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+		Assert.Equal("2", r[il].Split(' ')[0]);
+		// Column from coordinate 0 to 1, beam from 1 to 2, each with its own section.
+		Assert.StartsWith("0   1 ", r[il + 1]);
+		Assert.StartsWith("1   2 ", r[il + 3]);
+		Assert.NotEqual(r[il + 2].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1],
+			r[il + 4].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]);
+	}
+
+	[Fact]
+	public void TipoNonSceltoNonScritto()
+	{
+		string[] r = Traduci(f => f.SelectType(ifcObj.ifcColumn, false)).Replace("\r", "").Split('\n');
+		Assert.Equal("2              [coordinate]", r[1]);
+		Assert.Equal(new[] { "0   0   300", "400   0   300" }, new[] { r[2], r[3] });
+		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+		Assert.Equal("1", r[il].Split(' ')[0]);
+	}
+}
