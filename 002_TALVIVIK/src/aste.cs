@@ -193,17 +193,16 @@ namespace TALVIVIK {
 			return true;
 			}
 		/// <summary>
-		/// The local frame in one of two orders. asseprimo true: origin, bar axis, section height
-		/// axis, section base axis. False: origin, section base axis, section height axis, bar axis
-		/// reversed, which is the order of an extrusion placement.
+		/// The local frame as origin, bar axis, section height axis (Altezza) and section base axis
+		/// (Base); with versobase false the base axis is given reversed, so that the bar axis, the
+		/// height axis and the fourth vector make a right-handed set.
 		/// </summary>
-		public bool SistemaLocale (ref double[] v0, ref double[] v1, ref double[] v2, ref double[] v3, bool asseprimo) {
+		public bool SistemaLocale (ref double[] v0, ref double[] v1, ref double[] v2, ref double[] v3, bool versobase) {
 			double[] ori = new double[3], xl = new double[3], yl = new double[3], zl = new double[3];
 			if (!SistemaLocale(ref ori, ref xl, ref yl, ref zl)) return false;
 			for (int i=0; i<3; i++) {
-				v0[i] = ori[i];
-				if (asseprimo) { v1[i] = xl[i]; v2[i] = zl[i]; v3[i] = yl[i]; }
-				else { v1[i] = yl[i]; v2[i] = zl[i]; v3[i] = -xl[i]; }
+				v0[i] = ori[i];  v1[i] = xl[i];  v2[i] = zl[i];
+				v3[i] = versobase ? yl[i] : -yl[i];
 				}
 			return true;
 			}

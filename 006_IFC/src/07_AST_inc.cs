@@ -33,7 +33,9 @@ namespace IFC
     {
         rettangolare = 0,
         moietta = 1,
-        nondefinito = 2
+        nondefinito = 2,
+        // the main closed stirrup: the rectangular piece
+        @base = rettangolare
     }
 
 }

@@ -271,8 +271,8 @@ namespace IFC
             int ivar, jvar;
             double[] pini = new double[3];
             double[] pfin = new double[3];
-            astorey = MyUtil.IniVett(naste, -1);
-            estorey = MyUtil.IniVett(necont, -1);
+            astorey = MyUtil.IniVettInt(naste, -1);
+            estorey = MyUtil.IniVettInt(necont, -1);
             // Primo Ciclo:
             // Assegnazione delle aste in piano
             for (ivar = 0; ivar < naste; ivar++)
@@ -445,8 +445,8 @@ namespace IFC
             double zmaxst = lastst.zinf;
             int ivar;
             int naste = asta.Length;
-            asroof = MyUtil.IniVett(naste, -1);
-            esroof = MyUtil.IniVett(eleco.Length, -1);
+            asroof = MyUtil.IniVettInt(naste, -1);
+            esroof = MyUtil.IniVettInt(eleco.Length, -1);
 
             // Tolerance of 0.1 below that base. For example, with a base of 600, a beam reaches
             // the roof only if both ends are at 599.9 or higher.
@@ -639,7 +639,7 @@ namespace IFC
             // Any other section is accepted only when its contour builds to exactly one outline.
             // WriteBeamSez then writes it as an arbitrary profile.
             double[][][][] contorno = null;
-            if(sez.CreaContorno(ref contorno))
+            if(sez.CreaContorno(out contorno))
             {
                 if(contorno.Length == 1)
                     return true;
@@ -809,7 +809,7 @@ namespace IFC
                 // are negated in place first, mirroring the contour to match the profile axes used
                 // in the file.
                 double[][][][] contorno = null;
-                if (beamsez.CreaContorno(ref contorno))
+                if (beamsez.CreaContorno(out contorno))
                 {
                     if (contorno.Length == 1)
                     {
@@ -1326,7 +1326,7 @@ namespace IFC
                 MyGeomUtil.Mattrasf(vers1, vers2, vers3, origine, ref sl);
                 sez = asta.Sezione();
                 double[][][][] mysez = null;
-                if (!sez.CreaContorno(ref mysez))
+                if (!sez.CreaContorno(out mysez))
                     return false;
                 mynuovatrc.GenIngoSez(ivark, mysez, sl, rifcorr);
                 mynuovatrc.CreaLocazPrinc(ivark, StirrupOIDs, sl, rifcorr, ref allbarpoints);
@@ -1480,7 +1480,7 @@ namespace IFC
             int[][] outerCon = null;
             double sp_sup = 0;
             double sp_inf = 0;
-            Gusci.Contorno(macroguscio.ShellList, ref outerCon);
+            Gusci.Contorno(macroguscio.ShellList, out outerCon);
             macroguscio.Spessori(0, ref sp_sup, ref sp_inf);
             int nrip = outerCon.Length;
             double[][] rifp = macroguscio.Sysloc();
@@ -1714,7 +1714,7 @@ namespace IFC
             int nloop = 0;
             int npnloop = 0;
             string mess = null;
-            if (!asta.CreaPuntiIngombro(ref nsectpoints, ref sectionpoints, ref mess))
+            if (!asta.CreaPuntiIngombro(out nsectpoints, out sectionpoints, ref mess))
             {
                 if(mess != null)
                     ReportList.Add(mess);
@@ -2339,7 +2339,7 @@ namespace IFC
                 riferi[ivar] = myg.Sysloc();
                 myg.Spessori(riferi[ivar][3], ref spesup, ref speinf);
                 int[][] contorno = null;
-                Gusci.Contorno(myshells, ref contorno);
+                Gusci.Contorno(myshells, out contorno);
                 nrip = contorno.Length;
                 double[][][] localpoints = new double[nrip][][];
                 for (int jvar = 0; jvar < nrip; jvar++)
@@ -2472,7 +2472,7 @@ namespace IFC
             // Sistema di riferimento comune - il più in basso tra quelli delle singole parti
             int nrip;
             int[][] contorno = null;
-            Gusci.Contorno(Slab.ShellList, ref contorno);
+            Gusci.Contorno(Slab.ShellList, out contorno);
             nrip = contorno.Length;
             ArrayList AllCont = new ArrayList();
             double[][][] loccontorno = new double[nrip][][];
@@ -2772,7 +2772,7 @@ namespace IFC
                     ArrayList allsubd = new ArrayList();
                     // Suddivisione per gruppi di gusci aventi medesimo spessore e pianeità
                     Dolstru.macrogusci[ivar].SuddPerSpessoreEPiano(Dolstru.macrogusci[ivar].ShellList
-                        , ref allsubd);
+                        , out allsubd);
                     if (allsubd.Count > 1)
                         suddivid = false;
                     OID gevisOID = null;
@@ -2783,7 +2783,7 @@ namespace IFC
                     {
                         // Oltre 5 aggregati non convano oggetti separati
                         ArrayList allmats = new ArrayList();
-                        TALVIVIK.Macrogusci.SuddPerMat(Dolstru.macrogusci[ivar].ShellList, ref allmats);
+                        TALVIVIK.Macrogusci.SuddPerMat(Dolstru.macrogusci[ivar].ShellList, out allmats);
                         if (allmats.Count == 1)
                         {
                             // Allora un oggetto solo
@@ -2811,7 +2811,7 @@ namespace IFC
                     else
                     {
                         ArrayList allmats = new ArrayList();
-                        TALVIVIK.Macrogusci.SuddPerMat(Dolstru.macrogusci[ivar].ShellList, ref allmats);
+                        TALVIVIK.Macrogusci.SuddPerMat(Dolstru.macrogusci[ivar].ShellList, out allmats);
                         if (allmats.Count == 1)
                         {
                             // Allora un oggetto solo
@@ -2849,7 +2849,7 @@ namespace IFC
                             {
                                 ArrayList sing = (ArrayList)allmats[ivarv];
                                 ArrayList subsing = null;
-                                Dolstru.macrogusci[ivar].SuddPerSpessoreEPiano(sing, ref subsing);
+                                Dolstru.macrogusci[ivar].SuddPerSpessoreEPiano(sing, out subsing);
                                 if (subsing.Count == 1)
                                 {
                                     IfcElBid mymacro = new IfcElBid(Dolstru.macrogusci[ivar], sing);
