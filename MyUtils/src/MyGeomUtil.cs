@@ -38,6 +38,13 @@ namespace MyUtils
 			ProdVett(Diff(p1, p0), Diff(p2, p0), ref c);
 		}
 
+		/// <summary>Copies v into dst, in place when dst already has room for it.</summary>
+		static void Copia(ref double[] dst, double[] v)
+		{
+			if (dst == null || dst.Length < v.Length) dst = new double[v.Length];
+			for (int i = 0; i < v.Length; i++) dst[i] = v[i];
+		}
+
 		static double[] Diff(double[] a, double[] b)
 		{
 			double[] d = new double[3];
@@ -206,7 +213,7 @@ namespace MyUtils
 			ProdVett(x, w, ref z);
 			Normalizza(ref z);
 			ProdVett(z, x, ref y);
-			mat[0] = x; mat[1] = y; mat[2] = z;
+			Copia(ref mat[0], x); Copia(ref mat[1], y); Copia(ref mat[2], z);
 		}
 
 		/// <summary>Inverse of a 3x3 matrix; false when it is singular.</summary>
@@ -223,7 +230,7 @@ namespace MyUtils
 					int a = (j + 1) % 3, b = (j + 2) % 3, c = (i + 1) % 3, d = (i + 2) % 3;
 					r[i][j] = (m[a][c] * m[b][d] - m[a][d] * m[b][c]) / det;
 				}
-			for (int i = 0; i < 3; i++) inv[i] = r[i];
+			for (int i = 0; i < 3; i++) Copia(ref inv[i], r[i]);
 			return true;
 		}
 
@@ -233,7 +240,7 @@ namespace MyUtils
 			double[] r = new double[3];
 			for (int i = 0; i < 3; i++)
 				r[i] = ori[i] + antimat[i][0] * loc[0] + antimat[i][1] * loc[1] + antimat[i][2] * loc[2];
-			glo = r;
+			Copia(ref glo, r);
 		}
 
 		/// <summary>Global to local: loc = mat * (glo - ori).</summary>
@@ -241,7 +248,7 @@ namespace MyUtils
 		{
 			double[] d = Diff(glo, ori), r = new double[3];
 			for (int i = 0; i < 3; i++) r[i] = ProdScal(mat[i], d);
-			loc = r;
+			Copia(ref loc, r);
 		}
 
 		/// <summary>Local to global in the frame rif (origin and three axes).</summary>
@@ -250,7 +257,7 @@ namespace MyUtils
 			double[] r = new double[3];
 			for (int i = 0; i < 3; i++)
 				r[i] = rif[0][i] + loc[0] * rif[1][i] + loc[1] * rif[2][i] + loc[2] * rif[3][i];
-			glo = r;
+			Copia(ref glo, r);
 		}
 
 		/// <summary>Global to local in the frame rif (origin and three unit axes).</summary>
@@ -258,7 +265,7 @@ namespace MyUtils
 		{
 			double[] d = Diff(glo, rif[0]), r = new double[3];
 			for (int i = 0; i < 3; i++) r[i] = ProdScal(rif[i + 1], d);
-			loc = r;
+			Copia(ref loc, r);
 		}
 
 		/// <summary>The frame [ori, a1, a2, a3] as one 4x3 matrix.</summary>
