@@ -48,6 +48,7 @@ public class ModelloTests
 	[Fact]
 	public void LibreriaMaterialiScrittaERiletta()
 	{
+		System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture;
 		string dir = Path.Combine(Path.GetTempPath(), "talvivik_lib_" + Guid.NewGuid().ToString("N"));
 		Directory.CreateDirectory(dir);
 		try
