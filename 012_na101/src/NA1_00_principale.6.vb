@@ -588,7 +588,7 @@ Partial Public Class NA1_00_principale
 		mouseMovRY = dgfd.yReale_(mouseMoveY)
 		'   azzera informa
 		If INF0_informattivo = 1 And
-		 Timer - INF0_informatempo > 5 Then
+		 DateAndTime.Timer - INF0_informatempo > 5 Then
 			informa_c.ForeColor = Drawing.Color.Black
 			informa_c.Text = ""
 		End If

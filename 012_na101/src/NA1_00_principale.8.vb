@@ -53,39 +53,39 @@ Partial Public Class NA1_00_principale
         D_ = Yan
         C2_ = C_
         D2_ = D_ + NA1_31_bul_e1
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         D_ = D2_
         D2_ = Yan + NA1_31_pia_larg - NA1_31_bul_e1
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         D_ = D2_
         D2_ = Yan + NA1_31_pia_larg
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         ' The overall width sits one spacing further out than the chain.
         C_ = C_ - NA1_33_distanza_quote_multiple
         C2_ = C_
         D_ = Yan
         D2_ = D_ + NA1_31_pia_larg
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         'quote bullone
         C_ = Xan
         D_ = Yan - NA1_33_distanza_quota_disegno_testo_dentro
         C2_ = Xan + NA1_31_bul_e2
         D2_ = D_
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         ' Swapping makes each dimension start where the previous one ended, giving the chain
         ' 0..e2, e2..alt-e2, alt-e2..alt.
         scambio(C_, C2_)
         C2_ = Xan + NA1_31_pia_alt - NA1_31_bul_e2
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         scambio(C_, C2_)
         C2_ = Xan + NA1_31_pia_alt
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         'FINE SENZA TESTO------------
         C_ = Xan
         D_ = D_ - NA1_33_distanza_quote_multiple
         C2_ = C_ + NA1_31_pia_alt
         D2_ = D_
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         'TESTO----------------
         Testo$ = "Fori: " & Chr(216) & NA1_50_bul_foro_()
         C2_ = Xan
@@ -152,25 +152,25 @@ Partial Public Class NA1_00_principale
         D_ = Yan - NA1_33_distanza_quota_disegno_testo_dentro
         C2_ = Xan + (NA1_31_pia_alt - NA1_31_faz_lung) / 2
         D2_ = D_
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         C_ = C2_ + NA1_31_faz_lung
         ' C2_ still holds the stiffener's left end, so this dimension spans its length.
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         C2_ = C_ + (NA1_31_pia_alt - NA1_31_faz_lung) / 2
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         C_ = Xan - NA1_33_distanza_quota_disegno_testo_fuori
         D_ = Yan
         C2_ = C_
         D2_ = D_ + NA1_31_pia_spe
-        dgfd.aggiungQuota(C_, D_, C2_, D2_, , , , "grbposiztesto=1")
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale", , , "grbposiztesto=1")
         ' D2_ is still the plate top, so this dimension spans faz_alt.
         D_ = D2_ + NA1_31_faz_alt
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
         C_ = Xan + NA1_31_pia_alt + NA1_33_distanza_quota_disegno_testo_dentro
         D_ = Yan + NA1_31_pia_spe
         C2_ = C_
         D2_ = D_ + NA1_31_faz_alt - NA1_31_faz_lung * Tan(angoloDaGradiARad_(NA1_31_faz_incl))
-        dgfd.aggiungQuota(C_, D_, C2_, D2_)
+        dgfd.aggiungQuota(C_, D_, C2_, D2_, "NAQ-normale")
     End Sub
 
 

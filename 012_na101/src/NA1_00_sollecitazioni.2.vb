@@ -401,10 +401,10 @@ Partial Public Class NA1_00_sollecitazioni
         Dim uscita As Integer
         ' Busy loop that keeps the filled form on screen for about 2 seconds before the copy-back
         ' and close.
-        t0 = Timer
+        t0 = DateAndTime.Timer
         uscita = 0
         While uscita = 0
-            t1 = Timer - t0
+            t1 = DateAndTime.Timer - t0
             If t1 > 2 Then uscita = 1
         End While
 

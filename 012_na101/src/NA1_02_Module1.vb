@@ -38,11 +38,6 @@ Partial Module NA1_02_Module1
     Public NA1_34_rel_rtf As Integer
     Public parprote As Integer
     Public pardebug As Integer
-    ''' <summary>
-    ''' 60 degrees expressed in radians, about 1.047.
-    ''' </summary>
-    Public Const NA1_30_MAX_INCLINAZIONE_ARCARECCIO = 60.0 * Math.PI / 180
-    Public Const NA1_30_YOUNG = 2100000.0
     Public DatiCnd As String
 
     '
