@@ -88,7 +88,13 @@ Public Module VarieBanali
         inizio = 1
         Do
             i = InStr(inizio, testo, chiave & uguale, confronto)
-            If i = 0 Then Return 0
+            If i = 0 Then
+                'un campo uguale a chiave, senza valore, e' presente con valore vuoto
+                For Each campo As String In testo.Split(separatori.ToCharArray())
+                    If String.Compare(Trim(campo), chiave, confronto = CompareMethod.Text) = 0 Then valore = "" : Return 1
+                Next
+                Return 0
+            End If
             If i = 1 OrElse InStr(separatori, Mid(testo, i - 1, 1)) > 0 OrElse Mid(testo, i - 1, 1) = " " Then Exit Do
             inizio = i + 1
         Loop
