@@ -1,0 +1,136 @@
+Imports System.IO
+Imports Xunit
+Imports p_gest.gest
+Imports na101
+
+''' <summary>
+''' The joint as the program works on it, started as the 3D host starts it and taken up behind
+''' the key-ID check (the host stand-in passes no key ID).
+''' </summary>
+Public Class NodoTests
+
+    ''' <summary>What Form1_Load does after the key-ID check, on a copy of the host's root folder.</summary>
+    Private Shared Function AvviaDopoChiave() As NA1_00_principale
+        Dim radice As String = Path.Combine(Path.GetTempPath(), "na101_" & Guid.NewGuid.ToString("N"))
+        Dim ritorno As Integer
+        Dim DatiCnd As String = "|diroot=" & radice & "|dachi=dol3d|"
+
+        For Each f As String In Directory.GetFiles(Path.Combine(AppContext.BaseDirectory, "radice"), "*", SearchOption.AllDirectories)
+            Dim dest As String = radice & f.Substring(Path.Combine(AppContext.BaseDirectory, "radice").Length)
+            Directory.CreateDirectory(Path.GetDirectoryName(dest))
+            File.Copy(f, dest)
+        Next
+
+        Dim frm As NA1_00_principale = Global.na101.My.MyProject.Forms.NA1_00_principale
+        NA1_02_Module1.dgfd = New dbGrafico_cond(0, 32000, 32000, 500, 500, 500, 50, 10, 10, 10, 10)
+        NA1_02_Module1.NA1_32_sol(0) = New NA1_20_sol
+        NA1_02_Module1.NA1_32_sol(1) = New NA1_20_sol
+        NA1_02_Module1.NA1_50_col_impostacolsfondo(NA1_02_Module1.dgfd, frm.findis_c)
+        Assert.Equal(1, Gestionale.ge3_DefinisciGenerali("NA101 - NODO DI COPERTURA TRAVE-TRAVE", "NA101", "18"))
+        Gestionale.ge4_DatiDaRigaComando(DatiCnd)
+        ' (key-ID check)
+        Gestionale.ge3_DefinisciCartelleDefault(DatiCnd, ritorno)
+        Assert.Equal(1, ritorno)
+        NA1_02_Module1.NA1_50_GenparRiempi(ritorno)
+        Assert.Equal(1, ritorno)
+        GNA0_grafica_modulo.GNA0_01_mdp = New grbC_modello(Gestionale.ge2_dir.dirCus & "\cad2dmodello.grb")
+        GNA0_grafica_modulo.GNA0_31_cad2dconnesso = 1
+        GNA0_grafica_modulo.GNA0_10_imposta_stili_testi_quote(ritorno)
+        Assert.Equal(1, ritorno)
+        NA1_02_Module1.NA1_50_ver_msg_imposta()
+        frm.NA1_10_gen_letturaNomiProfili(ritorno)
+        frm.NA1_10_reset_database(ritorno)
+        Assert.Equal(1, ritorno)
+        frm.NA1_10_gen_imposta_canarini()
+        frm.NA1_10_impostazioni_iniziali()
+        frm.NA1_10_pnn2_gestione_pannello(ritorno)
+        Assert.Equal(1, ritorno)
+        Return frm
+    End Function
+
+    ''' <summary>One load case (daN, daN cm) on the joint.</summary>
+    Private Shared Sub Sollecitazione(ByVal N As Double, ByVal Ty As Double, ByVal Tz As Double)
+        With NA1_02_Module1.NA1_32_sol(0)
+            .Numero = 1
+            .Nr(0) = N : .Ty(0) = Ty : .Tz(0) = Tz
+            .MomT(0) = 0 : .MomY(0) = 0 : .MomZ(0) = 0
+            .descr(0) = "prova"
+        End With
+        NA1_02_Module1.NA1_50_sol_punmax(0)
+    End Sub
+
+    <Fact>
+    Public Sub NodoVerificatoConLeVerificheDelCodice()
+        Dim ritorno As Integer
+        AvviaDopoChiave()
+
+        ' the new joint: IPE360 beam, IPE240 purlin, 10 mm plate in S275, M12 bolts class 8.8,
+        ' e2 = 20 mm, holes of 13 mm
+        Sollecitazione(-500, 200, 100)
+        NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
+        Assert.Equal(1, ritorno)
+        ' Fv,Rd = 0.6 ftb Ares / gammaM2; Fb,Rd = alfa k1 ftk d t / gammaM2 with alfa = e2 / 3 d0,
+        ' k1 = min(2.8 e2 / d0 - 1.7, 2.5)
+        Assert.Equal(0.6 * 8000 * 0.843 / 1.25, NA1_02_Module1.NA1_34_ver_bul_FvRd, 6)
+        Assert.Equal(20 / 3 / 13 * 2.5 * 4300 * 1.2 * 1.0 / 1.25, NA1_02_Module1.NA1_34_ver_bul_FbRd(0), 6)
+        For k As Integer = 1 To NA1_02_Module1.NA1_34_ver_msg_nro
+            Assert.True(NA1_02_Module1.NA1_34_ver_msg_attivo(k) = 0, NA1_02_Module1.NA1_34_ver_msg_testo(k))
+        Next
+
+        ' pulling the purlin off: the bolts fail in tension
+        Sollecitazione(50000, 0, 0)
+        NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.NotEqual(0, NA1_02_Module1.NA1_34_ver_msg_attivo(2))
+    End Sub
+
+    <Fact>
+    Public Sub SalvaEApreLoStessoNodo()
+        Dim ritorno As Integer
+        Dim frm As NA1_00_principale = AvviaDopoChiave()
+        Dim nomfil As String = Gestionale.ge2_dir.dirlav & "
+odo.na101"
+
+        NA1_02_Module1.NA1_32_trv.Nome = "HEA240"
+        NA1_02_Module1.NA1_31_pia_spe = 15
+        NA1_02_Module1.NA1_31_bul_e2 = 35
+        NA1_02_Module1.NA1_32_bul_dati.tipo = 6
+        MA1_modulo.MA4_acc_tipo(0) = 2
+        MA1_modulo.MA4_viti_classe_tipo(0) = 4
+        Sollecitazione(-1200, 340.5, 0)
+        frm.NA1_10_fil_salvafile(nomfil, ritorno)
+        Assert.Equal(1, ritorno)
+
+        frm.NA1_10_reset_database(ritorno)
+        Assert.Equal("IPE360", NA1_02_Module1.NA1_32_trv.Nome)
+        frm.NA1_10_fil_aprifile(nomfil, ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.Equal("HEA240", NA1_02_Module1.NA1_32_trv.Nome)
+        Assert.Equal(15.0, NA1_02_Module1.NA1_31_pia_spe)
+        Assert.Equal(35.0, NA1_02_Module1.NA1_31_bul_e2)
+        Assert.Equal(6, NA1_02_Module1.NA1_32_bul_dati.tipo)
+        Assert.Equal("S355", MA1_modulo.MA4_acc_nome_(-1, 0))
+        Assert.Equal("10.9", MA1_modulo.MA4_viti_nome_(-1, 0))
+        Assert.Equal(1, NA1_02_Module1.NA1_32_sol(0).Numero)
+        Assert.Equal(340.5, NA1_02_Module1.NA1_32_sol(0).Ty(0))
+        Assert.Equal("prova", NA1_02_Module1.NA1_32_sol(0).descr(0))
+    End Sub
+
+    <Fact>
+    Public Sub ScriveLaRelazione()
+        Dim ritorno As Integer
+        Dim frm As NA1_00_principale = AvviaDopoChiave()
+
+        Sollecitazione(-500, 200, 100)
+        For Each rtf As Integer In {1, 0}
+            Dim nomout As String = Gestionale.ge2_dir.dirlav & "elazione" & rtf & If(rtf = 1, ".rtf", ".txt")
+            NA1_02_Module1.NA1_34_rel_rtf = rtf
+            frm.NA1_10_crea_relazione(nomout, ritorno)
+            Assert.Equal(1, ritorno)
+            Dim testo As String = File.ReadAllText(nomout)
+            Assert.Contains("S275", testo)
+            Assert.Contains("IPE360", testo)
+        Next
+    End Sub
+
+End Class
