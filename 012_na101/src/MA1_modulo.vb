@@ -6,9 +6,9 @@ Imports na101.VarBan
 ''' the bolted connection. Two copies of the choices are kept: index 0 holds the joint's data,
 ''' index 1 the working copy edited by MA1_materiali_cond (copied back only on OK). A material
 ''' index of -1 means the one chosen in the given copy. Stresses are in daN/cm², thicknesses in mm.
-''' Steel values: EN 1993-1-1 tab. 3.1 (NTC 2008 tab. 11.3.IX); bolts: EN 1993-1-8 tab. 3.1 and
-''' 3.4 (NTC 2008 tab. 11.3.XIII, 4.2.8.1.1); welds: NTC 2008 4.2.8.2.4; distances of the bolts:
-''' NTC 2008 tab. 4.2.XIII.
+''' Steel: EN 1993-1-1 tab. 3.1 (NTC 2018 11.3.4.1); bolts: EN 1993-1-8 tab. 3.1 and 3.4; weld
+''' coefficients beta (EN 1993-1-8 tab. 4.1), beta1 and beta2, safety factors gammaM0, M1, M2 and
+''' exposures of the bolted connections: NTC 2018 4.2.
 ''' </summary>
 Module MA1_modulo
 
