@@ -43,6 +43,8 @@ Public Class NodoTests
         Assert.Equal(1, ritorno)
         frm.NA1_10_gen_imposta_canarini()
         frm.NA1_10_impostazioni_iniziali()
+        ' the job of the 3D host (structure, sections, load cases) is read
+        Assert.Equal(1, NA1_02_Module1.NA1_34_lettura_dati3D_riuscita)
         frm.NA1_10_pnn2_gestione_pannello(ritorno)
         Assert.Equal(1, ritorno)
         Return frm
@@ -123,7 +125,8 @@ odo.na101"
 
         Sollecitazione(-500, 200, 100)
         For Each rtf As Integer In {1, 0}
-            Dim nomout As String = Gestionale.ge2_dir.dirlav & "elazione" & rtf & If(rtf = 1, ".rtf", ".txt")
+            Dim nomout As String = Gestionale.ge2_dir.dirlav & "
+elazione" & rtf & If(rtf = 1, ".rtf", ".txt")
             NA1_02_Module1.NA1_34_rel_rtf = rtf
             frm.NA1_10_crea_relazione(nomout, ritorno)
             Assert.Equal(1, ritorno)
