@@ -224,7 +224,7 @@ Partial Public Class GestTabelle_cond
         CBcercaCella(Cb, ncol, pcol)
 
         tb2_disattClickLoc = 1
-        n = na101.VarBan.VarieBanali.InteroDaBooleano_(Cb.Checked)
+        n = VarBan.VarieBanali.InteroDaBooleano_(Cb.Checked)
         p = tll.cb_punCoT(pcol)
         nind = CInt(Val(cindice_(ncol).Text)) - 1
         ' Check-box cells are located through punvet_(p, nind), not through the first-row offset
@@ -247,20 +247,20 @@ Partial Public Class GestTabelle_cond
         BSD.AllowFullOpen = False
         Dim CustCol_(7) As Integer
 
-        CustCol_(0) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(0)
-        CustCol_(1) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(1)
-        CustCol_(2) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(2)
-        CustCol_(3) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(3)
-        CustCol_(4) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(4)
-        CustCol_(5) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(5)
-        CustCol_(6) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(6)
-        CustCol_(7) = na101.VarBan.VarieBanDrawing.ColInteroDaDolmen_(7)
+        CustCol_(0) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(0)
+        CustCol_(1) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(1)
+        CustCol_(2) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(2)
+        CustCol_(3) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(3)
+        CustCol_(4) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(4)
+        CustCol_(5) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(5)
+        CustCol_(6) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(6)
+        CustCol_(7) = VarBan.VarieBanDrawing.ColInteroDaDolmen_(7)
 
         BSD.CustomColors = CustCol_
         BSD.ShowHelp = False
-        BSD.Color = na101.VarBan.VarieBanDrawing.ColWinDaIntero_(colI)
+        BSD.Color = VarBan.VarieBanDrawing.ColWinDaIntero_(colI)
         If BSD.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            scegliColore_ = na101.VarBan.VarieBanDrawing.ColInteroDaWin_(BSD.Color)
+            scegliColore_ = VarBan.VarieBanDrawing.ColInteroDaWin_(BSD.Color)
             Exit Function
         End If
         scegliColore_ = -1

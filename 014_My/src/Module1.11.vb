@@ -7,63 +7,9 @@ Imports VarBan.VarieBanali
 
 Partial Module Module1
 
-    Public po1_nrosol As Integer,
-    insh1_nrosch As Integer
+    Public po1_nrosol As Integer
 
-    Public sn0_FiEff As Double,
-    pi2_lunast() As Double
-
-    Public pi2_punsez() As Integer,
-    pi2_punins() As Integer
-
-    Public fse() As ferriInSezione,
-    pi2_pasStC(,) As Double
-
-    Public pfd1 As p_calsez.pfd_classePrincipale.PfdEc2,
-    mt1 As p_calsez.materialiCA08_funzioniedati.materiali08_dati
-
-    Public pcs_nom3d() As Integer,
-    pcs_tipver() As String,
-    po1_puncas() As Integer,
-    po1_punses() As Integer,
-    po1_punast() As Integer,
-    po1_errore_ec2(,) As Integer,
-    po1_defo(,,) As Double,
-    po1_veri_defocls(,) As Boolean,
-    po1_veri_defoacc(,) As Boolean,
-    po1_fes_St_max(,) As Double,
-    po1_RultY(,,) As Double,
-    po1_RultZ(,,) As Double
-
-    Public vr1_rd(,,) As Double,
-    vr1_sd(,,) As Double,
-    vr1_cd(,,) As Double,
-    vr1_ctg(,,) As Double
-
-    ''' <summary>
-    ''' Axis is the first index (0 = Y, 1 = Z). sn0_lambda, sn3_d, sn3_1sur0, sn3_beta and sn3_Kfi
-    ''' are indexed by bar. sn3_Kr, sn3_1suerre, sn3_e2, sn3_M2 and the sn2_ and sn1_ tables are
-    ''' indexed by solution.
-    ''' </summary>
-    Public insh1_beta(,) As Double,
-    insh1_come(,) As Integer,
-    insh1_lunast(,) As Double,
-    sn0_lambda(,) As Double,
-    sn0_nu() As Double,
-    sn3_d(,) As Double,
-    sn3_1sur0(,) As Double,
-    sn3_1suerre(,) As Double,
-    sn3_e2(,) As Double,
-    sn3_M2(,) As Double,
-    sn3_beta(,) As Double,
-    sn3_Kfi(,) As Double,
-    sn3_Kr(,) As Double,
-    sn2_In(,) As Double,
-    sn2_NB(,) As Double,
-    sn2_moltMom(,) As Double,
-    sn1_lamlim(,) As Double,
-    sn1_CI(,) As Double,
-    sn1_BB() As Double
+    Public sn0_FiEff As Double
 
     Public Sub impMaterialiPerCalsez(ByVal puncas As Integer, ByRef ritorno As Integer)
         If pc2_tipslu_(puncas, 1, 1, 1) = 1 Then                                                               'Fase SLU

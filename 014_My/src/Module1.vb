@@ -122,6 +122,11 @@ Partial Module Module1
     Public insh1_nrosch As Integer, insh1_beta(10, 1) As Double, insh1_come(10, 1) As Integer, insh1_lunast(10, 1) As Double
 
     '-----------PROTEZIONE DELLE VARIABILI temporanee relative alla tra10-----------------
+    ''' <summary>
+    ''' Axis is the first index (0 = Y, 1 = Z). sn0_lambda, sn3_d, sn3_1sur0, sn3_beta and sn3_Kfi
+    ''' are indexed by bar. sn3_Kr, sn3_1suerre, sn3_e2, sn3_M2 and the sn2_ and sn1_ tables are
+    ''' indexed by solution.
+    ''' </summary>
     Public sn0_lambda(1, DIM001) As Double
     Public sn0_nu(DIM008) As Double
     Public sn3_d(1, DIM001) As Double, sn3_1sur0(1, DIM001) As Double, sn3_1suerre(1, DIM008) As Double, sn3_e2(1, DIM008) As Double, sn3_M2(1, DIM008) As Double

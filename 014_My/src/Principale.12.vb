@@ -34,8 +34,8 @@ Partial Class Principale
         funattVisualizzaPr = 0
         ' Active lines are cleared in both panels; each function below switches back on the ones
         ' it needs.
-        dgr(0).rb2_rabberlineattiva(lonDis_c)
-        dgr(1).rb2_rabberlineattiva(sezdis_c)
+        dgr(0).rb2_rabberlineattiva(lonDis_c, -1, -1)
+        dgr(1).rb2_rabberlineattiva(sezdis_c, -1, -1)
 
         'funzione disponibili: tutti i tipi di entita
         If funzione = 0 Then
@@ -72,7 +72,7 @@ Partial Class Principale
             aiuto_c.Text = "COPIA I FERRI DELL'ASTA CORRENTE"
             azione_c.Text = "Clicca l'asta destinazione  ..."
             inptast_c.Focus()
-            dgr(0).rb2_rabberlineattiva(sezdis_c)
+            dgr(0).rb2_rabberlineattiva(sezdis_c, -1, -1)
         ElseIf funzione = 12 Then 'assegna a campi staffa-tipo corrente
             If staffaTipocor_() = -1 Then
                 VB.MsgBox("Staffa-tipo corrente inesistente.", MsgBoxStyle.Information, p_gest.gest.Gestionale.ge2_TITOLOPROG)
@@ -84,12 +84,12 @@ Partial Class Principale
             aiuto_c.Text = "ASSEGNA STAFFA-TIPO CORRENTE A CAMPI"
             azione_c.Text = "Clicca il campo destinazione  ..."
             inptast_c.Focus()
-            dgr(0).rb2_rabberlineattiva(sezdis_c)
+            dgr(0).rb2_rabberlineattiva(sezdis_c, -1, -1)
         ElseIf funzione = 14 Then 'mostra info sull'asta
             aiuto_c.Text = "INFO SUL CALCOLO DELLA DUTTILITA' IN ZONA CRITICA"
             azione_c.Text = "Clicca il campo  ..."
             inptast_c.Focus()
-            dgr(0).rb2_rabberlineattiva(sezdis_c)
+            dgr(0).rb2_rabberlineattiva(sezdis_c, -1, -1)
         ElseIf funzione = 13 Then 'elimina pezzo-staffa
             aiuto_c.Text = "ELIMINA PEZZO STAFFA-TIPO"
             azione_c.Text = "Clicca il pezzo staffa-tipo da eliminare  ..."
@@ -544,7 +544,7 @@ finePosizioni:
 
         ' The launch string ends with the spool file's base name plus ".tmp|". Process.Start
         ' returns at once without waiting for the 2D program.
-        record = varieGest_cond.vg4_StringaLancioModuli_(p_gest.codTempo.idt_tempo_(18), "pilastro")
+        record = varieGest_cond.vg4_StringaLancioModuli_(p_gest.gest.codTempo.idt_tempo_(18), "pilastro")
         record += "fileinp=" & VarBan.VarieBanali.nomebase_(VarBan.VarieBanali.nomefilesenzapath_(nomspoolSALVARELAZIONE)) & ".tmp|"
 
         System.Diagnostics.Process.Start(p_gest.gest.Gestionale.ge2_dir.dirpro & "\dol2d.exe", record)

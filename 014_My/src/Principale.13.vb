@@ -55,7 +55,7 @@ Partial Class Principale
         ' The overwrite question is asked only for a single column. A reply other than 1 skips
         ' every save. With several columns the files are always written.
         If pilda3d_nropil = 1 Then
-            If filesovrascrivibili_(3, nomeRel, nomefileGrb, nomeDis) <> 1 Then
+            If filesovrascrivibili_(3, {nomeRel, nomefileGrb, nomeDis}) <> 1 Then
                 salvato = 1
             End If
         End If

@@ -575,7 +575,7 @@ Partial Friend Class Principale
         disegnoFinestraSX(-1, -1, 0, 0, 1)
 
     End Sub
-    Private Sub deform_c_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub deform_c_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles deform_c.CheckedChanged
         If disattivaclick = 1 Then Exit Sub
         pannelloSollecitazioniAgenti()
         disegnoFinestraSX(-1, -1, 0, 0, 1)

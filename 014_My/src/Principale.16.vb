@@ -44,7 +44,7 @@ Partial Friend Class Principale
 
         ' A value of -1 means no forces or results are available yet, so there is nothing to
         ' tabulate.
-        If sn1_punsol_() = -1 Then
+        If sn1_punsol_(0, 0) = -1 Then
             MsgBox("Sollecitazioni o risultati mancanti.", vbInformation, "SNELLEZZA LIMITE")
             Exit Sub
         End If

@@ -77,7 +77,7 @@ Partial Friend Class Principale
 
                 tll.rd4_assegnaVariabile(r2, 3, dqf.colslt(r2))
 
-                tll.rd4_assegnaVariabile(r2, 4, dqf.grsslt(r2))
+                tll.rd4_assegnaVariabile(r2, 4, InteroDaBooleano_(dqf.grsslt(r2)))
 
                 'estrai la descrizione
                 decsr = decsrizioneStileTestoQuote(dqf.pctslt(r2), dqf.desslt(r2), dqf.ddpslt(r2), dqf.pdpslt(r2), 0)

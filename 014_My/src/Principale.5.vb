@@ -259,6 +259,75 @@ Partial Friend Class Principale
         If ritorno = 0 Then Exit Sub
     End Sub
 
+    ''' <summary>
+    ''' Tabella riassuntiva dei risultati a destra dei diagrammi: una riga per asta con l'esito della
+    ''' flessione (deformazioni limite) e del taglio nei casi SLU, "NO (casi)" dove non verifica, e il
+    ''' rapporto di armatura longitudinale presente rispetto al minimo e al massimo dell'asta.
+    ''' </summary>
+    Public Sub disegnoTabellaRisultati(ByRef ritorno As Integer)
+        Dim nrorig As Integer = pi2_nroast + 1
+        Dim desCel(nrorig - 1, 3) As String
+        Dim colcel(nrorig - 1, 3) As Integer
+        Dim punast, punsol, puncam, punass, pt, i As Integer
+        Dim colNO As Integer = VarieBanDrawing.ColInteroDaWin_(Color.Red)
+        Dim testo As String
+        Dim presente As Boolean
+
+        For punast = 0 To nrorig - 1
+            For i = 0 To 3
+                colcel(punast, i) = -1
+            Next
+        Next
+        desCel(0, 0) = "ASTA"
+        desCel(0, 1) = "FLESSIONE"
+        desCel(0, 2) = "TAGLIO"
+        desCel(0, 3) = "ARMATURA %"
+
+        For punast = 0 To pi2_nroast - 1
+            desCel(punast + 1, 0) = CStr(punast + 1)
+
+            'flessione: deformazioni entro i limiti in ogni campo delle soluzioni SLU
+            testo = "SI"
+            presente = False
+            For punsol = 0 To po1_nrosol - 1
+                If po1_punast(punsol) = punast AndAlso pc2_tipslu_(po1_puncas(punsol), 1, 1, 1) = 1 Then
+                    presente = True
+                    For puncam = 0 To 2
+                        If Not po2_verPFDpunsol_(punsol, puncam) Then stringadiNonverifica_(testo, po1_puncas(punsol))
+                    Next
+                End If
+            Next
+            If Not presente Then testo = "-"
+            desCel(punast + 1, 1) = testo
+
+            'taglio: rapporto sollecitazione / resistenza in ogni campo e in ogni direzione
+            testo = "-"
+            For puncam = 0 To 2
+                For punass = 0 To 1
+                    If po2_taglioRapportoMaxCampo_(punast, puncam, punass, pt) > 1 Then
+                        stringadiNonverifica_(testo, po1_puncas(pt))
+                    ElseIf pt <> -1 AndAlso testo = "-" Then
+                        testo = "SI"
+                    End If
+                Next
+            Next
+            desCel(punast + 1, 2) = testo
+
+            'armatura longitudinale
+            testo = CStr(Math.Round(100 * ra1_presente(punast), 2))
+            If ra1_presente(punast) > ra1_massimo(punast) Or ra1_presente(punast) < Math.Max(ra1_minimo(punast), pr1.VuteD(106) / 100) Then
+                testo = testo & " NO"
+            End If
+            desCel(punast + 1, 3) = testo
+
+            For i = 1 To 3
+                If InStr(desCel(punast + 1, i), "NO") > 0 Then colcel(punast + 1, i) = colNO
+            Next
+        Next
+
+        disegnTabella(nrorig, 4, desCel, colcel, zmintab + pr1.VuteD(49), cr2_xmaxastaNet_(pi2_nroast - 1), ritorno)
+    End Sub
+
     Public Sub disegnoDiagInt(ByRef disegnatoQualcosa As Integer, ByRef ritorno As Integer)
         Dim punast As Integer
         Dim puncam As Integer

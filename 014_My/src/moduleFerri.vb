@@ -148,9 +148,9 @@ Module moduleFerri
         fissa_lunghezza_vettore_spazio(V, larr + dx, 1)
 
         If dove = 1 Then
-            puntopiuvettore(f3d.Xfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Yfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Zfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Xfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), f3d.Yfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), f3d.Zfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), V)
+            VettoriSpazio_cond.puntopiuvettore(f3d.Xfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Yfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Zfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 2)), f3d.Xfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), f3d.Yfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), f3d.Zfer(f3d.puncor_(pf1, f3d.nroVer(pf1) - 1)), V)
         Else
-            puntopiuvettore(f3d.Xfer(f3d.puncor_(pf1, 1)), f3d.Yfer(f3d.puncor_(pf1, 1)), f3d.Zfer(f3d.puncor_(pf1, 1)), f3d.Xfer(f3d.puncor_(pf1, 0)), f3d.Yfer(f3d.puncor_(pf1, 0)), f3d.Zfer(f3d.puncor_(pf1, 0)), V)
+            VettoriSpazio_cond.puntopiuvettore(f3d.Xfer(f3d.puncor_(pf1, 1)), f3d.Yfer(f3d.puncor_(pf1, 1)), f3d.Zfer(f3d.puncor_(pf1, 1)), f3d.Xfer(f3d.puncor_(pf1, 0)), f3d.Yfer(f3d.puncor_(pf1, 0)), f3d.Zfer(f3d.puncor_(pf1, 0)), V)
         End If
 
 

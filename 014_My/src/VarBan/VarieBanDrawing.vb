@@ -3,6 +3,7 @@ Imports System.Drawing
 Namespace VarBan
 Module VarieBanDrawing
     Private Const TITOLOLOC = "DOLMENWIN - VB - Drawing"
+    Public Const vbMagenta As Integer = &HFF00FF
 
     Public Function ColWinDaIntero_(ByVal colInt As Integer) As Color
         Dim rosso, verde, blu As Byte
