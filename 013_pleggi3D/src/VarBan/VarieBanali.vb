@@ -81,10 +81,17 @@ Public Module VarieBanali
                                           Optional ByVal opz As Integer = 0) As Integer
         'cerca in testo il campo chiave=valore delimitato da uno dei caratteri di separatori
         'restituisce 1 se trovato (valore assegnato), 0 altrimenti; opz=1 distingue maiuscole e minuscole
+        'un campo fatto della sola chiave (es. la descrizione "PIL-normale") e' trovato con valore ""
         Dim inizio, fine, i As Integer
         Dim confronto As CompareMethod = If(opz = 1, CompareMethod.Binary, CompareMethod.Text)
         If testo Is Nothing OrElse chiave Is Nothing OrElse chiave = "" Then Return 0
         If separatori = "" Then separatori = "|"
+        For Each campo As String In testo.Split(separatori.ToCharArray())
+            If String.Compare(campo, chiave, opz <> 1) = 0 Then
+                valore = ""
+                Return 1
+            End If
+        Next
         inizio = 1
         Do
             i = InStr(inizio, testo, chiave & uguale, confronto)

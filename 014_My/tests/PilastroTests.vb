@@ -1,0 +1,139 @@
+Imports System.IO
+Imports p_gest.gest
+Imports Xunit
+
+''' <summary>
+''' Il programma parte dietro il controllo della password (che rifiuta sempre): Avvio ripete
+''' quello che Form1_Load fa prima e dopo il controllo, sulla copia della cartella radice del
+''' programma 3D. Il pilastro di prova e' quello di un lavoro nuovo (due aste 30x30, qui alte 250) con un caso
+''' per ogni tipo di verifica.
+''' </summary>
+Public Class PilastroTests
+
+    Private Shared avviato As Boolean
+
+    Private Shared Function Pr() As Principale
+        Return Global.My.MyProject.Forms.Principale
+    End Function
+
+    Private Shared Sub Avvio()
+        Dim k, ris As Integer
+        Dim radice As String = Path.Combine(Path.GetTempPath(), "pilastro_" & Guid.NewGuid().ToString("N"))
+        Dim sorgente As String = AppContext.BaseDirectory
+
+        If avviato Then Return
+        Do Until Directory.Exists(Path.Combine(sorgente, "stubs", "host", "root"))
+            sorgente = Path.GetDirectoryName(sorgente.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        sorgente = Path.Combine(sorgente, "stubs", "host", "root")
+        For Each d As String In Directory.GetDirectories(sorgente, "*", SearchOption.AllDirectories)
+            Directory.CreateDirectory(d.Replace(sorgente, radice))
+        Next
+        For Each f As String In Directory.GetFiles(sorgente, "*", SearchOption.AllDirectories)
+            File.Copy(f, f.Replace(sorgente, radice))
+        Next
+
+        ' prima del controllo
+        dgr(1) = New dbGrafico_cond(0, 1000, 1000, 1000, 1000, 500, 50, 10, 10, 10, 10)
+        dgr(0) = New dbGrafico_cond(0, 32000, 32000, 2000, 2000, 1000, 50, 10, 10, 10, 10)
+        For k = 0 To 50
+            pi3(k) = New daltedor.sezioni_database(10, 100)
+        Next
+        impostacolsfondo(dgr(0), Pr.lonDis_c)
+        impostacolsfondo(dgr(1), Pr.sezdis_c)
+        Pr.finImposta(1)
+        rl2_messaggiInizializza()
+        For k = 0 To UBound(fse)
+            fse(k) = New ferriInSezione
+        Next
+        For k = 0 To UBound(fT1)
+            fT1(k) = New pilStaffeTipo
+        Next
+        DatiCnd = "|diroot=" & radice & "|"
+        Assert.Equal(1, Gestionale.ge3_DefinisciGenerali("PILASTRO", "PI", "18"))
+        Gestionale.ge3_DefinisciCartelleDefault(DatiCnd, ris)
+        Assert.Equal(1, ris)
+        gn1_relaz_tmp = Gestionale.ge2_dir.dirTem & "\pi_rel_tmp.txt"
+        ' dopo il controllo
+        Gestionale.ge4_DatiDaRigaComando(DatiCnd)
+        GenparRiempi(ris)
+        Assert.Equal(1, ris)
+        MaterCA08Riempi(ris)
+        Assert.Equal(1, ris)
+        mdp = New grbC_modello(Gestionale.ge2_dir.dirCus & "\cad2dmodello.grb")
+        riempiStiliTesto(ris)
+        fg1_leggiStiliTesto(ris)
+        riempiStiliQuota(ris)
+        fg1_leggiStiliQuota(1)
+        Pr.fm1_nuovolavoro(1)
+        avviato = True
+    End Sub
+
+    ''' <summary>Un caso di carico con un sestetto uguale per ogni asta e per i tre campi.</summary>
+    Private Shared Sub Caso(ByVal tipo As String, ByVal N As Double, ByVal My_ As Double, ByVal Mz As Double, ByVal V As Double)
+        Dim punast, puncam As Integer
+        pcs_nom3d(pcs_nrocas) = pcs_nrocas + 1
+        pcs_nroses(pcs_nrocas) = 1
+        pcs_descr(pcs_nrocas) = tipo
+        pcs_infagg(pcs_nrocas) = "|TIPOVER=" & tipo & "|"
+        For punast = 0 To pi2_nroast - 1
+            po1_puncas(po1_nrosol) = pcs_nrocas
+            po1_punses(po1_nrosol) = 0
+            po1_punast(po1_nrosol) = punast
+            For puncam = 0 To 2
+                po1_Fx(po1_nrosol, puncam) = N
+                po1_Fy(po1_nrosol, puncam) = V
+                po1_Fz(po1_nrosol, puncam) = V
+                po1_Rx(po1_nrosol, puncam) = 0
+                po1_Ry(po1_nrosol, puncam) = My_
+                po1_Rz(po1_nrosol, puncam) = Mz
+            Next
+            po1_nrosol += 1
+        Next
+        pcs_nrocas += 1
+    End Sub
+
+    Private Shared Sub PilastroDiProva(ByVal N As Double)
+        Avvio()
+        Pr.fm1_nuovolavoro(1)
+        nr1_zonasismica = 0
+        For punast As Integer = 0 To pi2_nroast - 1
+            pi2_lunast(punast) = 250
+            pi2_lp_ger(punast) = 250
+        Next
+        pcs_nrocas = 0
+        po1_nrosol = 0
+        Caso("slu", N, 2000, 1500, 500)
+        Caso("rara", N / 1.4, 1400, 1000, 350)
+        Caso("freq", N / 1.5, 1200, 900, 300)
+        Caso("qperm", N / 1.6, 1000, 800, 250)
+        pc2_splitta_infagg()
+        Pr.impostazioniInizialiPannelli()
+    End Sub
+
+    <Fact>
+    Public Sub ProgettoEVerificaDelPilastro()
+        Dim ritorno As Integer = 1
+
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.True(fse(0).nroFer >= 4)
+        Assert.True(ra1_presente(0) >= ra1_minimo(0))
+
+        Pr.verificaTutto(ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.Equal(1, rl1_verificato)
+
+        ' lo stesso pilastro armato come sopra non regge un carico dieci volte maggiore
+        For i As Integer = 0 To po1_nrosol - 1
+            For puncam As Integer = 0 To 2
+                po1_Fx(i, puncam) *= 10
+            Next
+        Next
+        Pr.verificaTutto(ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.Equal(0, rl1_verificato)
+    End Sub
+
+End Class
