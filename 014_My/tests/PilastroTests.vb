@@ -136,4 +136,62 @@ Public Class PilastroTests
         Assert.Equal(0, rl1_verificato)
     End Sub
 
+    Private Shared Function EntitaDisegnate() As Integer
+        Return dgr(0).nrolin + dgr(0).nrotes
+    End Function
+
+    <Fact>
+    Public Sub DeformataAccesaESpentaCambiaIlDiagramma()
+        Dim ritorno As Integer = 1
+
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        Pr.solvis_c.Checked = True
+        Pr.solCas_c.SelectedIndex = 0
+        Pr.deform_c.Checked = False
+        Dim senza As Integer = EntitaDisegnate()
+
+        Pr.deform_c.Checked = True
+        Dim con As Integer = EntitaDisegnate()
+        Assert.True(con > senza)
+
+        Pr.deform_c.Checked = False
+        Assert.Equal(senza, EntitaDisegnate())
+    End Sub
+
+    <Fact>
+    Public Sub SalvaERiapreGliStessiDati()
+        Dim ritorno As Integer = 1
+        Dim nomfil As String = Gestionale.ge2_dir.dirlav & "\prova.pls"
+
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        Dim nroFer As Integer = fse(1).nroFer
+        Dim Dfer As Double = fse(1).Dfer(0)
+        Dim Zfer As Double = fse(1).Zfer(2)
+        Dim passo As Double = pi2_pasStC(0, 1)
+        Dim Fx As Double = po1_Fx(po1_nrosol - 1, 2)
+
+        salvafile(nomfil, ritorno)
+        Assert.Equal(1, ritorno)
+        Pr.fm1_nuovolavoro(1)
+        pi2_lunast(0) = 350
+        po1_nrosol = 0
+        Pr.apriFilPilastro(nomfil, ritorno)
+        Assert.Equal(1, ritorno)
+
+        Assert.Equal(2, pi2_nroast)
+        Assert.Equal(250.0, pi2_lunast(0))
+        Assert.Equal(4, pcs_nrocas)
+        Assert.Equal("qperm", pcs_tipver(3))
+        Assert.Equal(8, po1_nrosol)
+        Assert.Equal(Fx, po1_Fx(po1_nrosol - 1, 2))
+        Assert.Equal(nroFer, fse(1).nroFer)
+        Assert.Equal(Dfer, fse(1).Dfer(0))
+        Assert.Equal(Zfer, fse(1).Zfer(2))
+        Assert.Equal(passo, pi2_pasStC(0, 1))
+    End Sub
+
 End Class
