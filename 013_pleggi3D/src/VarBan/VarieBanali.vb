@@ -81,21 +81,20 @@ Public Module VarieBanali
                                           Optional ByVal opz As Integer = 0) As Integer
         'cerca in testo il campo chiave=valore delimitato da uno dei caratteri di separatori
         'restituisce 1 se trovato (valore assegnato), 0 altrimenti; opz=1 distingue maiuscole e minuscole
-        'un campo fatto della sola chiave (es. la descrizione "PIL-normale") e' trovato con valore ""
         Dim inizio, fine, i As Integer
         Dim confronto As CompareMethod = If(opz = 1, CompareMethod.Binary, CompareMethod.Text)
         If testo Is Nothing OrElse chiave Is Nothing OrElse chiave = "" Then Return 0
         If separatori = "" Then separatori = "|"
-        For Each campo As String In testo.Split(separatori.ToCharArray())
-            If String.Compare(campo, chiave, opz <> 1) = 0 Then
-                valore = ""
-                Return 1
-            End If
-        Next
         inizio = 1
         Do
             i = InStr(inizio, testo, chiave & uguale, confronto)
-            If i = 0 Then Return 0
+            If i = 0 Then
+                'un campo uguale a chiave, senza valore, e' presente con valore vuoto
+                For Each campo As String In testo.Split(separatori.ToCharArray())
+                    If String.Compare(Trim(campo), chiave, confronto = CompareMethod.Text) = 0 Then valore = "" : Return 1
+                Next
+                Return 0
+            End If
             If i = 1 OrElse InStr(separatori, Mid(testo, i - 1, 1)) > 0 OrElse Mid(testo, i - 1, 1) = " " Then Exit Do
             inizio = i + 1
         Loop
