@@ -402,7 +402,7 @@ fine:
         Pb_generazione_princ.Show()
         Application.DoEvents()
 
-        RD1_00_rischioSismico.ShowDialog()
+        Call New RischioSismico.RS1_00_principale().ShowDialog()
 
         Lb_generazione_princ.Hide()
         Pb_generazione_princ.Hide()
