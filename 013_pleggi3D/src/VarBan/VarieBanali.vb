@@ -251,8 +251,8 @@ Public Module VarieBanali
     End Function
 
     Public Function dataSalvataggio_() As String
-        'data e ora correnti, per i file salvati
-        Return Now.ToString("dd/MM/yyyy HH:mm:ss", CultureInfo.InvariantCulture)
+        'data e ora correnti, per i file salvati: anno_mese_giorno_ore_minuti, come la legge la relazione
+        Return Now.ToString("yyyy_MM_dd_HH_mm", CultureInfo.InvariantCulture)
     End Function
 
     Private Function testoDaValore_(ByVal valore As Object) As String
