@@ -14,6 +14,9 @@ fi
 if [ -z "$root" ]; then
   root="$(mktemp -d)/radice"
   cp -r "$(dirname "$0")/root" "$root"
+  # the suite's programs that a module starts from the program folder (the root), once built
+  pdm="$(dirname "$0")/../is_pdm/bin/Debug/net48/is_pdm.exe"
+  if [ -f "$pdm" ]; then cp "$pdm" "$root/"; fi
 fi
 export MONO_IOMAP=all
 exec mono "$exe" "|diroot=$root|dachi=dol3d|"
