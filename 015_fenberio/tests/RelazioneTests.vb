@@ -68,12 +68,12 @@ Public Class RelazioneTests
         frm.RD1_50_LeggiRelVisteTraconOut(ritorno) : If ritorno = 0 Then Return 3
         frm.RD1_10_leggiDataCalcolo(ritorno) : If ritorno = 0 Then Return 4
         RD1_50_lettura_dati_3d(ritorno) : If ritorno = 0 Then Return 5
-            RD1_10_leggiSchedaVincoli(RD1_34_numVincoli, 500, RD1_34_v1, RD1_34_v2, RD1_34_v3, RD1_34_v4, RD1_34_v5, RD1_34_v6, RD1_34_v7, RD1_34_v8, RD1_34_v9, RD1_34_v10, ritorno)
-            If ritorno = 0 Then Return 6
-            RD1_10_leggiSchedaSezioni(ritorno) : If ritorno = 0 Then Return 6
-            RD1_10_leggiSezioniAste()
-            RD1_10_leggiSchedaSpessori(ritorno) : If ritorno = 0 Then Return 6
-            RD1_10_leggiSpessoriGusci()
+        RD1_10_leggiSchedaVincoli(RD1_34_numVincoli, 500, RD1_34_v1, RD1_34_v2, RD1_34_v3, RD1_34_v4, RD1_34_v5, RD1_34_v6, RD1_34_v7, RD1_34_v8, RD1_34_v9, RD1_34_v10, ritorno)
+        If ritorno = 0 Then Return 6
+        RD1_10_leggiSchedaSezioni(ritorno) : If ritorno = 0 Then Return 6
+        RD1_10_leggiSezioniAste()
+        RD1_10_leggiSchedaSpessori(ritorno) : If ritorno = 0 Then Return 6
+        RD1_10_leggiSpessoriGusci()
         frm.RD1_10_leggiTraviContinue(ritorno) : If ritorno = 0 Then Return 7
         frm.RD1_10_leggiPilastri(ritorno) : If ritorno = 0 Then Return 7
         frm.RD1_10_leggiPlinti(ritorno) : If ritorno = 0 Then Return 7
@@ -81,13 +81,13 @@ Public Class RelazioneTests
         frm.RD1_10_quotaTrave()
         frm.RD1_10_leggiNodiAcciaio(ritorno) : If ritorno = 0 Then Return 7
         frm.RD1_10_AperturaFileLog(ritorno) : If ritorno = 0 Then Return 8
-            If RD1_34_PlLetti > 0 Then
-                frm.RD1_10_ConfrontoDataSalvataggio(RD1_34_PlLetti, RD1_34_Pl_Data, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
-                frm.RD1_10_cercaFileVecchiExe(RD1_34_PlLetti, RD1_34_Pl_fck, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
-                frm.RD1_10_ConfrontoMateriale(RD1_34_ClsFck(RD1_34_TrIndiceElev), RD1_34_PlLetti, RD1_34_Pl_fck, RD1_34_PlFlag, RD1_34_PlNomfil, RD1_34_Pl_classe, "pilastri")
-            End If
-            frm.RD1_10_RiconosciTipoFond()
-            For i As Integer = 0 To 30 : RD1_34_AccCarp(i) = -1 : Next
+        If RD1_34_PlLetti > 0 Then
+            frm.RD1_10_ConfrontoDataSalvataggio(RD1_34_PlLetti, RD1_34_Pl_Data, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
+            frm.RD1_10_cercaFileVecchiExe(RD1_34_PlLetti, RD1_34_Pl_fck, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
+            frm.RD1_10_ConfrontoMateriale(RD1_34_ClsFck(RD1_34_TrIndiceElev), RD1_34_PlLetti, RD1_34_Pl_fck, RD1_34_PlFlag, RD1_34_PlNomfil, RD1_34_Pl_classe, "pilastri")
+        End If
+        frm.RD1_10_RiconosciTipoFond()
+        For i As Integer = 0 To 30 : RD1_34_AccCarp(i) = -1 : Next
         frm.RD1_10_stampaMsgInfo()
         If RD1_50_CalcoloSismico_() = 0 Then Return 99
         Dim dirlav As String = Gestionale.ge2_dir.dirlav
