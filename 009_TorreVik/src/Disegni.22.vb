@@ -8,7 +8,6 @@ Imports MideVan.UMis
 Imports MideVan.UMisConvenzioni
 Imports MideVan.Cad
 Imports MideVan
-Imports p_calsez = IS_licSW_Armature.modulo_per_conteggi_varie_pareti_CLS
 
 Partial Module Disegni
 

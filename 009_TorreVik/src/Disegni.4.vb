@@ -73,10 +73,10 @@ Partial Module Disegni
 
         ' Chooses the larger of the two x values as the start of the elevation, at the y of
         ' contour vertex 0. Pile, anchor and key copies are all measured from this point.
-        If plg.get_Vertice(1).x < dis_punto_mur_0_().x Then
-            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.get_Vertice(0).y)
+        If plg.Vertice(1).x < dis_punto_mur_0_().x Then
+            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.Vertice(0).y)
         Else
-            pMesso = New G2dPunto(plg.get_Vertice(1).x, plg.get_Vertice(0).y)
+            pMesso = New G2dPunto(plg.Vertice(1).x, plg.Vertice(0).y)
         End If
 
         Dim pc2 As New G2dPunto(pMesso.x + ESG1_pali_scos(ipal) + dx, pAttacco.y)
@@ -87,13 +87,13 @@ Partial Module Disegni
         ' Builds a band dia wide, centred on pc2.x and running from head to tip. The last vertex
         ' repeats vertex 0 to close the outline.
         Dim plg_p As New G2dPoligono(7)
-        plg_p.set_Vertice(0, pc2)
-        plg_p.set_Vertice(1, plg_p.get_Vertice(0).Traslato(dia * 0.5, 0))
-        plg_p.set_Vertice(2, pc3.Traslato(dia * 0.5, 0))
-        plg_p.set_Vertice(3, pc3)
-        plg_p.set_Vertice(4, pc3.Traslato(dia * -0.5, 0))
-        plg_p.set_Vertice(5, plg_p.get_Vertice(0).Traslato(dia * -0.5, 0))
-        plg_p.set_Vertice(6, plg_p.get_Vertice(0))
+        plg_p.Vertice(0) = pc2
+        plg_p.Vertice(1) = plg_p.Vertice(0).Traslato(dia * 0.5, 0)
+        plg_p.Vertice(2) = pc3.Traslato(dia * 0.5, 0)
+        plg_p.Vertice(3) = pc3
+        plg_p.Vertice(4) = pc3.Traslato(dia * -0.5, 0)
+        plg_p.Vertice(5) = plg_p.Vertice(0).Traslato(dia * -0.5, 0)
+        plg_p.Vertice(6) = plg_p.Vertice(0)
 
         For i As Integer = 0 To 50
             ' Stops once offset plus starting gap reaches the wall length, intmod_val * intmod_nv.
@@ -150,10 +150,10 @@ Partial Module Disegni
         Dim pPunta As New G2dPunto
         Dim pMesso As New G2dPunto
 
-        If plg.get_Vertice(1).x < dis_punto_mur_0_().x Then
-            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.get_Vertice(0).y)
+        If plg.Vertice(1).x < dis_punto_mur_0_().x Then
+            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.Vertice(0).y)
         Else
-            pMesso = New G2dPunto(plg.get_Vertice(1).x, plg.get_Vertice(0).y)
+            pMesso = New G2dPunto(plg.Vertice(1).x, plg.Vertice(0).y)
         End If
 
         Dim nd As Integer = ESG1_intmod_nv
@@ -200,11 +200,11 @@ Partial Module Disegni
 
         Dim plgc_p As G2dPoligono
         plgc_p = New G2dPoligono(4)
-        plgc_p.set_Vertice(0, pc3.Traslato(dx, 0))
+        plgc_p.Vertice(0) = pc3.Traslato(dx, 0)
         ' The key hangs ESG1_dent_alt below the base line at pc_up.
-        plgc_p.set_Vertice(1, plgc_p.get_Vertice(0).Traslato(0, -ESG1_dent_alt))
-        plgc_p.set_Vertice(2, New G2dPunto(pc4.Traslato(dx, 0).x, plgc_p.get_Vertice(1).y))
-        plgc_p.set_Vertice(3, pc4.Traslato(dx, 0))
+        plgc_p.Vertice(1) = plgc_p.Vertice(0).Traslato(0, -ESG1_dent_alt)
+        plgc_p.Vertice(2) = New G2dPunto(pc4.Traslato(dx, 0).x, plgc_p.Vertice(1).y)
+        plgc_p.Vertice(3) = pc4.Traslato(dx, 0)
 
         dis.AggiungiPoligono(plgc_p, "", Color.Black)
 
@@ -250,10 +250,10 @@ Partial Module Disegni
         pc = dis_contorno_fondazione_()
         Dim plg As New G2dPoligono(pc)
 
-        If plg.get_Vertice(1).x < dis_punto_mur_0_().x Then
-            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.get_Vertice(0).y)
+        If plg.Vertice(1).x < dis_punto_mur_0_().x Then
+            pMesso = New G2dPunto(dis_punto_mur_0_().x, plg.Vertice(0).y)
         Else
-            pMesso = New G2dPunto(plg.get_Vertice(1).x, plg.get_Vertice(0).y)
+            pMesso = New G2dPunto(plg.Vertice(1).x, plg.Vertice(0).y)
         End If
 
         Dim pc2 As New G2dPunto(pMesso.x + ESG1_tirt_scos(itir) + dx, pAttacco.y)
@@ -335,10 +335,10 @@ Partial Module Disegni
         Dim plg As New G2dPoligono(pc)
 
         ' Starts from the lower of the y values of contour vertices 2 and 3, at vertex 2's x.
-        If plg.get_Vertice(2).y < plg.get_Vertice(3).y Then
-            pMesso = New G2dPunto(plg.get_Vertice(2).x, plg.get_Vertice(2).y)
+        If plg.Vertice(2).y < plg.Vertice(3).y Then
+            pMesso = New G2dPunto(plg.Vertice(2).x, plg.Vertice(2).y)
         Else
-            pMesso = New G2dPunto(plg.get_Vertice(2).x, plg.get_Vertice(3).y)
+            pMesso = New G2dPunto(plg.Vertice(2).x, plg.Vertice(3).y)
         End If
 
         Dim nd As Integer = ESG1_intmod_nv
@@ -358,11 +358,11 @@ Partial Module Disegni
 
         Dim plg_p As New G2dPoligono(5)
 
-        plg_p.set_Vertice(0, pA.Traslato(0, 0.5 * dia))
-        plg_p.set_Vertice(1, pB.Traslato(0, 0.5 * dia))
-        plg_p.set_Vertice(2, pB.Traslato(0, -0.5 * dia))
-        plg_p.set_Vertice(3, pA.Traslato(0, -0.5 * dia))
-        plg_p.set_Vertice(4, plg_p.get_Vertice(0))
+        plg_p.Vertice(0) = pA.Traslato(0, 0.5 * dia)
+        plg_p.Vertice(1) = pB.Traslato(0, 0.5 * dia)
+        plg_p.Vertice(2) = pB.Traslato(0, -0.5 * dia)
+        plg_p.Vertice(3) = pA.Traslato(0, -0.5 * dia)
+        plg_p.Vertice(4) = plg_p.Vertice(0)
 
         dis.AggiungiPoligono(plg_p, "", Color.LightGray)
 
@@ -457,11 +457,11 @@ Partial Module Disegni
 
         Dim plgc_p As G2dPoligono
         plgc_p = New G2dPoligono(4)
-        plgc_p.set_Vertice(0, pc_up.Traslato(dx, dy))
-        plgc_p.set_Vertice(1, plgc_p.get_Vertice(0).Traslato(0, -salto))
+        plgc_p.Vertice(0) = pc_up.Traslato(dx, dy)
+        plgc_p.Vertice(1) = plgc_p.Vertice(0).Traslato(0, -salto)
         ' Vertex 3 is set before vertex 2 because vertex 2 is derived from it.
-        plgc_p.set_Vertice(3, plgc_p.get_Vertice(0).Traslato(ESG1_dent_bas, 0))
-        plgc_p.set_Vertice(2, plgc_p.get_Vertice(3).Traslato(0, -salto))
+        plgc_p.Vertice(3) = plgc_p.Vertice(0).Traslato(ESG1_dent_bas, 0)
+        plgc_p.Vertice(2) = plgc_p.Vertice(3).Traslato(0, -salto)
 
         dis.AggiungiPoligono(plgc_p, "", Color.Black)
 

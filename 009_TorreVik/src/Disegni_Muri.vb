@@ -28,8 +28,8 @@ Partial Module Disegni
       ' unconditionally.
       If RIS_num_pal(ipal) <= 0 Then Exit Sub
 
-      cl = g_dp.get_ParGlo(0).get_ParColor(11)
-      cf = g_dp.get_ParGlo(0).get_ParColor(12)
+      cl = g_dp.ParGlo(0).ParColor(11)
+      cf = g_dp.ParGlo(0).ParColor(12)
 
       Dim SR As CadStileRetino
 
@@ -47,9 +47,9 @@ Partial Module Disegni
 
       Dim ST As CadStileTesto
       If rel Then
-         ST = dis.Stili.AggiungiStileTesto(g_dp.get_ParGlo(0).get_ParDouble(18), "Arial", True)
+         ST = dis.Stili.AggiungiStileTesto(g_dp.ParGlo(0).ParDouble(18), "Arial", True)
       Else
-         ST = dis.Stili.AggiungiStileTesto(g_dp.get_ParGlo(0).get_ParDouble(17), "Arial", True)
+         ST = dis.Stili.AggiungiStileTesto(g_dp.ParGlo(0).ParDouble(17), "Arial", True)
       End If
       ST.UsaSfondo = True
       ST.UsaBordo = True
@@ -200,8 +200,8 @@ Partial Module Disegni
 
       If RIS_num_pal(ipal) <= 0 Then Exit Sub
 
-      cl = g_dp.get_ParGlo(0).get_ParColor(13)
-      cf = g_dp.get_ParGlo(0).get_ParColor(14)
+      cl = g_dp.ParGlo(0).ParColor(13)
+      cf = g_dp.ParGlo(0).ParColor(14)
 
       Dim SR As CadStileRetino
 
@@ -219,9 +219,9 @@ Partial Module Disegni
 
       Dim ST As CadStileTesto
       If rel Then
-         ST = dis.Stili.AggiungiStileTesto(g_dp.get_ParGlo(0).get_ParDouble(18), "Arial", True)
+         ST = dis.Stili.AggiungiStileTesto(g_dp.ParGlo(0).ParDouble(18), "Arial", True)
       Else
-         ST = dis.Stili.AggiungiStileTesto(g_dp.get_ParGlo(0).get_ParDouble(17), "Arial", True)
+         ST = dis.Stili.AggiungiStileTesto(g_dp.ParGlo(0).ParDouble(17), "Arial", True)
       End If
       ST.UsaSfondo = True
       ST.UsaBordo = True

@@ -13,7 +13,6 @@ Partial Module FemLocale
     ''' Very large stiffness used in place of a fixed restraint, so every support is a spring in the
     ''' same list.
     ''' </summary>
-    Private Const KmollaInfinito As Double = 100000000
 
 
     ''' <summary>Inserisce le molle alla base dei pali e della fondazione, in determinati nodi in comune con il palo

@@ -10,8 +10,6 @@ Partial Module FemLocale
     ''' Very large inertia and area used for the rigid links between segments and between the wall
     ''' and the foundation.
     ''' </summary>
-    Private Const Jinfinito = 10 ^ 10 ' inerzia infinita
-    Private Const Ainfinito = 10 ^ 7 ' area infinita
 
 
 
@@ -404,9 +402,9 @@ Partial Module FemLocale
                 ' Anchors without prestress take their slope from a different global parameter
                 ' than prestressed ones.
                 If ESG1_tirt_PreT(itir) <= 0 Then
-                    TanAl = g_dp.get_ParGlo(0).get_ParDouble(23) / 100.0#
+                    TanAl = g_dp.ParGlo(0).ParDouble(23) / 100.0#
                 Else
-                    TanAl = g_dp.get_ParGlo(0).get_ParDouble(22) / 100.0#
+                    TanAl = g_dp.ParGlo(0).ParDouble(22) / 100.0#
                 End If
                 PtoTra = Pfinaletirante_(itir, TanAl)
                 FEM_pTi2(itir) = AggiungiNodo_(f2d, PtoTra.x, PtoTra.y, "|TiranteFin=" & itir.ToString & "|", 1)
@@ -436,7 +434,7 @@ Partial Module FemLocale
         Dim lung As Single
         Dim passo As Double
 
-        FEM_G_pc_passo_elv = g_dp.get_ParGlo(0).get_ParDouble(20)
+        FEM_G_pc_passo_elv = g_dp.ParGlo(0).ParDouble(20)
         passo = FEM_G_pc_passo_elv
 
         ' n1 is taken before any insertion, so nodes added in this loop are neither visited nor
@@ -492,7 +490,7 @@ Partial Module FemLocale
         Dim lung As Single
         Dim passo As Double
 
-        FEM_G_pc_passo_fnd = g_dp.get_ParGlo(0).get_ParDouble(21)
+        FEM_G_pc_passo_fnd = g_dp.ParGlo(0).ParDouble(21)
         passo = FEM_G_pc_passo_fnd
 
         ' punti di spigolo della fondazione.
@@ -545,7 +543,7 @@ Partial Module FemLocale
         Dim lung As Single
         Dim passo As Double
 
-        FEM_G_pc_passo_pal = g_dp.get_ParGlo(0).get_ParDouble(24)
+        FEM_G_pc_passo_pal = g_dp.ParGlo(0).ParDouble(24)
         passo = FEM_G_pc_passo_pal
 
         n1 = f2d.fem_nnod

@@ -613,9 +613,9 @@ Partial Module Module1
         ' The first seven cp2 vertices are loaded, and the eighth repeats vertex 0 to close the
         ' outline.
         For i As Integer = 0 To polbB.NumVertici - 2 Step 1
-            polbB.set_Vertice(i, New G2dPunto(cp2_cx(i, 0), cp2_cz(i, 0)))
+            polbB.Vertice(i) = New G2dPunto(cp2_cx(i, 0), cp2_cz(i, 0))
         Next
-        polbB.set_Vertice(polbB.NumVertici - 1, polbB.get_Vertice(0))
+        polbB.Vertice(polbB.NumVertici - 1) = polbB.Vertice(0)
 
         ' intersecoa suola
         polbB.Interseca(New G2dPunto(xp, 0), New G2dVettore(0, 1), ins, False)
@@ -628,14 +628,14 @@ Partial Module Module1
             Exit Sub
         End If
 
-        p0X = ins.get_Punto(0).x
-        p0Y = ins.get_Punto(0).y
-        p1X = ins.get_Punto(1).x
-        p1Y = ins.get_Punto(1).y
+        p0X = ins.Punto(0).x
+        p0Y = ins.Punto(0).y
+        p1X = ins.Punto(1).x
+        p1Y = ins.Punto(1).y
 
         ' Only the first two crossings are used, so a vertical line that cuts the outline more
         ' than twice still gives a single depth.
-        hfond = Abs(ins.get_Punto(0).y - ins.get_Punto(1).y)
+        hfond = Abs(ins.Punto(0).y - ins.Punto(1).y)
         Efond = ESG1_intmod_val
 
 
@@ -661,13 +661,13 @@ Partial Module Module1
         ' The outline points are set before the zero-stiffness exits, so callers get p0/p1 even
         ' when A = J = 0.
         poldb_prfM_muro.Interseca(New G2dPunto(0, zp), New G2dVettore(1, 0), ins, False)
-        p1X = ins.get_Punto(0).x
-        p1Y = ins.get_Punto(0).y
+        p1X = ins.Punto(0).x
+        p1Y = ins.Punto(0).y
 
         ins.Svuota()
         poldb_prfV_muro.Interseca(New G2dPunto(0, zp), New G2dVettore(1, 0), ins, False)
-        p0X = ins.get_Punto(0).x
-        p0Y = ins.get_Punto(0).y
+        p0X = ins.Punto(0).x
+        p0Y = ins.Punto(0).y
 
         If ESG1_elev_conc_num <= 0 Then
             A = 0
@@ -756,7 +756,7 @@ Partial Module Module1
         Next
 
         ' Repeats the first vertex so the polyline is closed.
-        Sezione_da_Z.Aggiungi(Sezione_da_Z.get_Vertice(0))
+        Sezione_da_Z.Aggiungi(Sezione_da_Z.Vertice(0))
     End Function
 
 End Module

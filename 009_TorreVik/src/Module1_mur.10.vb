@@ -14,44 +14,44 @@ Partial Module Module1_mur
         'crea i livelli se non esistono. Se si, li resetta
         If dis.Livelli.Contiene("Terreno_pol") = False Then
             dis.Livelli.Crea("Terreno_pol", False)
-            dis.Livelli.set_StatoSelezionabile("Terreno_pol", False)
+            dis.Livelli.StatoSelezionabile("Terreno_pol") = False
         End If
 
         If dis.Livelli.Contiene("Terreno") = False Then
             dis.Livelli.Crea("Terreno", False)
-            dis.Livelli.set_StatoSelezionabile("Terreno", False)
+            dis.Livelli.StatoSelezionabile("Terreno") = False
         End If
 
         If dis.Livelli.Contiene("Dente") = False Then
             dis.Livelli.Crea("Dente", False)
-            dis.Livelli.set_StatoSelezionabile("Dente", False)
+            dis.Livelli.StatoSelezionabile("Dente") = False
         End If
 
         If dis.Livelli.Contiene("Rivestimento") = False Then
             dis.Livelli.Crea("Rivestimento", False)
-            dis.Livelli.set_StatoSelezionabile("Rivestimento", False)
+            dis.Livelli.StatoSelezionabile("Rivestimento") = False
         End If
 
         If dis.Livelli.Contiene("Pali") = False Then
             dis.Livelli.Crea("Pali", False)
-            dis.Livelli.set_StatoSelezionabile("Pali", False)
+            dis.Livelli.StatoSelezionabile("Pali") = False
         End If
 
         If dis.Livelli.Contiene("Conci") = False Then
             dis.Livelli.Crea("Conci", False)
-            dis.Livelli.set_StatoSelezionabile("Conci", False)
+            dis.Livelli.StatoSelezionabile("Conci") = False
         End If
 
         If dis.Livelli.Contiene("Fondazione") Then
-            dis.Livelli.set_StatoSelezionabile("Fondazione", False)
+            dis.Livelli.StatoSelezionabile("Fondazione") = False
         Else
             dis.Livelli.Crea("Fondazione", False)
-            dis.Livelli.set_StatoSelezionabile("Fondazione", False)
+            dis.Livelli.StatoSelezionabile("Fondazione") = False
         End If
 
         If dis.Livelli.Contiene("Conci_pianta") = False Then
             dis.Livelli.Crea("Conci_pianta", False)
-            dis.Livelli.set_StatoSelezionabile("Conci_pianta", False)
+            dis.Livelli.StatoSelezionabile("Conci_pianta") = False
         End If
 
         If dis.Livelli.Contiene("Muro") = False Then
@@ -60,76 +60,76 @@ Partial Module Module1_mur
 
         If dis.Livelli.Contiene("Dente_p") = False Then
             dis.Livelli.Crea("Dente_p", False)
-            dis.Livelli.set_StatoSelezionabile("Dente_p", False)
+            dis.Livelli.StatoSelezionabile("Dente_p") = False
         End If
 
         If dis.Livelli.Contiene("Tiranti") = False Then
             dis.Livelli.Crea("Tiranti", False)
-            dis.Livelli.set_StatoSelezionabile("Tiranti", False)
+            dis.Livelli.StatoSelezionabile("Tiranti") = False
         End If
 
         If dis.Livelli.Contiene("Pali_p") = False Then
             dis.Livelli.Crea("Pali_p", False)
-            dis.Livelli.set_StatoSelezionabile("Pali_p", False)
+            dis.Livelli.StatoSelezionabile("Pali_p") = False
         End If
 
         ' ProfiliTerreno alone is made selectable, trappable and readable. Muro and the temporary
         ' layers keep whatever state Crea gives them.
         If dis.Livelli.Contiene("ProfiliTerreno") = False Then
             dis.Livelli.Crea("ProfiliTerreno", False)
-            dis.Livelli.set_StatoSelezionabile("ProfiliTerreno", True)
-            dis.Livelli.set_StatoIntrappolabile("ProfiliTerreno", True)
-            dis.Livelli.set_StatoLeggibile("ProfiliTerreno", True)
+            dis.Livelli.StatoSelezionabile("ProfiliTerreno") = True
+            dis.Livelli.StatoIntrappolabile("ProfiliTerreno") = True
+            dis.Livelli.StatoLeggibile("ProfiliTerreno") = True
         End If
 
         If dis.Livelli.Contiene("SpTer") = False Then
             dis.Livelli.Crea("SpTer", False)
-            dis.Livelli.set_StatoSelezionabile("SpTer", False)
+            dis.Livelli.StatoSelezionabile("SpTer") = False
         End If
 
         If dis.Livelli.Contiene("Ris") = False Then
             dis.Livelli.Crea("Ris", False)
-            dis.Livelli.set_StatoSelezionabile("Ris", False)
+            dis.Livelli.StatoSelezionabile("Ris") = False
         End If
 
         If dis.Livelli.Contiene("StabCentri") = False Then
             dis.Livelli.Crea("StabCentri", False)
-            dis.Livelli.set_StatoSelezionabile("StabCentri", False)
+            dis.Livelli.StatoSelezionabile("StabCentri") = False
         End If
 
         If dis.Livelli.Contiene("StabPendio") = False Then
             dis.Livelli.Crea("StabPendio", False)
-            dis.Livelli.set_StatoSelezionabile("StabPendio", False)
+            dis.Livelli.StatoSelezionabile("StabPendio") = False
         End If
 
         If dis.Livelli.Contiene("Ferri_muro") = False Then
             dis.Livelli.Crea("Ferri_muro", False)
-            dis.Livelli.set_StatoSelezionabile("Ferri_muro", False)
+            dis.Livelli.StatoSelezionabile("Ferri_muro") = False
         End If
 
         If dis.Livelli.Contiene("Ferri_esp_muro") = False Then
             dis.Livelli.Crea("Ferri_esp_muro", False)
-            dis.Livelli.set_StatoSelezionabile("Ferri_esp_muro", False)
+            dis.Livelli.StatoSelezionabile("Ferri_esp_muro") = False
         End If
 
         If dis.Livelli.Contiene("Ferri_fond_dente") = False Then
             dis.Livelli.Crea("Ferri_fond_dente", False)
-            dis.Livelli.set_StatoSelezionabile("Ferri_fond_dente", False)
+            dis.Livelli.StatoSelezionabile("Ferri_fond_dente") = False
         End If
 
         If dis.Livelli.Contiene("Ferri_fond") = False Then
             dis.Livelli.Crea("Ferri_fond", False)
-            dis.Livelli.set_StatoSelezionabile("Ferri_fond", False)
+            dis.Livelli.StatoSelezionabile("Ferri_fond") = False
         End If
 
         If dis.Livelli.Contiene("Ferri_esp_fond") = False Then
             dis.Livelli.Crea("Ferri_esp_fond", False)
-            dis.Livelli.set_StatoSelezionabile("Ferri_esp_fond", False)
+            dis.Livelli.StatoSelezionabile("Ferri_esp_fond") = False
         End If
 
         If dis.Livelli.Contiene("Carichi") = False Then
             dis.Livelli.Crea("Carichi", False)
-            dis.Livelli.set_StatoSelezionabile("Carichi", False)
+            dis.Livelli.StatoSelezionabile("Carichi") = False
         End If
 
         If dis.Livelli.Contiene("Temporaneo") = False Then

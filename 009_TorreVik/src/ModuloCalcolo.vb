@@ -226,23 +226,23 @@ Module ModuloCalcolo
                         spol3d_s = New G3dPolilinea(se2_nver(ESG1_elev_punSez_sup(i), j) + 1)
                         spol3d_p = New G3dPolilinea(se2_nver(ESG1_elev_punSez_sup(i), j) + 1)
                         For k = 0 To spol3d_s.NumVertici - 2
-                            spol3d_s.set_Vertice(k, New G3dPunto(cp1_cy(i, 0, j, k), -cp1_cx(i, 0, j, k), cp1_cz(i, 0, j, k)))
-                            spol3d_p.set_Vertice(k, New G3dPunto(cp1_cy(i, 1, j, k), -cp1_cx(i, 1, j, k), cp1_cz(i, 1, j, k)))
+                            spol3d_s.Vertice(k) = New G3dPunto(cp1_cy(i, 0, j, k), -cp1_cx(i, 0, j, k), cp1_cz(i, 0, j, k))
+                            spol3d_p.Vertice(k) = New G3dPunto(cp1_cy(i, 1, j, k), -cp1_cx(i, 1, j, k), cp1_cz(i, 1, j, k))
                         Next
                         ' The closing vertex copies vertex 0, so each returned contour has one
                         ' more vertex than the section.
-                        spol3d_s.set_Vertice(spol3d_s.NumVertici - 1, spol3d_s.get_Vertice(0))
-                        spol3d_p.set_Vertice(spol3d_s.NumVertici - 1, spol3d_p.get_Vertice(0))
+                        spol3d_s.Vertice(spol3d_s.NumVertici - 1) = spol3d_s.Vertice(0)
+                        spol3d_p.Vertice(spol3d_s.NumVertici - 1) = spol3d_p.Vertice(0)
                         spol3d(j) = New G3dPolilinea(spol3d_s.NumVertici)
                         For k = 0 To spol3d_s.NumVertici - 1
                             ' Each vertex k of the cut contour is where the edge joining vertex k
                             ' of face 1 to vertex k of face 0 crosses the horizontal plane z = zq.
-                            If G3d.IntersecaSegmentoPiano(spol3d_p.get_Vertice(k),
-                                                          spol3d_s.get_Vertice(k),
+                            If G3d.IntersecaSegmentoPiano(spol3d_p.Vertice(k),
+                                                          spol3d_s.Vertice(k),
                                                           New G3dPunto(0, 0, zq),
                                                           New G3dVettore(0, 0, 1),
                                                           pint) = 1 Then
-                                spol3d(j).set_Vertice(k, pint)
+                                spol3d(j).Vertice(k) = pint
                             End If
                         Next
                     Next
@@ -268,12 +268,12 @@ Module ModuloCalcolo
 
         ' Seven outline points from row 0 of cp2, closed on the eighth vertex.
         For i As Integer = 0 To spol3d_s.NumVertici - 2
-            spol3d_s.set_Vertice(i, New G3dPunto(cp2_cx(i, 0), cp2_cy(i, 0), cp2_cz(i, 0)))
+            spol3d_s.Vertice(i) = New G3dPunto(cp2_cx(i, 0), cp2_cy(i, 0), cp2_cz(i, 0))
         Next
-        spol3d_s.set_Vertice(spol3d_s.NumVertici - 1, spol3d_s.get_Vertice(0))
+        spol3d_s.Vertice(spol3d_s.NumVertici - 1) = spol3d_s.Vertice(0)
         For i As Integer = 0 To spol3d_s.NumVertici - 2
-            If G3d.IntersecaSegmentoPiano(spol3d_s.get_Vertice(i),
-                                          spol3d_s.get_Vertice(i + 1),
+            If G3d.IntersecaSegmentoPiano(spol3d_s.Vertice(i),
+                                          spol3d_s.Vertice(i + 1),
                                           New G3dPunto(xq, 0, 0),
                                           New G3dVettore(1, 0, 0),
                                           pint) = 1 Then
@@ -281,7 +281,7 @@ Module ModuloCalcolo
                 ' an outline vertex is not counted twice.
                 If spol3d.NumVertici = 0 Then
                     spol3d.Aggiungi(pint)
-                ElseIf G3d.DistanzaPuntoPunto(spol3d.get_Vertice(spol3d.NumVertici - 1), pint) > 0.000001 Then
+                ElseIf G3d.DistanzaPuntoPunto(spol3d.Vertice(spol3d.NumVertici - 1), pint) > 0.000001 Then
                     spol3d.Aggiungi(pint)
                 End If
                 ' Only the first two distinct crossings of the plane x = xq are kept.
@@ -290,9 +290,9 @@ Module ModuloCalcolo
         Next
         ' The cut is extruded by ESG1_intmod_val along y into a closed rectangle of five vertices:
         ' P0, P1, P1+dy, P0+dy, P0.
-        spol3d.Aggiungi(spol3d.get_Vertice(1).Traslato(0, ESG1_intmod_val, 0))
-        spol3d.Aggiungi(spol3d.get_Vertice(0).Traslato(0, ESG1_intmod_val, 0))
-        spol3d.Aggiungi(spol3d.get_Vertice(0))
+        spol3d.Aggiungi(spol3d.Vertice(1).Traslato(0, ESG1_intmod_val, 0))
+        spol3d.Aggiungi(spol3d.Vertice(0).Traslato(0, ESG1_intmod_val, 0))
+        spol3d.Aggiungi(spol3d.Vertice(0))
 
         Return spol3d
     End Function
@@ -1318,14 +1318,14 @@ Module ModuloCalcolo
             bordo2D = New G2dPoligono(bordi3D(i).NumVertici - 1)
             ' The closing vertex copied from vertex 0 is not entered.
             For j = 0 To bordi3D(i).NumVertici - 2
-                bordo2D.set_Vertice(j, New G2dPunto(bordi3D(i).get_Vertice(j).x, bordi3D(i).get_Vertice(j).y))
+                bordo2D.Vertice(j) = New G2dPunto(bordi3D(i).Vertice(j).x, bordi3D(i).Vertice(j).y)
             Next
 
             'inserisco nella sezione pfd
             For j = 0 To bordo2D.NumVertici - 1
                 ' Contour i of the cut becomes contour i of the pfd section, in the order
                 ' SezioneDa3D_fusto returns them.
-                CA2_InserisciVertice(pfd, bordo2D.get_Vertice(j).x, bordo2D.get_Vertice(j).y, i, ritorno)
+                CA2_InserisciVertice(pfd, bordo2D.Vertice(j).x, bordo2D.Vertice(j).y, i, ritorno)
                 If ritorno = 0 Then Exit Sub
             Next
 
@@ -1348,16 +1348,16 @@ Module ModuloCalcolo
         ' (1,1), ending at the footing's x minus dent_bas. Orientation is set counterclockwise
         ' before it is entered.
         bordo2D.Aggiungi(New G2dPunto(cp2_cx(1, 1) - ESG1_dent_bas, cp2_cy(1, 1)))
-        bordo2D.Aggiungi(bordo2D.get_Vertice(0).Traslato(ESG1_dent_bas, 0))
-        bordo2D.Aggiungi(bordo2D.get_Vertice(1).Traslato(0, -(ESG1_intmod_val)))
-        bordo2D.Aggiungi(bordo2D.get_Vertice(2).Traslato(-ESG1_dent_bas, 0))
+        bordo2D.Aggiungi(bordo2D.Vertice(0).Traslato(ESG1_dent_bas, 0))
+        bordo2D.Aggiungi(bordo2D.Vertice(1).Traslato(0, -(ESG1_intmod_val)))
+        bordo2D.Aggiungi(bordo2D.Vertice(2).Traslato(-ESG1_dent_bas, 0))
         bordo2D.Antiorario = True
 
         'inserisco nella sezione pfd
         For i = 0 To bordo2D.NumVertici - 1
             ' Coordinates are entered swapped (y, x). The key bars are entered in the same order
             ' (cpD_fy first), so both must be changed together.
-            CA2_InserisciVertice(pfd, bordo2D.get_Vertice(i).y, bordo2D.get_Vertice(i).x, 0, ritorno)
+            CA2_InserisciVertice(pfd, bordo2D.Vertice(i).y, bordo2D.Vertice(i).x, 0, ritorno)
             If ritorno = 0 Then Exit Sub
         Next
 
@@ -1404,7 +1404,7 @@ Module ModuloCalcolo
         For i = 0 To Ferri.Numero - 1
             ' Bar area is pi/4·d², e.g. 16 gives 201.06. The position is in the same
             ' horizontal-plane (x, y) as the outline vertices.
-            CA2_InseriscsiFerro(pfd, Ferri.get_Elemento(i).pnt_fer.x, Ferri.get_Elemento(i).pnt_fer.y, (PI / 4) * (fe1_diamet(Ferri.get_Elemento(i).ind_for)) ^ 2, 1, 0, ritorno)
+            CA2_InseriscsiFerro(pfd, Ferri.Elemento(i).pnt_fer.x, Ferri.Elemento(i).pnt_fer.y, (PI / 4) * (fe1_diamet(Ferri.Elemento(i).ind_for)) ^ 2, 1, 0, ritorno)
             If ritorno = 0 Then Exit Sub
         Next
         Exit Sub
@@ -1418,12 +1418,12 @@ Module ModuloCalcolo
 
         Dim d1c As Double, d2c As Double
         Dim Poly As New G2dPolilinea(5), i As Integer
-        Poly.set_Vertice(0, New G2dPunto(cpD_fx(0), cpD_fz(0)))
-        Poly.set_Vertice(1, New G2dPunto(cpD_fx(1), cpD_fz(1)))
-        Poly.set_Vertice(2, New G2dPunto(cpD_fx(2), cpD_fz(2)))
-        Poly.set_Vertice(3, New G2dPunto(cpD_fx(3), cpD_fz(3)))
+        Poly.Vertice(0) = New G2dPunto(cpD_fx(0), cpD_fz(0))
+        Poly.Vertice(1) = New G2dPunto(cpD_fx(1), cpD_fz(1))
+        Poly.Vertice(2) = New G2dPunto(cpD_fx(2), cpD_fz(2))
+        Poly.Vertice(3) = New G2dPunto(cpD_fx(3), cpD_fz(3))
 
-        Poly.set_Vertice(4, Poly.get_Vertice(0))
+        Poly.Vertice(4) = Poly.Vertice(0)
 
         ' Bars sit at half a spacing from the edge, then one spacing apart. Example: intmod 1.0,
         ' feD_num 5 gives 0.1, 0.3, 0.5, 0.7, 0.9.
@@ -1704,7 +1704,7 @@ Module ModuloCalcolo
 
         bordo2D = New G2dPoligono
         For i = 0 To bordo3D.NumVertici - 1
-            bordo2D.Aggiungi(New G2dPunto(bordo3D.get_Vertice(i).y, bordo3D.get_Vertice(i).z))
+            bordo2D.Aggiungi(New G2dPunto(bordo3D.Vertice(i).y, bordo3D.Vertice(i).z))
         Next
         bordo2D.EliminaVerticiConsecutiviUguali(0.00001)
 
@@ -1713,7 +1713,7 @@ Module ModuloCalcolo
 
         'inserisco nella sezione pfd
         For i = 0 To bordo2D.NumVertici - 1
-            CA2_InserisciVertice(pfd, bordo2D.get_Vertice(i).x, bordo2D.get_Vertice(i).y, 0, ritorno)
+            CA2_InserisciVertice(pfd, bordo2D.Vertice(i).x, bordo2D.Vertice(i).y, 0, ritorno)
             If ritorno = 0 Then Exit Sub
         Next
 
@@ -1741,13 +1741,13 @@ Module ModuloCalcolo
         Dim bordo3D As G3dPolilinea = SezioneDa3D_fnd(xq)
         poly = New G2dPoligono
         For i = 0 To bordo3D.NumVertici - 1
-            poly.Aggiungi(New G2dPunto(bordo3D.get_Vertice(i).y, bordo3D.get_Vertice(i).z))
+            poly.Aggiungi(New G2dPunto(bordo3D.Vertice(i).y, bordo3D.Vertice(i).z))
         Next
         i = 0
         ' Bars whose (y, z) lies outside the cut outline are removed. Elimina shifts the list, so
         ' i advances only when a bar is kept.
         Do While i < Ferri.Numero
-            If (poly.Contiene(New G2dPunto(Ferri.get_Elemento(i).pnt_fer_fnd.y, Ferri.get_Elemento(i).pnt_fer_fnd.z)) = False) Then
+            If (poly.Contiene(New G2dPunto(Ferri.Elemento(i).pnt_fer_fnd.y, Ferri.Elemento(i).pnt_fer_fnd.z)) = False) Then
                 Ferri.Elimina(i)
             Else
                 i += 1
@@ -1757,7 +1757,7 @@ Module ModuloCalcolo
 
         For i = 0 To Ferri.Numero - 1
 
-            CA2_InseriscsiFerro(pfd, Ferri.get_Elemento(i).pnt_fer_fnd.y, Ferri.get_Elemento(i).pnt_fer_fnd.z, (PI / 4) * (fe1_diamet(Ferri.get_Elemento(i).ind_for_fnd)) ^ 2, 1, 0, ritorno)
+            CA2_InseriscsiFerro(pfd, Ferri.Elemento(i).pnt_fer_fnd.y, Ferri.Elemento(i).pnt_fer_fnd.z, (PI / 4) * (fe1_diamet(Ferri.Elemento(i).ind_for_fnd)) ^ 2, 1, 0, ritorno)
             If ritorno = 0 Then Exit Sub
         Next
         Exit Sub

@@ -179,7 +179,7 @@ Partial Public Class Principale
                     For i As Integer = 0 To (ESG1_tirt_num - 1)
                         ' The front views are placed at the x of the last vertex of poldb_prfM, so
                         ' that profile must have at least one vertex.
-                        DisegnaTirante_Prospetto(cad_principale, i, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+                        DisegnaTirante_Prospetto(cad_principale, i, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                     Next
                 End If
                 'fondazione
@@ -194,12 +194,12 @@ Partial Public Class Principale
                         vordine.Ordina(New GenCoppiaStr(Of Integer, Double).ConfrontaPerEle2Decr)
                         For j As Integer = 0 To (ESG1_pali_num - 1)
                             ' Ele1 maps the sorted position back to the original pile index.
-                            DisegnaPalo_Prospetto(cad_principale, vordine(j).Ele1, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+                            DisegnaPalo_Prospetto(cad_principale, vordine(j).Ele1, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                         Next
                     End If
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Checked And ESG1_dent_si Then
                         cad_principale.CadLivelli.Attiva("Dente_p")
-                        DisegnaDente_Prospetto(cad_principale, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+                        DisegnaDente_Prospetto(cad_principale, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                     End If
                     cad_principale.CadLivelli.Attiva("Fondazione")
                     Dim tipo_dep As Tipo_Disegno
@@ -208,7 +208,7 @@ Partial Public Class Principale
                     Else
                         tipo_dep = Tipo_Disegno.Standard
                     End If
-                    DisegnaFondazione_Prospetto(cad_principale, tipo_dep, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x, 0)
+                    DisegnaFondazione_Prospetto(cad_principale, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
                 End If
                 'conci
                 If cb_albero.Nodes("Muro").Nodes("Conci").Checked Then
@@ -220,7 +220,7 @@ Partial Public Class Principale
                         tipo_dep = Tipo_Disegno.Standard
                     End If
                     For i As Integer = (ESG1_elev_conc_num - 1) To 0 Step -1
-                        DisegnaConcio_Prospetto(cad_principale, i, tipo_dep, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x, 0)
+                        DisegnaConcio_Prospetto(cad_principale, i, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
                     Next
                 End If
             End If

@@ -541,7 +541,7 @@ Partial Public Class Principale
             nomif(i1) = "|info=fe_e|punfor=" & i1.ToString & "|gruppo=" & fe1_gruppo(i1).ToString & "|"
         Next
 
-        pvet1 = cad_principale.CadDisponiElementi(nomif, False, ind_livf, New G2dVettore(1.0, 0.0), g_dp.get_ParGlo(0).get_ParDouble(10))
+        pvet1 = cad_principale.CadDisponiElementi(nomif, False, ind_livf, New G2dVettore(1.0, 0.0), g_dp.ParGlo(0).ParDouble(10))
 
         For i1 = 0 To fe1_nrofor - 1
             ' Offsets are rounded to one decimal before they are added. For example, an offset of
@@ -557,7 +557,7 @@ Partial Public Class Principale
             nomig(i2) = "|gruppo=" & gruppi(i2).ToString & "|"
         Next
 
-        pvet2 = cad_principale.CadDisponiElementi(nomig, False, ind_livf, New G2dVettore(1.0, 0.0), g_dp.get_ParGlo(0).get_ParDouble(2))
+        pvet2 = cad_principale.CadDisponiElementi(nomig, False, ind_livf, New G2dVettore(1.0, 0.0), g_dp.ParGlo(0).ParDouble(2))
 
         For i2 = 0 To fe1_nrofor - 1
             ' pvet2 is indexed by position in gruppi, not by group number. IndexOf turns the bar's
@@ -578,7 +578,7 @@ Partial Public Class Principale
 
         ' The foundation layer stacks along (0,-1), downward, where the wall layer stacks along
         ' (1,0).
-        pvet1o = cad_principale.CadDisponiElementi(nomifo, True, ind_livfo, New G2dVettore(0.0, -1.0), g_dp.get_ParGlo(0).get_ParDouble(11))
+        pvet1o = cad_principale.CadDisponiElementi(nomifo, True, ind_livfo, New G2dVettore(0.0, -1.0), g_dp.ParGlo(0).ParDouble(11))
 
         For i1o = 0 To fe1_nrofor - 1
             fe1_Xesp(i1o) += Math.Round(pvet1o(i1o).u, 1)
@@ -591,7 +591,7 @@ Partial Public Class Principale
             nomigo(i2o) = "|gruppo=" & gruppio(i2o).ToString & "|"
         Next
 
-        pvet2o = cad_principale.CadDisponiElementi(nomigo, False, ind_livfo, New G2dVettore(0.0, -1.0), g_dp.get_ParGlo(0).get_ParDouble(3))
+        pvet2o = cad_principale.CadDisponiElementi(nomigo, False, ind_livfo, New G2dVettore(0.0, -1.0), g_dp.ParGlo(0).ParDouble(3))
 
         For i2o = 0 To fe1_nrofor - 1
             i1o = Array.IndexOf(gruppio, fe1_gruppo(i2o))

@@ -428,6 +428,4 @@ Partial Public Class Principale
 
     End Sub
 
-    Private Property of_Menu_Vis() As Menu_Vis
-
 End Class

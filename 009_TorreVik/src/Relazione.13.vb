@@ -346,7 +346,7 @@ Partial Module Relazione
             For j = 0 To ESG1_tirt_num - 1
                 ' Every elevation element is placed against the x of the last vertex of
                 ' poldb_prfM, which therefore needs at least one vertex.
-                Disegni.DisegnaTirante_Prospetto(gr, j, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+                Disegni.DisegnaTirante_Prospetto(gr, j, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
             Next
         End If
         If ESG1_pali_si Then
@@ -361,18 +361,18 @@ Partial Module Relazione
             Next
             lst_pali_ne.Ordina(New MideVan.GenCoppiaStr(Of Integer, Double).ConfrontaPerEle2Decr)
             For j = 0 To ESG1_pali_num - 1
-                Disegni.DisegnaPalo_Prospetto(gr, lst_pali_ne(j).Ele1, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+                Disegni.DisegnaPalo_Prospetto(gr, lst_pali_ne(j).Ele1, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
             Next
         End If
         If ESG1_dent_si Then
             gr.Livelli.Attiva("Dente_p")
-            Disegni.DisegnaDente_Prospetto(gr, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x)
+            Disegni.DisegnaDente_Prospetto(gr, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
         End If
         gr.Livelli.Attiva("Fondazione")
-        Disegni.DisegnaFondazione_Prospetto(gr, Disegni.Tipo_Disegno.Standard, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x, 0)
+        Disegni.DisegnaFondazione_Prospetto(gr, Disegni.Tipo_Disegno.Standard, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
         gr.Livelli.Attiva("Conci")
         For j = ESG1_elev_conc_num - 1 To 0 Step -1
-            Disegni.DisegnaConcio_Prospetto(gr, j, Disegni.Tipo_Disegno.Standard, poldb_prfM.get_Vertice(poldb_prfM.NumVertici - 1).x, 0)
+            Disegni.DisegnaConcio_Prospetto(gr, j, Disegni.Tipo_Disegno.Standard, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
         Next
 
         Try

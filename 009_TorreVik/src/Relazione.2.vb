@@ -55,7 +55,7 @@ Partial Module Relazione
             Img_Geometria(nomefile, opz, lc)
             ' Every image in this chapter takes its size from global parameters 0 and 1 of set 1,
             ' narrowed to Single.
-            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.get_ParGlo(1).get_ParDouble(0)), CSng(g_dp.get_ParGlo(1).get_ParDouble(1)), rl)
+            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.ParGlo(1).ParDouble(0)), CSng(g_dp.ParGlo(1).ParDouble(1)), rl)
 
             If rel_cb_6 Then
                 For i = 0 To se2_nro - 1
@@ -81,7 +81,7 @@ Partial Module Relazione
                         rt.Stile.CarAltezza = 8
                         rtp.Inserisci(rt)
 
-                        img0 = New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.get_ParGlo(1).get_ParDouble(0)), CSng(g_dp.get_ParGlo(1).get_ParDouble(1)), rl)
+                        img0 = New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.ParGlo(1).ParDouble(0)), CSng(g_dp.ParGlo(1).ParDouble(1)), rl)
 
                         'aggiunto delle dimensioni delle sezioni
                         rtp = New MideVan.RelEParagrafo(rl)
@@ -122,7 +122,7 @@ Partial Module Relazione
             opz_h_txt_str = altz
 
 
-            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.get_ParGlo(1).get_ParDouble(0)), CSng(g_dp.get_ParGlo(1).get_ParDouble(1)), rl)
+            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.ParGlo(1).ParDouble(0)), CSng(g_dp.ParGlo(1).ParDouble(1)), rl)
 
             For i = 0 To ESG1_pali_num - 1
 
@@ -227,7 +227,7 @@ Partial Module Relazione
             opz.ImpostaDefault_Dente()
             Img_Geometria(nomefile, opz, lc)
 
-            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.get_ParGlo(1).get_ParDouble(0)), CSng(g_dp.get_ParGlo(1).get_ParDouble(1)), rl)
+            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.ParGlo(1).ParDouble(0)), CSng(g_dp.ParGlo(1).ParDouble(1)), rl)
 
         End If
 
@@ -244,7 +244,7 @@ Partial Module Relazione
             Dim nomefile As String = System.IO.Path.GetTempFileName
             opz.ImpostaDefault_Tirante()
             Img_Geometria(nomefile, opz, lc)
-            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.get_ParGlo(1).get_ParDouble(0)), CSng(g_dp.get_ParGlo(1).get_ParDouble(1)), rl)
+            Dim img0 As New MideVan.RelEImmagine(nomefile, MideVan.RelImmagine.RelImgFormato.EMF, MideVan.RelStileImm.RelDimImmagine.FixativoBase, CSng(g_dp.ParGlo(1).ParDouble(0)), CSng(g_dp.ParGlo(1).ParDouble(1)), rl)
 
             If ESG1_tirt_si Then
 
@@ -283,9 +283,9 @@ Partial Module Relazione
                     ' pretensioned one parameter 22. The 100 set above is always replaced.
                     Dim rapp As Double = 100
                     If ESG1_tirt_PreT(i) <= 0 Then
-                        rapp = g_dp.get_ParGlo(0).get_ParDouble(23)
+                        rapp = g_dp.ParGlo(0).ParDouble(23)
                     Else
-                        rapp = g_dp.get_ParGlo(0).get_ParDouble(22)
+                        rapp = g_dp.ParGlo(0).ParDouble(22)
                     End If
 
                     rtp = New MideVan.RelEParagrafo(rl)

@@ -12,6 +12,11 @@ Partial Public NotInheritable Class Cad
       Pallino
       PallinoVuoto
       Tacca
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Nulla = Nessuna
+      FrecciaLSU = FrecciaPiena
+      Punto = Pallino
+      Rotondino = Pallino
    End Enum
 
    '  Forma delle tacche delle scale graduate
@@ -33,6 +38,11 @@ Partial Public NotInheritable Class Cad
       Lineare
       Orizzontale
       Verticale
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Allineata = Lineare
+      Misura = Lineare
+      DirettaSopra = Lineare
+      DirettaDestra = Lineare
    End Enum
 
    '  Adattamento del testo alla casella
@@ -41,6 +51,26 @@ Partial Public NotInheritable Class Cad
       Riduci                  '  testo ridotto, se serve, per stare nella casella
       Ridimensiona            '  testo ingrandito o ridotto per riempire la casella
       DimensioniBaseAltezza   '  testo all'altezza dello stile, a capo sulla base, tagliato sull'altezza
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Libero = Nessuno
+      Iniziale = Nessuno
+      PreservaAltezza = Nessuno
+      AllineaAlTesto = Nessuno
+      TestoInDimensioneFissaASP = Nessuno
+      NoWrappingSforaXIncrementi = Nessuno
+      CSXFSting = Nessuno
+      Rimpicciolisci = Riduci
+      NonRidimensionareTestoRimpicciolisciFontSpazioLinea = Riduci
+      ScalaFX = Ridimensiona
+      Bordi = Ridimensiona
+      Stirato = Ridimensiona
+      AdattaTesto = Ridimensiona
+      AdattaNQuad = Ridimensiona
+      ModificaLarghezza = Ridimensiona
+      TestoMigliore = Ridimensiona
+      CorpoCaratterePerAdattarsiMigliorAlBox = Ridimensiona
+      TrasparenteRidimensionaInfChi = Ridimensiona
+      SoloTaglia = DimensioniBaseAltezza
    End Enum
 
    '  Come si leggono le dimensioni (altezze, spessori) di uno stile
@@ -49,6 +79,10 @@ Partial Public NotInheritable Class Cad
       Assolute           '  unita' reali del disegno
       PercentualeVista   '  percentuale della dimensione della vista
       Grafica            '  pixel
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Npagina = Riferimento
+      Orizzontali = Riferimento
+      Fisiche = Assolute
    End Enum
 
    ''' <summary>

@@ -60,6 +60,34 @@ End Class
       GradienteLineare
       Motivo
       Piastrella
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Pieno = Solido
+      Colore = Solido
+      Normale = Solido
+      VettoreStile = Solido
+      Unico = Solido
+      Uniforme = Solido
+      trNessuno = Nessuno
+      Vuoto = Nessuno
+      NonImpostato = Nessuno
+      Niente = Nessuno
+      Assente = Nessuno
+      GradLin = GradienteLineare
+      Gradiente = GradienteLineare
+      Gradiente_Lineare = GradienteLineare
+      GradLineare = GradienteLineare
+      Grad_lineare = GradienteLineare
+      GradinoLineare = GradienteLineare
+      GradinoLineareMultiplo = GradienteLineare
+      LinGrad = GradienteLineare
+      Sfumato = GradienteLineare
+      trGradienteLineare = GradienteLineare
+      Tratteggio = Motivo
+      Tratteggio45 = Motivo
+      Trattini = Motivo
+      StileMotivoColore = Motivo
+      MotivoSfondo = Motivo
+      Immagine = Piastrella
    End Enum
 
    Public Enum StileMotivo
@@ -71,6 +99,18 @@ End Class
       ObliquoCrociato
       Mattoni
       PuntiGrandi
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Orizzontale20 = Orizzontale
+      OrizzontaleATratti = Orizzontale
+      OrizzontaleLinea = Orizzontale
+      OrizzontaleTreLinee = Orizzontale
+      LineaEstesa = Orizzontale
+      Diagramma = Orizzontale
+      Motivo2 = Diagonale
+      Tratteggio_1 = Diagonale
+      TratteggioAlternato = DiagonaleInversa
+      LineaIncrociata = Incrociato
+      Mattoni_1 = Mattoni
    End Enum
 
    Private m_tip As TipoRetino = TipoRetino.Solido

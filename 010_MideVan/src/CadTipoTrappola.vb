@@ -20,4 +20,6 @@ Public Enum CadTipoTrappola
    CosPerpendicolare
    ProIntersezione
    ProPerpendicolare
+   '  altri nomi con cui i programmi chiamano gli stessi valori
+   VerticeVicino = EleNodi
 End Enum

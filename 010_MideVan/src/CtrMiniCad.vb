@@ -14,6 +14,8 @@ Public Class CtrMiniCad
    Public Enum ModoMargini
       Nessuno
       Normali
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      ManualeFisicoChiusi = Normali
    End Enum
 
    Public Class ISCadMouseEventArgs

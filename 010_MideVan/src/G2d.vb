@@ -8,6 +8,17 @@ Public NotInheritable Class G2d
       Sinistra
       Centro
       Destra
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Sin = Sinistra
+      Sinistro = Sinistra
+      Left = Sinistra
+      Cen = Centro
+      Centrale = Centro
+      Centrato = Centro
+      Center = Centro
+      CentroX = Centro
+      Medio = Centro
+      Destro = Destra
    End Enum
 
    '  Allineamento verticale di un testo o di un oggetto rispetto al suo punto di inserimento
@@ -15,6 +26,18 @@ Public NotInheritable Class G2d
       Sopra
       Centro
       Sotto
+      '  altri nomi con cui i programmi chiamano gli stessi valori
+      Alto = Sopra
+      Top = Sopra
+      Cen = Centro
+      Centrale = Centro
+      Centrato = Centro
+      CentroY = Centro
+      Medio = Centro
+      VMezzo = Centro
+      Praticamentecetrato = Centro
+      Basso = Sotto
+      Down = Sotto
    End Enum
 
    '  Coppia di allineamenti orizzontale e verticale
