@@ -56,9 +56,9 @@ Public Module App
   End Sub
 
   ''' <summary>
-  ''' Avvia la calcolatrice del sistema.
+  ''' Avvia la calcolatrice del sistema; False se nessuna si avvia.
   ''' </summary>
-  Public Sub AvviaCalcolatrice()
+  Public Function AvviaCalcolatrice() As Boolean
     Dim nomi As String()
     If Environment.OSVersion.Platform = PlatformID.Unix Then
       nomi = New String() {"gnome-calculator", "kcalc", "xcalc"}
@@ -68,13 +68,11 @@ Public Module App
     For Each n As String In nomi
       Try
         System.Diagnostics.Process.Start(n)
-        Return
+        Return True
       Catch ex As Exception
       End Try
     Next
-    System.Windows.Forms.MessageBox.Show("Calcolatrice non disponibile.", "Calcolatrice",
-                                         System.Windows.Forms.MessageBoxButtons.OK,
-                                         System.Windows.Forms.MessageBoxIcon.Information)
-  End Sub
+    Return False
+  End Function
 
 End Module

@@ -26,8 +26,8 @@ Partial Module Disegni
 
         Dim p0 As New G2dPunto
 
-        Dim col_VerS1 As Color = g_dp.ParColor(ParCV.VerS1)
-        Dim col_VerS2 As Color = g_dp.ParColor(ParCV.VerS2)
+        Dim col_VerS1 As Color = g_dp.ParGlo(0).ParColor(ParCV.VerS1)
+        Dim col_VerS2 As Color = g_dp.ParGlo(0).ParColor(ParCV.VerS2)
 
         Dim sf As CadStileRetino = dis.Stili.AggiungiStileRetino
         sf.UsaRiempimento = True
@@ -50,9 +50,9 @@ Partial Module Disegni
         ' rel selects which of the two text height parameters sizes the value labels; the three
         ' label styles below make the same choice.
         If rel Then
-            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
 
@@ -68,9 +68,9 @@ Partial Module Disegni
         Dim t_ris_n As CadStileTesto
 
         If rel Then
-            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
         t_ris_n.UsaSfondo = True
@@ -86,9 +86,9 @@ Partial Module Disegni
         Dim t_ris_s As New CadStileTesto
         'stile della sigma 1
         If rel Then
-            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
         t_ris_s.UsaSfondo = True
@@ -207,7 +207,7 @@ Partial Module Disegni
             ' or above and on red below.
             If esito = RisultatoVerificaMuro.Nessuno Then
 
-                Dim val_tes As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_Ali_TensClsMax(i, ccas), Conv_tens, OpzTesto.Predefinito.OpzioniNumero) & " ( - )"
+                Dim val_tes As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_Ali_TensClsMax(i, ccas), UMisConvenzioni.Tipologia.Tensioni, OpzTesto.Predefinito.OpzioniNumero) & " ( - )"
                 ' Labels go 5 units beyond the bar tip, away from the baseline. Positive values go
                 ' to the right and are left-aligned; zero or negative values go to the left and
                 ' are right-aligned.
@@ -220,7 +220,7 @@ Partial Module Disegni
 
             Else
 
-                Dim val_tes As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_Ali_TensClsMax(i, ccas), Conv_tens, OpzTesto.Predefinito.OpzioniNumero) & " (" & Round(RIS_sol_Ali_TensCls_fs(i, ccas), 1).ToString & ")"
+                Dim val_tes As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_Ali_TensClsMax(i, ccas), UMisConvenzioni.Tipologia.Tensioni, OpzTesto.Predefinito.OpzioniNumero) & " (" & Round(RIS_sol_Ali_TensCls_fs(i, ccas), 1).ToString & ")"
                 If RIS_sol_Ali_TensCls_fs(i, ccas) >= 1 Then
                     If RIS_sol_Ali_TensClsMax(i, ccas) > 0 Then
                         dis.AggiungiTesto(p2t_s.Traslato(5, 0), val_tes, 0, New Allineamento(AllinOriz.Sinistra, AllinVert.Centro), "", Color.Black, t_ris_p.Indice)
@@ -247,7 +247,7 @@ Partial Module Disegni
 
 
         '    disegno il titolo dei grafici
-        dis.AggiungiCasellaTesto(p_1, p_2.x - p_1.x, 30, lin_txt_("- Tensioni ali pref. -" & vbCrLf & " Cls ", "- Stress flange -" & vbCrLf & " Conc ", "- Contrainte semelle -" & vbCrLf & " Beton ", lc) & g_dp.UnitaMisura.TestoSimbolo(Conv_tens, OpzTesto.Predefinito.OpzioniSimbolo) & "(fs)", 0, New Allineamento(AllinOriz.Centro, AllinVert.Centro), MCAdattamento.ModificaLarghezza, G2d.MarginiRett.Uguali(2), "", Color.Black, t_tit.Indice)
+        dis.AggiungiCasellaTesto(p_1, p_2.x - p_1.x, 30, lin_txt_("- Tensioni ali pref. -" & vbCrLf & " Cls ", "- Stress flange -" & vbCrLf & " Conc ", "- Contrainte semelle -" & vbCrLf & " Beton ", lc) & g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Tensioni, OpzTesto.Predefinito.OpzioniSimbolo) & "(fs)", 0, New Allineamento(AllinOriz.Centro, AllinVert.Centro), MCAdattamento.ModificaLarghezza, G2d.MarginiRett.Uguali(2), "", Color.Black, t_tit.Indice)
 
         ' The marker sits at p_1 shifted by (10, 15). It is a black circle of radius 8 with a
         ' coloured circle of radius 7 drawn on top: green on pass, red on fail, grey for anything
@@ -283,8 +283,8 @@ Partial Module Disegni
 
         Dim p0 As New G2dPunto
 
-        Dim col_VerS1 As Color = g_dp.ParColor(ParCV.VerS1)
-        Dim col_VerS2 As Color = g_dp.ParColor(ParCV.VerS2)
+        Dim col_VerS1 As Color = g_dp.ParGlo(0).ParColor(ParCV.VerS1)
+        Dim col_VerS2 As Color = g_dp.ParGlo(0).ParColor(ParCV.VerS2)
 
         Dim sf As CadStileRetino = dis.Stili.AggiungiStileRetino
         sf.UsaRiempimento = True
@@ -304,9 +304,9 @@ Partial Module Disegni
 
 
         If rel Then
-            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_p = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
 
@@ -322,9 +322,9 @@ Partial Module Disegni
         Dim t_ris_n As CadStileTesto
 
         If rel Then
-            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_n = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
         t_ris_n.UsaSfondo = True
@@ -340,9 +340,9 @@ Partial Module Disegni
         Dim t_ris_s As New CadStileTesto
         'stile della sigma 1
         If rel Then
-            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_H)), "Arial", True)
+            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_H)), "Arial", True)
         Else
-            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParDouble(ParD.txt3d_V_Z)), "Arial", True)
+            t_ris_s = dis.Stili.AggiungiStileTesto(CSng(g_dp.ParGlo(0).ParDouble(ParD.txt3d_V_Z)), "Arial", True)
         End If
 
         t_ris_s.UsaSfondo = True

@@ -54,7 +54,7 @@ Partial Module Disegni
                     If ESG1_tipo = Tipo_Muro.a_muratura Or ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
                         retB.Riempimento.Tipo = MideVan.CadDatiTinta.TipoRetino.Piastrella
                         retB.Riempimento.Colore = Color.FromArgb(trasp, 230, 230, 230)
-                        retB.Riempimento.Piastrella = MideVan.Risorse.NomeImmagine.MuraturaEstesa 'Muratura
+                        retB.Riempimento.Piastrella = Risorse.CaricaImmagine(MideVan.Risorse.NomeImmagine.MuraturaEstesa) 'Muratura
                         retB.Riempimento.PiastrellaAngolo = 0.0
                         retB.Riempimento.PiastrellaScala = 0.075
                     Else
@@ -67,7 +67,7 @@ Partial Module Disegni
                     If ESG1_tipo = Tipo_Muro.a_muratura Or ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
                         retB.Riempimento.Tipo = MideVan.CadDatiTinta.TipoRetino.Piastrella
                         retB.Riempimento.Colore = Color.FromArgb(trasp, 174, 215, 255) 'Blu
-                        retB.Riempimento.Piastrella = MideVan.Risorse.NomeImmagine.MuraturaEstesa 'Muratura
+                        retB.Riempimento.Piastrella = Risorse.CaricaImmagine(MideVan.Risorse.NomeImmagine.MuraturaEstesa) 'Muratura
                         retB.Riempimento.PiastrellaAngolo = 0.0
                         retB.Riempimento.PiastrellaScala = 0.075
                     Else

@@ -35,8 +35,8 @@ Partial Module Disegni
         ' controllo
         If l_lngDis <= 0 Then Return
 
-        Dim l_colAt As Color = g_dp.ParGlo(0).ParColor(Enumerations.ParColGlo.terreno)
-        Dim l_colAtBordo As Color = g_dp.ParGlo(0).ParColor(Enumerations.ParColGlo.fondalino)
+        Dim l_colAt As Color = g_dp.ParGlo(0).ParColor(ParColGlo.terreno)
+        Dim l_colAtBordo As Color = g_dp.ParGlo(0).ParColor(ParColGlo.fondalino)
 
         'Stile stile testo
         Dim losTesto As CadStileTesto = dis.Stili.AggiungiStileTesto(1, "Arial", True)

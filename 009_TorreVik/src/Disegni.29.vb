@@ -71,7 +71,7 @@ Partial Module Disegni
 
         st = dis.Stili.AggiungiStileTratto(0.01F, True)
         st.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
-        st.Riempimento.Colore = Col.MoltiplicaAlpha(colback)
+        st.Riempimento.Colore = Col.MoltiplicaAlpha(colback, 0.5)
         st.UsaRiempimento = True
 
 
@@ -275,7 +275,7 @@ Partial Module Disegni
 
         st = dis.Stili.AggiungiStileTratto(0.01F, True)
         st.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
-        st.Riempimento.Colore = Col.MoltiplicaAlpha(colback)
+        st.Riempimento.Colore = Col.MoltiplicaAlpha(colback, 0.5)
         st.UsaRiempimento = True
 
         Dim yscalat As Double

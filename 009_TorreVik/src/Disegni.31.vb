@@ -382,9 +382,9 @@ Partial Module Disegni
                 End If
                 dis.AggiungiQuota(Pnt2, Pnt1, Pnt1,
                                   MideVan.Cad.TipoQuota.Misura,
-                                  dis_str,
                                   AllQ,
-                                  Key, Color.DarkViolet)
+                                  dis_str,
+                                  Color.DarkViolet)
             Next i_v
         End If
 
@@ -540,9 +540,9 @@ Partial Module Disegni
                 End If
                 dis.AggiungiQuota(Pnt2, Pnt1, Pnt1,
                                   MideVan.Cad.TipoQuota.Misura,
-                                  dis_str,
                                   AllQ,
-                                  "", Color.DarkViolet)
+                                  dis_str,
+                                  Color.DarkViolet)
             Next i_v
         End If
     End Sub

@@ -709,10 +709,10 @@ Partial Module Disegni
                 If N_e = 1 Then
                     If eticN1 > 0 Then
                         vup = New G2dVettore(0, -eticN1)
-                        .AggiungiVettore(i1, vup, , New G2d.Allineamento(0, 1), , Color.Red)
+                        .AggiungiVettore(i1, vup, , , New G2d.Allineamento(0, 1), , Color.Red)
                     ElseIf eticN1 < 0 Then
                         vdw = New G2dVettore(0, -eticN1)
-                        .AggiungiVettore(i1, vdw, True, New G2d.Allineamento(0, 1), , Color.Red)
+                        .AggiungiVettore(i1, vdw, True, , New G2d.Allineamento(0, 1), , Color.Red)
                     End If
                 ElseIf N_e > 1 Then
                     If N_e1 > 0 Then
@@ -843,10 +843,10 @@ Partial Module Disegni
                 If Te_M = 1 Then
                     If eticT1 > 0 Then
                         Dim veta As New G2dVettore(-eticT1, 0)
-                        .AggiungiVettore(i1, veta, True, New G2d.Allineamento(0, 1), , Color.Red)
+                        .AggiungiVettore(i1, veta, True, , New G2d.Allineamento(0, 1), , Color.Red)
                     ElseIf eticT1 < 0 Then
                         Dim veta As New G2dVettore(-eticT1, 0)
-                        .AggiungiVettore(i1, veta, , New G2d.Allineamento(0, 1), , Color.Red)
+                        .AggiungiVettore(i1, veta, , , New G2d.Allineamento(0, 1), , Color.Red)
                     End If
                 ElseIf Te_M > 1 Then
                     If Te_M1 > 0 Then

@@ -310,7 +310,7 @@ Partial Module Disegni
                   ' inside it.
                   tmp_p2_f = New G2dPunto(x_max_tot + 30, p2_dis_mur_0.y)
                   tmp_p2_m = Nothing
-                  tmp_p2_m = PuntoMedio(tmp_p2_0, tmp_p2_t, 0.5)
+                  tmp_p2_m = G2d.PuntoMedio(tmp_p2_0, tmp_p2_t, 0.5)
                   p2_dis_quo.x = tmp_p2_f.x - 5
                   p2_dis_quo.y = tmp_p2_m.y
                   ' The label is a tagged string. val is |y - (y - intmod_val)|, which always

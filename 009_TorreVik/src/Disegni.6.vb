@@ -57,7 +57,7 @@ Partial Friend Module Disegni
                     If ESG1_tipo = Tipo_Muro.a_muratura Then
                         retino.Riempimento.Tipo = CadDatiTinta.TipoRetino.Piastrella
                         retino.Riempimento.Colore = Color.FromArgb(trasparenza, 210, 210, 210)
-                        retino.Riempimento.Piastrella = Risorse.NomeImmagine.CadRetinoMuratura
+                        retino.Riempimento.Piastrella = Risorse.CaricaImmagine(Risorse.NomeImmagine.CadRetinoMuratura)
                         retino.Riempimento.PiastrellaAngolo = 0.0
                         retino.Riempimento.PiastrellaScala = 0.08
 
@@ -72,7 +72,7 @@ Partial Friend Module Disegni
                     If ESG1_tipo = Tipo_Muro.a_muratura Then
                         retino.Riempimento.Tipo = CadDatiTinta.TipoRetino.Piastrella
                         retino.Riempimento.Colore = Color.FromArgb(trasparenza, 174, 215, 255)
-                        retino.Riempimento.Piastrella = Risorse.NomeImmagine.CadRetinoMuratura
+                        retino.Riempimento.Piastrella = Risorse.CaricaImmagine(Risorse.NomeImmagine.CadRetinoMuratura)
                         retino.Riempimento.PiastrellaAngolo = 0.0
                         retino.Riempimento.PiastrellaScala = 0.08
                     Else
@@ -107,10 +107,10 @@ Partial Friend Module Disegni
             Dim vTraslazioneFianco As G2dVettore
             ' Only the direction of the edge is kept here. Its length is replaced by Modulo on the
             ' following lines.
-            Dim vTraslazioneSpessoreMagrone As New G2dVettore(vDirezioneLato, 1.0)
+            Dim vTraslazioneSpessoreMagrone As G2dVettore = vDirezioneLato.Versore() * 1.0
 
             vTraslazioneSpessoreMagrone.Modulo = ESG1_magr_spes
-            vTraslazioneFianco = New G2dVettore(vDirezioneBase, 1.0)
+            vTraslazioneFianco = vDirezioneBase.Versore() * 1.0
             vTraslazioneFianco.Modulo = ESG1_magr_fuor
 
             Dim retinoMagrone As New CadStileRetino

@@ -246,17 +246,17 @@ Partial Module Disegni
                             Dim T1 As String
                             ' The label holds the magnitude in the current unit system; the arrow
                             ' itself carries the direction.
-                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaReazioneBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaReazioneBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             ' Reaction and cohesion both start at the base midpoint; the water
                             ' force has its own application point.
                             dis.AggiungiVettore(mDFoSp.TerrenoStriscia(i).PuntoMedioBase, mDFoSp.TerrenoStriscia(i).ForzaReazioneBase, , T1, , , Color.Brown)
 
                             Dim T2 As String
-                            T2 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaCoesioneBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T2 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaCoesioneBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             dis.AggiungiVettore(mDFoSp.TerrenoStriscia(i).PuntoMedioBase, mDFoSp.TerrenoStriscia(i).ForzaCoesioneBase, , T2, , , Color.Red)
 
                             Dim T4 As String
-                            T4 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaFaldaBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T4 = g_dp.UnitaMisura.TestoMisura(mDFoSp.TerrenoStriscia(i).ForzaFaldaBase.Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             dis.AggiungiVettore(mDFoSp.TerrenoStriscia(i).PuntoFaldaBase, mDFoSp.TerrenoStriscia(i).ForzaFaldaBase, , T4, , , Color.Blue)
 
                         Next i
@@ -264,12 +264,12 @@ Partial Module Disegni
                         For i = 0 To mDFoSp.MuroSpinte.Numero - 1
 
                             Dim T1 As String
-                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroSpinte.Reazione(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroSpinte.Reazione(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             ' Reaction and adhesion share the same application point.
                             dis.AggiungiVettore(mDFoSp.MuroSpinte.Punto(i), mDFoSp.MuroSpinte.Reazione(i), , T1, , , Color.Gray)
 
                             Dim T2 As String
-                            T2 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroSpinte.Aderenza(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T2 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroSpinte.Aderenza(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             dis.AggiungiVettore(mDFoSp.MuroSpinte.Punto(i), mDFoSp.MuroSpinte.Aderenza(i), , T2, , , Color.GreenYellow)
 
                         Next i
@@ -277,7 +277,7 @@ Partial Module Disegni
                         For i = 0 To mDFoSp.MuroMensole.Numero - 1
 
                             Dim T1 As String
-                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroMensole.Forza(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoSp.MuroMensole.Forza(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             dis.AggiungiVettore(mDFoSp.MuroMensole.Punto(i), mDFoSp.MuroMensole.Forza(i), , T1, , , Color.Brown)
 
                         Next i
@@ -296,7 +296,7 @@ Partial Module Disegni
                         For i = 0 To mDFoFa.MuroFalda.Numero - 1
 
                             Dim T1 As String
-                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoFa.MuroFalda.Reazione(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata)
+                            T1 = g_dp.UnitaMisura.TestoMisura(mDFoFa.MuroFalda.Reazione(i).Modulo, UMisConvenzioni.Tipologia.ForzaConcentrata, UMis.OpzTesto.Predefinito)
                             dis.AggiungiVettore(mDFoFa.MuroFalda.Punto(i), mDFoFa.MuroFalda.Reazione(i), , T1, , , Color.Blue)
 
                         Next i

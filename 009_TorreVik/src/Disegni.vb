@@ -44,7 +44,7 @@ Partial Module Disegni
         Dim dis As New CadDisegno
         dis.ColoreSfondo = colsf
         dis_prop_sezione(psez, dis, quo, dat)
-        Return ImmagineBitmap(dis, dimpix)
+        Return Cad.ImmagineBitmap(dis, dimpix)
     End Function
     Friend Sub file_prop_sezione(ByVal nf As String, ByVal psez As Integer, _
                                           ByVal quo As Boolean, ByVal dat As Boolean, _
@@ -144,12 +144,12 @@ Partial Module Disegni
         ivs = indice_ciclo_(cp1_nv(icon, icont), iver + 1)
 
         'sezione superiore 
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 0, icont, iver), cp1_cy(icon, 0, icont, iver), cp1_cz(icon, 0, icont, iver), P0)
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 0, icont, ivp), cp1_cy(icon, 0, icont, ivp), cp1_cz(icon, 0, icont, ivp), P1)
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 0, icont, ivs), cp1_cy(icon, 0, icont, ivs), cp1_cz(icon, 0, icont, ivs), P2)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 0, icont, iver), cp1_cy(icon, 0, icont, iver), cp1_cz(icon, 0, icont, iver), P0)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 0, icont, ivp), cp1_cy(icon, 0, icont, ivp), cp1_cz(icon, 0, icont, ivp), P1)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 0, icont, ivs), cp1_cy(icon, 0, icont, ivs), cp1_cz(icon, 0, icont, ivs), P2)
         ' P3 is the same vertex on the lower section (index 1), which ties the upper vertex to the
         ' opposite face.
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 1, icont, iver), cp1_cy(icon, 1, icont, iver), cp1_cz(icon, 1, icont, iver), P3)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 1, icont, iver), cp1_cy(icon, 1, icont, iver), cp1_cz(icon, 1, icont, iver), P3)
         VettoriSpazio_cond.ProdottoVettorialeDaPunti(P0, P1, P2, PI)
         ' PI first holds the result of ProdottoVettorialeDaPunti, and only its z is compared with
         ' P0's z to pick sopra; the next call then overwrites PI with the vertex moved inward by
@@ -168,12 +168,12 @@ Partial Module Disegni
         cp1_fz(icon, 0, icont, iver) = PI(2)
 
         'sezione inferiore 
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 1, icont, iver), cp1_cy(icon, 1, icont, iver), cp1_cz(icon, 1, icont, iver), P0)
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 1, icont, ivp), cp1_cy(icon, 1, icont, ivp), cp1_cz(icon, 1, icont, ivp), P1)
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 1, icont, ivs), cp1_cy(icon, 1, icont, ivs), cp1_cz(icon, 1, icont, ivs), P2)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 1, icont, iver), cp1_cy(icon, 1, icont, iver), cp1_cz(icon, 1, icont, iver), P0)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 1, icont, ivp), cp1_cy(icon, 1, icont, ivp), cp1_cz(icon, 1, icont, ivp), P1)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 1, icont, ivs), cp1_cy(icon, 1, icont, ivs), cp1_cz(icon, 1, icont, ivs), P2)
         ' The roles are swapped for the lower section: P0 to P2 come from index 1 and P3 from the
         ' upper vertex.
-        VettoriSpazio_cond.AssegnaVettoreSpazio(cp1_cx(icon, 0, icont, iver), cp1_cy(icon, 0, icont, iver), cp1_cz(icon, 0, icont, iver), P3)
+        VettoriSpazio_cond.Assegna(cp1_cx(icon, 0, icont, iver), cp1_cy(icon, 0, icont, iver), cp1_cz(icon, 0, icont, iver), P3)
         VettoriSpazio_cond.ProdottoVettorialeDaPunti(P0, P1, P2, PI)
         If PI(2) > P0(2) Then
             sopra = 0

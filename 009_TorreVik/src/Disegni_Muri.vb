@@ -135,7 +135,7 @@ Partial Module Disegni
       P1.Vertice(3) = New G2dPunto(Q0.x, Q1.y)
       P1.Vertice(4) = P1.Vertice(0)
 
-      dis.AggiungiPoligono(P1, , System.Drawing.Color.Red, STr, SRi)
+      dis.AggiungiPoligono(P1, , System.Drawing.Color.Red, STr.Indice, SRi.Indice)
 
       For i = 0 To RIS_num_pal(ipal) - 1
 
@@ -150,23 +150,23 @@ Partial Module Disegni
          P2.Aggiungi(pi2)
          If i = RIS_num_pal(ipal) - 1 Then P2.Aggiungi(pi1)
 
-         dis.AggiungiSegmento(pi1, pi2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr)
+         dis.AggiungiSegmento(pi1, pi2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr.Indice)
          ' Positive values lie right of the zero line here, so their labels go to the right. The
          ' others go to the left, which keeps labels off the fill.
          If RIS_sol_pal_Mom(ipal, i, ccas) > 0 Then
             ' Unit index 3 is also used for the caption symbol, so the numbers and the stated unit
             ' stay consistent.
-            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Mom(ipal, i, ccas), 3)
+            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Mom(ipal, i, ccas), 3, UMis.OpzTesto.Predefinito.OpzioniNumero)
 
-            dis.AggiungiTesto(pi2.Traslato(5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.sinistra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST)
+            dis.AggiungiTesto(pi2.Traslato(5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.sinistra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST.Indice)
          Else
-            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Mom(ipal, i, ccas), 3)
+            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Mom(ipal, i, ccas), 3, UMis.OpzTesto.Predefinito.OpzioniNumero)
 
-            dis.AggiungiTesto(pi2.Traslato(-5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.destra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST)
+            dis.AggiungiTesto(pi2.Traslato(-5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.destra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST.Indice)
          End If
       Next
 
-      dis.AggiungiPoligono(P2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr, SR)
+      dis.AggiungiPoligono(P2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr.Indice, SR.Indice)
 
       ' Puts the caption 30 below the frame's lower edge (top level + 10 - depth - 50), with the
       ' same width as the frame.
@@ -178,7 +178,7 @@ Partial Module Disegni
                                    lin_txt_("- Momento -", "- Bending M. -", "- Moment fléchissant -", lc) & vbCrLf & g_dp.UnitaMisura.TestoSimbolo(3),,
                                    New G2d.Allineamento(G2d.AllinOriz.centro, G2d.AllinVert.centro),
                                    Cad.MCAdattamento.nessuno, G2d.MarginiRett.Uguali(2.0),,
-                                   System.Drawing.Color.Black, STv)
+                                   System.Drawing.Color.Black, STv.Indice)
 
 
    End Sub
@@ -296,7 +296,7 @@ Partial Module Disegni
       P1.Vertice(3) = New G2dPunto(Q0.x, Q1.y)
       P1.Vertice(4) = P1.Vertice(0)
 
-      dis.AggiungiPoligono(P1, , System.Drawing.Color.Red, STr, SRi)
+      dis.AggiungiPoligono(P1, , System.Drawing.Color.Red, STr.Indice, SRi.Indice)
 
       For i = 0 To RIS_num_pal(ipal) - 1
 
@@ -309,21 +309,21 @@ Partial Module Disegni
          P2.Aggiungi(pi2)
          If i = RIS_num_pal(ipal) - 1 Then P2.Aggiungi(pi1)
 
-         dis.AggiungiSegmento(pi1, pi2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr)
+         dis.AggiungiSegmento(pi1, pi2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr.Indice)
          ' Because of the mirroring, positive values lie left of the baseline, so their labels are
          ' right-aligned to the left of the point.
          If RIS_sol_pal_Tag(ipal, i, ccas) > 0 Then
-            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Tag(ipal, i, ccas), 2)
+            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Tag(ipal, i, ccas), 2, UMis.OpzTesto.Predefinito.OpzioniNumero)
 
-            dis.AggiungiTesto(pi2.Traslato(-5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.destra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST)
+            dis.AggiungiTesto(pi2.Traslato(-5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.destra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST.Indice)
          Else
-            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Tag(ipal, i, ccas), 2)
+            Dim txt_imp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Tag(ipal, i, ccas), 2, UMis.OpzTesto.Predefinito.OpzioniNumero)
 
-            dis.AggiungiTesto(pi2.Traslato(5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.sinistra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST)
+            dis.AggiungiTesto(pi2.Traslato(5, 0), txt_imp, 0, New G2d.Allineamento(G2d.AllinOriz.sinistra, G2d.AllinVert.centro),, System.Drawing.Color.Black, ST.Indice)
          End If
       Next
 
-      dis.AggiungiPoligono(P2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr, SR)
+      dis.AggiungiPoligono(P2, , System.Drawing.Color.FromArgb(255, 255, 180, 20), STr.Indice, SR.Indice)
 
       yt = RIS_quo_pal(ipal, 0) - RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1)
       pi = Q0.Traslato(0, -(yt + 50))
@@ -333,7 +333,7 @@ Partial Module Disegni
                                lin_txt_("- Taglio -", "- Shear F. -", "- Ef. Tranchant -", lc) & vbCrLf & g_dp.UnitaMisura.TestoSimbolo(2),,
                                New G2d.Allineamento(G2d.AllinOriz.centro, G2d.AllinVert.centro),
                                Cad.MCAdattamento.nessuno, G2d.MarginiRett.Uguali(2.0),,
-                               System.Drawing.Color.Black, STv)
+                               System.Drawing.Color.Black, STv.Indice)
 
    End Sub
 

@@ -119,7 +119,7 @@ Partial Module Disegni
                 ptm = TRF1_zona1_p2.Traslato(10, -10)
             End If
             Dim contpt As Integer
-            dis.AggiungiTesto(ptm, TestoStrato(0, lc), 0.0, Allineamento.MdxBasso)
+            dis.AggiungiTesto(ptm, TestoStrato(0, lc), 0.0, Allineamento.SottoDestra)
 
             For i = 1 To TRF1_str_num - 1
                 ' Layers without polygons get no label.
@@ -159,7 +159,7 @@ Partial Module Disegni
                 If (opz_etich_stringate = True) Then
                     str1 = "W=" & g_dp.UnitaMisura.TestoMisura(FEM_temp_Winkler, UMisConvenzioni.Tipologia.ForceLength3, UMis.OpzTesto.Predefinito)
                 End If
-                dis.AggiungiTesto(pt.Traslato(5, -5), str1, 0.0, Allineamento.MdxBasso)
+                dis.AggiungiTesto(pt.Traslato(5, -5), str1, 0.0, Allineamento.SottoDestra)
             End If
         End If
         ' A zone is drawn only if both legs p0–p1 and p1–p2 are longer than 0.01. The same test
@@ -173,7 +173,7 @@ Partial Module Disegni
                 ' Zone 1's label is shifted left (−50) and zone 2's right (+50), so they do not
                 ' overlap near their p2 corners.
                 ptz1 = TRF1_zona1_p2.Traslato(-50, -30)
-                dis.AggiungiTesto(ptz1, TestoStrato(-1, lc), 0.0, Allineamento.MdxBasso)
+                dis.AggiungiTesto(ptz1, TestoStrato(-1, lc), 0.0, Allineamento.SottoDestra)
             End If
         End If
         If (TRF1_zona2_si AndAlso DistanzaPuntoPunto(TRF1_zona2_p0, TRF1_zona2_p1) > 0.01 AndAlso DistanzaPuntoPunto(TRF1_zona2_p1, TRF1_zona2_p2) > 0.01) Then
@@ -210,13 +210,13 @@ Partial Module Disegni
                     ' are both read through it.
                     Select Case TRF1_ter_tipo(TRF1_str_punter(i))
                         Case Tipo_Ter.coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_argilla_sabbiosa_marrone
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_argilla_sabbiosa_marrone)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.non_coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_sabbia_ghiaiosa
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_sabbia_ghiaiosa)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.roccia
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_pietra_aggregata
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_pietra_aggregata)
                             ' Rock tiles use a finer scale (0.08) than the soil tiles (0.1).
                             gstile_retino.Riempimento.PiastrellaScala = 0.08
                     End Select
@@ -270,13 +270,13 @@ Partial Module Disegni
                     gstile_retino.Riempimento.Tipo = CadDatiTinta.TipoRetino.Piastrella
                     Select Case TRF1_ter_tipo(TRF1_zona1_punter)
                         Case Tipo_Ter.coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_argilla_sabbiosa_marrone
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_argilla_sabbiosa_marrone)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.non_coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_sabbia_ghiaiosa
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_sabbia_ghiaiosa)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.roccia
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_pietra_aggregata
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_pietra_aggregata)
                             gstile_retino.Riempimento.PiastrellaScala = 0.08
                     End Select
                 Else
@@ -313,13 +313,13 @@ Partial Module Disegni
                     gstile_retino.Riempimento.Tipo = CadDatiTinta.TipoRetino.Piastrella
                     Select Case TRF1_ter_tipo(TRF1_zona2_punter)
                         Case Tipo_Ter.coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_argilla_sabbiosa_marrone
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_argilla_sabbiosa_marrone)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.non_coesivo
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_sabbia_ghiaiosa
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_sabbia_ghiaiosa)
                             gstile_retino.Riempimento.PiastrellaScala = 0.1
                         Case Tipo_Ter.roccia
-                            gstile_retino.Riempimento.Piastrella = NomeImmagine.Piastrella_pietra_aggregata
+                            gstile_retino.Riempimento.Piastrella = Risorse.CaricaImmagine(NomeImmagine.Piastrella_pietra_aggregata)
                             gstile_retino.Riempimento.PiastrellaScala = 0.08
                     End Select
                 Else

@@ -5,7 +5,7 @@ Imports MideVan
 Imports MideVan2.FemUtl.Utili
 Imports MideVan03.FunzioniBanali
 
-Imports opm = MideVan.Omniaxdll.OmniaPrimitive
+Imports opm = TorreVik.EsitoRitorno
 
 
 Partial Module FemLocale

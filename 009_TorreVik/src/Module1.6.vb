@@ -457,7 +457,7 @@ Partial Module Module1
                 ESG1_mensF_1_h = ESG1_mensF_1_ls - lg - ESG1_mensF_1_g
 
                 Dim punfnd() As G2dPunto
-                punfnd = PoligonoFond()
+                punfnd = dis_contorno_fondazione_()
 
                 Dim vety As New G2dVettore(1, 0)
 
@@ -478,7 +478,7 @@ Partial Module Module1
                 ESG1_mensF_2_h = ESG1_mensF_2_ls - lg - ESG1_mensF_2_g
 
                 Dim punfnd() As G2dPunto
-                punfnd = PoligonoFond()
+                punfnd = dis_contorno_fondazione_()
 
                 ' Heights are vertical differences between footing polygon vertices: 0-1, 5-4 and
                 ' 5-0.

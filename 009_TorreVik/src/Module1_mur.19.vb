@@ -72,7 +72,7 @@ Partial Module Module1_mur
 
             ' If Calcola fails, the locals keep their default 0. Zeros are then stored, and the
             ' safety factors below stay infinite.
-            If superFond.Calcola(MideVan.Err.PattumieraErroriEsteso) = True Then
+            If superFond.Calcola(Nothing) = True Then
 
                 superFond.Risultati.RisultatiCapPort(0, qaSLD, qlimSLD, CorOriz_Bri_D, qaSLU, qlimSLU, CorOriz_Bri_ND)
                 superFond.Risultati.RisultatiScivolamento(0, vappSLD, vlimSLD, vappSLU, vlimSLU)
@@ -129,7 +129,7 @@ Partial Module Module1_mur
                     ' are not written, but earlier piles keep their results.
                     If ImpostaPortaPalo(palotest, ip, ic, 0.0) = False Then Exit Sub
 
-                    If palotest.Calcola(MideVan.Err.PattumieraErroriEsteso) = True Then
+                    If palotest.Calcola(Nothing) = True Then
 
                         RIS_Cp_pal_N(ic, ip) = palotest.Risultati.VerSolNor(0, 0)
                         ' Each pile's result is spread over its spacing and scaled to the

@@ -11,7 +11,7 @@ Partial Module Module1_mur
     ''' instead. Every path that returns Nessuno also sets fsmin and fsmax, to 0 or 100, so callers
     ''' always get defined values.
     ''' </summary>
-    Public Function RisultatiPerCaso(ByVal tipo_ver As TipoVerificaMuro, ByVal ccas As Integer, ByVal indogg As Integer, ByRef fsmin As Double, ByRef fsmax As Double) As RisultatoVerificaMuro
+    Public Function RisultatiPerCaso(ByVal tipo_ver As TipoVerificaMuro, ByVal ccas As Integer, Optional ByVal indogg As Integer = -1, Optional ByRef fsmin As Double = 0, Optional ByRef fsmax As Double = 0) As RisultatoVerificaMuro
 
         ' These defaults are what Case Else leaves in fsmin and fsmax.
         fsmin = 0

@@ -13,8 +13,8 @@ Partial Module Module1_mur
         Dim yesup As Double
         Dim yeinf As Double
 
-        yesup = se3_estradosso_sup_(psez)
-        yeinf = se3_estradosso_inf_(psez)
+        yesup = se3_estradosso_sup_(psez, True)
+        yeinf = se3_estradosso_inf_(psez, True)
         ' Outside the extrados range the width is 0, not an error; se3_larghezza_min_y_ treats 0
         ' as a height to skip.
         If (y < yeinf) Or (y > yesup) Then
@@ -112,7 +112,7 @@ Partial Module Module1_mur
                     For j As Integer = 0 To (se2_nver(psez, i) - 1)
                         poli.Vertice(j) = New G2dPunto(se2_zver(psez, i, j), se2_yver(psez, i, j))
                     Next j
-                    yme = poli.Larghezza(psomme, vs)
+                    yme = LarghezzaSuRetta(poli, psomme, vs)
                     If se2_padre(psez, i) < 0 Then
                         larg = larg + yme
                     Else

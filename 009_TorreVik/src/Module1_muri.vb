@@ -80,7 +80,7 @@ Partial Module Module1
         'FONDAZIONE: 2 PUNTI PER CONIO STAMPATO IN TESTA
         '-----------------------------------------------
         'Disegno della fondazione
-        pf2 = PoligonoFond()
+        pf2 = dis_contorno_fondazione_()
 
         ' The foundation outline has exactly 7 vertices, so PoligonoFond must return at least 7
         ' points.

@@ -72,7 +72,7 @@ Partial Public Class Principale
     ' * - da eseguire solo se num<max ( 50 )
     ' ***************************************************
     Public Sub AggiungiCarico_T_P()
-        CAR1_Tpun_z_tipo(CAR1_Tpun_num) = Tipo_CarP.assoluta   ' posizionamento in termini di profondita' (relativa/assoluta)
+        CAR1_Tpun_z_tipo(CAR1_Tpun_num) = Tipo_CarN.assoluta   ' posizionamento in termini di profondita' (relativa/assoluta)
         CAR1_Tpun_X(CAR1_Tpun_num) = 100.0               ' posizione
         CAR1_Tpun_Z(CAR1_Tpun_num) = 0#                  ' profondità 
         CAR1_Tpun_N(CAR1_Tpun_num) = 50.0

@@ -133,7 +133,7 @@ Partial Public Class Principale
         Me.c_fld_iv.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.c_fld_iv.Name = "c_fld_iv"
         Me.c_fld_iv.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.angolo, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_fld_iv.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_fld_iv.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_fld_iv.NumSegnala = MideVan.CtrNumero.NumTipoSegnalazione.Nessun_Escluso
         Me.c_fld_iv.Size = New System.Drawing.Size(48, 20)
         Me.c_fld_iv.TabIndex = 67
@@ -165,7 +165,7 @@ Partial Public Class Principale
         Me.c_fld_im.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.c_fld_im.Name = "c_fld_im"
         Me.c_fld_im.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.angolo, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_fld_im.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_fld_im.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_fld_im.NumSegnala = MideVan.CtrNumero.NumTipoSegnalazione.Nessun_Escluso
         Me.c_fld_im.Size = New System.Drawing.Size(48, 20)
         Me.c_fld_im.TabIndex = 70
@@ -256,7 +256,7 @@ Partial Public Class Principale
         Me.c_fld_hv.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.c_fld_hv.Name = "c_fld_hv"
         Me.c_fld_hv.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.lunghezza, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_fld_hv.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_fld_hv.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_fld_hv.NumSegnala = MideVan.CtrNumero.NumTipoSegnalazione.Nessun_Escluso
         Me.c_fld_hv.Size = New System.Drawing.Size(48, 20)
         Me.c_fld_hv.TabIndex = 55
@@ -270,7 +270,7 @@ Partial Public Class Principale
         Me.c_fld_hi.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.c_fld_hi.Name = "c_fld_hi"
         Me.c_fld_hi.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.lunghezza, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_fld_hi.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_fld_hi.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_fld_hi.NumSegnala = MideVan.CtrNumero.NumTipoSegnalazione.Nessun_Escluso
         Me.c_fld_hi.Size = New System.Drawing.Size(60, 20)
         Me.c_fld_hi.TabIndex = 61
@@ -302,7 +302,7 @@ Partial Public Class Principale
         Me.c_fld_hm.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.c_fld_hm.Name = "c_fld_hm"
         Me.c_fld_hm.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.lunghezza, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_fld_hm.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_fld_hm.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_fld_hm.NumSegnala = MideVan.CtrNumero.NumTipoSegnalazione.Nessun_Escluso
         Me.c_fld_hm.Size = New System.Drawing.Size(48, 20)
         Me.c_fld_hm.TabIndex = 58
@@ -436,7 +436,7 @@ Partial Public Class Principale
         Me.c_ter_G.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_G.Name = "c_ter_G"
         Me.c_ter_G.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.tensione, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_G.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_G.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_G.Size = New System.Drawing.Size(86, 20)
         Me.c_ter_G.TabIndex = 97
         '
@@ -459,7 +459,7 @@ Partial Public Class Principale
         Me.c_ter_pois.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_pois.Name = "c_ter_pois"
         Me.c_ter_pois.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.nessuna, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_pois.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_pois.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_pois.Size = New System.Drawing.Size(49, 20)
         Me.c_ter_pois.TabIndex = 116
         '
@@ -518,7 +518,7 @@ Partial Public Class Principale
         Me.c_ter_k0.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_k0.Name = "c_ter_k0"
         Me.c_ter_k0.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.nessuna, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_k0.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_k0.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_k0.Size = New System.Drawing.Size(32, 20)
         Me.c_ter_k0.TabIndex = 239
         '
@@ -607,7 +607,7 @@ Partial Public Class Principale
         Me.c_ter_qu.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_qu.Name = "c_ter_qu"
         Me.c_ter_qu.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.tensione, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_qu.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_qu.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_qu.Size = New System.Drawing.Size(86, 20)
         Me.c_ter_qu.TabIndex = 126
         '
@@ -683,7 +683,7 @@ Partial Public Class Principale
         Me.c_ter_phi.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_phi.Name = "c_ter_phi"
         Me.c_ter_phi.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.angolo, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_phi.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_phi.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_phi.Size = New System.Drawing.Size(45, 20)
         Me.c_ter_phi.TabIndex = 107
         '
@@ -717,7 +717,7 @@ Partial Public Class Principale
         Me.c_ter_coe.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_coe.Name = "c_ter_coe"
         Me.c_ter_coe.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.tensione, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_coe.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_coe.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_coe.Size = New System.Drawing.Size(86, 20)
         Me.c_ter_coe.TabIndex = 105
         '
@@ -751,7 +751,7 @@ Partial Public Class Principale
         Me.c_ter_gt.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_gt.Name = "c_ter_gt"
         Me.c_ter_gt.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.densità, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_gt.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_gt.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_gt.Size = New System.Drawing.Size(100, 20)
         Me.c_ter_gt.TabIndex = 103
         '
@@ -763,7 +763,7 @@ Partial Public Class Principale
         Me.c_ter_gd.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_gd.Name = "c_ter_gd"
         Me.c_ter_gd.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.densità, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_gd.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_gd.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_gd.Size = New System.Drawing.Size(100, 20)
         Me.c_ter_gd.TabIndex = 101
         '
@@ -786,7 +786,7 @@ Partial Public Class Principale
         Me.c_ter_su.Margin = New System.Windows.Forms.Padding(4)
         Me.c_ter_su.Name = "c_ter_su"
         Me.c_ter_su.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.tensione, MideVan.UMis.TipoDimensione.lunghezza, 1.0R)
-        Me.c_ter_su.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, MideVan.TipoDato.nessuno, MideVan.UMis.SistemaUnitàMisura.Nessuno)
+        Me.c_ter_su.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.daImpostazioni, 2, 6, -1, MideVan.UMis.SistemaUnitàMisura.Nessuno)
         Me.c_ter_su.Size = New System.Drawing.Size(86, 20)
         Me.c_ter_su.TabIndex = 99
         '

@@ -169,11 +169,11 @@ Partial Public Class Principale
             If TRF1_str_punter(i) = cmb_ter_terreno.SelectedIndex Then j = i : Exit For
         Next
         If j < 0 Then
-            Call Messaggio(msg.Muro_msg2)
+            MsgBox(lin_txt_("Nessuno strato usa il terreno selezionato.", "No layer uses the selected soil.", "Aucune couche n'utilise le sol sélectionné.", g_dp.CodiceLingua), vbOKOnly + vbInformation)
             Exit Sub
         End If
         ' The brackets escape the name, because CStr is also a Visual Basic conversion keyword.
-        Dim [cStr] As CtlStratigrafia = EsportaStratigrafia()
+        Dim [cStr] As CtlStratigrafia = EsportaStratigrafia(False, 0)
         Dim SondaggioMuro As New GeoStrPiana2d
         SondaggioMuro.CopiaDatiDaCtl([cStr])
         ' The SPT array stays Nothing when no SPT test exists. Otherwise it holds exactly one test
@@ -220,10 +220,10 @@ Partial Public Class Principale
             If TRF1_str_punter(i) = cmb_ter_terreno.SelectedIndex Then j = i : Exit For
         Next
         If j < 0 Then
-            Call Messaggio(msg.Muro_msg2)
+            MsgBox(lin_txt_("Nessuno strato usa il terreno selezionato.", "No layer uses the selected soil.", "Aucune couche n'utilise le sol sélectionné.", g_dp.CodiceLingua), vbOKOnly + vbInformation)
             Exit Sub
         End If
-        Dim [cStr] As CtlStratigrafia = EsportaStratigrafia()
+        Dim [cStr] As CtlStratigrafia = EsportaStratigrafia(False, 0)
         Dim SondaggioMuro As New GeoStrPiana2d
         SondaggioMuro.CopiaDatiDaCtl([cStr])
         Dim prpSpt() As IGeoProvaSPT = Nothing

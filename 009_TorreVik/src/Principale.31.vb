@@ -46,6 +46,7 @@ Partial Public Class Principale
             End If
 
             Dim itf_xo As Integer
+            Dim l_tot As Double
             Dim ipt_x As Double
             Dim ipt_z As Double
 
@@ -114,9 +115,9 @@ Partial Public Class Principale
                     ' A new model for each load case, so nothing set for one case is reused by the
                     ' next.
                     Dim superfond As New ProGeo.ModSuperFond
-                    If ImpostaSuperfond(superfond, itf_xo, k) Then
+                    If ImpostaSuperfond(superfond, itf_xo, k, l_tot) Then
 
-                        If superfond.Calcola(MideVan.Err.PattumieraErroriEsteso) Then
+                        If superfond.Calcola(Nothing) Then
 
                             AppMod.ModelCreaRelazioneAutonoma(superfond, _
                                               New Model.IndicazioniRelazione)
@@ -129,9 +130,9 @@ Partial Public Class Principale
                 Next
             ElseIf risp = System.Windows.Forms.DialogResult.No Then
                 Dim superfond As New ProGeo.ModSuperFond
-                If ImpostaSuperfond(superfond, itf_xo, RIS_CasSel) Then
+                If ImpostaSuperfond(superfond, itf_xo, RIS_CasSel, l_tot) Then
 
-                    If superfond.Calcola(MideVan.Err.PattumieraErroriEsteso) Then
+                    If superfond.Calcola(Nothing) Then
 
                         AppMod.ModelCreaRelazioneAutonoma(superfond, _
                                           New Model.IndicazioniRelazione)

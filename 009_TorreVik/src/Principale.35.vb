@@ -128,7 +128,7 @@ Partial Public Class Principale
                     If Not ImpostaPortaPalo(modm, cpal, ccas, 0) Then Exit Sub
                     ' When Calcola returns False, the report for this pile is skipped and the loop
                     ' moves on to the next pile.
-                    If modm.Calcola(MideVan.Err.PattumieraErroriEsteso) Then
+                    If modm.Calcola(Nothing) Then
                         AppMod.ModelCreaRelazioneAutonoma(modm, New Model.IndicazioniRelazione)
                     End If
                 Next
@@ -140,7 +140,7 @@ Partial Public Class Principale
                 ' Here a failed setup only leaves the pile loop, which is the end of the method
                 ' anyway, so the result matches the Exit Sub above.
                 If Not ImpostaPortaPalo(modm, cpal, RIS_CasSel, 0) Then Exit For
-                If modm.Calcola(MideVan.Err.PattumieraErroriEsteso) Then
+                If modm.Calcola(Nothing) Then
                     AppMod.ModelCreaRelazioneAutonoma(modm, New Model.IndicazioniRelazione)
                 End If
             Next

@@ -908,7 +908,7 @@ Partial Public Class Principale
         Me.cad_prova_elv.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.cad_prova_elv.CadMarginiColoreSfondo = System.Drawing.SystemColors.ControlLight
         Me.cad_prova_elv.CadMarginiPixel = 15
-        Me.cad_prova_elv.CadModoMargini = MideVan.CtrMiniCad.ModoMargini.[Nothing]
+        Me.cad_prova_elv.CadModoMargini = MideVan.CtrMiniCad.ModoMargini.Nessuno
         Me.cad_prova_elv.CadNodiDistanza = 15
         Me.cad_prova_elv.CadSoloLimitiTZ = False
         Me.cad_prova_elv.CadTrappolaDistanza = 15

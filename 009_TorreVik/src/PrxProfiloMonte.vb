@@ -211,7 +211,7 @@ Friend Class PrxProfiloMonte
         tr_rf.Inversa(tr_rf_inv)
         Dim pp0 As G2dPunto = tr_rf_inv.Trasforma(p0)
         mind = poldb_prfM.Distanza(pp0)
-        Return tr_rf.Trasforma(mind)
+        Return tr_rf.Trasforma(New G2dVettore(mind, 0)).Modulo
     End Function
     ''' <summary>
     ''' Every draw overwrites vertex 0 of the working copy with the x from CalcolaXprfM. A

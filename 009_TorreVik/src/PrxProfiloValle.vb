@@ -210,7 +210,7 @@ Friend Class PrxProfiloValle
         tr_rf.Inversa(tr_rf_inv)
         Dim pp0 As G2dPunto = tr_rf_inv.Trasforma(p0)
         mind = poldb_prfV.Distanza(pp0)
-        Return tr_rf.Trasforma(mind)
+        Return tr_rf.Trasforma(New G2dVettore(mind, 0)).Modulo
     End Function
     ''' <summary>
     ''' Every draw overwrites vertex 0 of the working copy with the x from CalcolaXprfV. A

@@ -49,6 +49,15 @@ Friend MustInherit Class PrxSezione : Inherits MideVan.CadElemento
    ' Proprietà indicizzata che restituisce le coordinate del vertice
    ' di un contorno o di un foro, indicati con pcon e pver
    '
+   '
+   ' Vertice pver del contorno pcon, come punto di controllo
+   '
+   Friend Overloads ReadOnly Property PcVal(pcon As Integer, pver As Integer) As MideVan.G2dPunto
+      Get
+         Return Vertice(pcon, pver)
+      End Get
+   End Property
+
    Default Friend Property Vertice(pcon As Integer, pver As Integer) As MideVan.G2dPunto
       Get
          ' The section's z coordinate becomes x and its y coordinate becomes y. The same
