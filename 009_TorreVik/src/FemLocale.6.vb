@@ -5,7 +5,7 @@ Imports MideVan
 Imports MideVan2.FemUtl.Utili
 Imports MideVan03.FunzioniBanali
 
-Imports opm = MideVan.Omniaxdll.OmniaPrimitive
+Imports opm = TorreVik.EsitoRitorno
 
 
 Partial Module FemLocale
@@ -13,7 +13,6 @@ Partial Module FemLocale
     ''' Very large stiffness used in place of a fixed restraint, so every support is a spring in the
     ''' same list.
     ''' </summary>
-    Private Const KmollaInfinito As Double = 100000000
 
 
     ''' <summary>Inserisce le molle alla base dei pali e della fondazione, in determinati nodi in comune con il palo
