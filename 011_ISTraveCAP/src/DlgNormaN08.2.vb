@@ -3,9 +3,6 @@ Imports MideVan
 Partial Public Class DlgNormaN08
     Inherits System.Windows.Forms.Form
 
-#Region "Dichiarazione piu' uno"
-    Const MOLEPS As Double = 100.0
-#End Region
 #Region "Gestione Pannello"
     ''' <summary>
     ''' Fills every choice list and the losses grid. Run it before PannelloScrivi, whose
