@@ -99,7 +99,7 @@ Public Module NormaN08
         Return clsTrave_(fase, db).m82_ecm_()
     End Function
     ''' <summary>Compression limit in the characteristic (rare) combination [4.1.2.2.5.1]; at a
-    ''' construction fase with pretensione = 1 the limit at the transfer of the prestress, 0.70 fckj
+    ''' construction step with pretensione = 1 the limit at the transfer of the prestress, 0.70 fckj
     ''' [4.1.8.1.2]. coeff returns the coefficient of fck.</summary>
     Public Function nr3_N08_clT_EseRaraComp_Sc_(fase As Integer, db As Integer, ByRef coeff As Double, pretensione As Integer) As Double
         If fase >= 0 AndAlso pretensione = 1 Then coeff = 0.7 Else coeff = 0.6
