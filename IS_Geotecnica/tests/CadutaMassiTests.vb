@@ -1,0 +1,74 @@
+Imports MideVan
+Imports Xunit
+
+Public Class CadutaMassiTests
+
+    Private Const Teta As Double = 10.0 * Math.PI / 180.0
+    Private Const V0 As Double = 5.0
+
+    ' Versante piano che scende verso +x con pendenza Teta, triangolato a celle di 5 m
+    Private Shared Function Versante() As GeoCadutaMassi3D
+        Dim cm As New GeoCadutaMassi3D
+        cm.AggiungiTerreno()
+        With cm.Terreno(0)
+            .Rn = 0.3 : .Rt = 0.8 : .Mu = 0.6 : .Delta = 0.25
+        End With
+        Dim nx As Integer = 10, ny As Integer = 4
+        For j As Integer = 0 To ny
+            For i As Integer = 0 To nx
+                Dim x As Double = -10.0 + 5.0 * i, y As Double = -10.0 + 5.0 * j
+                cm.Profilo.AggiungiVertice(New G3dPunto(x, y, -Math.Tan(Teta) * x))
+            Next
+        Next
+        For j As Integer = 0 To ny - 1
+            For i As Integer = 0 To nx - 1
+                Dim k As Integer = j * (nx + 1) + i
+                For Each ind As Integer In {k, k + 1, k + nx + 2, k, k + nx + 2, k + nx + 1}
+                    cm.Profilo.AggiungiIndice(ind)
+                Next
+                cm.Profilo.AggiungiTerreno(0) : cm.Profilo.AggiungiTerreno(0)
+            Next
+        Next
+        cm.AggiungiPuntoDisgaggio()
+        With cm.PuntoDisgaggio(0)
+            .Tipo = GeoCadutaMassi3D.TipoOrigine.Puntuale
+            .Punto0 = New G3dPunto(0.0, 0.0, 0.0)
+            .Masso.Diametro = 1.0
+            .Masso.Densita = 2700.0
+            .Masso.Velocita = New G3dVettore(V0 * Math.Cos(Teta), 0.0, -V0 * Math.Sin(Teta))
+            .NumeroMassi = 1
+        End With
+        Return cm
+    End Function
+
+    ' Decelerazione di una sfera che rotola con braccio di resistenza Delta (energia di rotazione compresa)
+    Private Shared Function Decelerazione() As Double
+        Return 5.0 / 7.0 * 9.81 * (0.25 / 0.5 * Math.Cos(Teta) - Math.Sin(Teta))
+    End Function
+
+    <Fact>
+    Public Sub MassoSuPianoSiFermaDoveDiceIlBilancioEnergetico()
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = Versante().Calcola(Nothing)
+        Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(0)
+        Assert.Equal(GeoCadutaMassi3D.TipoArresto.VelocitaNulla, tr.Arresto)
+        Dim pf As G3dPunto = tr.Evento(tr.NumeroEventi - 1).Punto
+        Dim atteso As Double = V0 * V0 / (2.0 * Decelerazione())
+        Assert.InRange(New G3dVettore(New G3dPunto(0, 0, 0), pf).Modulo, atteso * 0.99, atteso * 1.01)
+        Assert.Equal(1.0, da.DatiTriangoli.ProMaxNumFe)
+    End Sub
+
+    <Fact>
+    Public Sub BarrieraIntercettaIlMassoERegistraLEnergia()
+        Dim cm As GeoCadutaMassi3D = Versante()
+        Dim xb As Double = 3.0
+        cm.AggiungiBarriera("B1", {xb, xb, xb, xb}, {-5.0, 5.0, 5.0, -5.0}, {-5.0, -5.0, 5.0, 5.0}, {0, 1, 2, 0, 2, 3}, Nothing)
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = cm.Calcola(Nothing)
+        Assert.Equal(GeoCadutaMassi3D.TipoArresto.Barriera, da.DatiTraiettorie.Traiettoria(0).Arresto)
+        Assert.Equal(1, da.DatiBarriere.NumCo(0))
+        Dim v2 As Double = V0 * V0 - 2.0 * Decelerazione() * xb / Math.Cos(Teta)
+        Dim massa As Double = 2700.0 * Math.PI / 6.0
+        Dim atteso As Double = 0.5 * massa * v2
+        Assert.InRange(da.DatiBarriere.MaxEcin(0), atteso * 0.99, atteso * 1.01)
+    End Sub
+
+End Class
