@@ -148,6 +148,7 @@ Partial Public Class GeoCadutaMassi3D
         PreparaVersante()
 
         Dim da As New DatiAnalisi With {.Gravita = m_g}
+        da.TerrenoTriangolo = Enumerable.Range(0, m_tri.Length).Select(Function(i) Profilo.Terreno(i)).ToArray()
         da.DatiTraiettorie = New DatiTraiettorie
         da.DatiTriangoli = New DatiTriangoli
         For it As Integer = 0 To m_tri.Length - 1

@@ -468,6 +468,8 @@ Partial Public Class GeoCadutaMassi3D
         Public DatiBarriere As DatiBarriere
         Public DatiSezioni As DatiSezioni
         Public Gravita As MideVan.G3dVettore
+        ''' <summary>Terreno di ciascun triangolo del versante.</summary>
+        Public TerrenoTriangolo As Integer()
 
         ''' <summary>Durata totale della traiettoria itr.</summary>
         Public Function TempoTraiettoria(ByVal itr As Integer) As Double
