@@ -521,16 +521,46 @@ Partial Public Class GeoCadutaMassi3D
             ene = 0.5 * e0.Massa * v.Modulo2()
         End Sub
 
-        ''' <summary>Come PuntoSuTraiettoriaEvento con t dall'inizio della traiettoria; ie è l'evento del tratto.</summary>
-        Public Sub PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer)
+        ''' <summary>
+        ''' Come PuntoSuTraiettoriaEvento con t dall'inizio della traiettoria; ie è l'evento del tratto.
+        ''' Vero se al tempo t il masso è ancora in moto.
+        ''' </summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer) As Boolean
+            Return PuntoSuTraiettoria(itr, 0, t, p, v, ene, ie)
+        End Function
+
+        ''' <summary>Come sopra, cercando il tratto a partire dall'evento ie0 (quello trovato l'ultima volta).</summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal ie0 As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer) As Boolean
             Dim tr As DatiTraiettoria = DatiTraiettorie.Traiettoria(itr)
+            If tr.NumeroEventi = 0 Then Return False
             Dim tt As Double = tr.Evento(0).Tempo + t
-            ie = 0
+            ie = Math.Max(0, Math.Min(ie0, tr.NumeroEventi - 1))
+            If tr.Evento(ie).Tempo > tt Then ie = 0
             While ie < tr.NumeroEventi - 2 AndAlso tr.Evento(ie + 1).Tempo <= tt
                 ie += 1
             End While
             PuntoSuTraiettoriaEvento(itr, ie, tt - tr.Evento(ie).Tempo, p, v, ene)
-        End Sub
+            Return tt < tr.Evento(tr.NumeroEventi - 1).Tempo
+        End Function
+
+        ''' <summary>Punto al tempo t con modulo della velocità, energia cinetica, altezza sul versante e triangolo sottostante.</summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef modulo As Double,
+                                           ByRef energia As Double, ByRef altezza As Double, ByRef numTri As Integer) As Boolean
+            Dim ie As Integer
+            Dim inMoto As Boolean = PuntoSuTraiettoria(itr, 0, t, p, v, energia, ie)
+            modulo = v.Modulo
+            Dim e0 As DatiEvento = DatiTraiettorie.Traiettoria(itr).Evento(ie)
+            numTri = e0.IndiceA
+            If ie + 1 < DatiTraiettorie.Traiettoria(itr).NumeroEventi Then
+                Dim e1 As DatiEvento = DatiTraiettorie.Traiettoria(itr).Evento(ie + 1)
+                Dim dt As Double = e1.Tempo - e0.Tempo
+                Dim s As Double = If(dt > 0.0, (t + DatiTraiettorie.Traiettoria(itr).Evento(0).Tempo - e0.Tempo) / dt, 0.0)
+                altezza = e0.Altezza + Math.Max(0.0, Math.Min(1.0, s)) * (e1.Altezza - e0.Altezza)
+            Else
+                altezza = e0.Altezza
+            End If
+            Return inMoto
+        End Function
 
         ''' <summary>Polilinea della traiettoria: ogni tratto diviso con passo dt, al più nmax punti per tratto.</summary>
         Public Function LineaTraiettoria(ByVal itr As Integer, ByVal dt As Double, ByVal nmax As Integer) As MideVan.G3dPolilinea

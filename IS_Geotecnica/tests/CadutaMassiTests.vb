@@ -71,4 +71,21 @@ Public Class CadutaMassiTests
         Assert.InRange(da.DatiBarriere.MaxEcin(0), atteso * 0.99, atteso * 1.01)
     End Sub
 
+    <Fact>
+    Public Sub UrtoInVoloUsaICoefficientiDiRestituzione()
+        Dim cm As GeoCadutaMassi3D = Versante()
+        cm.PuntoDisgaggio(0).Punto0 = New G3dPunto(0.0, 0.0, 5.0)
+        cm.PuntoDisgaggio(0).Masso.Velocita = New G3dVettore(0.0, 0.0, 0.0)
+        Dim ev As GeoCadutaMassi3D.DatiEvento = cm.Calcola(Nothing).DatiTraiettorie.Traiettoria(0).Evento(1)
+        Assert.Equal(GeoCadutaMassi3D.TipoEvento.Triangolo, ev.Tipo)
+        Dim n As New G3dVettore(Math.Sin(Teta), 0.0, Math.Cos(Teta))
+        Dim vi As New G3dVettore(0.0, 0.0, -Math.Sqrt(2.0 * 9.81 * 5.0))
+        Assert.Equal(vi.w, ev.Velocita0.w, 6)
+        Dim vn As Double = vi * n
+        Dim atteso As G3dVettore = (-0.3 * vn) * n + 0.8 * (vi - vn * n)
+        Assert.Equal(atteso.u, ev.Velocita1.u, 6)
+        Assert.Equal(atteso.w, ev.Velocita1.w, 6)
+        Assert.Equal(GeoCadutaMassi3D.TipoMoto.Volo, ev.Moto1)
+    End Sub
+
 End Class
