@@ -1,7 +1,7 @@
 Partial Public Class GeoCadutaMassi3D
 
     ''' <summary>Raccolta di valori con minimo, massimo, media e percentili.</summary>
-    Public Class DatiStatistica
+    <Serializable()> Public Class DatiStatistica
         Private m_val As New List(Of Double)
 
         Public Class DatiIndiciPosizione
@@ -42,7 +42,7 @@ Partial Public Class GeoCadutaMassi3D
         End Function
     End Class
 
-    Public Class DatiEvento
+    <Serializable()> Public Class DatiEvento
         Public Tipo As TipoEvento
         Public Tempo As Double
         Public Punto As MideVan.G3dPunto
@@ -90,7 +90,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiTraiettoria
+    <Serializable()> Public Class DatiTraiettoria
         Public Masso As DatiMasso
         Public Arresto As TipoArresto
         Public Disattiva As Boolean
@@ -107,7 +107,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiTraiettorie
+    <Serializable()> Public Class DatiTraiettorie
         Friend Lista As New List(Of DatiTraiettoria)
         Public ReadOnly Property NumeroTraiettorie As Integer
             Get
@@ -122,7 +122,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Passaggi di massi in un triangolo, in una sezione o contro una barriera.</summary>
-    Public Class DatiPassaggi
+    <Serializable()> Public Class DatiPassaggi
         Public Nome As String = String.Empty
         ''' <summary>Massi transitati (per le barriere: massi intercettati).</summary>
         Public NumTr As Integer
@@ -168,7 +168,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Risultati per triangolo del versante.</summary>
-    Public Class DatiTriangolo : Inherits DatiPassaggi
+    <Serializable()> Public Class DatiTriangolo : Inherits DatiPassaggi
         ''' <summary>Percentuale dei massi arrestati a valle o dentro il triangolo (zonazione di transito).</summary>
         Public ZlPcR As Double
         ''' <summary>Percentuale dei massi arrestati dentro il triangolo (zonazione di deposito).</summary>
@@ -213,9 +213,14 @@ Partial Public Class GeoCadutaMassi3D
                 Return StatHpr95
             End Get
         End Property
+        Public ReadOnly Property TrStatVel95 As Double
+            Get
+                Return StatVel95
+            End Get
+        End Property
     End Class
 
-    Public Class DatiTriangoli
+    <Serializable()> Public Class DatiTriangoli
         Friend Tri As New List(Of DatiTriangolo)
         Friend Gruppi As New List(Of DatiPassaggi)
         Friend Iso(6) As List(Of DatiIsolinea)
@@ -397,7 +402,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiBarriere
+    <Serializable()> Public Class DatiBarriere
         Friend Lista As New List(Of DatiPassaggi)
         Public ReadOnly Property NumeroBarriere As Integer
             Get
@@ -447,7 +452,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiSezioni
+    <Serializable()> Public Class DatiSezioni
         Friend Lista As New List(Of DatiPassaggi)
         Public ReadOnly Property NumeroSezioni As Integer
             Get
@@ -462,7 +467,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Risultati di un'analisi: traiettorie, triangoli, barriere, sezioni.</summary>
-    Public Class DatiAnalisi
+    <Serializable()> Public Class DatiAnalisi
         Public DatiTraiettorie As DatiTraiettorie
         Public DatiTriangoli As DatiTriangoli
         Public DatiBarriere As DatiBarriere
@@ -636,5 +641,30 @@ Partial Public Class GeoCadutaMassi3D
             Estremi(FTem, itrMax, ieMax, vMax, itrMin, ieMin, vMin)
         End Sub
     End Class
+
+    ''' <summary>Salva i risultati nel file nf (formato binario .NET); False se non riesce.</summary>
+    Public Shared Function SalvaFileBin(ByVal da As DatiAnalisi, ByVal nf As String) As Boolean
+        Try
+            Using fs As IO.FileStream = IO.File.Create(nf)
+                Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                bf.Serialize(fs, da)
+            End Using
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Legge i risultati salvati da SalvaFileBin; Nothing se il file non li contiene.</summary>
+    Public Shared Function LeggiFileBin(ByVal nf As String) As DatiAnalisi
+        Try
+            Using fs As IO.FileStream = IO.File.OpenRead(nf)
+                Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                Return TryCast(bf.Deserialize(fs), DatiAnalisi)
+            End Using
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
 
 End Class

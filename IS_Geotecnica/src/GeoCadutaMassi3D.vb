@@ -105,7 +105,7 @@ Partial Public Class GeoCadutaMassi3D
         Public DevMuz As Double
     End Class
 
-    Public Class DatiMasso
+    <Serializable()> Public Class DatiMasso
         Public Diametro As Double
         Public DevDiametro As Double
         Public Densita As Double
@@ -143,7 +143,7 @@ Partial Public Class GeoCadutaMassi3D
         Public NumeroMassi As Integer
     End Class
 
-    Public Class DatiIsolinea
+    <Serializable()> Public Class DatiIsolinea
         Public Livello As Double
         Friend Linee As New List(Of MideVan.G3dPolilinea)
         Public ReadOnly Property NumeroLinee As Integer
@@ -306,6 +306,18 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
 #End Region
+
+    ''' <summary>Descrizione del modo d'arresto nella lingua lc ("en" inglese, altrimenti italiano).</summary>
+    Public Shared Function TestoArresto(ByVal ta As TipoArresto, Optional ByVal lc As String = "it") As String
+        Dim en As Boolean = String.Compare(lc, "en", True) = 0
+        Select Case ta
+            Case TipoArresto.VelocitaNulla : Return If(en, "stopped on the slope", "fermo sul versante")
+            Case TipoArresto.Barriera : Return If(en, "stopped by a barrier", "fermato da una barriera")
+            Case TipoArresto.FuoriVersante : Return If(en, "left the slope", "uscito dal versante")
+            Case TipoArresto.TempoMassimo : Return If(en, "maximum time reached", "tempo massimo raggiunto")
+            Case Else : Return If(en, "not stopped", "non arrestato")
+        End Select
+    End Function
 
 #Region "Dati"
 

@@ -88,4 +88,17 @@ Public Class CadutaMassiTests
         Assert.Equal(GeoCadutaMassi3D.TipoMoto.Volo, ev.Moto1)
     End Sub
 
+    <Fact>
+    Public Sub RisultatiSalvatiERilettiDalFileBinario()
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = Versante().Calcola(Nothing)
+        Dim nf As String = IO.Path.GetTempFileName()
+        Assert.True(GeoCadutaMassi3D.SalvaFileBin(da, nf))
+        Dim letti As GeoCadutaMassi3D.DatiAnalisi = GeoCadutaMassi3D.LeggiFileBin(nf)
+        Assert.Equal(da.TraiettoriaEmax(0), letti.TraiettoriaEmax(0))
+        Assert.Equal(da.DatiTriangoli.ProMaxNumFe, letti.DatiTriangoli.ProMaxNumFe)
+        IO.File.WriteAllText(nf, "x")
+        Assert.Null(GeoCadutaMassi3D.LeggiFileBin(nf))
+        IO.File.Delete(nf)
+    End Sub
+
 End Class
