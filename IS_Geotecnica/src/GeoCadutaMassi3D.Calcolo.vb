@@ -170,7 +170,7 @@ Partial Public Class GeoCadutaMassi3D
         For ipd As Integer = 0 To m_pdi.Count - 1
             Dim pd As DatiPuntoDisgaggio = m_pdi(ipd)
             For k As Integer = 0 To pd.NumeroMassi - 1
-                If ies IsNot Nothing AndAlso ies.MsgAscoltatore IsNot Nothing Then
+                If ies IsNot Nothing AndAlso ies.MsgAscoltatore IsNot Nothing AndAlso da.DatiTraiettorie.NumeroTraiettorie Mod Math.Max(1, ntot \ 100) = 0 Then
                     ies.MsgAscoltatore.Messaggio(String.Format("{0} / {1}", da.DatiTraiettorie.NumeroTraiettorie + 1, ntot), MideVan.Msg.TipoMessaggio.Passo)
                 End If
                 da.DatiTraiettorie.Lista.Add(Simula(pd, ipd, da))
@@ -392,6 +392,11 @@ Partial Public Class GeoCadutaMassi3D
                     n.Ruota(ang, New MideVan.G3dVettore(Math.Cos(az), Math.Sin(az), 0.0))
                 End If
                 Dim vn As Double = vi * n
+                If vn >= 0.0 Then
+                    ' il masso si allontana dalla superficie (partito sotto di essa): nessun urto
+                    p = pi : v = vi : it = iti : zt = zi
+                    Continue While
+                End If
                 Dim vt As MideVan.G3dVettore = vi - vn * n
                 Dim vr As MideVan.G3dVettore = (-rn * vn) * n + rt * vt
                 Dim m1 As TipoMoto = TipoMoto.Volo
@@ -419,9 +424,27 @@ Partial Public Class GeoCadutaMassi3D
                     moto = TipoMoto.Volo
                     tr.Eventi.Add(Evento(TipoEvento.Triangolo, t, p1, v1, v1, m0, moto, it1b, massa, p1.z - z1b + r))
                 Else
-                    v1 = v1 - (v1 * n2) * n2
+                    Dim vn2 As Double = v1 * n2
+                    Dim ev As DatiEvento
                     p1.z = z1b
-                    tr.Eventi.Add(Evento(TipoEvento.Triangolo, t, p1, v + hp * a, v1, m0, moto, it1b, massa, r))
+                    If vn2 < 0.0 AndAlso n2 * m_tri(it).N < Math.Cos(10.0 * Math.PI / 180.0) Then
+                        ' spigolo concavo marcato: urto contro il nuovo triangolo
+                        Dim ter2 As DatiTerreno = TerrenoTri(it1b)
+                        Dim rn2 As Double = NormalePos(ter2.Rn, ter2.DevRn), rt2 As Double = NormalePos(ter2.Rt, ter2.DevRt)
+                        Dim vr2 As MideVan.G3dVettore = (-rn2 * vn2) * n2 + rt2 * (v1 - vn2 * n2)
+                        If Math.Abs(rn2 * vn2) >= Math.Sqrt(2.0 * Opzioni.Gravita * 0.1 * r) Then
+                            moto = TipoMoto.Volo
+                        Else
+                            vr2 = vr2 - (vr2 * n2) * n2
+                        End If
+                        ev = Evento(TipoEvento.Triangolo, t, p1, v1, vr2, m0, moto, it1b, massa, r)
+                        ev.ParamRn = rn2 : ev.ParamRt = rt2 : ev.ParamDelta1 = ter2.Delta : ev.ParamSr = ter2.Sr
+                        v1 = vr2
+                    Else
+                        v1 = v1 - vn2 * n2
+                        ev = Evento(TipoEvento.Triangolo, t, p1, v + hp * a, v1, m0, moto, it1b, massa, r)
+                    End If
+                    tr.Eventi.Add(ev)
                 End If
                 tUltimo = t
             Else
