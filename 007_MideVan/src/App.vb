@@ -56,6 +56,16 @@ Public Module App
   End Sub
 
   ''' <summary>
+  ''' Mostra la relazione nel controllo wb: la scrive come pagina HTML in un file temporaneo (uno
+  ''' per controllo, riscritto a ogni chiamata) e vi naviga.
+  ''' </summary>
+  Public Sub RelApriWebCtr(ByVal relazione As RelRelazione, ByVal wb As WebBrowser)
+    Dim nf As String = IO.Path.Combine(IO.Path.GetTempPath(), String.Format("rel_{0}_{1}.html", Process.GetCurrentProcess().Id, wb.GetHashCode()))
+    MideVan.Rel.GeneraHtml(relazione, nf)
+    wb.Navigate(New Uri(nf))
+  End Sub
+
+  ''' <summary>
   ''' Avvia la calcolatrice del sistema; False se nessuna si avvia.
   ''' </summary>
   Public Function AvviaCalcolatrice() As Boolean

@@ -563,7 +563,13 @@ Partial Public Class CtrMiniXna
                 End If
                 Using ft As New Font(Me.Font.FontFamily, Math.Max(1.0F, Me.Font.Size * tx.Scala * CSng(m_opzioni.ScalaTesti)))
                     Dim sz As SizeF = g.MeasureString(tx.Testo, ft)
-                    Dim rc As New RectangleF(pa.X - 0.5F * sz.Width, pa.Y - sz.Height, sz.Width, sz.Height)
+                    Dim x0 As Single = pa.X - 0.5F * sz.Width
+                    If (tx.Allineamento.Oriz = G2d.AllinOriz.Sinistra) Then x0 = pa.X
+                    If (tx.Allineamento.Oriz = G2d.AllinOriz.Destra) Then x0 = pa.X - sz.Width
+                    Dim y0 As Single = pa.Y - sz.Height
+                    If (tx.Allineamento.Vert = G2d.AllinVert.Sopra) Then y0 = pa.Y
+                    If (tx.Allineamento.Vert = G2d.AllinVert.Centro) Then y0 = pa.Y - 0.5F * sz.Height
+                    Dim rc As New RectangleF(x0, y0, sz.Width, sz.Height)
                     Using bs As New SolidBrush(GdiColore(tx.Sfondo, Vector3.One))
                         g.FillRectangle(bs, rc)
                     End Using

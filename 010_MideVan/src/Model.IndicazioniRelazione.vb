@@ -5,4 +5,14 @@ Namespace Model
   ''' </summary>
   Public Class IndicazioniRelazione
   End Class
+
+  ''' <summary>
+  ''' A calculation model that writes its data and results as a report of its own.
+  ''' </summary>
+  Public Interface IModello
+    ''' <summary>Name of the model, for the report's title and file.</summary>
+    ReadOnly Property NomeModello As String
+    ''' <summary>Appends the model's data and results (after its calculation) to rel.</summary>
+    Sub ScriviRelazione(ByVal rel As RelRelazione, ByVal ind As IndicazioniRelazione)
+  End Interface
 End Namespace

@@ -62,4 +62,10 @@ Public Module Rel
     IO.File.WriteAllText(nomeFile, New RelScrittoreRtf(rel).Documento(), Text.Encoding.ASCII)
     If apri Then Process.Start(nomeFile)
   End Sub
+  ''' <summary>
+  ''' Writes the report to nomeFile as one HTML page (pictures linked by their path).
+  ''' </summary>
+  Public Sub GeneraHtml(ByVal rel As RelRelazione, ByVal nomeFile As String)
+    IO.File.WriteAllText(nomeFile, New RelScrittoreHtml(rel).Documento(), Text.Encoding.UTF8)
+  End Sub
 End Module

@@ -55,6 +55,8 @@ Friend Class XnaPrimitive
         Public Testo As String
         Public Colore, Sfondo As Color
         Public Scala As Single
+        ''' <summary>Punto del riquadro del testo che sta su Punto (predefinito: centro in basso).</summary>
+        Public Allineamento As G2d.Allineamento
     End Structure
 
     Friend ReadOnly Triangoli As New List(Of Triangolo)
@@ -70,7 +72,11 @@ Friend Class XnaPrimitive
     End Sub
 
     Friend Sub AggiungiTesto(ByVal p As Vector3, ByVal v As Vector3, ByVal s As String, ByVal col As Color, ByVal sfondo As Color, ByVal scala As Single)
-        Testi.Add(New Testo With {.Punto = p, .Vertice = v, .Testo = s, .Colore = col, .Sfondo = sfondo, .Scala = scala})
+        AggiungiTesto(p, v, s, col, sfondo, scala, New G2d.Allineamento(G2d.AllinOriz.Centro, G2d.AllinVert.Sotto))
+    End Sub
+
+    Friend Sub AggiungiTesto(ByVal p As Vector3, ByVal v As Vector3, ByVal s As String, ByVal col As Color, ByVal sfondo As Color, ByVal scala As Single, ByVal all As G2d.Allineamento)
+        Testi.Add(New Testo With {.Punto = p, .Vertice = v, .Testo = s, .Colore = col, .Sfondo = sfondo, .Scala = scala, .Allineamento = all})
     End Sub
 
     ''' <summary>Punto minimo e massimo di tutte le primitive; False se non ce ne sono.</summary>

@@ -152,6 +152,8 @@ Public Class XnaEleTesto2D
     Public Property Testo As XnaStringa
     Public Property ColoreTesto As XColor = XColor.Black
     Public Property ColoreSfondoTesto As XColor = XColor.Transparent
+    ''' <summary>Punto del riquadro del testo che sta sul punto (predefinito: centro in basso).</summary>
+    Public Property Allineamento As New G2d.Allineamento(G2d.AllinOriz.Centro, G2d.AllinVert.Sotto)
     Private ReadOnly m_scala As Single
 
     Public Sub New(ByVal p As G3dPunto, ByVal testo As String, ByVal scala As Single, Optional ByVal idRif As String = "")
@@ -162,6 +164,13 @@ Public Class XnaEleTesto2D
         m_scala = scala
     End Sub
 
+    Public Sub New(ByVal p As G3dPunto, ByVal testo As String, ByVal all As G2d.Allineamento, ByVal scala As Single, ByVal colore As XColor, ByVal coloreSfondo As XColor, Optional ByVal idRif As String = "")
+        Me.New(p, testo, scala, idRif)
+        Allineamento = all
+        ColoreTesto = colore
+        ColoreSfondoTesto = coloreSfondo
+    End Sub
+
     Protected Overridable Function Colore(ByVal t As Double) As XColor
         Return ColoreTesto
     End Function
@@ -169,7 +178,7 @@ Public Class XnaEleTesto2D
     Friend Overrides Sub Primitive(ByVal ctr As CtrMiniXna, ByVal t As Double, ByVal dt As Double, ByVal lista As XnaPrimitive)
         Dim p As G3dPunto = Punto.Valore(t, dt)
         Dim v As G3dPunto = If(Vertice Is Nothing, p, Vertice.Valore(t, dt))
-        lista.AggiungiTesto(V3(p), V3(v), Testo.Valore(t, dt), Colore(t), ColoreSfondoTesto, m_scala)
+        lista.AggiungiTesto(V3(p), V3(v), Testo.Valore(t, dt), Colore(t), ColoreSfondoTesto, m_scala, Allineamento)
     End Sub
 
     Friend Overrides ReadOnly Property Animato As Boolean

@@ -32,6 +32,14 @@ Namespace Geo
         Roccia = 1
     End Enum
 
+    ''' <summary>Parametro di uno strato da stimare dalle prove in sito.</summary>
+    Public Enum Parametro
+        ''' <summary>Angolo di attrito.</summary>
+        Fi = 0
+        ''' <summary>Coesione (non drenata).</summary>
+        COES = 1
+    End Enum
+
     ''' <summary>Terreno attorno al bulbo (Bustamante e Doix, 1985) e voci delle altre tabelle.</summary>
     Public Enum BustDoixTipoSuolo
         Ghiaia = 0

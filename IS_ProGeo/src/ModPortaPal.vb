@@ -22,6 +22,7 @@ Namespace ProGeo
     ''' Quote z verso l'alto; N dei casi positivo di compressione.
     ''' </summary>
     Public Class ModPortaPal
+        Implements Model.IModello
 
         Public Enum ModTipoVerifica
             tip_1Progetto = 0
@@ -835,6 +836,45 @@ Namespace ProGeo
             End If
         End Sub
 
+
+        ''' <summary>Nome del modello nella relazione.</summary>
+        Public ReadOnly Property NomeModello As String Implements Model.IModello.NomeModello
+            Get
+                Return "Portanza del palo"
+            End Get
+        End Property
+
+        ''' <summary>Dati del palo e degli strati, portate di progetto di ogni caso (unita' interne del programma).</summary>
+        Public Sub ScriviRelazione(ByVal rel As RelRelazione, ByVal ind As Model.IndicazioniRelazione) Implements Model.IModello.ScriviRelazione
+            Dim d As DatiPortaPal = Dati
+            Dim p As New RelEParagrafo(rel)
+            p.Inserisci(String.Format("Palo {0}: diametro {1:N2}, lunghezza {2:N2}, inclinazione {3:N2}°.", d.PalTipologia, d.PalDiametro, d.PalLunghezza, d.PalInclinazione))
+            Dim ts As New RelETitolo("Strati", 2, rel)
+            Dim tb As New RelETabella(rel)
+            RigaTabella(tb, "Strato", "z testa", "z fondo", "gamma", "c'", "fi'", "su")
+            For Each s As StratoPalo In d.Strati
+                RigaTabella(tb, s.Nome, F(s.Z0), F(s.Z1), F(s.Gd), F(s.Coe), F(s.Fi), F(s.Su))
+            Next
+            Dim tr As New RelETitolo("Portate di progetto", 2, rel)
+            Dim tc As New RelETabella(rel)
+            RigaTabella(tc, "Caso", "Qb", "Qs", "Qt compr.", "Qt traz.", "H testa libera", "H testa bloccata")
+            For i As Integer = 0 To Math.Min(d.CasNumero, Risultati.Qb.Count) - 1
+                RigaTabella(tc, d.CasNome(i), F(Risultati.PortQb(i)), F(Risultati.PortQs(i)), F(Risultati.PortQtc(i)), F(Risultati.PortQtt(i)),
+                            F(Risultati.PortTrcRotaz(i)), F(Risultati.PortTrcTrasl(i)))
+            Next
+        End Sub
+
+        Private Shared Function F(ByVal v As Double) As String
+            Return v.ToString("N2")
+        End Function
+
+        Friend Shared Sub RigaTabella(ByVal tb As RelETabella, ByVal ParamArray celle() As String)
+            Dim r As New RelTabRiga(tb)
+            For Each c As String In celle
+                Dim k As New RelTabCella(r)
+                k.Inserisci(c)
+            Next
+        End Sub
     End Class
 
 End Namespace

@@ -8,6 +8,7 @@ Namespace ProGeo
     ''' di Paolucci e Pecker. Forze N negative di compressione; momenti e tagli alla base.
     ''' </summary>
     Public Class ModSuperFond
+        Implements Model.IModello
 
         Public Enum ModMetodo
             NormaTecnicaCostruzioni = 0
@@ -289,6 +290,34 @@ Namespace ProGeo
             Return (Math.PI + 2) * cu * sc * ic * bc * gc * dc * zc + q
         End Function
 
+
+        ''' <summary>Nome del modello nella relazione.</summary>
+        Public ReadOnly Property NomeModello As String Implements Model.IModello.NomeModello
+            Get
+                Return "Fondazione superficiale"
+            End Get
+        End Property
+
+        ''' <summary>Dati della fondazione e del terreno, capacita' portante e scorrimento per ogni sollecitazione.</summary>
+        Public Sub ScriviRelazione(ByVal rel As RelRelazione, ByVal ind As Model.IndicazioniRelazione) Implements Model.IModello.ScriviRelazione
+            Dim d As DatiSuperFond = Dati
+            Dim p As New RelEParagrafo(rel)
+            p.Inserisci(String.Format("Metodo {0}. Fondazione: base {1:N2}, lunghezza {2:N2}, altezza {3:N2}, piano di posa a {4:N2}.",
+                                      d.Metodo, d.FonBase, d.FonLunghezza, d.FonAltezza, d.FonZ0))
+            p.ACapo()
+            p.Inserisci(String.Format("Terreno: gamma {0:N6}, c' {1:N3}, fi' {2:N2}°, su {3:N3}.", d.TerGd, d.TerCoe, d.TerFi, d.TerSu))
+            Dim tr As New RelETitolo("Verifiche", 2, rel)
+            Dim tb As New RelETabella(rel)
+            ModPortaPal.RigaTabella(tb, "Sollecitazione", "N", "M", "T", "qa dr.", "qlim dr.", "B' dr.", "qa n.dr.", "qlim n.dr.", "V dr.", "Vlim dr.", "Vlim n.dr.")
+            For i As Integer = 0 To Math.Min(d.SolNumero, Risultati.QaD.Count) - 1
+                Dim qa, ql, br, qan, qln, brn, va, vl, van, vln As Double
+                Risultati.RisultatiCapPort(i, qa, ql, br, qan, qln, brn)
+                Risultati.RisultatiScivolamento(i, va, vl, van, vln)
+                ModPortaPal.RigaTabella(tb, d.SolNome(i), d.SolN(i).ToString("N2"), d.SolM(i).ToString("N2"), d.SolT(i).ToString("N2"),
+                                        qa.ToString("N3"), ql.ToString("N3"), br.ToString("N2"), qan.ToString("N3"), qln.ToString("N3"),
+                                        va.ToString("N2"), vl.ToString("N2"), vln.ToString("N2"))
+            Next
+        End Sub
     End Class
 
 End Namespace
