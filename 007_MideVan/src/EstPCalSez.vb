@@ -142,6 +142,8 @@ Public NotInheritable Class EstPCalSez
     Private m_ori As G2dPunto = G2dPunto.Zero
     Private m_retCls As Integer = -1
     Private m_traAsse As Integer = -1
+    Private m_retFer As Integer = -1
+    Private m_tes As Integer = -1
 
     Public Property ColoreContorno As Color = Color.Black
     Public Property ColoreCls As Color = Color.LightGray
@@ -158,9 +160,24 @@ Public NotInheritable Class EstPCalSez
       ret.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
       ret.Riempimento.Colore = ColoreCls
       m_retCls = ret.Indice
+      Dim ref As CadStileRetino = dis.Stili.AggiungiStileRetino()
+      ref.UsaRiempimento = True
+      ref.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
+      ref.Riempimento.Colore = Color.DimGray
+      m_retFer = ref.Indice
       Dim tra As CadStileTratto = dis.Stili.AggiungiStileTratto(0.0)
       tra.Tratto.Tratteggio = New Single() {4, 2}
       m_traAsse = tra.Indice
+      ' testi alti 1/30 della dimensione maggiore della sezione
+      Dim dim1 As Double = 0
+      If pfd.nrocon_ec2 > 0 Then dim1 = Math.Max(pfd.utl_altezzaSezione_(), pfd.utl_larghezzaSezione_())
+      Dim tes As CadStileTesto = dis.Stili.AggiungiStileTesto(If(dim1 > 0, dim1 / 30, 1), "Arial")
+      tes.DimensioniStile = Cad.DimensioniStile.Assolute
+      m_tes = tes.Indice
+      ' gli stili predefiniti restano quelli attivi
+      dis.Stili.Attiva(CadStile.TipologiaStile.Retino, 0)
+      dis.Stili.Attiva(CadStile.TipologiaStile.Tratteggio, 0)
+      dis.Stili.Attiva(CadStile.TipologiaStile.Testo, 0)
     End Sub
 
     Public Sub PreparaPfdEC2(ByVal pfd As PfdEc2, ByVal cad As CtrMiniCad, ByVal origine As G2dPunto)
@@ -187,8 +204,15 @@ Public NotInheritable Class EstPCalSez
         Dim sig As Double = If(risolta, pfd.utl_sigmaFerro_(i), 0)
         Dim col As Color = If(sig > 0, ColoreTeso, If(sig < 0, ColoreCompresso, ColoreContorno))
         Dim p As G2dPunto = Punto(pfd.zfer_ec2(i), pfd.yfer_ec2(i))
-        dis.AggiungiCerchio(p, Math.Sqrt(pfd.afer_ec2(i) / Math.PI), "ferro", col, -1, -1)
-        If risolta Then dis.AggiungiTesto(p.Traslato(0, alt), Math.Round(sig, Decimali).ToString(), 0, G2d.Allineamento.SopraCentro, "tensione", col)
+        dis.AggiungiCerchio(p, Math.Sqrt(pfd.afer_ec2(i) / Math.PI), "ferro", col, -1, m_retFer)
+        ' la tensione dal lato del centro della sezione
+        If risolta Then
+          If pfd.yfer_ec2(i) > (ymin + ymax) / 2 Then
+            dis.AggiungiTesto(p.Traslato(0, -alt), Math.Round(sig, Decimali).ToString(), 0, G2d.Allineamento.SopraCentro, "tensione", col, m_tes)
+          Else
+            dis.AggiungiTesto(p.Traslato(0, alt), Math.Round(sig, Decimali).ToString(), 0, G2d.Allineamento.SottoCentro, "tensione", col, m_tes)
+          End If
+        End If
       Next
       If Not risolta Then Exit Sub
       ' asse neutro: defoeq(1) y + defoeq(2) z + defoeq(3) = 0
@@ -200,8 +224,10 @@ Public NotInheritable Class EstPCalSez
       End If
       Dim vmin As Integer = 0
       Dim smin As Double = pfd.Utl_SigmaMinContorno_(0, vmin)
-      dis.AggiungiTesto(Punto(pfd.zsez_ec2(0, vmin), pfd.ysez_ec2(0, vmin)).Traslato(0, alt), Math.Round(smin, Decimali).ToString(),
-                        0, G2d.Allineamento.SopraCentro, "tensione", ColoreCompresso)
+      ' scritta appena dentro la sezione, dal vertice piu' compresso verso il centro
+      Dim zv As Double = pfd.zsez_ec2(0, vmin), yv As Double = pfd.ysez_ec2(0, vmin)
+      dis.AggiungiTesto(Punto(zv + 0.5 * ((zmin + zmax) / 2 - zv), yv + 0.1 * ((ymin + ymax) / 2 - yv)), Math.Round(smin, Decimali).ToString(),
+                        0, G2d.Allineamento.Centrato, "tensione", ColoreCompresso, m_tes)
     End Sub
 
     Public Sub DisegnaPfdEC2(ByVal pfd As PfdEc2, ByVal cad As CtrMiniCad)
