@@ -579,6 +579,31 @@ Partial Public Class CtrMiniXna
                 End Using
             End If
         Next
+
+        For Each im As XnaPrimitive.Immagine2D In lista.Immagini
+            DisegnaImmagine2D(g, w, h, im)
+        Next
+    End Sub
+
+    ''' <summary>Immagine fissa sullo schermo; un file che non e' un'immagine leggibile non disegna nulla.</summary>
+    Private Shared Sub DisegnaImmagine2D(ByVal g As Graphics, ByVal w As Integer, ByVal h As Integer, ByVal im As XnaPrimitive.Immagine2D)
+        Dim bm As Image
+        Try
+            bm = Image.FromFile(im.NomeFile)
+        Catch ex As Exception
+            Return
+        End Try
+        Using bm
+            Dim iw As Integer = If(im.Larghezza > 0, im.Larghezza, bm.Width)
+            Dim ih As Integer = If(im.Altezza > 0, im.Altezza, bm.Height)
+            Dim x As Integer = im.Dx + If(im.AllSchermo.Oriz = G2d.AllinOriz.Sinistra, 0, If(im.AllSchermo.Oriz = G2d.AllinOriz.Destra, w, w \ 2))
+            Dim y As Integer = im.Dy + If(im.AllSchermo.Vert = G2d.AllinVert.Sopra, 0, If(im.AllSchermo.Vert = G2d.AllinVert.Sotto, h, h \ 2))
+            If (im.AllImmagine.Oriz = G2d.AllinOriz.Sinistra) Then x -= iw
+            If (im.AllImmagine.Oriz = G2d.AllinOriz.Centro) Then x -= iw \ 2
+            If (im.AllImmagine.Vert = G2d.AllinVert.Sopra) Then y -= ih
+            If (im.AllImmagine.Vert = G2d.AllinVert.Centro) Then y -= ih \ 2
+            g.DrawImage(bm, x, y, iw, ih)
+        End Using
     End Sub
 
     ''' <summary>

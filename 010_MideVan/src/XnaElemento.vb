@@ -63,6 +63,15 @@ Friend Class XnaPrimitive
     Friend ReadOnly Segmenti As New List(Of Segmento)
     Friend ReadOnly Testi As New List(Of Testo)
 
+    ''' <summary>Immagine fissa sullo schermo (non nella scena).</summary>
+    Friend Structure Immagine2D
+        Public NomeFile As String
+        Public AllSchermo, AllImmagine As G2d.Allineamento
+        Public Dx, Dy, Larghezza, Altezza As Integer
+    End Structure
+
+    Friend ReadOnly Immagini As New List(Of Immagine2D)
+
     Friend Sub AggiungiTriangolo(ByVal a As Vector3, ByVal b As Vector3, ByVal c As Vector3, ByVal col As Color)
         Triangoli.Add(New Triangolo With {.A = a, .B = b, .C = c, .Colore = col})
     End Sub

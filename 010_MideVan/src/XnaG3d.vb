@@ -189,6 +189,29 @@ Public Class XnaEleTesto2D
 
 End Class
 
+''' <summary>
+''' Immagine (p.es. una legenda) fissa sullo schermo: il suo angolo opposto ad AllImmagine sta
+''' all'angolo AllSchermo della vista, spostato di dx, dy pixel; l'immagine si estende dalla
+''' parte di AllImmagine. Senza larghezza e altezza conserva la sua dimensione.
+''' </summary>
+Public Class XnaEleTexture2D
+    Inherits XnaElemento
+
+    Private ReadOnly m_ima As XnaPrimitive.Immagine2D
+
+    Public Sub New(ByVal allSchermo As G2d.Allineamento, ByVal allImmagine As G2d.Allineamento, ByVal dx As Integer, ByVal dy As Integer,
+                   ByVal larghezza As Integer?, ByVal altezza As Integer?, ByVal nomeFile As String, Optional ByVal idRif As String = "")
+        MyBase.New(idRif)
+        m_ima = New XnaPrimitive.Immagine2D With {.NomeFile = nomeFile, .AllSchermo = allSchermo, .AllImmagine = allImmagine, .Dx = dx, .Dy = dy,
+                                                 .Larghezza = If(larghezza, 0), .Altezza = If(altezza, 0)}
+    End Sub
+
+    Friend Overrides Sub Primitive(ByVal ctr As CtrMiniXna, ByVal t As Double, ByVal dt As Double, ByVal lista As XnaPrimitive)
+        lista.Immagini.Add(m_ima)
+    End Sub
+
+End Class
+
 ''' <summary>Testo il cui colore passa da ColoreTesto0 a ColoreTesto1 e ritorno in Periodo secondi.</summary>
 Public Class XnaEleTesto2DCangiante
     Inherits XnaEleTesto2D
