@@ -232,7 +232,6 @@ Public NotInheritable Class EstPCalSez
 
     Public Sub DisegnaPfdEC2(ByVal pfd As PfdEc2, ByVal cad As CtrMiniCad)
       DisegnaPfdEC2(pfd, cad.CadDisegno)
-      cad.CadVistaOttimizza()
     End Sub
 
     Private Function Punto(ByVal z As Double, ByVal y As Double) As G2dPunto
