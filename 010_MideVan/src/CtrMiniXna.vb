@@ -563,7 +563,13 @@ Partial Public Class CtrMiniXna
                 End If
                 Using ft As New Font(Me.Font.FontFamily, Math.Max(1.0F, Me.Font.Size * tx.Scala * CSng(m_opzioni.ScalaTesti)))
                     Dim sz As SizeF = g.MeasureString(tx.Testo, ft)
-                    Dim rc As New RectangleF(pa.X - 0.5F * sz.Width, pa.Y - sz.Height, sz.Width, sz.Height)
+                    Dim x0 As Single = pa.X - 0.5F * sz.Width
+                    If (tx.Allineamento.Oriz = G2d.AllinOriz.Sinistra) Then x0 = pa.X
+                    If (tx.Allineamento.Oriz = G2d.AllinOriz.Destra) Then x0 = pa.X - sz.Width
+                    Dim y0 As Single = pa.Y - sz.Height
+                    If (tx.Allineamento.Vert = G2d.AllinVert.Sopra) Then y0 = pa.Y
+                    If (tx.Allineamento.Vert = G2d.AllinVert.Centro) Then y0 = pa.Y - 0.5F * sz.Height
+                    Dim rc As New RectangleF(x0, y0, sz.Width, sz.Height)
                     Using bs As New SolidBrush(GdiColore(tx.Sfondo, Vector3.One))
                         g.FillRectangle(bs, rc)
                     End Using
@@ -573,6 +579,31 @@ Partial Public Class CtrMiniXna
                 End Using
             End If
         Next
+
+        For Each im As XnaPrimitive.Immagine2D In lista.Immagini
+            DisegnaImmagine2D(g, w, h, im)
+        Next
+    End Sub
+
+    ''' <summary>Immagine fissa sullo schermo; un file che non e' un'immagine leggibile non disegna nulla.</summary>
+    Private Shared Sub DisegnaImmagine2D(ByVal g As Graphics, ByVal w As Integer, ByVal h As Integer, ByVal im As XnaPrimitive.Immagine2D)
+        Dim bm As Image
+        Try
+            bm = Image.FromFile(im.NomeFile)
+        Catch ex As Exception
+            Return
+        End Try
+        Using bm
+            Dim iw As Integer = If(im.Larghezza > 0, im.Larghezza, bm.Width)
+            Dim ih As Integer = If(im.Altezza > 0, im.Altezza, bm.Height)
+            Dim x As Integer = im.Dx + If(im.AllSchermo.Oriz = G2d.AllinOriz.Sinistra, 0, If(im.AllSchermo.Oriz = G2d.AllinOriz.Destra, w, w \ 2))
+            Dim y As Integer = im.Dy + If(im.AllSchermo.Vert = G2d.AllinVert.Sopra, 0, If(im.AllSchermo.Vert = G2d.AllinVert.Sotto, h, h \ 2))
+            If (im.AllImmagine.Oriz = G2d.AllinOriz.Sinistra) Then x -= iw
+            If (im.AllImmagine.Oriz = G2d.AllinOriz.Centro) Then x -= iw \ 2
+            If (im.AllImmagine.Vert = G2d.AllinVert.Sopra) Then y -= ih
+            If (im.AllImmagine.Vert = G2d.AllinVert.Centro) Then y -= ih \ 2
+            g.DrawImage(bm, x, y, iw, ih)
+        End Using
     End Sub
 
     ''' <summary>
