@@ -2,9 +2,6 @@ Imports System.IO
 Imports MideVan
 Imports Xunit
 
-' AppSalvaFile and AppApriFile handle one file at a time, and the parameters are saved through them.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 Public Class FileLavoroTests
 
   <Fact>
