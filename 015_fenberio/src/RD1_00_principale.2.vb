@@ -402,10 +402,20 @@ fine:
         Pb_generazione_princ.Show()
         Application.DoEvents()
 
-        Call New RischioSismico.RS1_00_principale().ShowDialog()
+        Dim ritorno As Integer
+        Dim frm As New RischioSismico.RS1_00_principale()
+        frm.ShowDialog()
+
+        'scrivo la relazione con le classi calcolate dalla finestra....
+        RD1_10_Scrivi_rel_rischioSismico(frm, ritorno)
+        If ritorno = 1 Then
+            FileCopy(RD1_02_Module1.RL1.RL5_nomefile_tmp_(1), RD1_02_Module1.RD1_34_PathRel & "RD_rischioSismico.rtf")
+            Kill(RD1_02_Module1.RL1.RL5_nomefile_tmp_(1))
+        End If
 
         Lb_generazione_princ.Hide()
         Pb_generazione_princ.Hide()
+        RD1_10_pnn_principale()
     End Sub
 
     Private Sub Bt_PDM_Click(sender As System.Object, e As System.EventArgs) Handles Bt_PDM.Click

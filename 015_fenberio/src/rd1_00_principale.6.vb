@@ -508,4 +508,40 @@ Partial Public Class RD1_00_principale
         ' The page break keeps the index on its own page before the body sections.
         RD1_02_Module1.RL1.RL5_ins_cambiopagina(1)
     End Sub
+    ''' <summary>
+    ''' Writes the seismic-risk chapter into the temp file RL1.RL5_nomefile_tmp_(1) from the values
+    ''' and classes frm shows after its calculation (demand, before and after the intervention).
+    ''' ritorno is 0 when the file cannot be opened.
+    ''' </summary>
+    Public Sub RD1_10_Scrivi_rel_rischioSismico(ByVal frm As RischioSismico.RS1_00_principale, ByRef ritorno As Integer)
+        Dim titoloCapitolo As String = "CLASSIFICAZIONE RISCHIO SISMICO"
+        Dim riga = Function(descr As String, dom As String, pre As String, post As String) descr.PadRight(34) & dom.PadLeft(12) & pre.PadLeft(12) & post.PadLeft(12)
+
+        ritorno = 1
+        RD1_02_Module1.RL1.RL5_impostazioni_iniziali(7, RD1_02_Module1.RD1_31_intest_testo, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, "default", -1, -1, RD1_02_Module1.RD1_31_piede_testo, "default", -1, -1, 1)
+        If RD1_02_Module1.RD1_31_piede_punt = 1 Then
+            RD1_02_Module1.RL1.RL5_apertura_file(ritorno, 2, RD1_02_Module1.RD1_31_intest_logo, RD1_02_Module1.RD1_34_PathSup & "Logo.bmp", "RELAZIONE " & titoloCapitolo, RD1_00_immagini.pb03_c)
+        Else
+            RD1_02_Module1.RL1.RL5_apertura_file(ritorno, 1, RD1_02_Module1.RD1_31_intest_logo, RD1_02_Module1.RD1_34_PathSup & "Logo.bmp", "", RD1_00_immagini.pb03_c)
+        End If
+        If ritorno = 0 Then Exit Sub
+
+        RD1_02_Module1.RL1.RL5_ins_casella_di_testo(titoloCapitolo, "In conformit\'E0 alle Linee Guida per la classificazione del rischio sismico delle costruzioni (D.M. 58 del 28.02.2017)", 175, 30, 70, 1)
+        RD1_10_rel_frontespizio(2)
+        RD1_02_Module1.RL1.RL5_ins_titolo1(titoloCapitolo, 3, 0, 1)
+        RD1_02_Module1.RL1.RL5_ins_testo("La classe di rischio \'E8 determinata con il metodo convenzionale come la peggiore tra la classe PAM (Perdita Annuale Media attesa) e la classe IS-V (Indice di Sicurezza per la Vita); se la situazione pre-intervento non \'E8 stata verificata la classe pre-intervento \'E8 G.", 2, 2)
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("", "DOMANDA", "PRE", "POST"))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("Vita nominale (anni)", frm.Tb_VitaNomDom.Text, frm.Tb_VitaNomPre.Text, frm.Tb_VitaNomPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("PGA SLD (g)", frm.Tb_PgaSldDom.Text, frm.Tb_PgaSldPre.Text, frm.Tb_PgaSldPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("PGA SLV (g)", frm.Tb_PgaSlvDom.Text, frm.Tb_PgaSlvPre.Text, frm.Tb_PgaSlvPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("Tempo di ritorno SLD (anni)", frm.Tb_TrSldDom.Text, frm.Tb_TrSldPre.Text, frm.Tb_TrSldPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("Tempo di ritorno SLV (anni)", frm.Tb_TrSlvDom.Text, frm.Tb_TrSlvPre.Text, frm.Tb_TrSlvPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("PAM", "", frm.Tb_PamPre.Text, frm.Tb_PamPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("Classe PAM", "", frm.Tb_ClassePamPre.Text, frm.Tb_ClassePamPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("IS-V", "", frm.Tb_IsvPre.Text, frm.Tb_IsvPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("Classe IS-V", "", frm.Tb_ClasseIsvPre.Text, frm.Tb_ClasseIsvPost.Text))
+        RD1_02_Module1.RL1.RL5_ins_tabella(riga("CLASSE DI RISCHIO", "", frm.Tb_ClasseRisPre.Text, frm.Tb_ClasseRisPost.Text), 2)
+
+        RD1_02_Module1.RL1.RL5_chiusura_file()
+    End Sub
 End Class

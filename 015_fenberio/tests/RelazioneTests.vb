@@ -191,6 +191,26 @@ Public Class RelazioneTests
     End Sub
 
     <Fact>
+    Public Sub RischioSismicoClassiPrimaEDopo()
+        Assert.Equal(99, AvviaDopoControlloChiave())
+        ' 016's form computes as its Load does after its key check; the chapter is written from it as Bt_rischio_Click does
+        Dim ritorno As Integer
+        Using calcolo As New Global.RischioSismico.RS1_00_principale
+            calcolo.RS1_10_AssegnaDaStr3d()
+            Global.RischioSismico.SB1_10_controlloDati_rischioSismicoConv()
+            Global.RischioSismico.SB1_10_Calcoli_rischioSismicoConv()
+            calcolo.RS1_10_pnn_aggiorna()
+            Global.fenberio.My.MyProject.Forms.RD1_00_principale.RD1_10_Scrivi_rel_rischioSismico(calcolo, ritorno)
+        End Using
+        Assert.Equal(1, ritorno)
+        Dim rtf = File.ReadAllText(RL1.RL5_nomefile_tmp_(1), Text.Encoding.Default)
+        Assert.Matches("Classe PAM +D +B", rtf)
+        Assert.Matches("Classe IS-V +C +A", rtf)
+        Assert.Matches("CLASSE DI RISCHIO +D +B", rtf)
+        Assert.Empty(messaggi)
+    End Sub
+
+    <Fact>
     Public Sub Tabulati()
         Assert.Equal(99, AvviaDopoControlloChiave())
         RD1_34_Imm3DO_dadove = 1
