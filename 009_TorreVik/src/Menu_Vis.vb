@@ -289,7 +289,7 @@ Public Class Menu_Vis
         stile_f.Riempimento.Colore = Color.Red
 
         For posRetta = ESG1_elev_conc_num - 1 To 0 Step -1
-            Disegni.DisegnaConcio_Pianta(Me.cad, posRetta, Disegni.Tipo_Disegno.Standard, 0, 0, True)
+            Disegni.DisegnaConcio_Pianta(Me.cad.CadDisegno, posRetta, Disegni.Tipo_Disegno.Standard, 0, 0, True)
         Next
 
         sez = m_prc.cad_principale.PointToClient(MousePosition)

@@ -29,6 +29,8 @@ Partial Module Module1_mur
         Call FileImportaAvvioProgramma()
         System.Windows.Forms.Application.EnableVisualStyles()
         System.Windows.Forms.Application.DoEvents()
+        ' the values the form's controls are given at their creation redraw the wall
+        ResetDatabase()
         g_fp = New Principale
         System.Windows.Forms.Application.Run(g_fp)
     End Sub

@@ -207,6 +207,36 @@ Partial Module Module1_mur
     ris_Z_num = 0 : ris_FM_num = 0 : ris_FC_num = 0
     poldb_zona1_n = 0 : poldb_zona2_n = 0
     AnalisiGiaFatta = False
+    ' muro di un lavoro nuovo: un concio di 300 a sezione rettangolare in c.a. su una fondazione
+    ' di 300 x 60, terreno di monte orizzontale di un solo strato, norme e casi predefiniti
+    ESG1_tipo = Tipo_Muro.a_ca
+    ESG1_intmod_val = 100.0
+    se3_aggiungi_sezione(FormaSezione.Rettangolare)
+    co3_aggiungi_concio_sotto(False)
+    ESG1_elev_filo_tipo = Tipo_Filo.a_niente
+    ESG1_mensF_tipo = 0
+    ESG1_mensF_0_ls = 300.0 : ESG1_mensF_0_c = 60.0 : ESG1_mensF_0_g = 50.0
+    ImpostaFondazione()
+    NOR_nor = NormativaUsata.NTC
+    valori_default_parametriNTC18(0)
+    CalcolaValoriCls(4)
+    TRF1_ter_num = 1
+    TRF1_ter_desc(0) = "terreno 1" : TRF1_ter_tipo(0) = Tipo_Ter.non_coesivo
+    TRF1_ter_phi(0) = 30.0 : TRF1_ter_coe(0) = 0.0 : TRF1_ter_coe_si(0) = True
+    TRF1_ter_g_d(0) = 0.0018 : TRF1_ter_g_s(0) = 0.002
+    TRF1_ter_col(0) = Drawing.Color.FromArgb(255, 248, 217, 143)
+    TRF1_str_num = 1
+    TRF1_str_des(0) = "strato 1" : TRF1_str_h(0) = 0 : TRF1_str_punter(0) = 0
+    TRF1_prf_M_num = 2
+    TRF1_prf_M_x(0) = 0.0 : TRF1_prf_M_z(0) = 0.0 : TRF1_prf_M_x(1) = 1000.0 : TRF1_prf_M_z(1) = 0.0
+    AggiornaGeometriaMuro()
+    TRF1_prf_V_num = 2
+    TRF1_prf_V_x(0) = cp2_cx(4, 0) : TRF1_prf_V_z(0) = cp2_cz(4, 0)
+    TRF1_prf_V_x(1) = cp2_cx(4, 0) - 1000.0 : TRF1_prf_V_z(1) = cp2_cz(4, 0)
+    ' una fila di pali, un tirante, un bulbo, un vincolo e un carico di ogni tipo predefiniti, non attivi
+    ESG1_pali_num = 1 : ESG1_tirt_num = 1 : ESG1_bulb_nrosva = 1 : VINC1_num = 1
+    CAR1_Tpun_num = 1 : CAR1_Tnas_num = 1 : CAR1_Spun_num = 1 : CAR1_Snas_num = 1
+    ImpostaCasiDefault()
   End Sub
 End Module
 

@@ -12,7 +12,7 @@ Partial Public Class Principale
         AggiornaTerrenoProfili()
         cad_principale.CadSospendiDisegno = True
         cad_principale.CadSvuotaLivelliEStili()
-        PreparaTuttiILayerDelMinicad(cad_principale)
+        PreparaTuttiILayerDelMinicad(cad_principale.CadDisegno)
         Dim zmin_tot As Double
         Dim zmax_tot As Double
         '-----architettura muro
@@ -35,11 +35,11 @@ Partial Public Class Principale
                         flag_concio_attivo = False
                         ' Only the segment at m_icon is drawn as the active one.
                         If i = m_icon Then flag_concio_attivo = True
-                        DisegnaConcio(cad_principale, i, tipo_dep, cb_albero.Nodes("Armatura").Checked, cb_albero.Nodes("Muro").Nodes("Conci").Nodes("Vertici").Checked, flag_concio_attivo)
+                        DisegnaConcio(cad_principale.CadDisegno, i, tipo_dep, cb_albero.Nodes("Armatura").Checked, cb_albero.Nodes("Muro").Nodes("Conci").Nodes("Vertici").Checked, flag_concio_attivo)
                     Next
                     If cb_albero.Nodes("Muro").Nodes("Conci").Nodes("Rivestimento").Checked And ESG1_riv_si Then
                         cad_principale.CadLivelli.Attiva("Rivestimento")
-                        DisegnaRivestimento(cad_principale, False, False)
+                        DisegnaRivestimento(cad_principale.CadDisegno, False, False)
                     End If
                 End If
                 'fondazione
@@ -52,18 +52,18 @@ Partial Public Class Principale
                         tipo_dep = Tipo_Disegno.Standard
                     End If
                     Dim flag_elevazione_attiva As Boolean = False
-                    DisegnaFondazione(cad_principale, tipo_dep, cb_albero.Nodes("Armatura").Checked, False, False, f_q_nom)
+                    DisegnaFondazione(cad_principale.CadDisegno, tipo_dep, cb_albero.Nodes("Armatura").Checked, False, False, f_q_nom)
                     ' Piles, the shear key and anchors are drawn only when both the tree node is
                     ' checked and the corresponding ESG1 flag is set.
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Checked And ESG1_pali_si Then
                         cad_principale.CadLivelli.Attiva("Pali")
                         For i As Integer = 0 To (ESG1_pali_num - 1)
-                            DisegnaPalo(cad_principale, i, cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Nodes("Etichette_pal").Checked, g_dp.CodiceLingua)
+                            DisegnaPalo(cad_principale.CadDisegno, i, cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Nodes("Etichette_pal").Checked, g_dp.CodiceLingua)
                         Next
                     End If
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Checked And ESG1_dent_si Then
                         cad_principale.CadLivelli.Attiva("Dente")
-                        DisegnaDente(cad_principale, cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Nodes("Etichetta").Checked, False, g_dp.CodiceLingua)
+                        DisegnaDente(cad_principale.CadDisegno, cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Nodes("Etichetta").Checked, False, g_dp.CodiceLingua)
                     End If
                 End If
                 'tiranti
@@ -71,13 +71,13 @@ Partial Public Class Principale
                     cad_principale.CadLivelli.Attiva("Tiranti")
                     If ESG1_tirt_si Then
                         For i As Integer = 0 To (ESG1_tirt_num - 1)
-                            DisegnaTirante(cad_principale, i, cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes("Etichette_tir").Checked, g_dp.CodiceLingua)
+                            DisegnaTirante(cad_principale.CadDisegno, i, cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes("Etichette_tir").Checked, g_dp.CodiceLingua)
                         Next
                     End If
                     ' Constraints share the anchors node and its label option.
                     If VINC1_Si Then
                         For i As Integer = 0 To (VINC1_num - 1)
-                            DisegnaVincolo(cad_principale, i, cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes("Etichette_tir").Checked, g_dp.CodiceLingua)
+                            DisegnaVincolo(cad_principale.CadDisegno, i, cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes("Etichette_tir").Checked, g_dp.CodiceLingua)
                         Next
                     End If
                 End If
@@ -90,7 +90,7 @@ Partial Public Class Principale
         '-----------------------FINE MURO SEZIONE----------------------
         '-----------------------TERRENO TUTTO----------------------
         If cb_albero.Nodes("Terreno").Checked Then
-            DisegnaTerreno(cad_principale, _
+            DisegnaTerreno(cad_principale.CadDisegno, _
                            cb_albero.Nodes("Terreno").Nodes("Retini").Checked, _
                            cb_albero.Nodes("Terreno").Nodes("Vertici_prf").Checked, _
                            cb_albero.Nodes("Terreno").Nodes("Vertici_prf").Nodes("Valori_prf").Checked, _
@@ -100,14 +100,14 @@ Partial Public Class Principale
         If cb_albero.Nodes("Carichi").Checked Then
             If cb_albero.Nodes("Carichi").Nodes("sul Terreno").Checked Then
                 cad_principale.CadLivelli.Attiva("Carichi")
-                DisegnaCarichi(cad_principale, cb_albero.Nodes("Carichi").Nodes("sul Terreno").Nodes("Valori_car").Checked, g_dp.CodiceLingua)
+                DisegnaCarichi(cad_principale.CadDisegno, cb_albero.Nodes("Carichi").Nodes("sul Terreno").Nodes("Valori_car").Checked, g_dp.CodiceLingua)
             End If
         End If
         '----------------------------FINE TERRENO
         '-----------------------CENTRI--------------
         If cb_albero.Nodes("Centri").Checked Then
             cad_principale.CadLivelli.Attiva("StabCentri")
-            Disegna_magliaCentri(cad_principale, False)
+            Disegna_magliaCentri(cad_principale.CadDisegno, False)
         End If
         '-----------------------FINE CENTRI---------
         '-----------------------RISULTATI--------------
@@ -129,7 +129,7 @@ Partial Public Class Principale
                         ' The plan depth is mu3_z_minima_interesse_() plus the height of the last
                         ' segment. This needs at least one segment, because a segment count of
                         ' zero would index ESG1_elev_conc_h at -1.
-                        DisegnaTirante_Pianta(cad_principale, i, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
+                        DisegnaTirante_Pianta(cad_principale.CadDisegno, i, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                     Next
                 End If
                 'fondazione
@@ -137,7 +137,7 @@ Partial Public Class Principale
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Checked And ESG1_pali_si Then
                         cad_principale.CadLivelli.Attiva("Pali_p")
                         For i As Integer = 0 To (ESG1_pali_num - 1)
-                            DisegnaPalo_Pianta(cad_principale, i, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
+                            DisegnaPalo_Pianta(cad_principale.CadDisegno, i, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                         Next
                     End If
                     cad_principale.CadLivelli.Attiva("Fondazione")
@@ -147,10 +147,10 @@ Partial Public Class Principale
                     Else
                         tipo_dep = Tipo_Disegno.Standard
                     End If
-                    DisegnaFondazione_Pianta(cad_principale, tipo_dep, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
+                    DisegnaFondazione_Pianta(cad_principale.CadDisegno, tipo_dep, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Checked And ESG1_dent_si Then
                         cad_principale.CadLivelli.Attiva("Dente_p")
-                        DisegnaDente_Pianta(cad_principale, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
+                        DisegnaDente_Pianta(cad_principale.CadDisegno, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                     End If
                 End If
                 'conci
@@ -165,7 +165,7 @@ Partial Public Class Principale
                     ' In plan and front views, segments are drawn from the last one down to the
                     ' first.
                     For i As Integer = (ESG1_elev_conc_num - 1) To 0 Step -1
-                        DisegnaConcio_Pianta(cad_principale, i, tipo_dep, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1), False)
+                        DisegnaConcio_Pianta(cad_principale.CadDisegno, i, tipo_dep, 0, mu3_z_minima_interesse_() + ESG1_elev_conc_h(ESG1_elev_conc_num - 1), False)
                     Next
                 End If
             End If
@@ -179,7 +179,7 @@ Partial Public Class Principale
                     For i As Integer = 0 To (ESG1_tirt_num - 1)
                         ' The front views are placed at the x of the last vertex of poldb_prfM, so
                         ' that profile must have at least one vertex.
-                        DisegnaTirante_Prospetto(cad_principale, i, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
+                        DisegnaTirante_Prospetto(cad_principale.CadDisegno, i, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                     Next
                 End If
                 'fondazione
@@ -194,12 +194,12 @@ Partial Public Class Principale
                         vordine.Ordina(New GenCoppiaStr(Of Integer, Double).ConfrontaPerEle2Decr)
                         For j As Integer = 0 To (ESG1_pali_num - 1)
                             ' Ele1 maps the sorted position back to the original pile index.
-                            DisegnaPalo_Prospetto(cad_principale, vordine(j).Ele1, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
+                            DisegnaPalo_Prospetto(cad_principale.CadDisegno, vordine(j).Ele1, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                         Next
                     End If
                     If cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Checked And ESG1_dent_si Then
                         cad_principale.CadLivelli.Attiva("Dente_p")
-                        DisegnaDente_Prospetto(cad_principale, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
+                        DisegnaDente_Prospetto(cad_principale.CadDisegno, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x)
                     End If
                     cad_principale.CadLivelli.Attiva("Fondazione")
                     Dim tipo_dep As Tipo_Disegno
@@ -208,7 +208,7 @@ Partial Public Class Principale
                     Else
                         tipo_dep = Tipo_Disegno.Standard
                     End If
-                    DisegnaFondazione_Prospetto(cad_principale, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
+                    DisegnaFondazione_Prospetto(cad_principale.CadDisegno, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
                 End If
                 'conci
                 If cb_albero.Nodes("Muro").Nodes("Conci").Checked Then
@@ -220,14 +220,14 @@ Partial Public Class Principale
                         tipo_dep = Tipo_Disegno.Standard
                     End If
                     For i As Integer = (ESG1_elev_conc_num - 1) To 0 Step -1
-                        DisegnaConcio_Prospetto(cad_principale, i, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
+                        DisegnaConcio_Prospetto(cad_principale.CadDisegno, i, tipo_dep, poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x, 0)
                     Next
                 End If
             End If
         End If
         '-----------------------ARMATURA-----------------------------
         If cb_albero.Nodes("Armatura").Checked Then
-            DisegnaFerri(cad_principale, _
+            DisegnaFerri(cad_principale.CadDisegno, _
                          cb_albero.Nodes("Armatura").Nodes("Esplosi").Checked, _
                          cb_albero.Nodes("Armatura").Nodes("Quote_arm").Checked, _
                          fe_vert, fe_i_vert, cb_albero.Nodes("Armatura").Nodes("Quote_arm").Nodes("Gruppi").Checked, -1, False)

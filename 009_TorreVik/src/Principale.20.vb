@@ -265,7 +265,7 @@ Partial Public Class Principale
             ' rather than being reset itself.
             If FileInCustom() = True Then SalvaApri.ApriDaCustom("mr_panc.txt")
             AggiornaTutto()
-            PreparaTuttiILayerDelMinicad(cad_principale)
+            PreparaTuttiILayerDelMinicad(cad_principale.CadDisegno)
             RidisegnaTutto()
             cad_principale.CadVistaOttimizza()
             FunzAnnulla()
@@ -305,7 +305,7 @@ Partial Public Class Principale
             ResetDatabase()
             If FileInCustom() = True Then SalvaApri.ApriDaCustom("mr_panc.txt")
             AggiornaTutto()
-            PreparaTuttiILayerDelMinicad(cad_principale)
+            PreparaTuttiILayerDelMinicad(cad_principale.CadDisegno)
             RidisegnaTutto()
             cad_principale.CadVistaOttimizza()
             FunzAnnulla()

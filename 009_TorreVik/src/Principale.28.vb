@@ -28,7 +28,7 @@ Partial Public Class Principale
     cad_principale.CadSospendiDisegno = True
     cad_principale.CadLivelli.Attiva("SpTer")
     cad_principale.CadSvuotaLivelloAttivo()
-    Disegni.DisegnaSpintaMonte(cad_principale, spinta_risA, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+    Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, spinta_risA, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
     cad_principale.CadSospendiDisegno = False
     tempVer_vis_spintaM = False
   End Sub
@@ -69,7 +69,7 @@ Partial Public Class Principale
     ' The layer must be activated first because the clear below empties whichever layer is active.
     cad_principale.CadLivelli.Attiva("SpTer")
     cad_principale.CadSvuotaLivelloAttivo()
-    Disegni.DisegnaSpintaMonte(cad_principale, spinta_risA, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+    Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, spinta_risA, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
     cad_principale.CadSospendiDisegno = False
     tempVer_vis_spintaM = False
 

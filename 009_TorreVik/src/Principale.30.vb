@@ -212,30 +212,30 @@ Partial Public Class Principale
 
         'Disegno del dente
         If (Csa_Dente AndAlso ESG1_dent_si) Then
-            DisegnaSollecitazioni_den(cad_principale, RIS_CasSel, g_dp.CodiceLingua)
+            DisegnaSollecitazioni_den(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua)
         End If
 
         If (Csa_Pali AndAlso ESG1_pali_si) Then
-            DisegnaSollecitazioni_pal(cad_principale, RIS_CasSel, g_dp.CodiceLingua)
+            DisegnaSollecitazioni_pal(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua)
         End If
 
         'Disegno formato grafico tiranti
         If (Csa_Tiranti) Then
-            DisegnaSollecitazioni_tir(cad_principale, RIS_CasSel, g_dp.CodiceLingua, cb_ris_tir_mod.Checked)
+            DisegnaSollecitazioni_tir(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua, cb_ris_tir_mod.Checked)
         End If
 
         ' Anchor diagrams follow fe_armF_anccos_si alone, with no checkbox.
         If fe_armF_anccos_si Then
-            DisegnaSollecitazioni_armfis(cad_principale, RIS_CasSel, g_dp.CodiceLingua)
+            DisegnaSollecitazioni_armfis(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua)
         End If
 
         If (Csa_Vincoli) Then
-            DisegnaSollecitazioni_vin(cad_principale, RIS_CasSel, g_dp.CodiceLingua)
+            DisegnaSollecitazioni_vin(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua)
         End If
 
         'Disegno formato grafico STRATIGRAFIA
         If (Csa_Capacita) Then
-            DisegnaSollecitazioni_stg(cad_principale, RIS_CasSel, g_dp.CodiceLingua)
+            DisegnaSollecitazioni_stg(cad_principale.CadDisegno, RIS_CasSel, g_dp.CodiceLingua)
         End If
 
         'Disegno formato grafico Elevazione
@@ -249,14 +249,14 @@ Partial Public Class Principale
         Ris_massa = Ris_massa - opz_dist_grafici
 
         If Csa_elv_mom Then
-            DisegnaSollecitazioni_elv_Mom_FS(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Mom_FS(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
         End If
 
         If Csa_elv_tag Then
-            DisegnaSollecitazioni_elv_Tag_FS(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Tag_FS(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
@@ -264,7 +264,7 @@ Partial Public Class Principale
 
         If Csa_altezza_fess Then
             If FEM_temp_verfes_fu Then
-                DisegnaSollecitazioni_elv_fessure(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_elv_fessure(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                 Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
             End If
@@ -273,10 +273,10 @@ Partial Public Class Principale
 
         ' Concrete and steel stress diagrams come as a pair, so the position steps twice.
         If Csa_tens_cls_cmp Then
-            DisegnaSollecitazioni_elv_tens_Cls(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_tens_Cls(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
-            DisegnaSollecitazioni_elv_tens_Acc(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_tens_Acc(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
         End If
@@ -285,27 +285,27 @@ Partial Public Class Principale
         ' latter is cleared for non-concrete walls.
         If fe_armT_si Then
             If Csa_Cap_ali Then
-                DisegnaSollecitazioni_elv_ali_Mom_FS(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_elv_ali_Mom_FS(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                 Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
-                DisegnaSollecitazioni_elv_ali_Tag_FS(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_elv_ali_Tag_FS(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                 Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
                 If Csa_altezza_fess Then
                     If FEM_temp_verfes_ap Then
-                        DisegnaSollecitazioni_elv_ali_fessure(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                        DisegnaSollecitazioni_elv_ali_fessure(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                         Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                     End If
                 End If
 
                 If Csa_tens_cls_cmp Then
-                    DisegnaSollecitazioni_elv_ali_tens_Cls(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                    DisegnaSollecitazioni_elv_ali_tens_Cls(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
                     Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
-                    DisegnaSollecitazioni_elv_ali_tens_Acc(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                    DisegnaSollecitazioni_elv_ali_tens_Acc(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                     Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                 End If
@@ -314,42 +314,42 @@ Partial Public Class Principale
 
 
         If Csa_MOM_elv Then
-            DisegnaSollecitazioni_elv_Mom(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Mom(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
         End If
 
         If Csa_TAG_elv Then
-            DisegnaSollecitazioni_elv_Tag(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Tag(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
         End If
 
         If Csa_NOR_elv Then
-            DisegnaSollecitazioni_elv_Nor(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Nor(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
         End If
 
         If Csa_FOR_elv Then
-            DisegnaSollecitazioni_elv_For(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_For(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
 
         End If
 
         If Csa_PRE_elv Then
-            DisegnaSollecitazioni_elv_Pre(cad_principale, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_elv_Pre(cad_principale.CadDisegno, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
         End If
 
         ' The axes are drawn at the final position past the last diagram, and no step follows.
         If Csa_Assi Then
-            DisegnaSollecitazioni_elv_assi(cad_principale, Ris_massa, False)
+            DisegnaSollecitazioni_elv_assi(cad_principale.CadDisegno, Ris_massa, False)
         End If
 
 
@@ -386,19 +386,19 @@ Partial Public Class Principale
             ' gap plus 10.
             Ris_alt_tax = Ris_alt_tax - ((opz_dist_grafici * 0.5) - opz_dist_grafici)
 
-            DisegnaVerTer(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua)
+            DisegnaVerTer(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + (opz_dist_grafici * 0.5) + 10)
         End If
 
         If Csa_fnd_mom Then
-            DisegnaSollecitazioni_fnd_Mom_FS(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_Mom_FS(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
         End If
 
         If Csa_fnd_tag Then
-            DisegnaSollecitazioni_fnd_Tag_FS(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_Tag_FS(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
         End If
@@ -406,36 +406,36 @@ Partial Public Class Principale
 
         If Csa_altezza_fess Then
             If FEM_temp_verfes_fo Then
-                DisegnaSollecitazioni_fnd_fessure(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_fnd_fessure(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
                 Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
             End If
         End If
 
         If Csa_tens_cls_cmp Then
-            DisegnaSollecitazioni_fnd_tens_Cls(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_tens_Cls(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
 
-            DisegnaSollecitazioni_fnd_tens_Acc(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_tens_Acc(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
         End If
 
         If Csa_MOM_fnd Then
-            DisegnaSollecitazioni_fnd_Mom(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_Mom(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
         End If
 
         If Csa_TAG_fnd Then
-            DisegnaSollecitazioni_fnd_Tag(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, FEM_temp_linTag, g_dp.CodiceLingua, False)
+            DisegnaSollecitazioni_fnd_Tag(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, FEM_temp_linTag, g_dp.CodiceLingua, False)
 
             Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
         End If
 
         If Csa_PRE_fnd Then
             If Not ESG1_pali_si Then
-                DisegnaSollecitazioni_fnd_Pre(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_fnd_Pre(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
                 Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
             Else
@@ -443,7 +443,7 @@ Partial Public Class Principale
                     ' With piles, the footing pressure diagram is drawn only when global parameter
                     ' 3 equals 1.
                     If (g_dp.ParGlo(0).ParIndiceStringa(3) = 1) Then
-                        DisegnaSollecitazioni_fnd_Pre(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+                        DisegnaSollecitazioni_fnd_Pre(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
                         Ris_alt_tax = Ris_alt_tax - (opz_larg_grafici + opz_dist_grafici)
                     End If
@@ -453,7 +453,7 @@ Partial Public Class Principale
 
         If Csa_PSO_fnd Then
             If TRF1_fld_si Then
-                DisegnaSollecitazioni_fnd_SottoPre(cad_principale, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
+                DisegnaSollecitazioni_fnd_SottoPre(cad_principale.CadDisegno, RIS_CasSel, larg_Base, Ris_alt_tax, g_dp.CodiceLingua, False)
 
                 ' The sub-pressure diagram is drawn whenever TRF1_fld_si is set, but its space is
                 ' reserved only when FEM_temp_coefFilt > 0. Otherwise the axes start at the same
@@ -468,7 +468,7 @@ Partial Public Class Principale
         End If
 
         If (Csa_Assi) Then
-            DisegnaSollecitazioni_fnd_assi(cad_principale, larg_Base, Ris_alt_tax, False)
+            DisegnaSollecitazioni_fnd_assi(cad_principale.CadDisegno, larg_Base, Ris_alt_tax, False)
         End If
 
         'Disegno grafici PALI a quota di FINE SCAVO
@@ -492,20 +492,20 @@ Partial Public Class Principale
                     Dim ris_massa2 As Double = Ris_massa
 
                     If Csa_MOM_pal Then
-                        DisegnaSollecitazioni_pal_Mom(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                        DisegnaSollecitazioni_pal_Mom(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                         Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                     End If
 
                     If Csa_TAG_pal Then
-                        DisegnaSollecitazioni_pal_Tag(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                        DisegnaSollecitazioni_pal_Tag(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                         Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                     End If
 
 
                     If Csa_NOR_pal Then
-                        DisegnaSollecitazioni_pal_Nor(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                        DisegnaSollecitazioni_pal_Nor(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                         Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                     End If
@@ -514,26 +514,26 @@ Partial Public Class Principale
                     ' Its shear check is not drawn.
                     If ESG1_pali_tipo(i) = Tipo_Palo.micropalo Then
                         If Csa_pal_mom Then
-                            DisegnaSollecitazioni_pal_SigId_FS(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                            DisegnaSollecitazioni_pal_SigId_FS(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                         End If
                     Else
                         If Csa_pal_mom Then
-                            DisegnaSollecitazioni_pal_Mom_FS(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                            DisegnaSollecitazioni_pal_Mom_FS(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                         End If
 
                         If Csa_pal_tag Then
-                            DisegnaSollecitazioni_pal_Tag_FS(cad_principale, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
+                            DisegnaSollecitazioni_pal_Tag_FS(cad_principale.CadDisegno, i, RIS_CasSel, Ris_massa, g_dp.CodiceLingua, False)
 
                             Ris_massa = Ris_massa - (opz_larg_grafici + opz_dist_grafici)
                         End If
                     End If
 
                     'Disegno titolo della sollecitazione
-                    DisegnaSollecitazioni_pal_titolo(cad_principale, i, ris_massa2, Csa_MOM_pal, Csa_TAG_pal, Csa_NOR_pal, Csa_pal_mom, Csa_pal_tag)
+                    DisegnaSollecitazioni_pal_titolo(cad_principale.CadDisegno, i, ris_massa2, Csa_MOM_pal, Csa_TAG_pal, Csa_NOR_pal, Csa_pal_mom, Csa_pal_tag)
                 Next
             End If
         End If
@@ -575,7 +575,7 @@ Partial Public Class Principale
         cad_principale.CadLivelli.Attiva("SpTer")
         cad_principale.CadSvuotaLivelloAttivo()
 
-        DisegnaSpintaMonte(cad_principale, sptot, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+        DisegnaSpintaMonte(cad_principale.CadDisegno, sptot, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
         cad_principale.CadSospendiDisegno = False
     End Sub
 

@@ -329,7 +329,7 @@ Partial Public Class Principale
 
                 polylinea = New G2dPoligono(polylinea3dvett(z).NumVertici - 1)
                 ' x and y are used, so each outline lies in the horizontal plane at height qz.
-                For i As Integer = 0 To polylinea3dvett(z).NumVertici - 1
+                For i As Integer = 0 To polylinea3dvett(z).NumVertici - 2
                     polylinea(i) = New G2dPunto(polylinea3dvett(z).Vertice(i).x, polylinea3dvett(z).Vertice(i).y)
                 Next
                 cad_prova_elv.CadAggiungiPoligono(polylinea, "", Color.Black, tfrecineroc.Indice, retino3.Indice)

@@ -594,7 +594,7 @@ Partial Public Class Principale
         cad_principale.CadLivelli.Attiva("SpTer")
         cad_principale.CadSvuotaLivelloAttivo()
 
-        Disegni.DisegnaSpintaMonte(cad_principale, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+        Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
 
         cad_principale.CadSospendiDisegno = False
 
@@ -626,7 +626,7 @@ Partial Public Class Principale
         cad_principale.CadLivelli.Attiva("SpTer")
         cad_principale.CadSvuotaLivelloAttivo()
 
-        Disegni.DisegnaSpintaMonte(cad_principale, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+        Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
 
         cad_principale.CadSospendiDisegno = False
 
@@ -657,7 +657,7 @@ Partial Public Class Principale
         cad_principale.CadLivelli.Attiva("SpTer")
         cad_principale.CadSvuotaLivelloAttivo()
 
-        Disegni.DisegnaSpintaMonte(cad_principale, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+        Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
 
         cad_principale.CadSospendiDisegno = False
 
@@ -691,7 +691,7 @@ Partial Public Class Principale
         cad_principale.CadLivelli.Attiva("SpTer")
         cad_principale.CadSvuotaLivelloAttivo()
 
-        Disegni.DisegnaSpintaMonte(cad_principale, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
+        Disegni.DisegnaSpintaMonte(cad_principale.CadDisegno, sp, FEM_temp_ka, CheckBox6.Checked, CheckBox9.Checked)
 
         cad_principale.CadSospendiDisegno = False
 

@@ -173,7 +173,7 @@ Partial Public Class Principale
         cad_principale.CadSvuotaLivelloAttivo()
         ' Drawing is suspended while the centre grid is redrawn and resumed once it is done.
         cad_principale.CadSospendiDisegno = True
-        Disegni.Disegna_magliaCentri(cad_principale, False)
+        Disegni.Disegna_magliaCentri(cad_principale.CadDisegno, False)
         cad_principale.CadSospendiDisegno = False
     End Sub
 
@@ -223,7 +223,7 @@ Partial Public Class Principale
         cad_principale.CadSospendiDisegno = True
         cad_principale.CadLivelli.Attiva("StabPendio")
         cad_principale.CadSvuotaLivelloAttivo()
-        Disegni.DisegnaStabilitaPendio(cad_principale, RIS_CasSel, geo_pres, dati_analisi, CheckBox7.Checked, CheckBox8.Checked, False, CheckBox10.Checked, metodo, g_dp.CodiceLingua)
+        Disegni.DisegnaStabilitaPendio(cad_principale.CadDisegno, RIS_CasSel, geo_pres, dati_analisi, CheckBox7.Checked, CheckBox8.Checked, False, CheckBox10.Checked, metodo, g_dp.CodiceLingua)
         cad_principale.CadSospendiDisegno = False
 
     End Sub

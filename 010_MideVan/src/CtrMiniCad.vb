@@ -10,6 +10,7 @@ Imports System.Drawing.Drawing2D
 ''' </summary>
 Public Class CtrMiniCad
    Inherits UserControl
+   Implements ISupportInitialize
 
    Public Enum ModoMargini
       Nessuno
@@ -782,5 +783,11 @@ Public Class CtrMiniCad
       Invalidate()
    End Sub
 #End Region
+
+   ' I moduli creati dal progettista delle finestre aprono e chiudono l'inizializzazione.
+   Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+   End Sub
+   Public Sub EndInit() Implements ISupportInitialize.EndInit
+   End Sub
 
 End Class

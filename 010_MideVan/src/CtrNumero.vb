@@ -231,8 +231,21 @@ Public Class CtrNumero
 
   ''' <summary>Hands a new value to ISNumTextChanging and takes it unless refused.</summary>
   Private Sub ValoreNuovo(ByVal v As Double)
+    ' A handler that writes back the value it is given raises no second change.
+    If m_vnu.HasValue AndAlso m_vnu.Value = v Then Return
+    ' Values given while the form is still being built (before the control exists on
+    ' screen) are taken without events, as the designer's property values are.
+    If Not IsHandleCreated Then
+      m_val = v
+      Return
+    End If
     Dim ea As New ISNumTextChangingEventArgs(v)
-    RaiseEvent ISNumTextChanging(Me, ea)
+    m_vnu = v
+    Try
+      RaiseEvent ISNumTextChanging(Me, ea)
+    Finally
+      m_vnu = Nothing
+    End Try
     If Not ea.ConsentiModifica Then
       Segnala(True)
       Return
@@ -241,6 +254,7 @@ Public Class CtrNumero
     m_val = v
     RaiseEvent ISNumTextChanged(Me, EventArgs.Empty)
   End Sub
+  Private m_vnu As Double?
 
   ''' <summary>Writes NumValore as text; no value changes.</summary>
   Private Sub ScriviValore()
