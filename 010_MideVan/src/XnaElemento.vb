@@ -55,11 +55,22 @@ Friend Class XnaPrimitive
         Public Testo As String
         Public Colore, Sfondo As Color
         Public Scala As Single
+        ''' <summary>Punto del riquadro del testo che sta su Punto (predefinito: centro in basso).</summary>
+        Public Allineamento As G2d.Allineamento
     End Structure
 
     Friend ReadOnly Triangoli As New List(Of Triangolo)
     Friend ReadOnly Segmenti As New List(Of Segmento)
     Friend ReadOnly Testi As New List(Of Testo)
+
+    ''' <summary>Immagine fissa sullo schermo (non nella scena).</summary>
+    Friend Structure Immagine2D
+        Public NomeFile As String
+        Public AllSchermo, AllImmagine As G2d.Allineamento
+        Public Dx, Dy, Larghezza, Altezza As Integer
+    End Structure
+
+    Friend ReadOnly Immagini As New List(Of Immagine2D)
 
     Friend Sub AggiungiTriangolo(ByVal a As Vector3, ByVal b As Vector3, ByVal c As Vector3, ByVal col As Color)
         Triangoli.Add(New Triangolo With {.A = a, .B = b, .C = c, .Colore = col})
@@ -70,7 +81,11 @@ Friend Class XnaPrimitive
     End Sub
 
     Friend Sub AggiungiTesto(ByVal p As Vector3, ByVal v As Vector3, ByVal s As String, ByVal col As Color, ByVal sfondo As Color, ByVal scala As Single)
-        Testi.Add(New Testo With {.Punto = p, .Vertice = v, .Testo = s, .Colore = col, .Sfondo = sfondo, .Scala = scala})
+        AggiungiTesto(p, v, s, col, sfondo, scala, New G2d.Allineamento(G2d.AllinOriz.Centro, G2d.AllinVert.Sotto))
+    End Sub
+
+    Friend Sub AggiungiTesto(ByVal p As Vector3, ByVal v As Vector3, ByVal s As String, ByVal col As Color, ByVal sfondo As Color, ByVal scala As Single, ByVal all As G2d.Allineamento)
+        Testi.Add(New Testo With {.Punto = p, .Vertice = v, .Testo = s, .Colore = col, .Sfondo = sfondo, .Scala = scala, .Allineamento = all})
     End Sub
 
     ''' <summary>Punto minimo e massimo di tutte le primitive; False se non ce ne sono.</summary>
