@@ -80,7 +80,7 @@ Partial Module Module1
         'FONDAZIONE: 2 PUNTI PER CONIO STAMPATO IN TESTA
         '-----------------------------------------------
         'Disegno della fondazione
-        pf2 = dis_contorno_fondazione_()
+        pf2 = PoligonoFond()
 
         ' The foundation outline has exactly 7 vertices, so PoligonoFond must return at least 7
         ' points.
@@ -340,5 +340,43 @@ Partial Module Module1
 
     End Sub
 
+
+End Module
+
+Partial Module Module1
+
+    ''' <summary>
+    ''' Contorno della fondazione in 7 vertici: 0 piede del fusto a monte, 1 estremo della
+    ''' mensola di monte in testa, 2 e 3 estremi della base (monte e valle), 4 estremo della
+    ''' mensola di valle in testa, 5 testa della mensola di valle al fusto, 6 piede del fusto a
+    ''' valle. Mensola di monte g, spessore c, larghezza totale ls del tipo di fondazione in uso.
+    ''' </summary>
+    Public Function PoligonoFond() As G2dPunto()
+        Dim p(6) As G2dPunto
+        If ESG1_elev_conc_num < 1 Then Return p
+        Dim icon As Integer = ESG1_elev_conc_num - 1
+        Dim xmon, xval, zsup, zinf As Double
+        co3_estremi_x(icon, 1, 0, xmon, xval)
+        co3_estremi_z(icon, zsup, zinf)
+        Dim ls, g, c As Double
+        Select Case ESG1_mensF_tipo
+            Case 1
+                ls = ESG1_mensF_1_ls : g = ESG1_mensF_1_g : c = ESG1_mensF_1_c
+            Case 2
+                ls = ESG1_mensF_2_ls : g = ESG1_mensF_2_g : c = ESG1_mensF_2_c
+            Case Else
+                ls = ESG1_mensF_0_ls : g = ESG1_mensF_0_g : c = ESG1_mensF_0_c
+        End Select
+        Dim xm As Double = xmon + g
+        Dim xv As Double = xm - ls
+        p(0) = New G2dPunto(xmon, zinf)
+        p(1) = New G2dPunto(xm, zinf)
+        p(2) = New G2dPunto(xm, zinf - c)
+        p(3) = New G2dPunto(xv, zinf - c)
+        p(4) = New G2dPunto(xv, zinf)
+        p(5) = New G2dPunto(xval, zinf)
+        p(6) = New G2dPunto(xval, zinf)
+        Return p
+    End Function
 
 End Module
