@@ -224,6 +224,8 @@ Partial Module Module1_mur
     TRF1_ter_desc(0) = "terreno 1" : TRF1_ter_tipo(0) = Tipo_Ter.non_coesivo
     TRF1_ter_phi(0) = 30.0 : TRF1_ter_coe(0) = 0.0 : TRF1_ter_coe_si(0) = True
     TRF1_ter_g_d(0) = 0.0018 : TRF1_ter_g_s(0) = 0.002
+    TRF1_ter_K(0) = 0.15 : TRF1_ter_G(0) = 200.0 : TRF1_ter_p(0) = 0.15 : TRF1_ter_k0(0) = 0.44
+    FEM_temp_Winkler = 5.0
     TRF1_ter_col(0) = Drawing.Color.FromArgb(255, 248, 217, 143)
     TRF1_str_num = 1
     TRF1_str_des(0) = "strato 1" : TRF1_str_h(0) = 0 : TRF1_str_punter(0) = 0

@@ -325,13 +325,20 @@ Module SpinTer
         dati.NumeroStrisce = 1
         Dim modulo As Double = ESG1_intmod_val
 
-        ' spinta alle quote del paramento, dalla sommita' al piano di posa
+        ' spinta alle quote del paramento, dalla sommita' all'attacco del fusto e da qui al piano
+        ' di posa (la risultante cambia pendenza all'attacco)
         Dim ztop As Double = poldb_prfMi_muro.Vertice(0).y
         Dim zbas As Double = cp2_cz(2, 0)
+        Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
         Dim nq As Integer = NumeroQuoteSpinta
+        Dim nf As Integer = nq - 4
         Dim zq(nq) As Double, sh(nq) As Double, sv(nq) As Double
         For j As Integer = 0 To nq
-            zq(j) = ztop - (ztop - zbas) * j / nq
+            If j <= nf Then
+                zq(j) = ztop - (ztop - zatt) * j / nf
+            Else
+                zq(j) = zatt - (zatt - zbas) * (j - nf) / (nq - nf)
+            End If
             SpintaInQuota(dati, zq(j), sh(j), sv(j))
             ' acqua sul paramento
             If TRF1_fld_si AndAlso zq(j) < TRF1_fld_h_M Then
@@ -351,7 +358,7 @@ Module SpinTer
         Next j
 
         ' nodi del fusto: i primi nodi del modello, dalla sommita' verso il basso
-        Dim nf As Integer = 0
+        nf = 0
         For ipf As Integer = 1 To Math.Min(f2d.fem_nnod, ris_Z.Length - 1)
             If f2d.fem_InfoNod(ipf) Is Nothing OrElse Not f2d.fem_InfoNod(ipf).Contains("|concio=") Then Exit For
             nf = ipf
@@ -377,7 +384,6 @@ Module SpinTer
         Next k
 
         ' attacco fusto-fondazione e piano di posa
-        Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
         RIS_FT_att_H(ic) = Interpola(zq, sh, zatt) * modulo
         RIS_FT_att_V(ic) = Interpola(zq, sv, zatt) * modulo
         RIS_FT_ppb_H(ic) = sh(nq) * modulo

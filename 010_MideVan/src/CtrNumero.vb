@@ -120,6 +120,14 @@ Public Class CtrNumero
       Return m_val
     End Get
     Set(ByVal value As Double)
+      ' Values given while the box sits in a form still being built (the designer's property
+      ' values) are taken without events.
+      Dim frm As Form = FindForm()
+      If Parent IsNot Nothing AndAlso (frm Is Nothing OrElse Not frm.IsHandleCreated) Then
+        m_val = value
+        ScriviValore()
+        Return
+      End If
       Dim t As String = TestoDaValore(value, m_gra, m_iun, m_opz)
       If t = Text Then
         ' Same text: no change event comes, the value is handed on here.
@@ -233,12 +241,6 @@ Public Class CtrNumero
   Private Sub ValoreNuovo(ByVal v As Double)
     ' A handler that writes back the value it is given raises no second change.
     If m_vnu.HasValue AndAlso m_vnu.Value = v Then Return
-    ' Values given while the form is still being built (before the control exists on
-    ' screen) are taken without events, as the designer's property values are.
-    If Not IsHandleCreated Then
-      m_val = v
-      Return
-    End If
     Dim ea As New ISNumTextChangingEventArgs(v)
     m_vnu = v
     Try

@@ -1,0 +1,73 @@
+Imports System.IO
+Imports MideVan
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' Il programma come lo avvia Sub Main (livello di protezione Nessuno), in una cartella
+''' temporanea; il muro e' quello di un lavoro nuovo: fusto di 300 su fondazione di 300 x 60,
+''' terreno orizzontale a fi 30 e gamma 0.0018 daN/cm3.
+''' </summary>
+Public Class MuroTests
+
+    Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
+
+    Private Shared Sub Avvio()
+        If g_dp Is Nothing Then
+            Directory.CreateDirectory(m_dir)
+            g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
+                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
+                                        New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
+            Assert.True(g_dp.AvvioProgramma())
+        End If
+        ResetDatabase()
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+    End Sub
+
+    ''' <summary>Sul fusto verticale, terreno orizzontale e attrito muro-terreno nullo la spinta e' quella di Rankine.</summary>
+    <Fact>
+    Public Sub SpintaAttiva_FustoVerticale_ERankine()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        Dim ic As Integer = 0
+        Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
+        Dim h As Double = poldb_prfM.Vertice(0).y - zatt
+        Dim sp As GeoMuroSpintaCuneo.DatiSpinta = SpinTer.CalcolaSpintaAttiva(SpinTer.ImpostaDatiSpinte(ic, 0), zatt)
+        Dim ka As Double = Math.Tan((45 - 15) * Math.PI / 180) ^ 2
+        Dim atteso As Double = 0.5 * ka * 0.0018 * CAS1_cM_terC(ic) * h * h
+        Assert.Equal(atteso, -sp.Spinta.u, atteso * 0.005)
+        Assert.Equal(0, sp.Spinta.v, atteso * 0.001)
+    End Sub
+
+    ''' <summary>
+    ''' Un muro salvato e riaperto si calcola: le pressioni sul fusto crescono con la profondita'
+    ''' e la spinta all'attacco del fusto e' la risultante di Rankine per il modulo di calcolo.
+    ''' </summary>
+    <Fact>
+    Public Sub Muro_SalvatoRiapertoECalcolato_DaLeSpinteSulFusto()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        Dim f As String = Path.Combine(m_dir, "prova.mur")
+        SalvaApri.FileSalva(f)
+        ESG1_mensF_0_ls = 999
+        SalvaApri.FileApri(f)
+        Assert.Equal(300.0, ESG1_mensF_0_ls)
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        FEM_temp_AttrMT = 0
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+        Dim ic As Integer = 0
+        Assert.True(ris_Z_num > 2)
+        Assert.True(ris_P_H(ris_Z_num - 1, ic) > ris_P_H(1, ic))
+        Dim h As Double = poldb_prfM.Vertice(0).y - poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
+        Dim ka As Double = Math.Tan((45 - 15) * Math.PI / 180) ^ 2
+        Dim atteso As Double = 0.5 * ka * 0.0018 * CAS1_cM_terC(ic) * h * h * ESG1_intmod_val
+        Assert.Equal(atteso, RIS_FT_att_H(ic), atteso * 0.01)
+        ' il terreno sulla mensola di monte pesa sulla fondazione
+        Assert.True(ris_FF_V(ic) > 0)
+    End Sub
+
+End Class
