@@ -201,6 +201,30 @@ Module SpinTer
         sv = -ds.Spinta.v
     End Sub
 
+    ''' <summary>
+    ''' Coefficiente di spinta a riposo alla quota z: k0 del terreno dello strato, per il
+    ''' coefficiente k0 del caso (M1 o M2) se non si usa il k0 puro.
+    ''' </summary>
+    Private Function K0Quota(ByVal z As Double, ByVal ic As Integer) As Double
+        If TRF1_str_num < 1 Then Return 0
+        Dim ist As Integer = 0
+        For i As Integer = 1 To TRF1_str_num - 1
+            If z <= TRF1_str_h(i) Then ist = i
+        Next i
+        Dim k0 As Double = TRF1_ter_k0(TRF1_str_punter(ist))
+        If Not FEM_temp_k0_puro Then
+            Dim ctc1, fic1, cuu, qus As Double
+            ImpostaDatiSpinteCoefTerreno(ic, ctc1, fic1, cuu, qus)
+            Dim m2 As Boolean = fic1 > 1
+            If NOR_nor = NormativaUsata.EC Then
+                k0 *= If(m2, NOR_EC_M2_k0, NOR_EC_M1_k0)
+            Else
+                k0 *= If(m2, NOR_NTC_M2_k0, NOR_NTC_M1_k0)
+            End If
+        End If
+        Return k0
+    End Function
+
     ''' <summary>Valore interpolato di v sulle quote zq (decrescenti) alla quota z.</summary>
     Private Function Interpola(ByVal zq As Double(), ByVal v As Double(), ByVal z As Double) As Double
         If z >= zq(0) Then Return v(0)
@@ -332,18 +356,28 @@ Module SpinTer
         Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
         Dim nq As Integer = NumeroQuoteSpinta
         Dim nf As Integer = nq - 4
-        Dim zq(nq) As Double, sh(nq) As Double, sv(nq) As Double
+        Dim zq(nq) As Double, sh(nq) As Double, sv(nq) As Double, pk(nq) As Double
+        ' spinta attiva col cuneo se richiesta e il muro non e' bloccato, altrimenti a riposo
+        Dim attiva As Boolean = FEM_temp_ka AndAlso Not MuroBloccatoKa()
         For j As Integer = 0 To nq
             If j <= nf Then
                 zq(j) = ztop - (ztop - zatt) * j / nf
             Else
                 zq(j) = zatt - (zatt - zbas) * (j - nf) / (nq - nf)
             End If
-            SpintaInQuota(dati, zq(j), sh(j), sv(j))
-            ' acqua sul paramento
-            If TRF1_fld_si AndAlso zq(j) < TRF1_fld_h_M Then
-                Dim hw As Double = Math.Min(TRF1_fld_h_M, ztop) - zq(j)
-                If hw > 0 Then sh(j) += 0.5 * hw * (CalcolaPressioneFaldaDaQuota_(zq(j), ic))
+            If attiva Then
+                SpintaInQuota(dati, zq(j), sh(j), sv(j))
+                ' acqua sul paramento
+                If TRF1_fld_si AndAlso zq(j) < TRF1_fld_h_M Then
+                    Dim hw As Double = Math.Min(TRF1_fld_h_M, ztop) - zq(j)
+                    If hw > 0 Then sh(j) += 0.5 * hw * (CalcolaPressioneFaldaDaQuota_(zq(j), ic))
+                End If
+            Else
+                ' spinta a riposo: k0 dello strato per la pressione verticale efficace, piu' l'acqua
+                ' (la pressione totale e' negativa, di compressione; l'acqua positiva)
+                Dim u As Double = CalcolaPressioneFaldaDaQuota_(zq(j), ic)
+                pk(j) = -K0Quota(zq(j), ic) * (CalcolaPressioneTotaleDaQuota_(zq(j), ic) + u) + u
+                If j > 0 Then sh(j) = sh(j - 1) + 0.5 * (pk(j - 1) + pk(j)) * (zq(j - 1) - zq(j))
             End If
         Next j
         ' pressioni: derivata della risultante, ai punti medi dei tratti

@@ -25,7 +25,10 @@ Public Class MuroTests
         AggiornaTerrenoProfili()
     End Sub
 
-    ''' <summary>Sul fusto verticale, terreno orizzontale e attrito muro-terreno nullo la spinta e' quella di Rankine.</summary>
+    ''' <summary>
+    ''' Sul fusto verticale, terreno orizzontale e attrito muro-terreno nullo la spinta attiva e'
+    ''' quella di Rankine; a riposo e' k0 per la pressione verticale.
+    ''' </summary>
     <Fact>
     Public Sub SpintaAttiva_FustoVerticale_ERankine()
         Avvio()
@@ -38,6 +41,12 @@ Public Class MuroTests
         Dim atteso As Double = 0.5 * ka * 0.0018 * CAS1_cM_terC(ic) * h * h
         Assert.Equal(atteso, -sp.Spinta.u, atteso * 0.005)
         Assert.Equal(0, sp.Spinta.v, atteso * 0.001)
+        ' a riposo (senza la scelta di ka): k0 per la pressione verticale del terreno
+        FEM_temp_ka = False
+        FEM_temp_k0_puro = True
+        SpinTer.CalcolaForzePressioni(ic)
+        Dim riposo As Double = 0.5 * 0.44 * 0.0018 * CAS1_cM_terC(ic) * h * h * ESG1_intmod_val
+        Assert.Equal(riposo, RIS_FT_att_H(ic), riposo * 0.005)
     End Sub
 
     ''' <summary>
@@ -56,6 +65,7 @@ Public Class MuroTests
         AggiornaGeometriaMuro()
         AggiornaTerrenoProfili()
         FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
         Dim ritorno As Integer
         FemLocale.fe3_CalcolaFem(True, ritorno)
         Assert.Equal(1, ritorno)
