@@ -19,6 +19,8 @@ Public Class MuroTests
                                         New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
                                         New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
             Assert.True(g_dp.AvvioProgramma())
+            ' la cartella dei lavori (quella personale dell'utente) e' qui quella della prova
+            GetType(EstDatiProgramma).GetField("m_dirlav", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(g_dp, m_dir)
         End If
         ResetDatabase()
         AggiornaGeometriaMuro()
@@ -78,6 +80,52 @@ Public Class MuroTests
         Assert.Equal(atteso, RIS_FT_att_H(ic), atteso * 0.01)
         ' il terreno sulla mensola di monte pesa sulla fondazione
         Assert.True(ris_FF_V(ic) > 0)
+    End Sub
+
+    ''' <summary>Il muro di un lavoro nuovo calcolato, con la spinta attiva.</summary>
+    Private Shared Sub Calcolato()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
+    ''' <summary>
+    ''' Le pressioni del caso 1 vanno nelle schede di carico del programma 3D: tre fasce lineari
+    ''' lungo Z con le pressioni del terreno alle loro quote, rilette dal lavoro.
+    ''' </summary>
+    <Fact>
+    Public Sub Pressioni_EsportateNelleSchedeDiCarico_SiRileggono()
+        Calcolato()
+        Dim om As String = ""
+        Dim desc As String = "sp" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.True(ImportaEsporta.EsportaPressioniInDolmen(0, desc, 0, False, 3, om), om)
+        Dim schede As EstDolmen.SchedaCaricoGusci() = Array.FindAll(EstDolmen.LeggiSchedeCaricoGusci(g_dp.DirLavoro, g_dp.TitoloProg, New MsgAscoltaElenco),
+                                                                    Function(sc) sc.Descrizione = desc)
+        Assert.Equal(3, schede.Length)
+        Dim p, pv As Double
+        SpinTer.LeggiPressioniTerrenoDaQuota(schede(2).Dato(0), 0, p, pv)
+        Assert.True(p > 0)
+        Assert.Equal(p, schede(2).Dato(2), 6)
+    End Sub
+
+    ''' <summary>Dopo il calcolo si scrivono il riepilogo delle verifiche e la relazione delle verifiche strutturali.</summary>
+    <Fact>
+    Public Sub Relazione_DopoIlCalcolo_SiScrive()
+        Calcolato()
+        Dim riass As New RelRelazione
+        Dim titolo As String = ""
+        Dim ok As Boolean
+        Relazione.Cap_RissVer(riass, titolo, False, "it", g_dp.UnitaMisura, 1, ok)
+        Assert.False(String.IsNullOrEmpty(titolo))
+        ' il capitolo delle verifiche strutturali, con le risultanti delle spinte
+        Dim rl As New RelRelazione
+        Relazione.Cap_VerStr(rl, "it", g_dp.UnitaMisura)
+        Dim f As String = Path.Combine(m_dir, "relazione.html")
+        Rel.GeneraHtml(rl, f)
+        Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
     End Sub
 
 End Class
