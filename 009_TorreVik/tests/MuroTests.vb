@@ -128,4 +128,21 @@ Public Class MuroTests
         Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
     End Sub
 
+    ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>
+    <Fact>
+    Public Sub SezioneMuro_DisegnataEScrittaInDxf()
+        Avvio()
+        Dim dis As New CadDisegno
+        PreparaTuttiILayerDelMinicad(dis)
+        Disegni.DisegnaConcio(dis, 0, Disegni.Tipo_Disegno.TecnicoQuotato, False)
+        Disegni.DisegnaFondazione(dis, Disegni.Tipo_Disegno.TecnicoQuotato, False)
+        Dim f As String = Path.Combine(m_dir, "sezione.dxf")
+        Using tw As New StreamWriter(f)
+            dis.ScriviDxf(tw, New Cad.OpzEsportaDxf)
+        End Using
+        Dim t As String = File.ReadAllText(f)
+        Assert.Contains("ENTITIES", t)
+        Assert.True(t.Split({vbLf}, StringSplitOptions.None).Count(Function(r) r.Trim() = "LINE" OrElse r.Trim() = "LWPOLYLINE" OrElse r.Trim() = "POLYLINE") >= 2)
+    End Sub
+
 End Class
