@@ -120,6 +120,14 @@ Public Class CtrNumero
       Return m_val
     End Get
     Set(ByVal value As Double)
+      ' Values given while the box sits in a form still being built (the designer's property
+      ' values) are taken without events.
+      Dim frm As Form = FindForm()
+      If Parent IsNot Nothing AndAlso (frm Is Nothing OrElse Not frm.IsHandleCreated) Then
+        m_val = value
+        ScriviValore()
+        Return
+      End If
       Dim t As String = TestoDaValore(value, m_gra, m_iun, m_opz)
       If t = Text Then
         ' Same text: no change event comes, the value is handed on here.
@@ -231,8 +239,15 @@ Public Class CtrNumero
 
   ''' <summary>Hands a new value to ISNumTextChanging and takes it unless refused.</summary>
   Private Sub ValoreNuovo(ByVal v As Double)
+    ' A handler that writes back the value it is given raises no second change.
+    If m_vnu.HasValue AndAlso m_vnu.Value = v Then Return
     Dim ea As New ISNumTextChangingEventArgs(v)
-    RaiseEvent ISNumTextChanging(Me, ea)
+    m_vnu = v
+    Try
+      RaiseEvent ISNumTextChanging(Me, ea)
+    Finally
+      m_vnu = Nothing
+    End Try
     If Not ea.ConsentiModifica Then
       Segnala(True)
       Return
@@ -241,6 +256,7 @@ Public Class CtrNumero
     m_val = v
     RaiseEvent ISNumTextChanged(Me, EventArgs.Empty)
   End Sub
+  Private m_vnu As Double?
 
   ''' <summary>Writes NumValore as text; no value changes.</summary>
   Private Sub ScriviValore()

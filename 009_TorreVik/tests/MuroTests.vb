@@ -1,0 +1,148 @@
+Imports System.IO
+Imports MideVan
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' Il programma come lo avvia Sub Main (livello di protezione Nessuno), in una cartella
+''' temporanea; il muro e' quello di un lavoro nuovo: fusto di 300 su fondazione di 300 x 60,
+''' terreno orizzontale a fi 30 e gamma 0.0018 daN/cm3.
+''' </summary>
+Public Class MuroTests
+
+    Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
+
+    Private Shared Sub Avvio()
+        If g_dp Is Nothing Then
+            Directory.CreateDirectory(m_dir)
+            g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
+                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
+                                        New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
+            Assert.True(g_dp.AvvioProgramma())
+            ' la cartella dei lavori (quella personale dell'utente) e' qui quella della prova
+            GetType(EstDatiProgramma).GetField("m_dirlav", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(g_dp, m_dir)
+        End If
+        ResetDatabase()
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+    End Sub
+
+    ''' <summary>
+    ''' Sul fusto verticale, terreno orizzontale e attrito muro-terreno nullo la spinta attiva e'
+    ''' quella di Rankine; a riposo e' k0 per la pressione verticale.
+    ''' </summary>
+    <Fact>
+    Public Sub SpintaAttiva_FustoVerticale_ERankine()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        Dim ic As Integer = 0
+        Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
+        Dim h As Double = poldb_prfM.Vertice(0).y - zatt
+        Dim sp As GeoMuroSpintaCuneo.DatiSpinta = SpinTer.CalcolaSpintaAttiva(SpinTer.ImpostaDatiSpinte(ic, 0), zatt)
+        Dim ka As Double = Math.Tan((45 - 15) * Math.PI / 180) ^ 2
+        Dim atteso As Double = 0.5 * ka * 0.0018 * CAS1_cM_terC(ic) * h * h
+        Assert.Equal(atteso, -sp.Spinta.u, atteso * 0.005)
+        Assert.Equal(0, sp.Spinta.v, atteso * 0.001)
+        ' a riposo (senza la scelta di ka): k0 per la pressione verticale del terreno
+        FEM_temp_ka = False
+        FEM_temp_k0_puro = True
+        SpinTer.CalcolaForzePressioni(ic)
+        Dim riposo As Double = 0.5 * 0.44 * 0.0018 * CAS1_cM_terC(ic) * h * h * ESG1_intmod_val
+        Assert.Equal(riposo, RIS_FT_att_H(ic), riposo * 0.005)
+    End Sub
+
+    ''' <summary>
+    ''' Un muro salvato e riaperto si calcola: le pressioni sul fusto crescono con la profondita'
+    ''' e la spinta all'attacco del fusto e' la risultante di Rankine per il modulo di calcolo.
+    ''' </summary>
+    <Fact>
+    Public Sub Muro_SalvatoRiapertoECalcolato_DaLeSpinteSulFusto()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        Dim f As String = Path.Combine(m_dir, "prova.mur")
+        SalvaApri.FileSalva(f)
+        ESG1_mensF_0_ls = 999
+        SalvaApri.FileApri(f)
+        Assert.Equal(300.0, ESG1_mensF_0_ls)
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+        Dim ic As Integer = 0
+        Assert.True(ris_Z_num > 2)
+        Assert.True(ris_P_H(ris_Z_num - 1, ic) > ris_P_H(1, ic))
+        Dim h As Double = poldb_prfM.Vertice(0).y - poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
+        Dim ka As Double = Math.Tan((45 - 15) * Math.PI / 180) ^ 2
+        Dim atteso As Double = 0.5 * ka * 0.0018 * CAS1_cM_terC(ic) * h * h * ESG1_intmod_val
+        Assert.Equal(atteso, RIS_FT_att_H(ic), atteso * 0.01)
+        ' il terreno sulla mensola di monte pesa sulla fondazione
+        Assert.True(ris_FF_V(ic) > 0)
+    End Sub
+
+    ''' <summary>Il muro di un lavoro nuovo calcolato, con la spinta attiva.</summary>
+    Private Shared Sub Calcolato()
+        Avvio()
+        FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
+    ''' <summary>
+    ''' Le pressioni del caso 1 vanno nelle schede di carico del programma 3D: tre fasce lineari
+    ''' lungo Z con le pressioni del terreno alle loro quote, rilette dal lavoro.
+    ''' </summary>
+    <Fact>
+    Public Sub Pressioni_EsportateNelleSchedeDiCarico_SiRileggono()
+        Calcolato()
+        Dim om As String = ""
+        Dim desc As String = "sp" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Assert.True(ImportaEsporta.EsportaPressioniInDolmen(0, desc, 0, False, 3, om), om)
+        Dim schede As EstDolmen.SchedaCaricoGusci() = Array.FindAll(EstDolmen.LeggiSchedeCaricoGusci(g_dp.DirLavoro, g_dp.TitoloProg, New MsgAscoltaElenco),
+                                                                    Function(sc) sc.Descrizione = desc)
+        Assert.Equal(3, schede.Length)
+        Dim p, pv As Double
+        SpinTer.LeggiPressioniTerrenoDaQuota(schede(2).Dato(0), 0, p, pv)
+        Assert.True(p > 0)
+        Assert.Equal(p, schede(2).Dato(2), 6)
+    End Sub
+
+    ''' <summary>Dopo il calcolo si scrivono il riepilogo delle verifiche e la relazione delle verifiche strutturali.</summary>
+    <Fact>
+    Public Sub Relazione_DopoIlCalcolo_SiScrive()
+        Calcolato()
+        Dim riass As New RelRelazione
+        Dim titolo As String = ""
+        Dim ok As Boolean
+        Relazione.Cap_RissVer(riass, titolo, False, "it", g_dp.UnitaMisura, 1, ok)
+        Assert.False(String.IsNullOrEmpty(titolo))
+        ' il capitolo delle verifiche strutturali, con le risultanti delle spinte
+        Dim rl As New RelRelazione
+        Relazione.Cap_VerStr(rl, "it", g_dp.UnitaMisura)
+        Dim f As String = Path.Combine(m_dir, "relazione.html")
+        Rel.GeneraHtml(rl, f)
+        Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
+    End Sub
+
+    ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>
+    <Fact>
+    Public Sub SezioneMuro_DisegnataEScrittaInDxf()
+        Avvio()
+        Dim dis As New CadDisegno
+        PreparaTuttiILayerDelMinicad(dis)
+        Disegni.DisegnaConcio(dis, 0, Disegni.Tipo_Disegno.TecnicoQuotato, False)
+        Disegni.DisegnaFondazione(dis, Disegni.Tipo_Disegno.TecnicoQuotato, False)
+        Dim f As String = Path.Combine(m_dir, "sezione.dxf")
+        Using tw As New StreamWriter(f)
+            dis.ScriviDxf(tw, New Cad.OpzEsportaDxf)
+        End Using
+        Dim t As String = File.ReadAllText(f)
+        Assert.Contains("ENTITIES", t)
+        Assert.True(t.Split({vbLf}, StringSplitOptions.None).Count(Function(r) r.Trim() = "LINE" OrElse r.Trim() = "LWPOLYLINE" OrElse r.Trim() = "POLYLINE") >= 2)
+    End Sub
+
+End Class
