@@ -857,11 +857,11 @@ Friend Module ImportaEsporta
                     Dim p1 As G3dPunto = db.ve3_punto_(db.ve2_ind(i), 0.01)
                     Dim p2 As G3dPunto = db.ve3_punto_(db.ve2_ind(i + 1), 0.01)
                     Dim p3 As G3dPunto = db.ve3_punto_(db.ve2_ind(i + 2), 0.01)
-                    If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                    If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                         p1.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
                         p2.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
                         p3.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                    ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                    ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                         p1.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         p2.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         p3.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
@@ -876,9 +876,9 @@ Friend Module ImportaEsporta
                     ' Trajectory vertices are scaled by 0.01 and shifted by the same offsets
                     ' as the terrain triangles, so both line up.
                     poli.Vertice(j) = New G3dPunto(poli.Vertice(j).x * 0.01, poli.Vertice(j).y * 0.01, poli.Vertice(j).z * 0.01)
-                    If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                    If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                         poli.Vertice(j) = poli.Vertice(j).Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                    ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                    ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                         poli.Vertice(j) = poli.Vertice(j).Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                     End If
                 Next j
@@ -898,9 +898,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v
@@ -976,9 +976,9 @@ Friend Module ImportaEsporta
                 'dimensione fisica da cm a metro
                 For j = 0 To poli.NumVertici - 1
                     poli.Vertice(j) = New G3dPunto(poli.Vertice(j).x * 0.01, poli.Vertice(j).y * 0.01, poli.Vertice(j).z * 0.01)
-                    If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                    If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                         poli.Vertice(j) = poli.Vertice(j).Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                    ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                    ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                         poli.Vertice(j) = poli.Vertice(j).Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                     End If
                 Next j
@@ -1038,11 +1038,11 @@ Friend Module ImportaEsporta
                 Dim pt1 As G3dPunto = db.ve3_punto_(db.ve2_ind(i), 0.01)
                 Dim pt2 As G3dPunto = db.ve3_punto_(db.ve2_ind(i + 1), 0.01)
                 Dim pt3 As G3dPunto = db.ve3_punto_(db.ve2_ind(i + 2), 0.01)
-                If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                     pt1.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
                     pt2.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
                     pt3.Somma(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                     pt1.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                     pt2.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                     pt3.Somma(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
@@ -1104,9 +1104,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v
@@ -1144,9 +1144,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v
@@ -1184,9 +1184,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v
@@ -1224,9 +1224,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v
@@ -1263,9 +1263,9 @@ Friend Module ImportaEsporta
                     For k = 0 To poli.NumVertici - 1
                         Dim v As G3dPunto = poli.Vertice(k)
                         v.Moltiplica(0.01)
-                        If db.gr2_orda = Module1.OrigineDati.DaASC Then
+                        If db.gr2_orda = Module1Glob.OrigineDati.DaASC Then
                             v = v.Traslato(db.gr2_asc_xlco, db.gr2_asc_ylco, 0.0)
-                        ElseIf db.gr2_orda = Module1.OrigineDati.DaXYZ Then
+                        ElseIf db.gr2_orda = Module1Glob.OrigineDati.DaXYZ Then
                             v = v.Traslato(db.gr2_xyz_xmin, db.gr2_xyz_ymin, 0.0)
                         End If
                         poli.Vertice(k) = v

@@ -7,139 +7,10 @@ Imports MideVan.Log
 Imports MideVan.Def
 
 ''' <summary>
-''' Holds the program-wide tolerances, enums and globals, the entry point, and the default builders
-''' for the three global option categories.
+''' Holds the globals, the entry point and the default builders
+''' for the three global option categories (tolerances, limits and enums stand in Module1Glob).
 ''' </summary>
 Module Module1
-#Region "Constanti"
-    Public Const NULLO As Double = 0.000001
-    ''' <summary>
-    ''' This value and NULLOPERRIMBALZO are also the bounds of the "numeric accuracy" calculation
-    ''' option, so changing either one also changes the range users may enter there.
-    ''' </summary>
-    Public Const NULLOPERSCIVOLA As Double = 0.00001
-    Public Const NULLOPERRIMBALZO As Double = 0.000000001
-    ''' <summary>
-    ''' Exactly zero, so any comparison against it is exact, with no tolerance.
-    ''' </summary>
-    Public Const NULLOPERTRAIETTORIA As Double = 0.0
-#End Region
-
-#Region "Tipi Enumerativi"
-
-    ''' <summary>
-    ''' Members carry explicit values starting at 0, so each keeps its integer even if members are
-    ''' reordered; the same holds for every enum below.
-    ''' </summary>
-    Friend Enum ColoreTraiettorie As Integer
-        Normale = 0
-        Velocita = 1
-        Energia = 2
-        DistanzaOrigine = 3
-        TipoMoto = 4
-    End Enum
-
-    Friend Enum ColoreTriangoli As Integer
-        Normale = 0
-        Velocita = 1
-        Energia = 2
-        Altezza = 3
-        MassiTransitati = 4
-        MassiFermi = 5
-    End Enum
-
-    Friend Enum DisegnoVersante As Integer
-        TipoTerreno = 0
-        Monocromatico = 1
-        PerQuota = 2
-    End Enum
-
-    Friend Enum DisegnoRisultatiVersante As Integer
-        Nessuno = 0
-        RisultatiTri = 1
-        RisultatiIso = 2
-    End Enum
-
-    Friend Enum TipoDistacco As Integer
-        Punto = 0
-        Segmento = 1
-    End Enum
-
-    Friend Enum TipoSelezioneTriangolo As Integer
-        VerticiInclusi = 0
-        BaricentroIncluso = 1
-    End Enum
-
-    Friend Enum VerificaBarriera As Integer
-        Nessuna = 0
-        MelDaEnergia = 1
-        MelDaVelocita = 2
-    End Enum
-
-    Friend Enum TipoBarriera As Integer
-        Anelastica = 0
-        Elastica = 1
-        Personalizzata = 2
-    End Enum
-
-    Friend Enum TipoArrestoMasso As Integer
-        VelocitaMin = 0
-        EnergiaMin = 1
-        Entrambi = 2
-    End Enum
-
-    Friend Enum OrigineDati As Integer
-        Nessuno = 0
-        DaASC = 1
-        DaSTL = 2
-        DaXYZ = 3
-    End Enum
-
-    Friend Enum TipoAnalisiStatistica As Integer
-        Nessuno = 0
-        PerMasso = 1
-        PerEvento = 2
-    End Enum
-
-#End Region
-
-#Region "Parametri modulo centralizzati"
-
-    ''' <summary>
-    ''' These values are used as they stand. Within this file only SC1001 is referenced, at the
-    ''' places noted there.
-    ''' </summary>
-    Public Const VE1001 As Integer = 200000
-    Public Const VE1002 As Integer = 1200000
-    Public Const VE1003 As Integer = 400000
-
-    Public Const II1001 As Integer = 20
-    Public Const II1002 As Integer = 10
-    Public Const II1003 As Integer = 1000
-
-    Public Const TE1001 As Integer = 30
-    Public Const ZD1001 As Integer = 30
-    Public Const BA1001 As Integer = 30
-    Public Const BA1002 As Integer = 30
-    Public Const RP1001 As Integer = 10
-    Public Const RP1002 As Integer = 20
-    Public Const BO1001 As Integer = 30
-    ''' <summary>
-    ''' SC1001 (100) is used in three unrelated places: the demo zone's zd2_di_nro, the upper bound
-    ''' of the isoline interval count and the lower bound of the report's maximum image pixel size.
-    ''' If it goes above 800, the report default of 800 falls below its own minimum. If it goes
-    ''' below 10, the isoline default of 10 exceeds its maximum.
-    ''' </summary>
-    Public Const SC1001 As Integer = 100
-
-    Public Const MA1001 As Integer = 5000
-    Public Const OD1001 As Integer = 10
-
-    Public Const SE1001 As Integer = 200
-    Public Const SE1002 As Integer = 200
-
-#End Region
-
 #Region "Gestione del programma"
     ''' <summary>
     ''' g_dp is assigned first in Main. g_db and g_ri stay Nothing until Main creates them after
@@ -934,14 +805,6 @@ Module Module1
         End If
 
         Return par
-    End Function
-
-    ''' <summary>
-    ''' Returns str_en only when lc equals "en" ignoring case, so "EN" counts too. Any other code
-    ''' returns str_it. So does Nothing, because String.Compare orders Nothing before every string.
-    ''' </summary>
-    Public Function lin_txt_(str_it As String, str_en As String, lc As String) As String
-        If String.Compare(lc, "en", True) = 0 Then Return str_en Else Return str_it
     End Function
 
 #End Region

@@ -1507,6 +1507,57 @@ Module Module1Glob
         Segmento = 1
     End Enum
 
+    ''' <summary>Categorie di g_dp.ParGlo, nell'ordine dato a EstDatiProgramma.</summary>
+    Friend Enum eGruppo
+        Generale = 0
+        Relazione = 1
+        Calcolo = 2
+    End Enum
+
+    ''' <summary>Indici di ParBoolean della categoria generale (GeneraParametriGlobaliDefaultGenerali).</summary>
+    Friend Enum eGeneraleB
+        Maximized = 0
+        LockFormResolution = 2
+        MoveRaster = II1001
+    End Enum
+
+    ''' <summary>Indici di ParColor della categoria generale usati per i nuovi elementi.</summary>
+    Friend Enum eGeneraleC
+        ZdColor = 2
+        ZdColorS = 15
+        BaColor = 18
+        BaColorRes = 1
+        BaColorMRes = 12
+        BaColorResS = 13
+        BaColorMResS = 14
+    End Enum
+
+    ''' <summary>Colori dei nuovi tipi di terreno (ideg1-4) e delle nuove zone di distacco (indacc, indmo), ParColor della categoria generale.</summary>
+    Friend Enum colpar
+        indacc = 2
+        indmo = 15
+        ideg1 = 43
+        ideg2 = 44
+        ideg3 = 45
+        ideg4 = 46
+    End Enum
+
+    Friend NotInheritable Class JJ
+        ''' <summary>Indici di ParColor della categoria generale.</summary>
+        Friend Enum JXR
+            COLORI_SEZIONE_DEFAULT = 18
+        End Enum
+    End Class
+
+    ''' <summary>
+    ''' Tipologia di relazione, ParInteger(0) delle opzioni della relazione: personalizzata, estesa, ridotta.
+    ''' </summary>
+    Friend Enum TipoRelParametri
+        Custom = 0
+        Default3 = 1
+        Default4 = 2
+    End Enum
+
     Friend Enum TipoSelezioneTriangolo
         VerticiInclusi = 0
         BaricentroIncluso = 1

@@ -46,7 +46,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.Nessuno
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -88,7 +88,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = True
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.Nessuno
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -129,7 +129,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = True
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.Nessuno
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -169,7 +169,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = True
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.Nessuno
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -211,7 +211,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiTri
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -251,7 +251,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiTri
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -291,7 +291,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiTri
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -332,7 +332,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiIso
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -372,7 +372,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiIso
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -412,7 +412,7 @@ Friend Class OpzDisegno3D
         Opz.VelocitaIniziale = False
         Opz.Traiettorie = False
         Opz.TraiettorieTesto = False
-        Opz.Versante = Module1.DisegnoVersante.TipoTerreno
+        Opz.Versante = Module1Glob.DisegnoVersante.TipoTerreno
         Opz.RisultatiVersante = DisegnoRisultatiVersante.RisultatiIso
         Opz.VersanteBordi = True
         Opz.VersanteSfumato = False
@@ -469,7 +469,7 @@ Friend Class OpzDisegno3D
     Friend Property VelocitaIniziale() As Boolean
     Friend Property Traiettorie() As Boolean
     Friend Property TraiettorieTesto() As Boolean
-    Friend Property Versante() As Module1.DisegnoVersante
+    Friend Property Versante() As Module1Glob.DisegnoVersante
     Friend Property RisultatiVersante() As DisegnoRisultatiVersante
     Friend Property VersanteBordi() As Boolean
     Friend Property VersanteSfumato() As Boolean
@@ -513,7 +513,7 @@ Friend Class OpzDisegno3D
         VelocitaIniziale = True
         Traiettorie = True
         TraiettorieTesto = True
-        Versante = Module1.DisegnoVersante.TipoTerreno
+        Versante = Module1Glob.DisegnoVersante.TipoTerreno
         RisultatiVersante = DisegnoRisultatiVersante.Nessuno
         VersanteBordi = True
         VersanteSfumato = False

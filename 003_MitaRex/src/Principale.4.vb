@@ -7,21 +7,6 @@ Imports MideVan
 Partial Public Class Principale
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents c_tablat_dat As System.Windows.Forms.TabPage
-    Friend WithEvents c_pancol_dat As MideVan.CtrPanColonna
-    Friend WithEvents c_tablat_ana As System.Windows.Forms.TabPage
-    Friend WithEvents c_pancol_ana As MideVan.CtrPanColonna
-    Friend WithEvents c_tablat_dis As System.Windows.Forms.TabPage
-    Friend WithEvents c_pancol_dis As MideVan.CtrPanColonna
-    Friend WithEvents c_menu As System.Windows.Forms.MenuStrip
-    Friend WithEvents c_tool As System.Windows.Forms.ToolStrip
-    Friend WithEvents c_tablat_sel As System.Windows.Forms.TabPage
-    Friend WithEvents c_pancol_sel As MideVan.CtrPanColonna
-    Friend WithEvents c_tablat_bar As System.Windows.Forms.TabPage
-    Friend WithEvents c_pancol_bar As MideVan.CtrPanColonna
-    Friend WithEvents c_bar_mod As MideVan.CtrGriStringhe
-    Friend WithEvents c_pancol_ril As MideVan.CtrPanColonna
-    Friend WithEvents c_pancol_sez As MideVan.CtrPanColonna
 
     ''' <summary>
     ''' Starts True and is set to False only at the end of New, so everything done before that runs
@@ -35,20 +20,6 @@ Partial Public Class Principale
     ''' </summary>
     Dim m_wsold As FormWindowState = Me.WindowState
 
-#Region "Elementi grafici"
-
-    Private WithEvents m_of_pu3 As FormPunto3D
-    Private WithEvents m_of_pm3 As FormPunti3D
-    Private WithEvents m_of_tp3 As FormTriangolo3D
-    Private WithEvents m_of_tra As FormTraiettorie
-    Private WithEvents m_of_bar As FormBarriere
-    Private WithEvents m_of_imp As FormRilevati
-    Private WithEvents m_of_sez As FormSezioni
-    Private WithEvents m_of_pro As FormProfilo
-    Private WithEvents m_of_map As FormMappe
-
-#End Region 'Elementi grafici
-
 #Region "Punto di inzio del programma"
 
     Public Sub New()
@@ -57,7 +28,7 @@ Partial Public Class Principale
         InitializeComponent()
 
         ' Set after InitializeComponent so it overrides the designer's window state.
-        If g_dp.ParGlo(0).ParBoolean(ParGloB.Maximized) Then
+        If g_dp.ParGlo(0).ParBoolean(eGeneraleB.Maximized) Then
             WindowState = FormWindowState.Maximized
         End If
         ' Width is set first, then anchored left and right, so the 6-pixel gap to the tab edge
@@ -98,7 +69,7 @@ Partial Public Class Principale
 
         m_DisattivaEvento = False
         'faccio rimanere la videata attiva anche se con risoluzione diversa 1024x768
-        If g_dp.ParGlo(0).ParBoolean(ParGloB.LockFormResolution) Then
+        If g_dp.ParGlo(0).ParBoolean(eGeneraleB.LockFormResolution) Then
             ' 96 is the standard Windows base DPI, used as the reference for scaling.
             WGui.ScalaFontDpi(Me, 96)
         End If

@@ -12,15 +12,5 @@ Partial Public Class Principale
 
     Friend WithEvents c_bar_mod As MideVan.CtrGriStringhe
 
-#Region "Variabili private"
-    ''' <summary>
-    ''' Defaults to False until assigned.
-    ''' </summary>
-    Private m_DisattivaEvento As Boolean
-    ''' <summary>
-    ''' Defaults to FormWindowState.Normal, the zero value of the enumeration, until assigned.
-    ''' </summary>
-    Private m_wsold As FormWindowState
-#End Region
 
 End Class

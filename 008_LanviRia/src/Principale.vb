@@ -18,7 +18,7 @@ Public Class Principale
         m_DisattivaEvento = False
         ' This runs after events are re-enabled, and only when the global parameter is set. 96 is
         ' passed as the reference DPI.
-        If g_dp.ParGlo(0).ParBoolean(2) Then ScalaFontDpi(Me, 96)
+        If g_dp.ParGlo(0).ParBoolean(2) Then WGui.ScalaFontDpi(Me, 96)
     End Sub
 
     Private Sub CtrImposta()

@@ -92,13 +92,13 @@ Module Relazione
 
         Dim umsis0 As New UMisSistema
         With umsis0
-            .set_IndiceUnita(UMis.Dimensione.Energia, 1)
-            .set_IndiceUnita(UMis.Dimensione.Massa, 1)
-            .set_IndiceUnita(UMis.Dimensione.Tempo, 1)
-            .set_IndiceUnita(UMis.Dimensione.Lunghezza, 2)
-            .set_IndiceUnita(UMis.Dimensione.Quota, 1)
-            .set_IndiceUnita(UMis.Dimensione.Velocita, 1)
-            .set_IndiceUnita(UMis.Dimensione.Traiettorie, 1)
+            .IndiceUnita(UMis.Dimensione.Energia) = 1
+            .IndiceUnita(UMis.Dimensione.Massa) = 1
+            .IndiceUnita(UMis.Dimensione.Tempo) = 1
+            .IndiceUnita(UMis.Dimensione.Lunghezza) = 2
+            .IndiceUnita(UMis.Dimensione.Quota) = 1
+            .IndiceUnita(UMis.Dimensione.Velocita) = 1
+            .IndiceUnita(UMis.Dimensione.Traiettorie) = 1
         End With
 
 
@@ -115,13 +115,13 @@ Module Relazione
 
         Dim umsis0 As New UMisSistema
         With umsis0
-            .set_IndiceUnita(UMis.Dimensione.Energia, 1)
-            .set_IndiceUnita(UMis.Dimensione.Massa, 1)
-            .set_IndiceUnita(UMis.Dimensione.Tempo, 1)
-            .set_IndiceUnita(UMis.Dimensione.Lunghezza, 2)
-            .set_IndiceUnita(UMis.Dimensione.Quota, 1)
-            .set_IndiceUnita(UMis.Dimensione.Velocita, 1)
-            .set_IndiceUnita(UMis.Dimensione.Traiettorie, 1)
+            .IndiceUnita(UMis.Dimensione.Energia) = 1
+            .IndiceUnita(UMis.Dimensione.Massa) = 1
+            .IndiceUnita(UMis.Dimensione.Tempo) = 1
+            .IndiceUnita(UMis.Dimensione.Lunghezza) = 2
+            .IndiceUnita(UMis.Dimensione.Quota) = 1
+            .IndiceUnita(UMis.Dimensione.Velocita) = 1
+            .IndiceUnita(UMis.Dimensione.Traiettorie) = 1
         End With
 
         Dim rel As RelRelazione

@@ -71,6 +71,9 @@ Partial Public NotInheritable Class Cad
       CorpoCaratterePerAdattarsiMigliorAlBox = Ridimensiona
       TrasparenteRidimensionaInfChi = Ridimensiona
       SoloTaglia = DimensioniBaseAltezza
+      AdattaEntrambi = Ridimensiona
+      AdattaAltezza = Riduci
+      AllineaTestoBoxNonRuotato = Nessuno
    End Enum
 
    '  Come si leggono le dimensioni (altezze, spessori) di uno stile
@@ -83,6 +86,9 @@ Partial Public NotInheritable Class Cad
       Npagina = Riferimento
       Orizzontali = Riferimento
       Fisiche = Assolute
+      Annotazione = Riferimento
+      IndipendentiNonCostanti = Riferimento
+      FattoreScalaPerScala = Assolute
    End Enum
 
    ''' <summary>

@@ -88,6 +88,9 @@ End Class
       StileMotivoColore = Motivo
       MotivoSfondo = Motivo
       Immagine = Piastrella
+      Tinta = Solido
+      CampinoTinta = Solido
+      Continuo = Solido
    End Enum
 
    Public Enum StileMotivo
@@ -107,6 +110,7 @@ End Class
       LineaEstesa = Orizzontale
       Diagramma = Orizzontale
       Motivo2 = Diagonale
+      Obliquo45 = Diagonale
       Tratteggio_1 = Diagonale
       TratteggioAlternato = DiagonaleInversa
       LineaIncrociata = Incrociato

@@ -16,6 +16,8 @@ Public Class CtrMiniCad
       Normali
       '  altri nomi con cui i programmi chiamano gli stessi valori
       ManualeFisicoChiusi = Normali
+      Tutti = Normali
+      OffsetXY = Normali
    End Enum
 
    Public Class ISCadMouseEventArgs

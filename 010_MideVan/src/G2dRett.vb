@@ -39,6 +39,13 @@
       End Get
    End Property
 
+   '  Lunghezza della diagonale (0 per il rettangolo nullo)
+   Public ReadOnly Property Diagonale As Double
+      Get
+         Return Math.Sqrt(Base * Base + Altezza * Altezza)
+      End Get
+   End Property
+
    '  Altezza (0 per il rettangolo nullo)
    Public ReadOnly Property Altezza As Double
       Get

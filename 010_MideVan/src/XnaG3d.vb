@@ -152,6 +152,8 @@ Public Class XnaEleTesto2D
     Public Property Testo As XnaStringa
     Public Property ColoreTesto As XColor = XColor.Black
     Public Property ColoreSfondoTesto As XColor = XColor.Transparent
+    '  posizione del testo rispetto al punto (tenuta, il disegno GDI+ scrive il testo sopra il punto)
+    Public Property Allineamento As G2d.Allineamento = G2d.Allineamento.SopraCentro
     Private ReadOnly m_scala As Single
 
     Public Sub New(ByVal p As G3dPunto, ByVal testo As String, ByVal scala As Single, Optional ByVal idRif As String = "")
@@ -201,6 +203,39 @@ Public Class XnaEleTesto2DCangiante
             Return Periodo > 0.0R OrElse MyBase.Animato
         End Get
     End Property
+
+End Class
+
+''' <summary>
+''' Immagine 2D (per esempio una legenda) posta su un angolo della vista: l'angolo AllineamentoImmagine
+''' dell'immagine va sull'angolo AllineamentoVista, spostato di Dx, Dy pixel. L'immagine e' la texture
+''' di nome NomeTexture (XnaTexture2dAggiungi); come le altre texture e' tenuta, non disegnata.
+''' </summary>
+Public Class XnaEleTexture2D
+    Inherits XnaElemento
+
+    Public Property AllineamentoVista As G2d.Allineamento
+    Public Property AllineamentoImmagine As G2d.Allineamento
+    Public Property Dx As Integer
+    Public Property Dy As Integer
+    Public Property Larghezza As Integer?
+    Public Property Altezza As Integer?
+    Public Property NomeTexture As String
+
+    Public Sub New(ByVal allVista As G2d.Allineamento, ByVal allImmagine As G2d.Allineamento, ByVal dx As Integer, ByVal dy As Integer,
+                   ByVal larghezza As Integer?, ByVal altezza As Integer?, ByVal nomeTexture As String, Optional ByVal idRif As String = "")
+        MyBase.New(idRif)
+        AllineamentoVista = allVista
+        AllineamentoImmagine = allImmagine
+        Me.Dx = dx
+        Me.Dy = dy
+        Me.Larghezza = larghezza
+        Me.Altezza = altezza
+        Me.NomeTexture = nomeTexture
+    End Sub
+
+    Friend Overrides Sub Primitive(ByVal ctr As CtrMiniXna, ByVal t As Double, ByVal dt As Double, ByVal lista As XnaPrimitive)
+    End Sub
 
 End Class
 
