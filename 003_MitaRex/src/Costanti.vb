@@ -30,6 +30,39 @@ Module Costanti
         Friend Const gn As Double = 9.80665
     End Class
 
+    ''' <summary>Opzioni generali (ParBoolean di ParGlo(0)) lette dalle finestre dei risultati.</summary>
+    Friend Enum enum_ParGeo As Integer
+        PxTuttaLaSchermata = 1
+        PxScalare125 = 2
+    End Enum
+
+    Friend NotInheritable Class ParametriGenerali
+        ''' <summary>Indici di ParBoolean di ParGlo(0): luci della vista 3D per versante, barriere, sezioni, selezioni; elementi disattivi non disegnati.</summary>
+        Friend Enum NumeroParametriBooleani As Integer
+            lucdis_ver = 5
+            lucdis_bar = 6
+            lucdis_sez = 7
+            lucdis_sel = 8
+            disegna_dis = 14
+        End Enum
+    End Class
+
+    ''' <summary>Energia di un masso: cinetica da velocita' [m/s] e massa [kg].</summary>
+    Friend NotInheritable Class NEnergia
+        Friend Enum Tipo
+            Cinetica
+        End Enum
+        Private ReadOnly m_j As Double
+        Friend Sub New(ByVal v As Double, ByVal m As Double, ByVal t As Tipo)
+            m_j = 0.5 * m * v * v
+        End Sub
+        Friend ReadOnly Property Kilojoule As Double
+            Get
+                Return m_j / 1000.0
+            End Get
+        End Property
+    End Class
+
     Friend Const DIM_IMM_480 As Integer = 480
     Friend Const DIM_IMM_320 As Integer = 320
     Friend Const LARG_IMM_LIN As Double = 16.5

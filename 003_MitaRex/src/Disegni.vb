@@ -1287,16 +1287,16 @@ Module Disegni
 #Region "D3D - piani e cilindri"
     Public Sub d3D_spezzata2d(ByVal db As DBGeoMassi, ByVal iele As List(Of XnaElemento), ByVal aluc As Boolean)
         ' At least two vertices are needed to form a wall.
-        If (db.se2_s2d_nro < 2) Then Return
+        If (db.se2_l2d_nve(0) < 2) Then Return
         Dim z1, z2 As Double
         ' z2 receives the lowest and z1 the highest slope height, so the wall spans the full
         ' height of the slope.
         db.ve3_z_minmax(z2, z1)
-        Dim pe0 As New G3dPolilinea(db.se2_s2d_nro)
-        Dim pe1 As New G3dPolilinea(db.se2_s2d_nro)
-        For i As Integer = 0 To db.se2_s2d_nro - 1
-            pe0.Vertice(i) = New G3dPunto(db.se2_s2d_xver(i), db.se2_s2d_yver(i), z2)
-            pe1.Vertice(i) = New G3dPunto(db.se2_s2d_xver(i), db.se2_s2d_yver(i), z1)
+        Dim pe0 As New G3dPolilinea(db.se2_l2d_nve(0))
+        Dim pe1 As New G3dPolilinea(db.se2_l2d_nve(0))
+        For i As Integer = 0 To db.se2_l2d_nve(0) - 1
+            pe0.Vertice(i) = New G3dPunto(db.se2_l2d_xver(0, i), db.se2_l2d_yver(0, i), z2)
+            pe1.Vertice(i) = New G3dPunto(db.se2_l2d_xver(0, i), db.se2_l2d_yver(0, i), z1)
         Next
         Dim c As Microsoft.Xna.Framework.Color
         Dim col As System.Drawing.Color = g_dp.ParGlo(Pgl.R0).ParColor(7)
@@ -1312,17 +1312,17 @@ Module Disegni
     Public Sub d3D_cilindro2d(ByVal db As DBGeoMassi, ByVal iele As List(Of XnaElemento), ByVal aluc As Boolean)
         ' The closed wall needs at least three vertices. One extra slot repeats vertex 0 to close
         ' the loop.
-        If (db.se2_c2d_nro < 3) Then Return
+        If (db.se2_a2d_nve(0) < 3) Then Return
         Dim z1, z2 As Double
         db.ve3_z_minmax(z2, z1)
-        Dim pe0 As New G3dPolilinea(db.se2_c2d_nro + 1)
-        Dim pe1 As New G3dPolilinea(db.se2_c2d_nro + 1)
-        For i As Integer = 0 To db.se2_c2d_nro - 1
-            pe0.Vertice(i) = New G3dPunto(db.se2_c2d_xver(i), db.se2_c2d_yver(i), z2)
-            pe1.Vertice(i) = New G3dPunto(db.se2_c2d_xver(i), db.se2_c2d_yver(i), z1)
+        Dim pe0 As New G3dPolilinea(db.se2_a2d_nve(0) + 1)
+        Dim pe1 As New G3dPolilinea(db.se2_a2d_nve(0) + 1)
+        For i As Integer = 0 To db.se2_a2d_nve(0) - 1
+            pe0.Vertice(i) = New G3dPunto(db.se2_a2d_xver(0, i), db.se2_a2d_yver(0, i), z2)
+            pe1.Vertice(i) = New G3dPunto(db.se2_a2d_xver(0, i), db.se2_a2d_yver(0, i), z1)
         Next
-        pe0.Vertice(db.se2_c2d_nro) = New G3dPunto(db.se2_c2d_xver(0), db.se2_c2d_yver(0), z2)
-        pe1.Vertice(db.se2_c2d_nro) = New G3dPunto(db.se2_c2d_xver(0), db.se2_c2d_yver(0), z1)
+        pe0.Vertice(db.se2_a2d_nve(0)) = New G3dPunto(db.se2_a2d_xver(0, 0), db.se2_a2d_yver(0, 0), z2)
+        pe1.Vertice(db.se2_a2d_nve(0)) = New G3dPunto(db.se2_a2d_xver(0, 0), db.se2_a2d_yver(0, 0), z1)
 
         Dim c As Microsoft.Xna.Framework.Color
         Dim col As System.Drawing.Color = g_dp.ParGlo(Pgl.R0).ParColor(7)

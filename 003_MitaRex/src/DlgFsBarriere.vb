@@ -76,16 +76,16 @@ Public Class DlgFsBarriere
 
         ' Shows the current g_db values. The constructor runs this after BackupCrea, so the
         ' controls and the backup start out equal.
-        c_bar_fs_grt.NumValore = g_db.ba2_fs_grt
+        c_bar_fs_grt.NumValore = g_db.ba2_fsb_dp(0)
 
-        c_bar_fs_gdb.NumValore = g_db.ba2_fs_gdb
-        c_bar_fs_gvb.NumValore = g_db.ba2_fs_gvb
-        c_bar_fs_gpb.NumValore = g_db.ba2_fs_gpb
-        c_bar_fs_gmo.NumValore = g_db.ba2_fs_gmo
-        c_bar_fs_gei.NumValore = g_db.ba2_fs_gei
+        c_bar_fs_gdb.NumValore = g_db.ba2_fsb_rb(0)
+        c_bar_fs_gvb.NumValore = g_db.ba2_fsb_vo(0)
+        c_bar_fs_gpb.NumValore = g_db.ba2_fsb_ga(0)
+        c_bar_fs_gmo.NumValore = g_db.ba2_fsb_tr(0)
+        c_bar_fs_gei.NumValore = g_db.ba2_fsb_r(0)
 
-        c_bar_fs_gba.NumValore = g_db.ba2_fs_gba
-        c_bar_fs_gbr.NumValore = g_db.ba2_fs_gbr
+        c_bar_fs_gba.NumValore = g_db.ba2_fsb_h(0)
+        c_bar_fs_gbr.NumValore = g_db.ba2_fsb_e(0)
 
     End Sub
 
@@ -140,27 +140,27 @@ Public Class DlgFsBarriere
     Private Sub BackupCrea()
         ' Must run before m_DisattivaEvento is cleared. After that, any edit overwrites g_db and
         ' the opening values would be lost.
-        ba2_fs_grt = g_db.ba2_fs_grt
-        ba2_fs_gdb = g_db.ba2_fs_gdb
-        ba2_fs_gvb = g_db.ba2_fs_gvb
-        ba2_fs_gpb = g_db.ba2_fs_gpb
-        ba2_fs_gmo = g_db.ba2_fs_gmo
-        ba2_fs_gei = g_db.ba2_fs_gei
-        ba2_fs_gba = g_db.ba2_fs_gba
-        ba2_fs_gbr = g_db.ba2_fs_gbr
+        ba2_fs_grt = g_db.ba2_fsb_dp(0)
+        ba2_fs_gdb = g_db.ba2_fsb_rb(0)
+        ba2_fs_gvb = g_db.ba2_fsb_vo(0)
+        ba2_fs_gpb = g_db.ba2_fsb_ga(0)
+        ba2_fs_gmo = g_db.ba2_fsb_tr(0)
+        ba2_fs_gei = g_db.ba2_fsb_r(0)
+        ba2_fs_gba = g_db.ba2_fsb_h(0)
+        ba2_fs_gbr = g_db.ba2_fsb_e(0)
     End Sub
 
     '' --------------------------------------------------------------------------------
     '' --------------------------------------------------------------------------------
     Private Sub BackupRipristina()
-        g_db.ba2_fs_grt = ba2_fs_grt
-        g_db.ba2_fs_gdb = ba2_fs_gdb
-        g_db.ba2_fs_gvb = ba2_fs_gvb
-        g_db.ba2_fs_gpb = ba2_fs_gpb
-        g_db.ba2_fs_gmo = ba2_fs_gmo
-        g_db.ba2_fs_gei = ba2_fs_gei
-        g_db.ba2_fs_gba = ba2_fs_gba
-        g_db.ba2_fs_gbr = ba2_fs_gbr
+        g_db.ba2_fsb_dp(0) = ba2_fs_grt
+        g_db.ba2_fsb_rb(0) = ba2_fs_gdb
+        g_db.ba2_fsb_vo(0) = ba2_fs_gvb
+        g_db.ba2_fsb_ga(0) = ba2_fs_gpb
+        g_db.ba2_fsb_tr(0) = ba2_fs_gmo
+        g_db.ba2_fsb_r(0) = ba2_fs_gei
+        g_db.ba2_fsb_h(0) = ba2_fs_gba
+        g_db.ba2_fsb_e(0) = ba2_fs_gbr
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -182,7 +182,7 @@ Public Class DlgFsBarriere
 
         ' Writes into g_db on every accepted change, not on OK. Other code reading g_db while the
         ' dialog is open sees the edited value.
-        g_db.ba2_fs_grt = c_bar_fs_grt.NumValore
+        g_db.ba2_fsb_dp(0) = c_bar_fs_grt.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -199,7 +199,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gdb_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gdb.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gdb = c_bar_fs_gdb.NumValore
+        g_db.ba2_fsb_rb(0) = c_bar_fs_gdb.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -216,7 +216,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gvb_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gvb.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gvb = c_bar_fs_gvb.NumValore
+        g_db.ba2_fsb_vo(0) = c_bar_fs_gvb.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -233,7 +233,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gpb_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gpb.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gpb = c_bar_fs_gpb.NumValore
+        g_db.ba2_fsb_ga(0) = c_bar_fs_gpb.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -250,7 +250,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gmo_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gmo.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gmo = c_bar_fs_gmo.NumValore
+        g_db.ba2_fsb_tr(0) = c_bar_fs_gmo.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -267,7 +267,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gei_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gei.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gei = c_bar_fs_gei.NumValore
+        g_db.ba2_fsb_r(0) = c_bar_fs_gei.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -284,7 +284,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gba_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gba.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gba = c_bar_fs_gba.NumValore
+        g_db.ba2_fsb_h(0) = c_bar_fs_gba.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------
@@ -301,7 +301,7 @@ Public Class DlgFsBarriere
     Private Sub c_bar_fs_gbr_ISNumTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_bar_fs_gbr.ISNumTextChanged
         If m_DisattivaEvento = True Then Exit Sub
 
-        g_db.ba2_fs_gbr = c_bar_fs_gbr.NumValore
+        g_db.ba2_fsb_e(0) = c_bar_fs_gbr.NumValore
     End Sub
 
     '' --------------------------------------------------------------------------------

@@ -74,13 +74,13 @@ Public Class FormMappe
         c_map.MasOpzioniDisegnoIsolinee.ColoreMax = g_dp.ParGlo(0).ParColor(26)
 
         Dim dpr As New GeoCadutaMassi3D.DatiProfilo
-        Calcoli.ImpostaProfilo(g_db, dpr)
+        CalcoliGlob.ImpostaProfilo(g_db, dpr)
 
         Dim dte As New List(Of GeoCadutaMassi3D.DatiTerreno)
-        Calcoli.ImpostaTerreni(g_db, dte)
+        CalcoliGlob.ImpostaTerreni(g_db, dte)
 
         Dim listpunti As New List(Of GeoCadutaMassi3D.DatiPuntoDisgaggio)
-        Calcoli.ImpostaPuntiDisgaggio(g_db, listpunti, Fis.gn * 100)
+        CalcoliGlob.ImpostaPuntiDisgaggio(g_db, listpunti, Fis.gn * 100)
 
         c_map.MasImpostaDati(dpr, dte, listpunti, g_ri.cm2_da)
 

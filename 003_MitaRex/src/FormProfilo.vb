@@ -109,7 +109,7 @@ Public Class FormProfilo
         c_cad.CadLivelli.Attiva("Disegno")
 
         ' disegna i grafici dello schema
-        Disegni.DisegnaStabilitaPendio(c_cad, m_mod, m_dap, True, True, True, False, True, MideVan.Geo.MCalPendioEquLimite.CpTauMedio)
+        Disegni.DisegnaStabilitaPendio(c_cad.CadDisegno, m_mod, m_dap, True, True, True, False, True, MideVan.Geo.MCalPendioEquLimite.CpTauMedio)
 
         c_cad.CadSospendiDisegno = False
 

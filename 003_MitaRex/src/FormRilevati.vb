@@ -89,7 +89,7 @@ Public Class FormRilevati
         Dim m_youngc As GeoImpattiMassi.DatiYoungCls
         Dim s_terr_id As List(Of Integer)
         ''
-        Calcoli.ImpostaTerreni(g_db, s_terr)
+        CalcoliGlob.ImpostaTerreni(g_db, s_terr)
         ''
         m_kart = New GeoImpattiMassi.DatiKarTerreno(g_db.rp2_dkt_n, g_db.rp2_dkt_y, g_db.rp2_dkt_e, g_db.rp2_dkt_es)
         ' The constructors take only the numeric values, so the active flag is set separately for

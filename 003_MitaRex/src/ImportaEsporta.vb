@@ -491,7 +491,7 @@ Friend Module ImportaEsporta
         ' Every type other than TipoDistacco.Punto is mapped to an areal zone.
         Select Case db.zd2_tipo(izd)
             Case Is = TipoDistacco.Punto
-                dz2.Tipo = EstGeoMassiDatiDisgaggio2D.TipoArea.Punto
+                dz2.Tipo = EstGeoMassiDatiDisgaggio2D.TipoArea.Puntuale
             Case Else
                 dz2.Tipo = EstGeoMassiDatiDisgaggio2D.TipoArea.Areale
         End Select

@@ -268,7 +268,7 @@ Friend Class PrxEspShpMulti
     End Sub
 
     Friend Sub Esegui(ByVal ies As IMsgEsecuzione)
-        EsportaDatiShpMulti(m_db, m_ri, m_nf, ies.MsgAscoltatore)
+        ImportaEsportaGlob.EsportaDatiShpMulti(m_db, m_ri, m_nf, ies.MsgAscoltatore)
     End Sub
 End Class
 

@@ -192,3 +192,37 @@ Friend NotInheritable Class DatiXyzAsc
 End Class
 
 #End Region
+
+Friend Class PrxEliminaTriangoliPoligono
+
+    Private m_db As DBGeoMassi
+    Private m_pol As G2dPoligono
+    Private m_trint As Boolean
+    Private m_tass As TipoSelezioneTriangolo
+
+    Friend Sub New(ByVal db As DBGeoMassi, ByVal pol As G2dPoligono, ByVal trint As Boolean, ByVal tass As TipoSelezioneTriangolo)
+        m_db = db
+        m_pol = pol
+        m_trint = trint
+        m_tass = tass
+    End Sub
+
+    Friend Sub Esegui(ByVal ies As IMsgEsecuzione)
+        m_db.db3_elimina_triangoli_per_poligono(m_pol, m_trint, m_tass, ies)
+    End Sub
+End Class
+
+Friend Class PrxEliminaVerticiPerZmin
+
+    Private m_db As DBGeoMassi
+    Private m_z As Double
+
+    Friend Sub New(ByVal db As DBGeoMassi, ByVal z As Double)
+        m_db = db
+        m_z = z
+    End Sub
+
+    Friend Sub Esegui(ByVal ies As IMsgEsecuzione)
+        m_db.db3_elimina_triangoli_per_zinf(m_z, ies)
+    End Sub
+End Class

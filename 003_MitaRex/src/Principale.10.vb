@@ -236,9 +236,9 @@ Partial Public Class Principale
         c_p2d_y1.NumValore = g_db.se2_p2d_y1
 
 
-        ' se2_s2d_xver and se2_s2d_yver must hold at least se2_s2d_nro entries.
-        c_s2d.GriNumRig = g_db.se2_s2d_nro
-        For kp = 0 To g_db.se2_s2d_nro - 1
+        ' se2_l2d_xver and se2_l2d_yver must hold at least se2_l2d_nve(0) entries in row 0.
+        c_s2d.GriNumRig = g_db.se2_l2d_nve(0)
+        For kp = 0 To g_db.se2_l2d_nve(0) - 1
             c_s2d.GriTitoloRighe(kp).Titolo = String.Format("{0}", kp + 1)
             ' The comparison ignores case, so "EN" counts as English. Any other code, including
             ' "en-US", gets the Italian label.
@@ -247,20 +247,20 @@ Partial Public Class Principale
             Else
                 c_s2d.GriTitoloRighe(kp).Descrizione = String.Format("Vertice {0}", kp + 1)
             End If
-            c_s2d.GriValoreNumero(kp, 0) = g_db.se2_s2d_xver(kp)
-            c_s2d.GriValoreNumero(kp, 1) = g_db.se2_s2d_yver(kp)
+            c_s2d.GriValoreNumero(kp, 0) = g_db.se2_l2d_xver(0, kp)
+            c_s2d.GriValoreNumero(kp, 1) = g_db.se2_l2d_yver(0, kp)
         Next
-        ' se2_c2d_xver and se2_c2d_yver must hold at least se2_c2d_nro entries.
-        c_c2d.GriNumRig = g_db.se2_c2d_nro
-        For ks = 0 To g_db.se2_c2d_nro - 1
+        ' se2_a2d_xver and se2_a2d_yver must hold at least se2_a2d_nve(0) entries in row 0.
+        c_c2d.GriNumRig = g_db.se2_a2d_nve(0)
+        For ks = 0 To g_db.se2_a2d_nve(0) - 1
             c_c2d.GriTitoloRighe(ks).Titolo = String.Format("{0}", ks + 1)
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 c_c2d.GriTitoloRighe(ks).Descrizione = String.Format("Vertex {0}", ks + 1)
             Else
                 c_c2d.GriTitoloRighe(ks).Descrizione = String.Format("Vertice {0}", ks + 1)
             End If
-            c_c2d.GriValoreNumero(ks, 0) = g_db.se2_c2d_xver(ks)
-            c_c2d.GriValoreNumero(ks, 1) = g_db.se2_c2d_yver(ks)
+            c_c2d.GriValoreNumero(ks, 0) = g_db.se2_a2d_xver(0, ks)
+            c_c2d.GriValoreNumero(ks, 1) = g_db.se2_a2d_yver(0, ks)
         Next
     End Sub
 

@@ -159,7 +159,7 @@ Partial Public Class Principale
             Dim ffesbgtmsg As New FrmMsgEsecuzioneBgt
             With ffesbgtmsg
                 .MsgOpzioniChiusura = FrmMsgEsecuzioneBgt.OpzioniChiusura.SemprePossibile
-                .MsgFunzioneAvvio = AddressOf Calcoli.esegui_calcolo
+                .MsgFunzioneAvvio = Sub(ies As IMsgEsecuzione) CalcoliGlob.calcola_traiettorie(g_db, g_ri, ies)
                 .MsgMostraMessaggi = True
                 .TopMost = True
                 .BringToFront()

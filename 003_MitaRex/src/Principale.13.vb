@@ -28,7 +28,7 @@ Partial Public Class Principale
             m_geo = ImportaEsporta.CreaModelloPendio2D(g_db, dapia, False)
 
             'disegna
-            Disegni.DisegnaStabilitaPendio(o_cad, m_geo, Nothing, True, False, False, False, False)
+            Disegni.DisegnaStabilitaPendio(o_cad, m_geo, Nothing, True, False, False, False, False, MideVan.Geo.MCalPendioEquLimite.Nessuno)
 
             'salva
             g_dp.ProgSalvaDXF(c_salvafile, o_cad, o_opz)
@@ -90,7 +90,7 @@ Partial Public Class Principale
         Dim m_pol As G2dPoligono
 
         'controlla numero punti poligono selezione
-        If g_db.se2_c2d_nro < 3 Then
+        If g_db.se2_a2d_nve(0) < 3 Then
             ' A selection polygon needs at least 3 points to enclose an area.
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Please define a cylinder with a polygonal section having at least 3 points.", g_dp.TitoloProg, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
@@ -124,7 +124,7 @@ Partial Public Class Principale
         'mostra form
         If o_for.ShowDialog = DialogResult.OK Then
             'legge poligono
-            m_pol = g_db.se3_c2d_poligono2d_()
+            m_pol = g_db.se3_a2d_poligono2d_(0)
             ' The selection polygon is set counterclockwise before use, whatever order its points
             ' were entered in.
             m_pol.Antiorario = True
@@ -167,7 +167,7 @@ Partial Public Class Principale
         Dim m_z As Double
 
         'controlla numero punti poligono selezione
-        If g_db.se2_c2d_nro < 3 Then
+        If g_db.se2_a2d_nve(0) < 3 Then
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Please define a cylinder with a polygonal section having at least 3 points.", g_dp.TitoloProg, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             Else
@@ -193,7 +193,7 @@ Partial Public Class Principale
         'mostra form
         If o_for.ShowDialog = DialogResult.OK Then
             'legge poligono
-            m_pol = g_db.se3_c2d_poligono2d_()
+            m_pol = g_db.se3_a2d_poligono2d_(0)
             m_pol.Antiorario = True
 
             'traslazione coordinate
@@ -224,7 +224,7 @@ Partial Public Class Principale
         Dim m_z As Double?
 
         'controlla numero punti poligono selezione
-        If g_db.se2_c2d_nro < 3 Then
+        If g_db.se2_a2d_nve(0) < 3 Then
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Please define a cylinder with a polygonal section having at least 3 points.", g_dp.TitoloProg, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             Else
@@ -250,7 +250,7 @@ Partial Public Class Principale
         'mostra form
         If o_for.ShowDialog = DialogResult.OK Then
             'legge poligono
-            m_pol = g_db.se3_c2d_poligono2d_()
+            m_pol = g_db.se3_a2d_poligono2d_(0)
             m_pol.Antiorario = True
 
             'assegnazione coordinate
@@ -285,7 +285,7 @@ Partial Public Class Principale
         Dim o_msg As FrmMsgEsecuzioneBgt
 
         'controlla numero punti poligono selezione
-        If g_db.se2_c2d_nro < 3 Then
+        If g_db.se2_a2d_nve(0) < 3 Then
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Please define a cylinder with a polygonal section having at least 3 points.", g_dp.TitoloProg, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Warning)
             Else
@@ -312,7 +312,7 @@ Partial Public Class Principale
         'mostra form
         If o_for.ShowDialog = DialogResult.OK Then
             'legge poligono
-            m_pol = g_db.se3_c2d_poligono2d_()
+            m_pol = g_db.se3_a2d_poligono2d_(0)
             m_pol.Antiorario = True
 
             'crea funzione

@@ -125,8 +125,8 @@ Partial Public Class Principale
                     With Me.c_s2d
                         Dim ind As Integer = .GriSelRig
                         If ind >= 0 Then
-                            g_db.se2_s2d_xver(ind) = Me.m_of_pu3.PuntoX
-                            g_db.se2_s2d_yver(ind) = Me.m_of_pu3.PuntoY
+                            g_db.se2_l2d_xver(0, ind) = Me.m_of_pu3.PuntoX
+                            g_db.se2_l2d_yver(0, ind) = Me.m_of_pu3.PuntoY
                             dati_cad_var = True
                         End If
                     End With
@@ -134,8 +134,8 @@ Partial Public Class Principale
                     With Me.c_c2d
                         Dim ind As Integer = .GriSelRig
                         If ind >= 0 Then
-                            g_db.se2_c2d_xver(ind) = Me.m_of_pu3.PuntoX
-                            g_db.se2_c2d_yver(ind) = Me.m_of_pu3.PuntoY
+                            g_db.se2_a2d_xver(0, ind) = Me.m_of_pu3.PuntoX
+                            g_db.se2_a2d_yver(0, ind) = Me.m_of_pu3.PuntoY
                             dati_cad_var = True
                         End If
                     End With
@@ -250,19 +250,19 @@ Partial Public Class Principale
                     Dim ib As Integer
                     ' There is no minimum here, only a cap of 200. Closing with zero points sets
                     ' the count to 0.
-                    g_db.se2_s2d_nro = Math.Min(Me.m_of_pm3.NumeroPunti, 200)
-                    For ib = 0 To g_db.se2_s2d_nro - 1
-                        g_db.se2_s2d_xver(ib) = Me.m_of_pm3.PuntoX(ib)
-                        g_db.se2_s2d_yver(ib) = Me.m_of_pm3.PuntoY(ib)
+                    g_db.se2_l2d_nve(0) = Math.Min(Me.m_of_pm3.NumeroPunti, 200)
+                    For ib = 0 To g_db.se2_l2d_nve(0) - 1
+                        g_db.se2_l2d_xver(0, ib) = Me.m_of_pm3.PuntoX(ib)
+                        g_db.se2_l2d_yver(0, ib) = Me.m_of_pm3.PuntoY(ib)
                     Next
                     dati_cad_var = True
 
                 ElseIf Me.m_of_pm3.FunzioneForm = "cilindro_2d_pt" Then
                     Dim ib As Integer
-                    g_db.se2_c2d_nro = Math.Min(Me.m_of_pm3.NumeroPunti, 200)
-                    For ib = 0 To g_db.se2_c2d_nro - 1
-                        g_db.se2_c2d_xver(ib) = Me.m_of_pm3.PuntoX(ib)
-                        g_db.se2_c2d_yver(ib) = Me.m_of_pm3.PuntoY(ib)
+                    g_db.se2_a2d_nve(0) = Math.Min(Me.m_of_pm3.NumeroPunti, 200)
+                    For ib = 0 To g_db.se2_a2d_nve(0) - 1
+                        g_db.se2_a2d_xver(0, ib) = Me.m_of_pm3.PuntoX(ib)
+                        g_db.se2_a2d_yver(0, ib) = Me.m_of_pm3.PuntoY(ib)
                     Next
                     dati_cad_var = True
 

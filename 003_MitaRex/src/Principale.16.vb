@@ -482,7 +482,7 @@ Partial Public Class Principale
         If i >= g_db.ba2_npt(b) - 1 Then
             j = g_db.db3_aggiungi_punto_barriera(b)
         Else
-            j = g_db.db3_inserisci_punto_barriera(b, i + 1)
+            j = g_db.db3_inserisci_punto_barriera(b, i + 1, True)
         End If
         ' A return of 1 means the point limit was reached and nothing is refreshed. Any other
         ' value is taken as success.

@@ -320,8 +320,8 @@ Partial Public Class Principale
         With e
             Select Case .ICol
                 ' The polyline grid has only two columns (x, y). Other columns write nothing.
-                Case 0 : g_db.se2_s2d_xver(.IRig) = Me.c_s2d.GriValoreNumero(.IRig, .ICol)
-                Case 1 : g_db.se2_s2d_yver(.IRig) = Me.c_s2d.GriValoreNumero(.IRig, .ICol)
+                Case 0 : g_db.se2_l2d_xver(0, .IRig) = Me.c_s2d.GriValoreNumero(.IRig, .ICol)
+                Case 1 : g_db.se2_l2d_yver(0, .IRig) = Me.c_s2d.GriValoreNumero(.IRig, .ICol)
             End Select
         End With
         m_DisattivaEvento = True
@@ -331,7 +331,7 @@ Partial Public Class Principale
     Private Sub c_s2d_agg_Click(sender As System.Object, e As System.EventArgs) Handles c_s2d_agg.Click
         ' The vertex cap of 200 is checked here, before any change, rather than through a return
         ' code as for sections and landmarks.
-        If g_db.se2_s2d_nro >= 200 Then
+        If g_db.se2_l2d_nve(0) >= 200 Then
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Reached the maximum number of vertices.", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
@@ -350,9 +350,9 @@ Partial Public Class Principale
         ' With no row selected the vertex is appended at the end. Otherwise it is inserted at the
         ' selected row.
         If (i_sel < 0) Then        'Aggiungo
-            g_db.se3_s2d_aggiungi_vertice()
+            g_db.se3_l2d_aggiungi_vertice(0)
         Else                        'Inserisco
-            g_db.se3_s2d_inserisci_vertice(i_sel)
+            g_db.se3_l2d_inserisci_vertice(0, i_sel)
         End If
 
         m_DisattivaEvento = True
@@ -367,9 +367,9 @@ Partial Public Class Principale
         i_ris = Me.c_s2d.GriSelRig
         ' Same fallback: no valid selection removes the last vertex, and an empty polyline removes
         ' nothing.
-        If (i_ris < 0 OrElse i_ris >= g_db.se2_s2d_nro) Then i_ris = g_db.se2_s2d_nro - 1
+        If (i_ris < 0 OrElse i_ris >= g_db.se2_l2d_nve(0)) Then i_ris = g_db.se2_l2d_nve(0) - 1
         If (i_ris >= 0) Then
-            g_db.se3_s2d_elimina_vertice(i_ris)
+            g_db.se3_l2d_elimina_vertice(0, i_ris)
             m_DisattivaEvento = True
             CtrAggiornaSel()
             CtrDisegnaCad3D(False)
@@ -387,7 +387,7 @@ Partial Public Class Principale
         End If
 
         ' All polyline vertices are removed only after the user confirms.
-        g_db.se3_s2d_svuota_vertici()
+        g_db.se3_l2d_svuota_vertici(0)
         m_DisattivaEvento = True
         CtrAggiornaSel()
         CtrDisegnaCad3D(False)
@@ -405,7 +405,7 @@ Partial Public Class Principale
             Exit Sub
         End If
         ' The selected vertex is passed with z at 0, since the polyline is stored only in plan.
-        OFApriSceltaPunto3D("spezzata_2d_pi", False, 0D, New MideVan.G3dPunto(g_db.se2_s2d_xver(i_sel), g_db.se2_s2d_yver(i_sel), 0D))
+        OFApriSceltaPunto3D("spezzata_2d_pi", False, 0D, New MideVan.G3dPunto(g_db.se2_l2d_xver(0, i_sel), g_db.se2_l2d_yver(0, i_sel), 0D))
     End Sub
     Private Sub c_s2d_ptm_Click(sender As System.Object, e As System.EventArgs) Handles c_s2d_ptm.Click
         ' Picks several points at once for the polyline, with no starting point given.
@@ -438,8 +438,8 @@ Partial Public Class Principale
             Select Case .ICol
                 ' The cylinder outline grid has the same two-column x, y layout as the polyline
                 ' grid.
-                Case 0 : g_db.se2_c2d_xver(.IRig) = Me.c_c2d.GriValoreNumero(.IRig, .ICol)
-                Case 1 : g_db.se2_c2d_yver(.IRig) = Me.c_c2d.GriValoreNumero(.IRig, .ICol)
+                Case 0 : g_db.se2_a2d_xver(0, .IRig) = Me.c_c2d.GriValoreNumero(.IRig, .ICol)
+                Case 1 : g_db.se2_a2d_yver(0, .IRig) = Me.c_c2d.GriValoreNumero(.IRig, .ICol)
             End Select
         End With
         m_DisattivaEvento = True
@@ -448,7 +448,7 @@ Partial Public Class Principale
     End Sub
     Private Sub c_c2d_agg_Click(sender As System.Object, e As System.EventArgs) Handles c_c2d_agg.Click
         ' Same 200-vertex cap as the polyline, checked before any change.
-        If g_db.se2_c2d_nro >= 200 Then
+        If g_db.se2_a2d_nve(0) >= 200 Then
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
                 MessageBox.Show("Reached the maximum number of vertices.", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
@@ -467,9 +467,9 @@ Partial Public Class Principale
         ' With no row selected the vertex is appended. Otherwise it is inserted at the selected
         ' row.
         If (i_sel < 0) Then         'Aggiungo
-            g_db.se3_c2d_aggiungi_vertice()
+            g_db.se3_a2d_aggiungi_vertice(0)
         Else                        'Inserisco
-            g_db.se3_c2d_inserisci_vertice(i_sel)
+            g_db.se3_a2d_inserisci_vertice(0, i_sel)
         End If
 
 
@@ -483,9 +483,9 @@ Partial Public Class Principale
         i_ris = Me.c_c2d.GriSelRig
         ' Same fallback as the polyline: no valid selection removes the last outline vertex, and
         ' an empty outline removes nothing.
-        If (i_ris < 0 OrElse i_ris >= g_db.se2_c2d_nro) Then i_ris = g_db.se2_c2d_nro - 1
+        If (i_ris < 0 OrElse i_ris >= g_db.se2_a2d_nve(0)) Then i_ris = g_db.se2_a2d_nve(0) - 1
         If (i_ris >= 0) Then
-            g_db.se3_c2d_elimina_vertice(i_ris)
+            g_db.se3_a2d_elimina_vertice(0, i_ris)
             m_DisattivaEvento = True
             CtrAggiornaSel()
             CtrDisegnaCad3D(False)
@@ -503,7 +503,7 @@ Partial Public Class Principale
         End If
 
         ' All cylinder outline vertices are removed only after the user confirms.
-        g_db.se3_c2d_svuota_vertici()
+        g_db.se3_a2d_svuota_vertici(0)
         m_DisattivaEvento = True
         CtrAggiornaSel()
         CtrDisegnaCad3D(False)
@@ -520,7 +520,7 @@ Partial Public Class Principale
             Exit Sub
         End If
         ' The selected outline vertex is passed with z at 0, like the polyline.
-        OFApriSceltaPunto3D("cilindro_2d_pi", False, 0D, New MideVan.G3dPunto(g_db.se2_c2d_xver(i_sel), g_db.se2_c2d_yver(i_sel), 0D))
+        OFApriSceltaPunto3D("cilindro_2d_pi", False, 0D, New MideVan.G3dPunto(g_db.se2_a2d_xver(0, i_sel), g_db.se2_a2d_yver(0, i_sel), 0D))
     End Sub
     Private Sub c_c2d_ptm_Click(sender As System.Object, e As System.EventArgs) Handles c_c2d_ptm.Click
         ' Picks several points at once for the cylinder outline, with no starting point given.

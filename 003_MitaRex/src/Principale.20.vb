@@ -21,7 +21,7 @@ Partial Public Class Principale
     ''' Segnalazione errore su Programma.
     ''' </summary>
     Private Sub m_info_ifas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles m_info_ifas.Click
-        g_dp.ApriInvioEMailPerAssistenza(Me, Me.c_salvafile, AddressOf ApriSalva.file_salva)
+        g_dp.ApriInvioEMailPerAssistenza(Me, Me.c_salvafile, AddressOf ApriSalvaGlob.file_salva)
     End Sub
 #End Region
 #Region "menu tool"

@@ -9,7 +9,7 @@ Partial Public Class Principale
     ''' <summary>
     ''' Gestisce l aggiornamento dei controlli in sincronizzazione con i comandi del programma
     ''' </summary>
-    Private Sub CtrAggiorna(ByVal ownf As System.Windows.Forms.Form)
+    Private Sub CtrAggiorna(Optional ByVal ownf As System.Windows.Forms.Form = Nothing)
         '' Aggiorna i controlli del programma 
         Me.Text = g_dp.IntestazioneProgramma()
         ' Each selection is read just before its own refresh, after the earlier panels have
