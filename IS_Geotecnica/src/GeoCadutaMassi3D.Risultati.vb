@@ -1,7 +1,7 @@
 Partial Public Class GeoCadutaMassi3D
 
     ''' <summary>Raccolta di valori con minimo, massimo, media e percentili.</summary>
-    Public Class DatiStatistica
+    <Serializable()> Public Class DatiStatistica
         Private m_val As New List(Of Double)
 
         Public Class DatiIndiciPosizione
@@ -42,7 +42,7 @@ Partial Public Class GeoCadutaMassi3D
         End Function
     End Class
 
-    Public Class DatiEvento
+    <Serializable()> Public Class DatiEvento
         Public Tipo As TipoEvento
         Public Tempo As Double
         Public Punto As MideVan.G3dPunto
@@ -90,7 +90,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiTraiettoria
+    <Serializable()> Public Class DatiTraiettoria
         Public Masso As DatiMasso
         Public Arresto As TipoArresto
         Public Disattiva As Boolean
@@ -107,7 +107,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiTraiettorie
+    <Serializable()> Public Class DatiTraiettorie
         Friend Lista As New List(Of DatiTraiettoria)
         Public ReadOnly Property NumeroTraiettorie As Integer
             Get
@@ -122,7 +122,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Passaggi di massi in un triangolo, in una sezione o contro una barriera.</summary>
-    Public Class DatiPassaggi
+    <Serializable()> Public Class DatiPassaggi
         Public Nome As String = String.Empty
         ''' <summary>Massi transitati (per le barriere: massi intercettati).</summary>
         Public NumTr As Integer
@@ -168,7 +168,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Risultati per triangolo del versante.</summary>
-    Public Class DatiTriangolo : Inherits DatiPassaggi
+    <Serializable()> Public Class DatiTriangolo : Inherits DatiPassaggi
         ''' <summary>Percentuale dei massi arrestati a valle o dentro il triangolo (zonazione di transito).</summary>
         Public ZlPcR As Double
         ''' <summary>Percentuale dei massi arrestati dentro il triangolo (zonazione di deposito).</summary>
@@ -213,9 +213,14 @@ Partial Public Class GeoCadutaMassi3D
                 Return StatHpr95
             End Get
         End Property
+        Public ReadOnly Property TrStatVel95 As Double
+            Get
+                Return StatVel95
+            End Get
+        End Property
     End Class
 
-    Public Class DatiTriangoli
+    <Serializable()> Public Class DatiTriangoli
         Friend Tri As New List(Of DatiTriangolo)
         Friend Gruppi As New List(Of DatiPassaggi)
         Friend Iso(6) As List(Of DatiIsolinea)
@@ -397,7 +402,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiBarriere
+    <Serializable()> Public Class DatiBarriere
         Friend Lista As New List(Of DatiPassaggi)
         Public ReadOnly Property NumeroBarriere As Integer
             Get
@@ -447,7 +452,7 @@ Partial Public Class GeoCadutaMassi3D
         End Property
     End Class
 
-    Public Class DatiSezioni
+    <Serializable()> Public Class DatiSezioni
         Friend Lista As New List(Of DatiPassaggi)
         Public ReadOnly Property NumeroSezioni As Integer
             Get
@@ -462,7 +467,7 @@ Partial Public Class GeoCadutaMassi3D
     End Class
 
     ''' <summary>Risultati di un'analisi: traiettorie, triangoli, barriere, sezioni.</summary>
-    Public Class DatiAnalisi
+    <Serializable()> Public Class DatiAnalisi
         Public DatiTraiettorie As DatiTraiettorie
         Public DatiTriangoli As DatiTriangoli
         Public DatiBarriere As DatiBarriere
@@ -521,16 +526,46 @@ Partial Public Class GeoCadutaMassi3D
             ene = 0.5 * e0.Massa * v.Modulo2()
         End Sub
 
-        ''' <summary>Come PuntoSuTraiettoriaEvento con t dall'inizio della traiettoria; ie è l'evento del tratto.</summary>
-        Public Sub PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer)
+        ''' <summary>
+        ''' Come PuntoSuTraiettoriaEvento con t dall'inizio della traiettoria; ie è l'evento del tratto.
+        ''' Vero se al tempo t il masso è ancora in moto.
+        ''' </summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer) As Boolean
+            Return PuntoSuTraiettoria(itr, 0, t, p, v, ene, ie)
+        End Function
+
+        ''' <summary>Come sopra, cercando il tratto a partire dall'evento ie0 (quello trovato l'ultima volta).</summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal ie0 As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef ene As Double, ByRef ie As Integer) As Boolean
             Dim tr As DatiTraiettoria = DatiTraiettorie.Traiettoria(itr)
+            If tr.NumeroEventi = 0 Then Return False
             Dim tt As Double = tr.Evento(0).Tempo + t
-            ie = 0
+            ie = Math.Max(0, Math.Min(ie0, tr.NumeroEventi - 1))
+            If tr.Evento(ie).Tempo > tt Then ie = 0
             While ie < tr.NumeroEventi - 2 AndAlso tr.Evento(ie + 1).Tempo <= tt
                 ie += 1
             End While
             PuntoSuTraiettoriaEvento(itr, ie, tt - tr.Evento(ie).Tempo, p, v, ene)
-        End Sub
+            Return tt < tr.Evento(tr.NumeroEventi - 1).Tempo
+        End Function
+
+        ''' <summary>Punto al tempo t con modulo della velocità, energia cinetica, altezza sul versante e triangolo sottostante.</summary>
+        Public Function PuntoSuTraiettoria(ByVal itr As Integer, ByVal t As Double, ByRef p As MideVan.G3dPunto, ByRef v As MideVan.G3dVettore, ByRef modulo As Double,
+                                           ByRef energia As Double, ByRef altezza As Double, ByRef numTri As Integer) As Boolean
+            Dim ie As Integer
+            Dim inMoto As Boolean = PuntoSuTraiettoria(itr, 0, t, p, v, energia, ie)
+            modulo = v.Modulo
+            Dim e0 As DatiEvento = DatiTraiettorie.Traiettoria(itr).Evento(ie)
+            numTri = e0.IndiceA
+            If ie + 1 < DatiTraiettorie.Traiettoria(itr).NumeroEventi Then
+                Dim e1 As DatiEvento = DatiTraiettorie.Traiettoria(itr).Evento(ie + 1)
+                Dim dt As Double = e1.Tempo - e0.Tempo
+                Dim s As Double = If(dt > 0.0, (t + DatiTraiettorie.Traiettoria(itr).Evento(0).Tempo - e0.Tempo) / dt, 0.0)
+                altezza = e0.Altezza + Math.Max(0.0, Math.Min(1.0, s)) * (e1.Altezza - e0.Altezza)
+            Else
+                altezza = e0.Altezza
+            End If
+            Return inMoto
+        End Function
 
         ''' <summary>Polilinea della traiettoria: ogni tratto diviso con passo dt, al più nmax punti per tratto.</summary>
         Public Function LineaTraiettoria(ByVal itr As Integer, ByVal dt As Double, ByVal nmax As Integer) As MideVan.G3dPolilinea
@@ -606,5 +641,30 @@ Partial Public Class GeoCadutaMassi3D
             Estremi(FTem, itrMax, ieMax, vMax, itrMin, ieMin, vMin)
         End Sub
     End Class
+
+    ''' <summary>Salva i risultati nel file nf (formato binario .NET); False se non riesce.</summary>
+    Public Shared Function SalvaFileBin(ByVal da As DatiAnalisi, ByVal nf As String) As Boolean
+        Try
+            Using fs As IO.FileStream = IO.File.Create(nf)
+                Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                bf.Serialize(fs, da)
+            End Using
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Legge i risultati salvati da SalvaFileBin; Nothing se il file non li contiene.</summary>
+    Public Shared Function LeggiFileBin(ByVal nf As String) As DatiAnalisi
+        Try
+            Using fs As IO.FileStream = IO.File.OpenRead(nf)
+                Dim bf As New Runtime.Serialization.Formatters.Binary.BinaryFormatter
+                Return TryCast(bf.Deserialize(fs), DatiAnalisi)
+            End Using
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
 
 End Class
