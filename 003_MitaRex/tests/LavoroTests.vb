@@ -1,0 +1,138 @@
+Imports System.IO
+Imports System.Globalization
+Imports MideVan
+Imports MitaRex
+Imports Xunit
+
+''' <summary>
+''' Lavori del programma dietro il controllo d'avvio: senza chiave il livello Premium parte come
+''' versione dimostrativa, e i test prendono da li'.
+''' </summary>
+Public Class LavoroTests
+  Implements IDisposable
+
+  Private ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "mitarex_" & Guid.NewGuid().ToString("N"))
+
+  Public Sub New()
+    Directory.CreateDirectory(m_dir)
+    Module1.g_dp = New EstDatiProgramma(Path.Combine(m_dir, "prog"), Est.LivelloProtezione.Premium, "IS GeoMassi", "gm", "gms", "17",
+                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.IS_Ge_Massi}, "YOUR_INSTALL_KEY",
+                                        New App.GeneraParametriDefault(AddressOf Module1Glob.GeneraParametriGlobaliDefault),
+                                        New String() {"MitaRex", "MitaRex_Relazione", "MitaRex_Calcolo"}, Nothing, Nothing)
+    Assert.True(Module1.g_dp.AvvioProgramma())
+    Assert.True(Module1.g_dp.DemoAttiva)
+    Module1.g_db = New DBGeoMassi : Module1.g_db.db3_db_reset()
+    Module1.g_ri = New DBRisultati : Module1.g_ri.db3_db_azzera()
+  End Sub
+
+  Public Sub Dispose() Implements IDisposable.Dispose
+    Try
+      Directory.Delete(m_dir, True)
+    Catch
+    End Try
+  End Sub
+
+  Private Function Scrivi(ByVal nome As String, ByVal righe As IEnumerable(Of String)) As String
+    Dim nf As String = Path.Combine(m_dir, nome)
+    File.WriteAllLines(nf, righe)
+    Return nf
+  End Function
+
+  ''' <summary>Versante piano inclinato di 12 x 20 nodi a passo 10 m (quota 5 m per riga).</summary>
+  Private Function VersanteAsc() As String
+    Dim r As New List(Of String) From {"ncols 12", "nrows 20", "xllcorner 1000", "yllcorner 2000", "cellsize 10"}
+    For i As Integer = 19 To 0 Step -1
+      r.Add(String.Join(" ", Enumerable.Range(0, 12).Select(Function(c) (i * 5.0).ToString(CultureInfo.InvariantCulture))))
+    Next
+    Return Scrivi("versante.asc", r)
+  End Function
+
+  Private Sub ZonaInAlto(ByVal db As DBGeoMassi)
+    db.db3_svuota_isoipse() : db.db3_svuota_barriere() : db.db3_svuota_boe() : db.db3_svuota_selezioni()
+    db.zd2_nro = 1
+    db.zd2_att(0) = True
+    db.zd2_tipo(0) = Module1Glob.TipoDistacco.Segmento
+    db.zd2_x0(0) = 4000 : db.zd2_y0(0) = 17000 : db.zd2_z0(0) = 8550
+    db.zd2_x1(0) = 7000 : db.zd2_y1(0) = 17000 : db.zd2_z1(0) = 8550
+    db.zd2_di_nro(0) = 5
+  End Sub
+
+  <Fact>
+  Public Sub ImportaTerreno_AscXyzStl()
+    Dim db As DBGeoMassi = Module1.g_db
+    ' griglia 3 x 3 col nodo a nord-ovest senza dato: 8 vertici, 3 celle intere, 6 triangoli
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, Scrivi("t.asc", {"ncols 3", "nrows 3", "xllcenter 100", "yllcenter 200", "cellsize 2", "NODATA_value -9999",
+                                                                     "-9999 3 3", "2 2 2", "1 1 1.5"})))
+    Assert.Equal(Module1Glob.OrigineDati.DaASC, db.gr2_orda)
+    Assert.Equal(8, db.ve2_nro)
+    Assert.Equal(18, db.ve2_nind)
+    Assert.Equal(100.0, db.gr2_asc_xlco)
+    ' il nodo a sud-est (colonna 2, riga 0): x = 4 m, y = 0, z = 1.5 m, in cm
+    Assert.Contains(Enumerable.Range(0, db.ve2_nro), Function(i) db.ve2_x(i) = 400 AndAlso db.ve2_y(i) = 0 AndAlso db.ve2_z(i) = 150)
+
+    ' punti x y z su griglia 2 x 3 in ordine sparso
+    Assert.True(ImportaEsportaGlob.ApriFileXyz(db, Scrivi("t.xyz", {"10 20 1", "12 20 1", "10 21 2", "12 21 2", "10 22 3", "12 22 3.5"})))
+    Assert.Equal(Module1Glob.OrigineDati.DaXYZ, db.gr2_orda)
+    Assert.Equal(6, db.ve2_nro)
+    Assert.Equal(12, db.ve2_nind)
+    Assert.Equal(20.0, db.gr2_xyz_ymin)
+    ' punti fuori griglia: il file non e' accettato e il progetto resta com'era
+    Assert.False(ImportaEsportaGlob.ApriFileXyz(db, Scrivi("s.xyz", {"0 0 1", "1 0 1", "0 1 1", "1.5 1 1"})))
+    Assert.Equal(6, db.ve2_nro)
+
+    Assert.True(ImportaEsportaGlob.ApriFileStlAsc(db, Scrivi("t.stl", {"solid t", "facet normal 0 0 1", "outer loop", "vertex 0 0 0", "vertex 1 0 0", "vertex 0 1 0.5",
+                                                                        "endloop", "endfacet", "endsolid t"})))
+    Assert.Equal(Module1Glob.OrigineDati.DaSTL, db.gr2_orda)
+    Assert.Equal(3, db.ve2_nind)
+  End Sub
+
+  <Fact>
+  Public Sub SalvaEApri_RiportaIlModello()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    db.se2_l2d_nve(0) = 0
+    db.se3_l2d_aggiungi_vertice(0, 1000, 500)
+    db.ba2_fsb_dp(0) = 1.3
+    Dim nf As String = Path.Combine(m_dir, "prova.gms")
+    ApriSalvaGlob.file_salva(nf)
+
+    Module1.g_db = New DBGeoMassi : Module1.g_db.db3_db_reset()
+    ApriSalvaGlob.file_apri(nf)
+    db = Module1.g_db
+    Assert.Equal(240, db.ve2_nro)
+    Assert.Equal(5, db.zd2_di_nro(0))
+    Assert.Equal(8550.0, db.zd2_z1(0))
+    Assert.Equal(1, db.se2_l2d_nve(0))
+    Assert.Equal(500.0, db.se2_l2d_yver(0, 0))
+    Assert.Equal(1.3, db.ba2_fsb_dp(0))
+  End Sub
+
+  <Fact>
+  Public Sub Analisi_RisultatiVista3dSezione2d()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    Assert.Equal(String.Empty, CalcoliGlob.controllo_modello_(db, "it"))
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
+    Assert.Equal(5, da.DatiTraiettorie.NumeroTraiettorie)
+    ' i massi partono in alto e scendono
+    Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(0)
+    Assert.True(tr.Evento(tr.NumeroEventi - 1).Punto.z < tr.Evento(0).Punto.z)
+
+    ' vista 3D: un poligono per triangolo, colorato col risultato
+    Dim ele As New List(Of XnaElemento)
+    Disegni.d3D_versante_risultati_tri(db, Module1.g_ri, ele, Module1Glob.ColoreTriangoli.Energia, False, 0)
+    Assert.Equal(db.ve2_nind \ 3, ele.Count)
+
+    ' sezione 2D lungo la massima pendenza, con la zona di distacco
+    db.se2_p2d_x0 = 5500 : db.se2_p2d_y0 = 0 : db.se2_p2d_x1 = 5500 : db.se2_p2d_y1 = 19000
+    Dim sez As GeoMassi.EstGeoMassiDatiSezione2D = ImportaEsporta.EsportaSezione2d(db, True)
+    Assert.NotNull(sez)
+    Assert.True(sez.Profilo.NumeroPunti >= 2)
+    Dim pu As Integer = sez.Profilo.NumeroPunti - 1
+    Assert.Equal(9500.0, Math.Max(sez.Profilo.Punto(0).VertZ, sez.Profilo.Punto(pu).VertZ), 3)
+  End Sub
+
+End Class
