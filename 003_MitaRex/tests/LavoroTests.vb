@@ -109,7 +109,7 @@ Public Class LavoroTests
   End Sub
 
   <Fact>
-  Public Sub Analisi_RisultatiVista3dSezione2d()
+  Public Sub Analisi_RisultatiVista3dRelazioneSezione2d()
     Dim db As DBGeoMassi = Module1.g_db
     Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
     ZonaInAlto(db)
@@ -125,6 +125,11 @@ Public Class LavoroTests
     Dim ele As New List(Of XnaElemento)
     Disegni.d3D_versante_risultati_tri(db, Module1.g_ri, ele, Module1Glob.ColoreTriangoli.Energia, False, 0)
     Assert.Equal(db.ve2_nind \ 3, ele.Count)
+
+    ' relazione di calcolo in RTF, come la scrive il menu Calcolo
+    Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
+    MideVan.Rel.GeneraRtf(Relazione.rel_crea(), nrel, False)
+    Assert.StartsWith("{\rtf", File.ReadAllText(nrel))
 
     ' sezione 2D lungo la massima pendenza, con la zona di distacco
     db.se2_p2d_x0 = 5500 : db.se2_p2d_y0 = 0 : db.se2_p2d_x1 = 5500 : db.se2_p2d_y1 = 19000
