@@ -129,7 +129,7 @@ Module Calcoli
         pdi.Clear()
         For i As Integer = 0 To db.zd2_nro - 1
             pdi.Add(New DatiPuntoDisgaggio)
-            If db.zd2_tipo(i) = Module1Glob.TipoDistacco.Punto Then
+            If db.zd2_tipo(i) = Module1.TipoDistacco.Punto Then
                 pdi(pdi.Count - 1).Tipo = TipoOrigine.Punto
                 pdi(pdi.Count - 1).Punto0 = New MideVan.G3dPunto(db.zd2_x0(i), db.zd2_y0(i), db.zd2_z0(i))
                 ' A single point is stored as a degenerate area with both corners at the same
@@ -168,7 +168,7 @@ Module Calcoli
         cm3d.SvuotaPuntiDisgaggio()
         For i As Integer = 0 To db.zd2_nro - 1
             cm3d.AggiungiPuntoDisgaggio()
-            If db.zd2_tipo(i) = Module1Glob.TipoDistacco.Punto Then
+            If db.zd2_tipo(i) = Module1.TipoDistacco.Punto Then
                 cm3d.PuntoDisgaggio(cm3d.NumeroPuntiDisgaggio - 1).Tipo = TipoOrigine.Punto
                 cm3d.PuntoDisgaggio(cm3d.NumeroPuntiDisgaggio - 1).Punto0 = New MideVan.G3dPunto(db.zd2_x0(i), db.zd2_y0(i), db.zd2_z0(i))
                 cm3d.PuntoDisgaggio(cm3d.NumeroPuntiDisgaggio - 1).Punto1 = cm3d.PuntoDisgaggio(cm3d.NumeroPuntiDisgaggio - 1).Punto0
