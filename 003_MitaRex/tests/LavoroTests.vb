@@ -109,7 +109,7 @@ Public Class LavoroTests
   End Sub
 
   <Fact>
-  Public Sub Analisi_RisultatiVista3dRelazioneSezione2d()
+  Public Sub Analisi_RisultatiVista3dJpgRelazioneSezione2d()
     Dim db As DBGeoMassi = Module1.g_db
     Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
     ZonaInAlto(db)
@@ -125,6 +125,16 @@ Public Class LavoroTests
     Dim ele As New List(Of XnaElemento)
     Disegni.d3D_versante_risultati_tri(db, Module1.g_ri, ele, Module1Glob.ColoreTriangoli.Energia, False, 0)
     Assert.Equal(db.ve2_nind \ 3, ele.Count)
+    ' e la sua immagine JPG, come "Salva immagine" della vista
+    Using v As New CtrMiniXna With {.Size = New Drawing.Size(200, 150)}
+      v.XnaScenaAggiungi(ele)
+      v.XnaVistaOttimizza()
+      Dim njpg As String = Path.Combine(m_dir, "vista.jpg")
+      v.XnaSalvaScreenshotJpg(njpg)
+      Using img As Drawing.Image = Drawing.Image.FromFile(njpg)
+        Assert.Equal(200, img.Width)
+      End Using
+    End Using
 
     ' relazione di calcolo in RTF, come la scrive il menu Calcolo
     Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
