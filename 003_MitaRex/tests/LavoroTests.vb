@@ -109,7 +109,7 @@ Public Class LavoroTests
   End Sub
 
   <Fact>
-  Public Sub Analisi_RisultatiVista3dJpgRelazioneSezione2d()
+  Public Sub Analisi_RisultatiVista3dJpgShapefileRelazioneSezione2d()
     Dim db As DBGeoMassi = Module1.g_db
     Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
     ZonaInAlto(db)
@@ -135,6 +135,11 @@ Public Class LavoroTests
         Assert.Equal(200, img.Width)
       End Using
     End Using
+
+    ' shapefile dei dati e dei risultati, come "Esporta shapefile"
+    Dim nshp As String = Path.Combine(m_dir, "gm")
+    ImportaEsporta.EsportaDatiShpMulti(db, Module1.g_ri, nshp)
+    Assert.NotEmpty(Directory.GetFiles(m_dir, "gm*.shp"))
 
     ' relazione di calcolo in RTF, come la scrive il menu Calcolo
     Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
