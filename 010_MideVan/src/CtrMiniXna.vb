@@ -211,6 +211,12 @@ Partial Public Class CtrMiniXna
         m_texture(nome) = nomeFile
     End Sub
 
+    ''' <summary>File della texture di nome nome; per un nome che non e' una texture, il nome stesso.</summary>
+    Friend Function XnaTexture2dFile(ByVal nome As String) As String
+        Dim nf As String = Nothing
+        Return If(nome IsNot Nothing AndAlso m_texture.TryGetValue(nome, nf), nf, nome)
+    End Function
+
     Public Sub XnaTexture2dSvuota()
         m_texture.Clear()
     End Sub

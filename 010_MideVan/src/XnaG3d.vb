@@ -207,7 +207,10 @@ Public Class XnaEleTexture2D
     End Sub
 
     Friend Overrides Sub Primitive(ByVal ctr As CtrMiniXna, ByVal t As Double, ByVal dt As Double, ByVal lista As XnaPrimitive)
-        lista.Immagini.Add(m_ima)
+        ' il nome e' quello di una texture del controllo (XnaTexture2dAggiungi) o il file stesso
+        Dim ima As XnaPrimitive.Immagine2D = m_ima
+        ima.NomeFile = ctr.XnaTexture2dFile(m_ima.NomeFile)
+        lista.Immagini.Add(ima)
     End Sub
 
 End Class
