@@ -194,4 +194,34 @@ Public Class PilastroTests
         Assert.Equal(passo, pi2_pasStC(0, 1))
     End Sub
 
+    <Fact>
+    Public Sub ImportaDa3DLeSollecitazioniDelPilastro()
+        ' il lavoro del programma 3D: pilastro P1 (ID 1), asta 1 alta 300 dai nodi 1 e 2, caso 1
+        ' SLU sismico con due sestetti (sisma + e -), tre progressive (0, 150, 300)
+        Avvio()
+        Pr.fm1_nuovolavoro(1)
+        p3d.ID_ele = 1
+        pilda3d_come = 0
+        Pr.lancia_imp3d()
+        pilda3d_come = -1
+
+        Assert.Equal(1, pi2_nroast)
+        Assert.Equal(300.0, pi2_lunast(0))
+        Assert.Equal(1, pcs_nrocas)
+        Assert.Equal(1, pcs_slusis(0))
+        ' una riga per sestetto, con piede, mezzeria e testa
+        Assert.Equal(2, po1_nrosol)
+        Assert.Equal(-20000.0, po1_Fx(0, 0))
+        Assert.Equal(800.0, po1_Fy(0, 1))
+        Assert.Equal(500.0, po1_Fz(0, 2))
+        Assert.Equal(150000.0, po1_Ry(0, 0))
+        Assert.Equal(120000.0, po1_Rz(0, 1))
+        Assert.Equal(0.0, po1_Rz(0, 2))
+        Assert.Equal(1, po1_punses(1))
+        Assert.Equal(-240000.0, po1_Rz(1, 0))
+        ' spostamento in X della testa: il maggiore dei due sestetti
+        Assert.Equal(1.2, po1_sponod3d_X_valore(0, 1))
+        Assert.Equal(0, po1_sponod3d_X_punses(0, 1))
+    End Sub
+
 End Class
