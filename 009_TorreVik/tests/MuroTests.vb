@@ -128,6 +128,15 @@ Public Class MuroTests
         Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
     End Sub
 
+    ''' <summary>Dopo il calcolo la relazione di calcolo intera (con le piante dei conci) si scrive in RTF.</summary>
+    <Fact>
+    Public Sub RelazioneIntera_DopoIlCalcolo_SiScriveInRtf()
+        Calcolato()
+        Dim f As String = Path.Combine(m_dir, "relazione.rtf")
+        Rel.GeneraRtf(Relazione.CreaRelazione(), f, False)
+        Assert.StartsWith("{\rtf", File.ReadAllText(f))
+    End Sub
+
     ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>
     <Fact>
     Public Sub SezioneMuro_DisegnataEScrittaInDxf()

@@ -24,7 +24,8 @@ Imports System.Collections.Generic
 
    Default Public Property Vertice(ByVal i As Integer) As G2dPunto
       Get
-         Return m_v(i)
+         '  in una polilinea chiusa l'indice gira: il vertice n e' il vertice 0
+         Return m_v(If(Chiusa AndAlso m_v.Count > 0, i Mod m_v.Count, i))
       End Get
       Set(ByVal value As G2dPunto)
          m_v(i) = value
