@@ -7,6 +7,8 @@ Partial Module Module1_mur
         Dim pModuliAppartenenti() As MideVan03.Chiave.IndiceModulo = {MideVan03.Chiave.IndiceModulo.Muri}
         Dim ParametriDefault As New MideVan.App.GeneraParametriDefault(AddressOf CreaParametriDefault)
         Dim lPrmNomiCategorie() As String = {"Generali", "Relazione"}
+        ' The program works in daN and cm: its boxes and texts take and give values in those units.
+        MideVan.UMis.SistemaValori = MideVan.UMis.SistemaUnitàMisura.Tecnico
         g_dp = New MideVan.EstDatiProgramma("", MideVan.Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19", pModuliAppartenenti, "0001", ParametriDefault, lPrmNomiCategorie, Nothing, Nothing)
         ' Nothing is opened when startup fails.
         If g_dp.AvvioProgramma = False Then Exit Sub

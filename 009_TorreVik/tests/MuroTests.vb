@@ -14,6 +14,7 @@ Public Class MuroTests
 
     Private Shared Sub Avvio()
         If g_dp Is Nothing Then
+            UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
             Directory.CreateDirectory(m_dir)
             g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
                                         New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
@@ -135,6 +136,24 @@ Public Class MuroTests
         Dim f As String = Path.Combine(m_dir, "relazione.rtf")
         Rel.GeneraRtf(Relazione.CreaRelazione(), f, False)
         Assert.StartsWith("{\rtf", File.ReadAllText(f))
+    End Sub
+
+    ''' <summary>
+    ''' Le caselle mostrano i valori del programma (daN, cm) nell'unita' che le etichette nominano:
+    ''' la suola di 300 cm come 300, un diametro di 1.2 cm in mm come 12.
+    ''' </summary>
+    <Fact>
+    Public Sub Caselle_MostranoIValoriInCmEMm()
+        Avvio()
+        Using ls As New CtrNumero, phi As New CtrNumero
+            ls.NumGrandezza = New UMisGrandezza("", UMis.Dimensione.Lunghezza, UMis.TipoDimensione.Base, 1.0R)
+            ls.NumValore = ESG1_mensF_0_ls
+            Assert.Equal("300.00", ls.Text)
+            phi.NumGrandezza = New UMisGrandezza("", UMis.Dimensione.lunghezza, UMis.TipoDimensione.generica, 1.0R)
+            phi.NumIndiceUnita = 2
+            phi.Text = "12"
+            Assert.Equal(1.2, phi.NumValore, 9)
+        End Using
     End Sub
 
     ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>

@@ -95,7 +95,7 @@ Public Class CtrNumero
 
   Private m_val As Double
   Private m_gra As UMisGrandezza = UMisGrandezza.Nessuna
-  Private m_iun As Integer
+  Private m_iun As Integer = -1
   Private m_opz As New UMis.OpzTestoNumero
   Private m_seg As NumTipoSegnalazione = NumTipoSegnalazione.Colore
   Private m_ttp As String = String.Empty
@@ -113,7 +113,7 @@ Public Class CtrNumero
     ScriviValore()
   End Sub
 
-  ''' <summary>The value, in the terms of NumGrandezza (its factor turns it into SI).</summary>
+  ''' <summary>The value, in the terms of NumGrandezza (its factor turns it into the unit of the values, UMis.SistemaValori).</summary>
   <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
   Public Property NumValore() As Double
     Get
@@ -155,7 +155,10 @@ Public Class CtrNumero
     End Set
   End Property
 
-  ''' <summary>Index of the unit the value is written in, within the dimension of NumGrandezza.</summary>
+  ''' <summary>
+  ''' Index of the unit the value is written in, within the dimension of NumGrandezza; until it is
+  ''' set (-1) the value is written in its own unit, the one the box's label names.
+  ''' </summary>
   Public Property NumIndiceUnita() As Integer
     Get
       Return m_iun

@@ -156,6 +156,12 @@ Public NotInheritable Class UMis
   ''' <summary>Unit index each dimension takes until it is set: the SI unit, degrees for angles.</summary>
   Private Shared ReadOnly m_ipr As Integer() = {0, 1, 1, 1, 1, 1, 0, 0, 0, 0, 0, 1, 2, 1, 1, 1}
 
+  ''' <summary>Units of the values in the technical system: cm, degrees, kg, daN, daN·cm, daN/cm², daN/cm, daN/cm³, s.</summary>
+  Private Shared ReadOnly m_itc As Integer() = {0, 1, 0, 0, 0, 1, 2, 2, 2, 2, 2, 1, 0, 1, 0, 0}
+
+  ''' <summary>System of the values a program hands over and reads back: SI unless it says Tecnico.</summary>
+  Public Shared Property SistemaValori As SistemaUnitàMisura = SistemaUnitàMisura.Internazionale
+
   Private Sub New()
   End Sub
 
@@ -188,9 +194,14 @@ Public NotInheritable Class UMis
     Return m_sim(id)(IndiceValido(id, i))
   End Function
 
-  ''' <summary>Factor that turns a value in unit i of a dimension into SI.</summary>
+  ''' <summary>
+  ''' Factor that turns a value in unit i of a dimension into the unit of the values (SI, or the
+  ''' technical unit when SistemaValori is Tecnico); i below 0 is the unit of the values itself.
+  ''' </summary>
   Public Shared Function FattoreUnita(ByVal d As Dimensione, ByVal i As Integer) As Double
     Dim id As Integer = IndiceDimensione(d)
+    If i < 0 Then Return 1.0
+    If SistemaValori = SistemaUnitàMisura.Tecnico Then Return m_fat(id)(IndiceValido(id, i)) / m_fat(id)(m_itc(id))
     Return m_fat(id)(IndiceValido(id, i))
   End Function
 
@@ -206,6 +217,7 @@ Public NotInheritable Class UMis
   End Function
 
   Private Shared Function IndiceValido(ByVal id As Integer, ByVal i As Integer) As Integer
+    If i < 0 Then i = If(SistemaValori = SistemaUnitàMisura.Tecnico, m_itc(id), m_ipr(id))
     Return Math.Max(0, Math.Min(i, m_sim(id).Length - 1))
   End Function
 

@@ -88,7 +88,7 @@ Public Class UMisConvenzioni
     End Set
   End Property
 
-  ''' <summary>Text of the number of an SI value, in the unit of its kind.</summary>
+  ''' <summary>Text of the number of a value (in the unit of the values, UMis.SistemaValori), in the unit of its kind.</summary>
   Public Function TestoNumero(ByVal v As Double, ByVal t As Tipologia, ByVal opz As UMis.OpzTestoNumero) As String
     Return UMis.TestoValore(v, DimensioneTipologia(t), IndiceTipologia(t), opz)
   End Function
@@ -98,7 +98,7 @@ Public Class UMisConvenzioni
     Return UMis.TestoUnita(DimensioneTipologia(t), IndiceTipologia(t), opz)
   End Function
 
-  ''' <summary>Number and symbol of an SI value, in the unit of its kind.</summary>
+  ''' <summary>Number and symbol of a value (in the unit of the values), in the unit of its kind.</summary>
   Public Function TestoMisura(ByVal v As Double, ByVal t As Tipologia, ByVal opz As UMis.OpzTesto) As String
     Return UMis.TestoValoreUnita(v, DimensioneTipologia(t), IndiceTipologia(t), opz)
   End Function

@@ -1,5 +1,5 @@
 ''' <summary>
-''' A quantity: its dimension, its kind and the factor that turns its values into SI.
+''' A quantity: its dimension, its kind and the factor that turns its values into the unit of the values (UMis.SistemaValori).
 ''' </summary>
 <Serializable()> Public Class UMisGrandezza
   Private m_nom As String
@@ -102,7 +102,7 @@
     End Get
   End Property
 
-  ''' <summary>Factor that turns a value of this quantity into SI.</summary>
+  ''' <summary>Factor that turns a value of this quantity into the unit of the values (UMis.SistemaValori).</summary>
   Public ReadOnly Property Fattore() As Double
     Get
       Return m_fat
