@@ -262,6 +262,14 @@ Partial Module Module1_mur
         End If
         '
         If g_dp.CodiceLingua = "en" Then
+            cartella.AggiungiParDouble(4, "Chart frame margin.", Dimensione.Lunghezza, 20.0)
+        ElseIf g_dp.CodiceLingua = "fr" Then
+            cartella.AggiungiParDouble(4, "Marge du cadre des graphiques.", Dimensione.Lunghezza, 20.0)
+        Else
+            cartella.AggiungiParDouble(4, "Margine del riquadro dei grafici.", Dimensione.Lunghezza, 20.0)
+        End If
+        '
+        If g_dp.CodiceLingua = "en" Then
             ' Each chart kind has a fill colour and a line colour with consecutive numbers. The
             ' run goes 9/10 bending, then 11/12 through 21/22. The shear and stress section
             ' colours sit outside that run, at 23/24 and 25/26.

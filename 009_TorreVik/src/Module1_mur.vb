@@ -723,7 +723,7 @@ Partial Module Module1_mur
     Public SSM1_desloc As String
 
     'la sola utilizzata anche per NOR_EC
-    Public SSM1_desvno As String
+    Public SSM1_desvno As String = ""
     Public SSM1_descus As String
     Public SSM1_desslu As String
     Public SSM1_dessle As String

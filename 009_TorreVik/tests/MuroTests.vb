@@ -156,6 +156,72 @@ Public Class MuroTests
         End Using
     End Sub
 
+    ''' <summary>Dopo il calcolo si disegnano i grafici dei risultati, come li mostra Avvio analisi (momenti della fondazione).</summary>
+    <Fact>
+    Public Sub GraficiRisultati_DopoIlCalcolo_SiDisegnano()
+        Calcolato()
+        Dim dis As New CadDisegno
+        PreparaTuttiILayerDelMinicad(dis)
+        Disegni.DisegnaSollecitazioni_fnd_Mom_FS(dis, 0, 0, 0, "it", False)
+        Assert.NotEmpty(dis.Elementi)
+    End Sub
+
+    ''' <summary>Il disegno del muro si salva in JPG come fa il menu Esporta.</summary>
+    <Fact>
+    Public Sub Disegno_SiSalvaInJpg()
+        Avvio()
+        Using cad As New CtrMiniCad
+            PreparaTuttiILayerDelMinicad(cad.CadDisegno)
+            Disegni.DisegnaConcio(cad.CadDisegno, 0, Disegni.Tipo_Disegno.Standard, False)
+            Dim f As String = Path.Combine(m_dir, "muro.jpg")
+            Using bm As Drawing.Bitmap = cad.CadImmagineBitmap(1000)
+                bm.Save(f, Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
+            Dim b As Byte() = File.ReadAllBytes(f)
+            Assert.Equal({&HFF, &HD8}, {b(0), b(1)})
+        End Using
+    End Sub
+
+    ''' <summary>La vista 3D del muro si disegna e se ne salva l'immagine JPG.</summary>
+    <Fact>
+    Public Sub Vista3D_SiDisegnaESiSalvaInJpg()
+        Avvio()
+        Using v As New Vista3D
+            v.Show()
+            v.Ridisegna3D(1)
+            Dim f As String = Path.Combine(m_dir, "vista3d.jpg")
+            v.c_dirX.XnaSalvaScreenshotJpg(f)
+            Assert.True(New FileInfo(f).Length > 0)
+        End Using
+    End Sub
+
+    ''' <summary>Il muro su pali si esporta per il programma delle palificate; senza pali l'esportazione e' rifiutata.</summary>
+    <Fact>
+    Public Sub Palificate_EsportazioneDelMuroSuPali()
+        Calcolato()
+        Dim f As String = Path.Combine(m_dir, "is_palificate_mr.tmp")
+        ESG1_pali_si = False
+        Assert.NotEmpty(ImportaEsporta.EsportaInPalificate(f))
+        Assert.False(File.Exists(f))
+        ESG1_pali_si = True
+        ESG1_pali_num = 1
+        Assert.Equal("", ImportaEsporta.EsportaInPalificate(f))
+        Assert.True(File.Exists(f))
+    End Sub
+
+    ''' <summary>La stratigrafia esportata e reimportata da' gli stessi strati con le stesse quote e parametri.</summary>
+    <Fact>
+    Public Sub Stratigrafia_EsportataEReimportata_ResteLaStessa()
+        Avvio()
+        Dim n As Integer = TRF1_str_num, fi As Double = TRF1_ter_phi(TRF1_str_punter(0))
+        Dim st As CtlStratigrafia = EsportaStratigrafia(False, 0)
+        Assert.Equal(n, st.StrNumero)
+        TRF1_ter_phi(0) = fi + 5
+        ImportaStratigrafia(st)
+        Assert.Equal(n, TRF1_str_num)
+        Assert.Equal(fi, TRF1_ter_phi(0), 6)
+    End Sub
+
     ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>
     <Fact>
     Public Sub SezioneMuro_DisegnataEScrittaInDxf()

@@ -65,8 +65,8 @@ Public NotInheritable Class Risorse
     Public Shared Function SalvaTexture(ByVal nome As NomeTexture, ByVal cartella As String) As String
         Directory.CreateDirectory(cartella)
         Dim f As String = Path.Combine(cartella, nome.ToString() & ".png")
-        Using img As Image = CaricaImmagine(NomeImmagine.MuraturaEstesa)
-            img.Save(f, ImageFormat.Png)
+        Using img As Image = CaricaImmagine(NomeImmagine.MuraturaEstesa), fs As FileStream = File.Create(f)
+            img.Save(fs, ImageFormat.Png)
         End Using
         Return f
     End Function
