@@ -14,6 +14,7 @@ Public Class MuroTests
 
     Private Shared Sub Avvio()
         If g_dp Is Nothing Then
+            UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
             Directory.CreateDirectory(m_dir)
             g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
                                         New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
@@ -126,6 +127,99 @@ Public Class MuroTests
         Dim f As String = Path.Combine(m_dir, "relazione.html")
         Rel.GeneraHtml(rl, f)
         Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
+    End Sub
+
+    ''' <summary>Dopo il calcolo la relazione di calcolo intera (con le piante dei conci) si scrive in RTF.</summary>
+    <Fact>
+    Public Sub RelazioneIntera_DopoIlCalcolo_SiScriveInRtf()
+        Calcolato()
+        Dim f As String = Path.Combine(m_dir, "relazione.rtf")
+        Rel.GeneraRtf(Relazione.CreaRelazione(), f, False)
+        Assert.StartsWith("{\rtf", File.ReadAllText(f))
+    End Sub
+
+    ''' <summary>
+    ''' Le caselle mostrano i valori del programma (daN, cm) nell'unita' che le etichette nominano:
+    ''' la suola di 300 cm come 300, un diametro di 1.2 cm in mm come 12.
+    ''' </summary>
+    <Fact>
+    Public Sub Caselle_MostranoIValoriInCmEMm()
+        Avvio()
+        Using ls As New CtrNumero, phi As New CtrNumero
+            ls.NumGrandezza = New UMisGrandezza("", UMis.Dimensione.Lunghezza, UMis.TipoDimensione.Base, 1.0R)
+            ls.NumValore = ESG1_mensF_0_ls
+            Assert.Equal("300.00", ls.Text)
+            phi.NumGrandezza = New UMisGrandezza("", UMis.Dimensione.lunghezza, UMis.TipoDimensione.generica, 1.0R)
+            phi.NumIndiceUnita = 2
+            phi.Text = "12"
+            Assert.Equal(1.2, phi.NumValore, 9)
+        End Using
+    End Sub
+
+    ''' <summary>Dopo il calcolo si disegnano i grafici dei risultati, come li mostra Avvio analisi (momenti della fondazione).</summary>
+    <Fact>
+    Public Sub GraficiRisultati_DopoIlCalcolo_SiDisegnano()
+        Calcolato()
+        Dim dis As New CadDisegno
+        PreparaTuttiILayerDelMinicad(dis)
+        Disegni.DisegnaSollecitazioni_fnd_Mom_FS(dis, 0, 0, 0, "it", False)
+        Assert.NotEmpty(dis.Elementi)
+    End Sub
+
+    ''' <summary>Il disegno del muro si salva in JPG come fa il menu Esporta.</summary>
+    <Fact>
+    Public Sub Disegno_SiSalvaInJpg()
+        Avvio()
+        Using cad As New CtrMiniCad
+            PreparaTuttiILayerDelMinicad(cad.CadDisegno)
+            Disegni.DisegnaConcio(cad.CadDisegno, 0, Disegni.Tipo_Disegno.Standard, False)
+            Dim f As String = Path.Combine(m_dir, "muro.jpg")
+            Using bm As Drawing.Bitmap = cad.CadImmagineBitmap(1000)
+                bm.Save(f, Drawing.Imaging.ImageFormat.Jpeg)
+            End Using
+            Dim b As Byte() = File.ReadAllBytes(f)
+            Assert.Equal({&HFF, &HD8}, {b(0), b(1)})
+        End Using
+    End Sub
+
+    ''' <summary>La vista 3D del muro si disegna e se ne salva l'immagine JPG.</summary>
+    <Fact>
+    Public Sub Vista3D_SiDisegnaESiSalvaInJpg()
+        Avvio()
+        Using v As New Vista3D
+            v.Show()
+            v.Ridisegna3D(1)
+            Dim f As String = Path.Combine(m_dir, "vista3d.jpg")
+            v.c_dirX.XnaSalvaScreenshotJpg(f)
+            Assert.True(New FileInfo(f).Length > 0)
+        End Using
+    End Sub
+
+    ''' <summary>Il muro su pali si esporta per il programma delle palificate; senza pali l'esportazione e' rifiutata.</summary>
+    <Fact>
+    Public Sub Palificate_EsportazioneDelMuroSuPali()
+        Calcolato()
+        Dim f As String = Path.Combine(m_dir, "is_palificate_mr.tmp")
+        ESG1_pali_si = False
+        Assert.NotEmpty(ImportaEsporta.EsportaInPalificate(f))
+        Assert.False(File.Exists(f))
+        ESG1_pali_si = True
+        ESG1_pali_num = 1
+        Assert.Equal("", ImportaEsporta.EsportaInPalificate(f))
+        Assert.True(File.Exists(f))
+    End Sub
+
+    ''' <summary>La stratigrafia esportata e reimportata da' gli stessi strati con le stesse quote e parametri.</summary>
+    <Fact>
+    Public Sub Stratigrafia_EsportataEReimportata_ResteLaStessa()
+        Avvio()
+        Dim n As Integer = TRF1_str_num, fi As Double = TRF1_ter_phi(TRF1_str_punter(0))
+        Dim st As CtlStratigrafia = EsportaStratigrafia(False, 0)
+        Assert.Equal(n, st.StrNumero)
+        TRF1_ter_phi(0) = fi + 5
+        ImportaStratigrafia(st)
+        Assert.Equal(n, TRF1_str_num)
+        Assert.Equal(fi, TRF1_ter_phi(0), 6)
     End Sub
 
     ''' <summary>La sezione del muro (concio e fondazione quotati) disegnata dal programma si scrive in DXF.</summary>
