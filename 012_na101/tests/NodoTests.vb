@@ -10,7 +10,7 @@ Imports na101
 Public Class NodoTests
 
     ''' <summary>What Form1_Load does after the key-ID check, on a copy of the host's root folder.</summary>
-    Private Shared Function AvviaDopoChiave() As NA1_00_principale
+    Private Shared Function AvviaDopoChiave(Optional ByVal lavoro As String = "esempio") As NA1_00_principale
         Dim radice As String = Path.Combine(Path.GetTempPath(), "na101_" & Guid.NewGuid.ToString("N"))
         Dim ritorno As Integer
         Dim DatiCnd As String = "|diroot=" & radice & "|dachi=dol3d|"
@@ -20,6 +20,7 @@ Public Class NodoTests
             Directory.CreateDirectory(Path.GetDirectoryName(dest))
             File.Copy(f, dest)
         Next
+        File.WriteAllText(Path.Combine(radice, "dolmen.ini"), "MENU.lavoro          lavori\" & lavoro & vbCrLf)
 
         Dim frm As NA1_00_principale = Global.na101.My.MyProject.Forms.NA1_00_principale
         NA1_02_Module1.dgfd = New dbGrafico_cond(0, 32000, 32000, 500, 500, 500, 50, 10, 10, 10, 10)
@@ -134,6 +135,43 @@ elazione" & rtf & If(rtf = 1, ".rtf", ".txt")
             Assert.Contains("S275", testo)
             Assert.Contains("IPE360", testo)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ImportaLeSollecitazioniDal3D()
+        Dim ritorno As Integer
+        AvviaDopoChiave("nodo")
+
+        ' node 1 of the host's job: IPE360 beam (members 1, 2) along y, IPE240 purlin (member 3)
+        ' rising along x with slope 3:4
+        NA1_02_Module1.NA1_50_aggiungi_nodo_3d(-1, 1)
+        NA1_02_Module1.NA1_50_aste_da_nodo3d_base(ritorno)
+        Assert.Equal(1, ritorno)
+        With NA1_02_Module1.NA1_32_sol(1)
+            Assert.Equal(0, .raccor_3d)
+            Assert.Equal(0, .sbalzo_3d)
+            Assert.Equal(3, .nomarc_3d(0))
+            ' member 2 runs from the node to +y, member 1 from -y into the node
+            Assert.Equal(2, .nomtrvSX_3d(0))
+            Assert.Equal(1, .nomtrvDX_3d(0))
+        End With
+        NA1_02_Module1.NA1_50_solo_casi_slu(1)
+        NA1_02_Module1.NA1_50_importa_controllivari_3d(1, ritorno)
+        Assert.Equal(1, ritorno)
+        NA1_02_Module1.NA1_50_importa_sollecitazioni_3d(1)
+        With NA1_02_Module1.NA1_32_sol(1)
+            Assert.Equal(1, .Numero)
+            ' astec1 at the purlin's first end: N -1000, Vy 300, Vz 50, My 2000, Mz -4000 (kg, kg cm),
+            ' local x = (0.8, 0, 0.6), y = (-0.6, 0, 0.8), z = (0, -1, 0); the joint's frame is
+            ' u = -z, v = the purlin in plan, w = u x v, and N, T and Mz change sign
+            Assert.Equal("Cas= 1|ses= 1|Nod=  1|", .descr(0))
+            Assert.Equal(-(1000 * 0.6 + 300 * 0.8), .Nr(0), 6)
+            Assert.Equal(-(1000 * 0.8 - 300 * 0.6), .Ty(0), 6)
+            Assert.Equal(-50.0, .Tz(0), 6)
+            Assert.Equal(2000 * 0.8, .MomT(0), 6)
+            Assert.Equal(-2000 * 0.6, .MomY(0), 6)
+            Assert.Equal(4000.0, .MomZ(0), 6)
+        End With
     End Sub
 
 End Class
