@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Panel that lays its controls one below the other, in the order they were added, each as wide
-''' as the panel: when one of them changes height (a curtain panel that closes), those below move.
+''' as the panel: when one of them changes height (a curtain panel that closes), those below move. The anchors the controls carry are not applied.
 ''' </summary>
 Public Class CtrPanColonna
   Inherits Panel
@@ -21,7 +21,6 @@ Public Class CtrPanColonna
       c.SetBounds(aa.Left + Padding.Left + m.Left, y + m.Top, Math.Max(0, aa.Width - Padding.Horizontal - m.Horizontal), c.Height)
       y += m.Vertical + c.Height
     Next
-    MyBase.OnLayout(e)
   End Sub
 
   ''' <summary>The width it has, the height of the controls one below the other.</summary>
