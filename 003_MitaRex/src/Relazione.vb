@@ -708,20 +708,20 @@ Module Relazione
     Dim rett As New G2dRett(minx, miny, maxx, maxy)
     Dim opzp As New GeoCadutaMassi3DDisegnoCad.OpzioniProfilo
     opzp.UMConvenzioni = umcon : opzp.UMSistema = umsis
-    ' These options are read straight from ParGlo. The report mode does not change them, unlike
+    ' These drawing options are read straight from the general set, ParGlo(0). The report mode does not change them, unlike
     ' the rel_par_ values.
-    opzp.UsaColoriTerreno = g_dp.ParGlo(ID.GLO).ParBoolean(11)
-    opzp.ColoreNeutro = g_dp.ParGlo(ID.GLO).ParColor(29)
-    opzp.ColoreIsoipse = g_dp.ParGlo(ID.GLO).ParColor(30)
-    opzp.DisegnaDisgaggio = g_dp.ParGlo(ID.GLO).ParBoolean(12)
-    opzp.ColoreDisgaggio = g_dp.ParGlo(ID.GLO).ParColor(33)
+    opzp.UsaColoriTerreno = g_dp.ParGlo(Pgl.R0).ParBoolean(11)
+    opzp.ColoreNeutro = g_dp.ParGlo(Pgl.R0).ParColor(29)
+    opzp.ColoreIsoipse = g_dp.ParGlo(Pgl.R0).ParColor(30)
+    opzp.DisegnaDisgaggio = g_dp.ParGlo(Pgl.R0).ParBoolean(12)
+    opzp.ColoreDisgaggio = g_dp.ParGlo(Pgl.R0).ParColor(33)
     Dim opzi As New GeoCadutaMassi3DDisegnoCad.OpzioniIsolinee
     ' The three 2D map functions differ only in this class (E, H or N) and in the field that
     ' receives the path.
     opzi.TipoGrafico = GeoCadutaMassi3DDisegnoCad.ClasseIsolinea.E
     opzi.UMConvenzioni = umcon : opzi.UMSistema = umsis
-    opzi.ColoreMin = g_dp.ParGlo(ID.GLO).ParColor(25)
-    opzi.ColoreMax = g_dp.ParGlo(ID.GLO).ParColor(26)
+    opzi.ColoreMin = g_dp.ParGlo(Pgl.R0).ParColor(25)
+    opzi.ColoreMax = g_dp.ParGlo(Pgl.R0).ParColor(26)
     Dim cad_dis As New CadDisegno : cad_dis.ColoreSfondo = Color.White
     Try
       Dim dt As New GeoCadutaMassi3D.DatiProfilo : ImpostaProfilo(g_db, dt)
@@ -754,16 +754,16 @@ Module Relazione
     Dim rett As New G2dRett(minx, miny, maxx, maxy)
     Dim opzp As New GeoCadutaMassi3DDisegnoCad.OpzioniProfilo
     opzp.UMConvenzioni = umcon : opzp.UMSistema = umsis
-    opzp.UsaColoriTerreno = g_dp.ParGlo(ID.GLO).ParBoolean(11)
-    opzp.ColoreNeutro = g_dp.ParGlo(ID.GLO).ParColor(29)
-    opzp.ColoreIsoipse = g_dp.ParGlo(ID.GLO).ParColor(30)
-    opzp.DisegnaDisgaggio = g_dp.ParGlo(ID.GLO).ParBoolean(12)
-    opzp.ColoreDisgaggio = g_dp.ParGlo(ID.GLO).ParColor(33)
+    opzp.UsaColoriTerreno = g_dp.ParGlo(Pgl.R0).ParBoolean(11)
+    opzp.ColoreNeutro = g_dp.ParGlo(Pgl.R0).ParColor(29)
+    opzp.ColoreIsoipse = g_dp.ParGlo(Pgl.R0).ParColor(30)
+    opzp.DisegnaDisgaggio = g_dp.ParGlo(Pgl.R0).ParBoolean(12)
+    opzp.ColoreDisgaggio = g_dp.ParGlo(Pgl.R0).ParColor(33)
     Dim opzi As New GeoCadutaMassi3DDisegnoCad.OpzioniIsolinee
     opzi.TipoGrafico = GeoCadutaMassi3DDisegnoCad.ClasseIsolinea.H
     opzi.UMConvenzioni = umcon : opzi.UMSistema = umsis
-    opzi.ColoreMin = g_dp.ParGlo(ID.GLO).ParColor(25)
-    opzi.ColoreMax = g_dp.ParGlo(ID.GLO).ParColor(26)
+    opzi.ColoreMin = g_dp.ParGlo(Pgl.R0).ParColor(25)
+    opzi.ColoreMax = g_dp.ParGlo(Pgl.R0).ParColor(26)
     Dim cad_dis As New CadDisegno : cad_dis.ColoreSfondo = Color.White
     Try
       Dim dt As New GeoCadutaMassi3D.DatiProfilo : ImpostaProfilo(g_db, dt)
@@ -793,16 +793,16 @@ Module Relazione
     Dim rett As New G2dRett(minx, miny, maxx, maxy)
     Dim opzp As New GeoCadutaMassi3DDisegnoCad.OpzioniProfilo
     opzp.UMConvenzioni = umcon : opzp.UMSistema = umsis
-    opzp.UsaColoriTerreno = g_dp.ParGlo(ID.GLO).ParBoolean(11)
-    opzp.ColoreNeutro = g_dp.ParGlo(ID.GLO).ParColor(29)
-    opzp.ColoreIsoipse = g_dp.ParGlo(ID.GLO).ParColor(30)
-    opzp.DisegnaDisgaggio = g_dp.ParGlo(ID.GLO).ParBoolean(12)
-    opzp.ColoreDisgaggio = g_dp.ParGlo(ID.GLO).ParColor(33)
+    opzp.UsaColoriTerreno = g_dp.ParGlo(Pgl.R0).ParBoolean(11)
+    opzp.ColoreNeutro = g_dp.ParGlo(Pgl.R0).ParColor(29)
+    opzp.ColoreIsoipse = g_dp.ParGlo(Pgl.R0).ParColor(30)
+    opzp.DisegnaDisgaggio = g_dp.ParGlo(Pgl.R0).ParBoolean(12)
+    opzp.ColoreDisgaggio = g_dp.ParGlo(Pgl.R0).ParColor(33)
     Dim opzi As New GeoCadutaMassi3DDisegnoCad.OpzioniIsolinee
     opzi.TipoGrafico = GeoCadutaMassi3DDisegnoCad.ClasseIsolinea.N
     opzi.UMConvenzioni = umcon : opzi.UMSistema = umsis
-    opzi.ColoreMin = g_dp.ParGlo(ID.GLO).ParColor(25)
-    opzi.ColoreMax = g_dp.ParGlo(ID.GLO).ParColor(26)
+    opzi.ColoreMin = g_dp.ParGlo(Pgl.R0).ParColor(25)
+    opzi.ColoreMax = g_dp.ParGlo(Pgl.R0).ParColor(26)
     Dim cad_dis As New CadDisegno : cad_dis.ColoreSfondo = Color.White
     Try
       Dim dt As New GeoCadutaMassi3D.DatiProfilo : ImpostaProfilo(g_db, dt)
