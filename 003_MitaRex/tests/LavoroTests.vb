@@ -141,6 +141,10 @@ Public Class LavoroTests
     ImportaEsporta.EsportaDatiShpMulti(db, Module1.g_ri, nshp)
     Assert.NotEmpty(Directory.GetFiles(m_dir, "gm*.shp"))
 
+    ' immagini delle mappe della relazione, come le prepara il menu Calcolo
+    Using prc As New Principale
+      Relazione.rel_img_salva_3d(prc)
+    End Using
     ' relazione di calcolo in RTF, come la scrive il menu Calcolo
     Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
     MideVan.Rel.GeneraRtf(Relazione.rel_crea(), nrel, False)
