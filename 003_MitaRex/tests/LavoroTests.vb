@@ -157,6 +157,7 @@ Public Class LavoroTests
     Assert.True(sez.Profilo.NumeroPunti >= 2)
     Dim pu As Integer = sez.Profilo.NumeroPunti - 1
     Assert.Equal(9500.0, Math.Max(sez.Profilo.Punto(0).VertZ, sez.Profilo.Punto(pu).VertZ), 3)
+    Assert.Equal(19000.0, Math.Abs(sez.Profilo.Punto(pu).VertX - sez.Profilo.Punto(0).VertX), 3)
   End Sub
 
 End Class
