@@ -141,6 +141,10 @@ Public Class LavoroTests
     ImportaEsporta.EsportaDatiShpMulti(db, Module1.g_ri, nshp)
     Assert.NotEmpty(Directory.GetFiles(m_dir, "gm*.shp"))
 
+    ' immagini delle mappe della relazione, come le prepara il menu Calcolo
+    Using prc As New Principale
+      Relazione.rel_img_salva_3d(prc)
+    End Using
     ' relazione di calcolo in RTF, come la scrive il menu Calcolo
     Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
     MideVan.Rel.GeneraRtf(Relazione.rel_crea(), nrel, False)
@@ -153,6 +157,7 @@ Public Class LavoroTests
     Assert.True(sez.Profilo.NumeroPunti >= 2)
     Dim pu As Integer = sez.Profilo.NumeroPunti - 1
     Assert.Equal(9500.0, Math.Max(sez.Profilo.Punto(0).VertZ, sez.Profilo.Punto(pu).VertZ), 3)
+    Assert.Equal(19000.0, Math.Abs(sez.Profilo.Punto(pu).VertX - sez.Profilo.Punto(0).VertX), 3)
   End Sub
 
 End Class
