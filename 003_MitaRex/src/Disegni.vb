@@ -543,7 +543,7 @@ Module Disegni
                     ' The speed is read before the vector is rescaled below. The arrow always has
                     ' length delta, so only the label shows the magnitude.
                     Dim tv As String = String.Format("{0:N2} [m/s]", vel.Modulo / 100)
-                    vel = vel.Versore()
+                    vel.Versore()
                     vel *= delta
                     Dim p2 As G3dPunto = pm + vel
                     Dim cfre0 As Microsoft.Xna.Framework.Color = Microsoft.Xna.Framework.Color.Red

@@ -110,7 +110,7 @@ Partial Module ImportaEsporta
         Dim vnp As G3dVettore = New G3dVettore(p0p, p1p)
         If vnp.Modulo2 <= 0.000001 Then Return Nothing
         Dim vp As G3dVettore = vnp.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-        vp = vp.Versore()
+        vp.Versore()
         Dim lstp0 As New SDaTVector(Of G3dPunto)(), lstp1 As New SDaTVector(Of G3dPunto)(), lstit As New SDaTVector(Of Integer)()
         For i = 0 To db.ve2_nind - 1 Step 3
             Dim pt1 As New G3dPunto(db.ve2_x(db.ve2_ind(i)), db.ve2_y(db.ve2_ind(i)), db.ve2_z(db.ve2_ind(i)))

@@ -217,7 +217,7 @@ Friend Module ImportaEsporta
         ' vp is the section direction turned a quarter turn about the vertical axis. It is
         ' used as the normal of the cutting plane through p0p.
         Dim vp As G3dVettore = vnp.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-        vp = vp.Versore()
+        vp.Versore()
         Dim lstp0 As SDaTVector(Of G3dPunto) = New SDaTVector(Of G3dPunto)()
         Dim lstp1 As SDaTVector(Of G3dPunto) = New SDaTVector(Of G3dPunto)()
         Dim lstit As SDaTVector(Of Integer) = New SDaTVector(Of Integer)()
@@ -385,7 +385,7 @@ Friend Module ImportaEsporta
         If lstp0.Numero < 1 OrElse lstp1.Numero < 1 OrElse lstit.Numero < 1 Then Return Nothing
         Dim vnp As G3dVettore = New G3dVettore(p0p, p1p)
         If vnp.Modulo2 <= 0.000001 Then Return Nothing
-        vnp = vnp.Versore()
+        vnp.Versore()
         Dim lstp As SDaTVector(Of G3dPunto) = New SDaTVector(Of G3dPunto)
         Dim lstit1 As SDaTVector(Of Integer) = New SDaTVector(Of Integer)()
         ' The first segment is stored in the direction of the section line. Later segments are
@@ -544,8 +544,8 @@ Friend Module ImportaEsporta
         ' normalized. vnp must be a unit vector so that x is a distance and the velocity
         ' component in CreaDisgaggio2DBase is not scaled.
         vp = vnp.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-        vnp = vnp.Versore()
-        vp = vp.Versore()
+        vnp.Versore()
+        vp.Versore()
         dz2 = CreaDisgaggio2DBase(db, izd, vnp)
 
         xyz0 = New G3dPunto(db.zd2_x0(izd), db.zd2_y0(izd), db.zd2_z0(izd))
@@ -594,8 +594,8 @@ Friend Module ImportaEsporta
                 Continue For
             End If
             Dim vp As G3dVettore = v2.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-            v2 = v2.Versore()
-            vp = vp.Versore()
+            v2.Versore()
+            vp.Versore()
 
             Dim xyz0 As G3dPunto = New G3dPunto(db.zd2_x0(izd), db.zd2_y0(izd), db.zd2_z0(izd))
             Dim pr0 As G3dPunto = xyz0
@@ -667,8 +667,8 @@ Friend Module ImportaEsporta
         vnp = New G3dVettore(p0p, p1p)
         If vnp.Modulo2 <= 0.000001 Then Return Nothing
         vp = vnp.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-        vnp = vnp.Versore()
-        vp = vp.Versore()
+        vnp.Versore()
+        vp.Versore()
         ' Walks the barrier stretches between points i and i+1 in order. It returns the first
         ' stretch whose base and top segments each give a result of 1 from
         ' IntersecaSegmentoPiano. Any other result skips the stretch, so at most one 2D
@@ -753,8 +753,8 @@ Friend Module ImportaEsporta
                     Continue For
                 End If
                 vp = v2.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
-                v2 = v2.Versore()
-                vp = vp.Versore()
+                v2.Versore()
+                vp.Versore()
 
                 Dim p0 As G3dPunto
                 Dim p1 As G3dPunto

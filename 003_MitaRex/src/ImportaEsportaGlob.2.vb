@@ -68,8 +68,8 @@ Partial Module ImportaEsportaGlob
         v1I = lin.Ruotato(1.5707963267948966, G3dVettore.VersoreKz)
         ' lin is normalised only after the rotation, so that it works as a unit direction in the
         ' dot products below.
-        lin = lin.Versore()
-        v1I = v1I.Versore()
+        lin.Versore()
+        v1I.Versore()
         ' Only a result of 1 is accepted. Any other result drops this section segment for this
         ' barrier segment.
         ipab = G3d.IntersecaSegmentoPiano(pib, pis, pi(ip), v1I, intI)

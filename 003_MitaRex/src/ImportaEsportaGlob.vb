@@ -249,7 +249,7 @@ Partial Module ImportaEsportaGlob
         ' Find the right vector
         Dim vpr As G3dVettore = vp0p1p.Ruotato(Math.PI / 2, G3dVettore.VersoreKz)
         ' Normalizzazione
-        vpr = vpr.Versore()
+        vpr.Versore()
 
         Dim lstp0 As New SDatVector(Of G3dPunto)        ' vertice i
         Dim lstp1 As New SDatVector(Of G3dPunto)        ' vertice l
@@ -432,7 +432,7 @@ Partial Module ImportaEsportaGlob
         ' Errore, il piano non è definito correttamente
         If vp0p1p.Modulo2 <= 0.000001 Then Return Nothing
         ' Versore di avanzamento
-        vp0p1p = vp0p1p.Versore()
+        vp0p1p.Versore()
         ' uniformo la linea
         Dim lstp As New SDatVector(Of G3dPunto)
         Dim lstis As New SDatVector(Of Integer)
@@ -668,8 +668,8 @@ Partial Module ImportaEsportaGlob
             End If
             Dim vpr As G3dVettore = gvel.Ruotato(Math.PI / 2, G3dVettore.VersoreKz)
             ' Normalizzazione
-            gvel = gvel.Versore()
-            vpr = vpr.Versore()
+            gvel.Versore()
+            vpr.Versore()
             ' Punto prima distacco
             Dim p0 As New G3dPunto(db.zd2_x0(izd), db.zd2_y0(izd), db.zd2_z0(izd))
             Dim pz0 As G3dPunto = p0

@@ -576,7 +576,7 @@ Partial Class DBGeoMassi
 
         ' calcolo vettore normale.
         t0 = New G3dVettore(ba2_xi(ibr, ipt + 1) - ba2_xi(ibr, ipt), ba2_yi(ibr, ipt + 1) - ba2_yi(ibr, ipt), 0)
-        t0 = t0.Versore()
+        t0.Versore()
         vx = G3dVettore.VersoreKz
         ' Degrees to radians, e.g. 30 gives about 0.5236.
         phs = ba2_ib(ibr) * Math.PI / 180.0

@@ -753,7 +753,7 @@ Partial Class DBGeoMassi
             Dim vn As MideVan.G3dVettore
             vn = ve3_normale_(ve2_ind(i), ve2_ind(i + 1), ve2_ind(i + 2))
 
-            vn = vn.Versore()
+            vn.Versore()
 
             p = Nothing
 
@@ -801,7 +801,7 @@ Partial Class DBGeoMassi
         Dim vn As MideVan.G3dVettore
         vn = ve3_normale_(ve2_ind(i), ve2_ind(i + 1), ve2_ind(i + 2))
 
-        vn = vn.Versore()
+        vn.Versore()
 
         p = Nothing
 

@@ -114,10 +114,10 @@ Partial Friend Class DBGeoMassi
         Else
             Dim v1 As New G3dVettore(rp2_xi(irp, ipt) - rp2_xi(irp, ipt - 1), rp2_yi(irp, ipt) - rp2_yi(irp, ipt - 1), 0.0R)
             v1.Ruota(4.71238898038469, G3dVettore.VersoreKz)
-            v1 = v1.Versore()
+            v1.Versore()
             Dim v2 As New G3dVettore(rp2_xi(irp, ipt + 1) - rp2_xi(irp, ipt), rp2_yi(irp, ipt + 1) - rp2_yi(irp, ipt), 0.0R)
             v2.Ruota(4.71238898038469, G3dVettore.VersoreKz)
-            v2 = v2.Versore()
+            v2.Versore()
             ' The two unit normals are added so the base follows the corner bisector. Its length
             ' is set afterwards.
             versoreNormale = v1 + v2
@@ -292,7 +292,7 @@ Partial Friend Class DBGeoMassi
             Dim vp01 As New G3dVettore(pt0, pt1)
             Dim vp02 As New G3dVettore(pt0, pt2)
             Dim vpn As G3dVettore = vp01.ProdVett(vp02)
-            vpn = vpn.Versore()
+            vpn.Versore()
             Dim iVert As Integer
             For iVert = 0 To ve2_nro - 1
                 Dim pVert As G3dPunto = ve3_punto_(iVert)
@@ -333,7 +333,7 @@ Partial Friend Class DBGeoMassi
                     Dim vp01 As New G3dVettore(pt0, pt1)
                     Dim vp02 As New G3dVettore(pt0, pt2)
                     Dim vpn As G3dVettore = vp01.ProdVett(vp02)
-                    vpn = vpn.Versore()
+                    vpn.Versore()
                     If G3d.IntersecaRettaPiano(pVert, G3dVettore.VersoreKz, pt0, vpn, pVert) = 1 Then
                         If G3d.PuntoInTriangolo(pt0, pt1, pt2, pVert, 0.000001) Then
                             ivInt += 1
@@ -427,7 +427,7 @@ Partial Friend Class DBGeoMassi
                 Dim vp01 As New G3dVettore(pt0, pt1)
                 Dim vp02 As New G3dVettore(pt0, pt2)
                 Dim vpn As G3dVettore = vp01.ProdVett(vp02)
-                vpn = vpn.Versore()
+                vpn.Versore()
                 Dim iVert As Integer
                 For iVert = 0 To ve2_nro - 1
                     Dim pVert As G3dPunto = ve3_punto_(iVert)
@@ -457,7 +457,7 @@ Partial Friend Class DBGeoMassi
                 Dim vp01 As New G3dVettore(pt0, pt1)
                 Dim vp02 As New G3dVettore(pt0, pt2)
                 Dim vpn As G3dVettore = vp01.ProdVett(vp02)
-                vpn = vpn.Versore()
+                vpn.Versore()
                 Dim iVert As Integer
                 For iVert = 0 To ve2_nro - 1
                     Dim pVert As G3dPunto = ve3_punto_(iVert)
@@ -487,7 +487,7 @@ Partial Friend Class DBGeoMassi
                 Dim vp01 As New G3dVettore(pt0, pt1)
                 Dim vp02 As New G3dVettore(pt0, pt2)
                 Dim vpn As G3dVettore = vp01.ProdVett(vp02)
-                vpn = vpn.Versore()
+                vpn.Versore()
                 Dim iVert As Integer
                 For iVert = 0 To ve2_nind - 1 Step 3
                     Dim v0 As G3dPunto = ve3_punto_(ve2_ind(iVert))
@@ -554,10 +554,10 @@ Partial Friend Class DBGeoMassi
         Else
             Dim v1 As New G3dVettore(rp2_xi(irp, ipt) - rp2_xi(irp, ipt - 1), rp2_yi(irp, ipt) - rp2_yi(irp, ipt - 1), 0.0R)
             v1.Ruota(Math.PI / 2, G3dVettore.VersoreKz)
-            v1 = v1.Versore()
+            v1.Versore()
             Dim v2 As New G3dVettore(rp2_xi(irp, ipt + 1) - rp2_xi(irp, ipt), rp2_yi(irp, ipt + 1) - rp2_yi(irp, ipt), 0.0R)
             v2.Ruota(Math.PI / 2, G3dVettore.VersoreKz)
-            v2 = v2.Versore()
+            v2.Versore()
             versoreNormale = v1 + v2
         End If
         versoreNormale.Modulo = rb

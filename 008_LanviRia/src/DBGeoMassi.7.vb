@@ -100,7 +100,7 @@ Partial Friend Class DBGeoMassi
             Dim v01 As New MideVan.G3dVettore(p0, p1)
             Dim v02 As New MideVan.G3dVettore(p0, p2)
             Dim n As MideVan.G3dVettore = v01.ProdVett(v02)
-            n = n.Versore()
+            n.Versore()
 
             For k As Integer = 0 To ve2_nro - 1
                 Dim ptemp As MideVan.G3dPunto = Me.ve3_punto_(k)
@@ -159,7 +159,7 @@ Partial Friend Class DBGeoMassi
                     Dim v01 As New MideVan.G3dVettore(p0, p1)
                     Dim v02 As New MideVan.G3dVettore(p0, p2)
                     Dim n As MideVan.G3dVettore = v01.ProdVett(v02)
-                    n = n.Versore()
+                    n.Versore()
 
                     If G3d.IntersecaRettaPiano(ptemp, G3dVettore.VersoreKz, p0, n, ptemp) = 1 Then
                         If G3d.PuntoInTriangolo(p0, p1, p2, ptemp, 0.000001) Then
@@ -291,7 +291,7 @@ Partial Friend Class DBGeoMassi
                     Dim v01 As New MideVan.G3dVettore(p0, p1)
                     Dim v02 As New MideVan.G3dVettore(p0, p2)
                     Dim n As MideVan.G3dVettore = v01.ProdVett(v02)
-                    n = n.Versore()
+                    n.Versore()
 
                     For k As Integer = 0 To ve2_nro - 1
                         Dim ptemp As MideVan.G3dPunto = Me.ve3_punto_(k)
@@ -333,7 +333,7 @@ Partial Friend Class DBGeoMassi
                     Dim v01 As New MideVan.G3dVettore(p0, p1)
                     Dim v02 As New MideVan.G3dVettore(p0, p2)
                     Dim n As MideVan.G3dVettore = v01.ProdVett(v02)
-                    n = n.Versore()
+                    n.Versore()
 
                     For k As Integer = 0 To ve2_nro - 1
                         Dim ptemp As MideVan.G3dPunto = Me.ve3_punto_(k)
@@ -374,7 +374,7 @@ Partial Friend Class DBGeoMassi
                     Dim v01 As New MideVan.G3dVettore(p0, p1)
                     Dim v02 As New MideVan.G3dVettore(p0, p2)
                     Dim n As MideVan.G3dVettore = v01.ProdVett(v02)
-                    n = n.Versore()
+                    n.Versore()
 
                     For k As Integer = 0 To ve2_nind - 1 Step 3
                         Dim p3 As MideVan.G3dPunto = Me.ve3_punto_(ve2_ind(k))

@@ -107,10 +107,10 @@ Partial Friend Module Disegni
             Dim vTraslazioneFianco As G2dVettore
             ' Only the direction of the edge is kept here. Its length is replaced by Modulo on the
             ' following lines.
-            Dim vTraslazioneSpessoreMagrone As G2dVettore = vDirezioneLato.Versore() * 1.0
+            Dim vTraslazioneSpessoreMagrone As New G2dVettore(vDirezioneLato, 1.0)
 
             vTraslazioneSpessoreMagrone.Modulo = ESG1_magr_spes
-            vTraslazioneFianco = vDirezioneBase.Versore() * 1.0
+            vTraslazioneFianco = New G2dVettore(vDirezioneBase, 1.0)
             vTraslazioneFianco.Modulo = ESG1_magr_fuor
 
             Dim retinoMagrone As New CadStileRetino

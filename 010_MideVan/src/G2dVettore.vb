@@ -26,6 +26,11 @@
       Modulo = m
    End Sub
 
+   '  Vettore con la direzione di d e modulo m
+   Public Sub New(ByVal d As G2dVettore, ByVal m As Double)
+      Me.New(d.u, d.v, m)
+   End Sub
+
    '  Modulo; impostandolo si cambia la lunghezza del vettore e non la sua direzione
    Public Property Modulo As Double
       Get
@@ -39,11 +44,13 @@
       End Set
    End Property
 
-   '  Vettore di modulo unitario con la stessa direzione (il vettore nullo resta nullo)
+   '  Rende unitario il vettore, con la stessa direzione, e lo restituisce (il vettore nullo resta nullo)
    Public Function Versore() As G2dVettore
       Dim m As Double = Modulo()
       If m = 0.0 Then Return Zero
-      Return New G2dVettore(u / m, v / m)
+      u /= m
+      v /= m
+      Return Me
    End Function
 
    '  Ruota il vettore dell'angolo a (radianti, positivo in senso antiorario)

@@ -41,11 +41,14 @@
       Return u * u + v * v + w * w
    End Function
 
-   '  Vettore di modulo unitario con la stessa direzione (il vettore nullo resta nullo)
+   '  Rende unitario il vettore, con la stessa direzione, e lo restituisce (il vettore nullo resta nullo)
    Public Function Versore() As G3dVettore
       Dim m As Double = Modulo()
       If m = 0.0 Then Return Zero
-      Return New G3dVettore(u / m, v / m, w / m)
+      u /= m
+      v /= m
+      w /= m
+      Return Me
    End Function
 
    '  Prodotto vettoriale Me x b

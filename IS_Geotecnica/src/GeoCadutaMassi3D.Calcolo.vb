@@ -269,7 +269,7 @@ Partial Public Class GeoCadutaMassi3D
                 muScv = ter.Mu
                 ' rotola se l'attrito impedisce lo slittamento di una sfera piena, altrimenti scivola
                 moto = If(muScv * gn >= 2.0 / 7.0 * gt.Modulo, TipoMoto.Rotolamento, TipoMoto.Attritivo)
-                Dim dir As MideVan.G3dVettore = If(v.Modulo > 0.0, v.Versore(), If(gt.Modulo > 0.0, gt.Versore(), G3dVettoreZero()))
+                Dim dir As MideVan.G3dVettore = If(v.Modulo > 0.0, (1.0 / v.Modulo) * v, If(gt.Modulo > 0.0, (1.0 / gt.Modulo) * gt, G3dVettoreZero()))
                 If v.Modulo <= Opzioni.VelocitaArresto AndAlso gt.Modulo <= If(moto = TipoMoto.Rotolamento, muRot, muScv) * gn Then
                     v = G3dVettoreZero()
                     Arresta(tr, t, p, v, moto, it, massa, r, da)
