@@ -239,4 +239,13 @@ Public Class MuroTests
         Assert.True(t.Split({vbLf}, StringSplitOptions.None).Count(Function(r) r.Trim() = "LINE" OrElse r.Trim() = "LWPOLYLINE" OrElse r.Trim() = "POLYLINE") >= 2)
     End Sub
 
+    ''' <summary>I coefficienti dei pali (Normativa > Pali) si aprono: le loro caselle hanno lo sfondo trasparente.</summary>
+    <Fact>
+    Public Sub CoefficientiPali_SiApre()
+        Avvio()
+        Using f As New CoefficientiPali
+            Assert.NotNull(f)
+        End Using
+    End Sub
+
 End Class

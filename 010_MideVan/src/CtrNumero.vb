@@ -109,6 +109,8 @@ Public Class CtrNumero
   Private m_col0 As Color
 
   Public Sub New()
+    ' The forms lay the boxes on their panels with a transparent background.
+    SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     TextAlign = HorizontalAlignment.Right
     ScriviValore()
   End Sub
