@@ -37,7 +37,7 @@ Partial Public Class FormSezioni
         ' The section goes on its own level so the temporary overlays can be emptied and rebuilt
         ' without touching it.
         c_cad.CadLivelli.Attiva("Disegno")
-        dis_prop_sezione(m_psez, c_cad, True, True)
+        dis_prop_sezione(m_psez, c_cad.CadDisegno, True, True)
 
         ' se modalità griglia deve animare gli snap
         c_cad.CadNodiAttivaTutti()

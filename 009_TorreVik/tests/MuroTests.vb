@@ -239,12 +239,18 @@ Public Class MuroTests
         Assert.True(t.Split({vbLf}, StringSplitOptions.None).Count(Function(r) r.Trim() = "LINE" OrElse r.Trim() = "LWPOLYLINE" OrElse r.Trim() = "POLYLINE") >= 2)
     End Sub
 
-    ''' <summary>I coefficienti dei pali (Normativa > Pali) si aprono: le loro caselle hanno lo sfondo trasparente.</summary>
+    ''' <summary>
+    ''' Si aprono i coefficienti dei pali (Normativa > Pali: caselle a sfondo trasparente) e l'editor
+    ''' delle sezioni (Dati > Sezioni), che disegna la sezione nel suo minicad.
+    ''' </summary>
     <Fact>
-    Public Sub CoefficientiPali_SiApre()
+    Public Sub CoefficientiPaliEditorSezioni_SiAprono()
         Avvio()
         Using f As New CoefficientiPali
             Assert.NotNull(f)
+        End Using
+        Using f As New FormSezioni
+            Assert.True(f.c_cad.CadDisegno.Elementi.Count > 0)
         End Using
     End Sub
 
