@@ -244,8 +244,9 @@ Public Class CtrNumero
 
   ''' <summary>Hands a new value to ISNumTextChanging and takes it unless refused.</summary>
   Private Sub ValoreNuovo(ByVal v As Double)
-    ' A handler that writes back the value it is given raises no second change.
-    If m_vnu.HasValue AndAlso m_vnu.Value = v Then Return
+    ' While the box raises its change, a value written back to it (by its handler, or by the
+    ' handler of a box it sets) raises no second change.
+    If m_vnu.HasValue Then Return
     Dim ea As New ISNumTextChangingEventArgs(v)
     m_vnu = v
     Try
