@@ -33,6 +33,8 @@ Module Module1
         ' These three names must match the Case labels in GeneraParametriGlobaliDefault character
         ' for character. A name with no matching Case gets Nothing back, and so has no defaults.
         ll = New String() {"MitaRex", "MitaRex_Relazione", "MitaRex_Calcolo"}
+        ' The program works in cm, kg, s and J: its boxes, grids and texts take and give values in those units.
+        UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
         g_dp = New EstDatiProgramma("", Est.LivelloProtezione.Premium, "IS GeoMassi", "gm", "gms", "17", lid, "YOUR_INSTALL_KEY", gfg, ll, Nothing, Nothing)
 
         ' If startup is refused, Main returns before the graphics check, the databases and the

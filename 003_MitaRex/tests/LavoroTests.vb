@@ -109,6 +109,29 @@ Public Class LavoroTests
   End Sub
 
   <Fact>
+  Public Sub Griglie_ValoriNellUnitaDelTitolo()
+    ' il programma lavora in cm, kg, s e J, come imposta Sub Main
+    UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
+    Try
+      Dim db As DBGeoMassi = Module1.g_db
+      Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+      Dim i As Integer = Enumerable.Range(0, db.ve2_nro).First(Function(k) db.ve2_z(k) = 9500)
+      Using prc As New Principale
+        ' vertici in m: la quota di 9500 cm si legge 95.0 sotto "Z [m]"
+        Dim cz As CtrGriStringhe.TabColonna = prc.c_vver.GriTitoloColonne(2)
+        Assert.Equal("m", cz.TipoDatoGrandezza.SimboloUnita(cz.TipoDatoIndiceUnita))
+        Assert.Equal(95.0.ToString("F1"), prc.c_vver.GriValoreStringa(i, 2))
+        ' tipi di terreno: l'angolo d'attrito in gradi (20) resta 20 sotto "Delta [°]"
+        Dim cd As CtrGriStringhe.TabColonna = prc.c_tter.GriTitoloColonne(5)
+        Assert.Equal("°", cd.TipoDatoGrandezza.SimboloUnita(cd.TipoDatoIndiceUnita))
+        Assert.Equal(db.te2_de(0).ToString("F1"), prc.c_tter.GriValoreStringa(0, 5))
+      End Using
+    Finally
+      UMis.SistemaValori = UMis.SistemaUnitàMisura.Internazionale
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub Analisi_RisultatiVista3dJpgShapefileRelazioneSezione2d()
     Dim db As DBGeoMassi = Module1.g_db
     Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))

@@ -17,6 +17,8 @@ Module Module1
         '-------------------------------------------------------------------------
         'modifica 10-11-2016 - modificato nome eseguibile
         '-------------------------------------------------------------------------
+        ' The program works in cm, kg, s and J: its grids, texts and report take and give values in those units.
+        UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
         g_dp = New EstDatiProgramma(String.Empty, Est.LivelloProtezione.Nullo, "IS GeoMassi Multi Shp", "gm", "gms", "gmsb", MideVan.VersioneIS, _
                                    New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.GeoMassiMultiShp}, DirettiveCompresse, _
                                    New App.GeneraParametriDefault(AddressOf Module1Glob.GeneraParametriGlobaliDefault), _

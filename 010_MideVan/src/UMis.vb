@@ -117,9 +117,10 @@ Public NotInheritable Class UMis
   ''' <summary>Standard gravity, m/s².</summary>
   Public Const AccelerazioneGravita As Double = 9.80665
 
+  ''' <summary>Symbols of the units of each dimension; angles: sexagesimal and decimal degrees (both written as decimal degrees), gon, rad.</summary>
   Private Shared ReadOnly m_sim As String()() = {
     New String() {"", "%", "‰"},
-    New String() {"rad", "°", "gon"},
+    New String() {"°", "°", "gon", "rad"},
     New String() {"cm", "m", "mm", "km"},
     New String() {"cm²", "m²", "mm²"},
     New String() {"cm³", "m³", "l"},
@@ -137,7 +138,7 @@ Public NotInheritable Class UMis
 
   Private Shared ReadOnly m_fat As Double()() = {
     New Double() {1.0, 0.01, 0.001},
-    New Double() {1.0, Math.PI / 180.0, Math.PI / 200.0},
+    New Double() {Math.PI / 180.0, Math.PI / 180.0, Math.PI / 200.0, 1.0},
     New Double() {0.01, 1.0, 0.001, 1000.0},
     New Double() {0.0001, 1.0, 0.000001},
     New Double() {0.000001, 1.0, 0.001},
