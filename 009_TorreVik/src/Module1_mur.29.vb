@@ -239,6 +239,11 @@ Partial Module Module1_mur
     ESG1_pali_num = 1 : ESG1_tirt_num = 1 : ESG1_bulb_nrosva = 1 : VINC1_num = 1
     CAR1_Tpun_num = 1 : CAR1_Tnas_num = 1 : CAR1_Spun_num = 1 : CAR1_Snas_num = 1
     ImpostaCasiDefault()
+    ' quote della macro del muro prefabbricato su contrafforte: i valori di default della macro
+    bk_c_5_B = 250.0 : bk_c_5_h0 = 40.0 : bk_c_5_h1 = 500.0 : bk_c_5_A0 = 12.0 : bk_c_5_A2 = 27.0 : bk_c_5_A3 = 100.0
+    bk_c_5_C2 = 52.5 : bk_c_5_D2 = 20.0 : bk_c_5_F2 = 20.0 : bk_c_5_G2 = 0.0 : bk_c_5_H2 = 0.0
+    bk_c_5_C3 = 52.5 : bk_c_5_D3 = 20.0 : bk_c_5_F3 = 20.0 : bk_c_5_G3 = 0.0 : bk_c_5_H3 = 0.0
+    bk_c_icl = 0.0 : bk_c_perc = 0.0 : bk_c_Cicl = Math.Atan(73.0 / 500.0) * 180 / Math.PI : bk_c_Cperc = 14.6
   End Sub
 End Module
 

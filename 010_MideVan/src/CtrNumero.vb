@@ -11,7 +11,8 @@ Imports System.Windows.Forms
 ''' Every change of the text, typed or made by setting NumValore, is read as a number and handed
 ''' to ISNumTextChanging, which may refuse it; an accepted value becomes NumValore and
 ''' ISNumTextChanged follows. A text that is no number or is refused leaves NumValore as it was
-''' and is marked as NumSegnala says; leaving the box writes NumValore again.
+''' and is marked as NumSegnala says; leaving the box writes NumValore again. A value set by the
+''' handlers of a change is taken at once, with no change of its own.
 ''' </remarks>
 Public Class CtrNumero
   Inherits TextBox
@@ -122,6 +123,9 @@ Public Class CtrNumero
       Return m_val
     End Get
     Set(ByVal value As Double)
+      ' A value set by the handlers of a change, on any box, is taken as it comes with no change
+      ' of its own: a typed value raises one change, and boxes that set each other don't loop.
+      If s_cambi > 0 Then m_val = value : ScriviValore() : Return
       ' Values given while the box sits in a form still being built (the designer's property
       ' values) are taken without events.
       Dim frm As Form = FindForm()
@@ -249,10 +253,12 @@ Public Class CtrNumero
     If m_vnu.HasValue Then Return
     Dim ea As New ISNumTextChangingEventArgs(v)
     m_vnu = v
+    s_cambi += 1
     Try
       RaiseEvent ISNumTextChanging(Me, ea)
     Finally
       m_vnu = Nothing
+      s_cambi -= 1
     End Try
     If Not ea.ConsentiModifica Then
       Segnala(True)
@@ -263,6 +269,8 @@ Public Class CtrNumero
     RaiseEvent ISNumTextChanged(Me, EventArgs.Empty)
   End Sub
   Private m_vnu As Double?
+  ''' <summary>How many boxes are raising their change.</summary>
+  Private Shared s_cambi As Integer
 
   ''' <summary>Writes NumValore as text; no value changes.</summary>
   Private Sub ScriviValore()
