@@ -253,7 +253,7 @@ errore:
                     ritorno = controllodimensionamentomassimo_(fe1_nrofor + 1, SF1003, "numero ferri", 1, 0)
                     If ritorno = 0 Then Exit Sub
                     fe1_nrover(fe1_nrofor) = 0
-                    fe1_diamet(fe1_nrofor) = g_dp.ParGlo(0).ParDouble(13)
+                    fe1_diamet(fe1_nrofor) = g_dp.ParGlo(0).ParDouble(13) / 10
                     fe1_nrofer(fe1_nrofor) = 1
                     fe1_regcaI(fe1_nrofor) = 2
                     fe1_regcaF(fe1_nrofor) = 2
@@ -722,7 +722,7 @@ Errore:
                     End If
                 End If
             End If
-            pun = InStr(pun + Len(valvar), testo, nomvar)
+            pun = InStr(pun + 1, testo, nomvar)
         Loop
     End Sub
     '   Sostitusce un testo partendo dagli indici e cambiandoli col nuovo valore
