@@ -50,15 +50,18 @@ Public Class SchemiTests
         Avvio()
         Using prc As New Principale, sch As New SchemiInseriscii
             sch.FormPrincipale = prc
-            sch.CaricaSchemi()
+            ' all'apertura: vista dell'armatura, schemi copiati nella cartella Custom ed elencati
+            sch.Show()
             Dim i As Integer = -1
             For k As Integer = 0 To sch.c_lstsch.Items.Count - 1
                 If sch.c_lstsch.Items(k).ToString().Contains("mr_001") Then i = k
             Next
             Assert.Equal(13, sch.c_lstsch.Items.Count)
             Assert.Contains("[V] - mr_001 (ferri continui - passo 20 - forza 1)", sch.c_lstsch.Items(i).ToString())
-            sch.c_lstsch.SelectedIndex = If(i = 0, 1, 0)
+            ' scelto e confermato: i ferri si disegnano nella finestra principale
             sch.c_lstsch.SelectedIndex = i
+            sch.Button1.PerformClick()
+            Assert.False(sch.Visible)
             ' il timer della finestra principale resta vivo dopo la sua chiusura
             prc.Timer1.Stop()
         End Using

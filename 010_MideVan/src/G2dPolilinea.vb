@@ -28,7 +28,7 @@ Imports System.Collections.Generic
          Return m_v(If(Chiusa AndAlso m_v.Count > 0, i Mod m_v.Count, i))
       End Get
       Set(ByVal value As G2dPunto)
-         m_v(i) = value
+         m_v(If(Chiusa AndAlso m_v.Count > 0, i Mod m_v.Count, i)) = value
       End Set
    End Property
 
