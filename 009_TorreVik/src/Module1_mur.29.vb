@@ -213,6 +213,9 @@ Partial Module Module1_mur
     ESG1_intmod_val = 100.0
     se3_aggiungi_sezione(FormaSezione.Rettangolare)
     co3_aggiungi_concio_sotto(False)
+    ' un tratto di armatura longitudinale e uno di staffe lungo tutto il concio
+    fe_armT_numTratti = 1 : fe_armT_altTratti(0) = ESG1_elev_conc_h(ESG1_elev_conc_num - 1)
+    fe_stf_numTratti = 1 : fe_stf_altTratti(0) = ESG1_elev_conc_h(ESG1_elev_conc_num - 1)
     ESG1_elev_filo_tipo = Tipo_Filo.a_niente
     ESG1_mensF_tipo = 0
     ESG1_mensF_0_ls = 300.0 : ESG1_mensF_0_c = 60.0 : ESG1_mensF_0_g = 50.0
@@ -220,12 +223,15 @@ Partial Module Module1_mur
     NOR_nor = NormativaUsata.NTC
     valori_default_parametriNTC18(0)
     CalcolaValoriCls(4)
+    CalcolaValoriAcc(2)
     TRF1_ter_num = 1
     TRF1_ter_desc(0) = "terreno 1" : TRF1_ter_tipo(0) = Tipo_Ter.non_coesivo
     TRF1_ter_phi(0) = 30.0 : TRF1_ter_coe(0) = 0.0 : TRF1_ter_coe_si(0) = True
     TRF1_ter_g_d(0) = 0.0018 : TRF1_ter_g_s(0) = 0.002
     TRF1_ter_K(0) = 0.15 : TRF1_ter_G(0) = 200.0 : TRF1_ter_p(0) = 0.15 : TRF1_ter_k0(0) = 0.44
     FEM_temp_Winkler = 5.0
+    ' stabilita' globale con l'attrito pieno del terreno (fattore fra 0 e 1)
+    FEM_temp_AttrSG = 1.0
     TRF1_ter_col(0) = Drawing.Color.FromArgb(255, 248, 217, 143)
     TRF1_str_num = 1
     TRF1_str_des(0) = "strato 1" : TRF1_str_h(0) = 0 : TRF1_str_punter(0) = 0

@@ -337,7 +337,7 @@ Public Class StabPendio
         m_prc.cad_principale.CadLivelli.Attiva("StabCentri")
         m_prc.cad_principale.CadSvuotaLivelloAttivo()
         m_prc.cad_principale.CadSospendiDisegno = True
-        Disegni.Disegna_magliaCentri(m_prc.cad_principale, False)
+        Disegni.Disegna_magliaCentri(m_prc.cad_principale.CadDisegno, False)
         m_prc.cad_principale.CadSospendiDisegno = False
     End Sub
 
@@ -528,7 +528,7 @@ Public Class StabPendio
             m_prc.cad_principale.CadLivelli.Attiva("StabPendio")
             m_prc.cad_principale.CadSvuotaLivelloAttivo()
             m_prc.cad_principale.CadSospendiDisegno = True
-            Disegni.Disegna_raggiCentri(m_prc.cad_principale, e.IRig, False)
+            Disegni.Disegna_raggiCentri(m_prc.cad_principale.CadDisegno, e.IRig, False)
             m_prc.cad_principale.CadSospendiDisegno = False
         End If
     End Sub
@@ -544,7 +544,7 @@ Public Class StabPendio
                 m_prc.cad_principale.CadLivelli.Attiva("StabPendio")
                 m_prc.cad_principale.CadSvuotaLivelloAttivo()
                 m_prc.cad_principale.CadSospendiDisegno = True
-                Disegni.Disegna_raggiCentri(m_prc.cad_principale, CtrGri_centri.GriSelRig, False)
+                Disegni.Disegna_raggiCentri(m_prc.cad_principale.CadDisegno, CtrGri_centri.GriSelRig, False)
                 m_prc.cad_principale.CadSospendiDisegno = False
             End If
         End If
@@ -559,7 +559,7 @@ Public Class StabPendio
                 m_prc.cad_principale.CadLivelli.Attiva("StabPendio")
                 m_prc.cad_principale.CadSvuotaLivelloAttivo()
                 m_prc.cad_principale.CadSospendiDisegno = True
-                Disegni.Disegna_raggiCentri(m_prc.cad_principale, CtrGri_centri.GriSelRig, False)
+                Disegni.Disegna_raggiCentri(m_prc.cad_principale.CadDisegno, CtrGri_centri.GriSelRig, False)
                 m_prc.cad_principale.CadSospendiDisegno = False
             End If
         End If
@@ -575,7 +575,7 @@ Public Class StabPendio
                 m_prc.cad_principale.CadLivelli.Attiva("StabPendio")
                 m_prc.cad_principale.CadSvuotaLivelloAttivo()
                 m_prc.cad_principale.CadSospendiDisegno = True
-                Disegni.Disegna_raggiCentri(m_prc.cad_principale, CtrGri_centri.GriSelRig, False)
+                Disegni.Disegna_raggiCentri(m_prc.cad_principale.CadDisegno, CtrGri_centri.GriSelRig, False)
                 m_prc.cad_principale.CadSospendiDisegno = False
             End If
         End If

@@ -1,0 +1,134 @@
+Imports System.IO
+Imports MideVan
+Imports MideVan.Geo
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' I dialoghi di dati del programma (stabilita' globale, staffe, info muro) usati col loro codice,
+''' sul muro di un lavoro nuovo, e il calcolo che ne usa i valori.
+''' </summary>
+Public Class DialoghiTests
+
+    Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
+
+    Private Shared Sub Avvio()
+        If g_dp Is Nothing Then
+            UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
+            Directory.CreateDirectory(m_dir)
+            g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
+                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
+                                        New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
+            Assert.True(g_dp.AvvioProgramma())
+            GetType(EstDatiProgramma).GetField("m_dirlav", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(g_dp, m_dir)
+        End If
+        ResetDatabase()
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+    End Sub
+
+    Private Shared Sub Calcola()
+        FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
+    ''' <summary>
+    ''' Il metodo scelto (1 Fellenius, 2 Bishop) nel dialogo della stabilita' globale; con maglia, prima
+    ''' crea una maglia di 3 x 3 centri con i raggi proposti.
+    ''' </summary>
+    Private Shared Sub ImpostaStabilita(ByVal metodo As Integer, ByVal maglia As Boolean)
+        Using p As New Principale, f As New StabPendio
+            f.FormPrincipale = p
+            f.Show()
+            If maglia Then
+                f.rb_num.Checked = True
+                f.c_gen_numX.Text = "3"
+                f.c_gen_numZ.Text = "3"
+                f.bt_crea.PerformClick()
+                f.bt_proponi.PerformClick()
+            End If
+            f.c_mcalc.SelectedIndex = metodo
+            f.bt_cnf.PerformClick()
+            p.Timer1.Stop()
+        End Using
+    End Sub
+
+    ''' <summary>Il piu' piccolo fattore delle superfici applicabili del pendio del caso con il metodo m.</summary>
+    Private Shared Function FsMinimo(ByVal ic As Integer, ByVal m As MCalPendioEquLimite) As Double
+        Dim an As GeoStabilitaPendioStrisce.DatiAnalisi = StabPen.ImpostaDatiPendio(ic, False).CalcolaFattoriSicurezza(New MCalPendioEquLimite() {m})
+        Dim fs As Double = Double.MaxValue
+        For i As Integer = 0 To an.NumeroSuperfici - 1
+            Dim f As GeoStabilitaPendioStrisce.ForzeIncogniteSuperficie = an.DatiSuperficie(i).ForzeIncognite(m)
+            If f IsNot Nothing AndAlso f.EsitoAnalisi = GeoStabilitaPendioStrisce.EsitoAnalisiSuperficie.Applicabile Then fs = Math.Min(fs, f.FattoreDiSicurezza)
+        Next
+        Return fs
+    End Function
+
+    ''' <summary>
+    ''' La maglia dei centri e il metodo dati nel dialogo della stabilita' globale vanno nel calcolo:
+    ''' il fattore del centro critico e' il minimo del metodo scelto, e cambia col metodo.
+    ''' </summary>
+    <Fact>
+    Public Sub StabilitaGlobale_ImpostataDalDialogo_EntraNelCalcolo()
+        Avvio()
+        ImpostaStabilita(1, True)
+        Assert.Equal(9, STB1_Ctr_num)
+        Calcola()
+        ' caso 0: SLU statico, nessun coefficiente sulle resistenze
+        Dim fel As Double = RIS_Sp_FsCen(0, RIS_Sp_Ic(0))
+        Assert.Equal(MCalPendioEquLimite.Fellenius, RIS_Sp_Mc(0))
+        Assert.Equal(FsMinimo(0, MCalPendioEquLimite.Fellenius), fel, 9)
+        Assert.True(fel > 0)
+        ImpostaStabilita(2, False)
+        Calcola()
+        Assert.Equal(MCalPendioEquLimite.Bishop, RIS_Sp_Mc(0))
+        Assert.Equal(FsMinimo(0, MCalPendioEquLimite.Bishop), RIS_Sp_FsCen(0, RIS_Sp_Ic(0)), 9)
+        Assert.NotEqual(fel, RIS_Sp_FsCen(0, RIS_Sp_Ic(0)))
+    End Sub
+
+    ''' <summary>
+    ''' Le staffe date nel dialogo "Arm. Longitudinale e Staffe" entrano nella verifica a taglio del
+    ''' fusto: Vrsd = 0.9 d Asw / s fyd con bielle a 45 gradi e staffe verticali (NTC 4.1.2.3.5.2).
+    ''' </summary>
+    <Fact>
+    Public Sub Staffe_DalDialogo_EntranoNellaVerificaATaglio()
+        Avvio()
+        Using f As New ArmaturaTrasversale
+            f.Show()
+            f.Cb_staffe_si.Checked = True
+            f.c_nbracci.Text = "2"
+            f.c_passo.Text = "20"
+            f.c_phi.Text = "10"
+            f.Button1.PerformClick()
+        End Using
+        Assert.True(fe_stf_si)
+        Assert.Equal(2, fe_stf_numB_T(0))
+        Assert.Equal(20, fe_stf_pasS_T(0))
+        ' bielle a 45 gradi, non all'inclinazione ottimale
+        FEM_temp_vertag_ivfu = False
+        Calcola()
+        Dim asw As Double = 2 * Math.PI * fe_stf_diam_T(0) ^ 2 / 4
+        Dim d As Double = 30 - cp1_Cprf
+        Dim atteso As Double = 0.9 * d * asw / 20 * MAT1_NTC_acc_fyk / MAT1_NTC_acc_gammaS
+        Assert.Equal(atteso, RIS_sol_elv_STagVrsd(1, 0), atteso * 0.001)
+    End Sub
+
+    ''' <summary>Il prezzo del calcestruzzo dato in Info Muro fa il costo: 2.7 m3 del muro (per modulo di 1 m) per 100.</summary>
+    <Fact>
+    Public Sub InfoMuro_PrezzoDelCls_DaIlCosto()
+        Avvio()
+        Calcola()
+        Assert.Equal(0.3 * 3.0 + 3.0 * 0.6, RIS_VolTotaleMuro, 6)
+        Using f As New InfoMuro
+            f.Show()
+            f.num_cls_c_u.Value = 100
+            f.bt_esci.PerformClick()
+        End Using
+        Assert.Equal(100.0, RIS_C_u_cls)
+        Assert.Equal(100.0 * RIS_VolTotaleMuro, RIS_C_t_cls, 6)
+    End Sub
+
+End Class
