@@ -1559,6 +1559,10 @@ Partial Class Principale
         Me.p_vis_ris.Controls.Add(Me.cb_ris_fnd_tag_fs)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_aliCAP)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_tens)
+        Me.p_vis_ris.Controls.Add(Me.cb_RIS)
+        Me.p_vis_ris.Controls.Add(Me.Label223)
+        Me.p_vis_ris.Controls.Add(Me.Label239)
+        Me.p_vis_ris.Controls.Add(Me.Label240)
         Me.p_stab.Controls.Add(Me.cb_stab_metodo)
         Me.cb_stab_metodo.Location = New System.Drawing.Point(8, 18)
         Me.cb_stab_metodo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
