@@ -212,6 +212,7 @@ Partial Module Module1_mur
     ESG1_tipo = Tipo_Muro.a_ca
     ESG1_intmod_val = 100.0
     se3_aggiungi_sezione(FormaSezione.Rettangolare)
+    se3_sezione_limiti(0, String.Empty, "", 0)
     co3_aggiungi_concio_sotto(False)
     ' un tratto di armatura longitudinale e uno di staffe lungo tutto il concio
     fe_armT_numTratti = 1 : fe_armT_altTratti(0) = ESG1_elev_conc_h(ESG1_elev_conc_num - 1)

@@ -76,6 +76,8 @@ Public Class DialoghiTests
         Avvio()
         ImpostaStabilita(1, True)
         Assert.Equal(9, STB1_Ctr_num)
+        ' il corpo del muro nel pendio: fusto di 30 x 300 e fondazione di 300 x 60
+        Assert.Equal(30.0 * 300.0 + 300.0 * 60.0, StabPen.ImpostaDatiPendio(0, False).Strato(0).PoligonoStrato.Area(), 6)
         Calcola()
         ' caso 0: SLU statico, nessun coefficiente sulle resistenze
         Dim fel As Double = RIS_Sp_FsCen(0, RIS_Sp_Ic(0))
