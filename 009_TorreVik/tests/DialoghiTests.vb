@@ -5,7 +5,7 @@ Imports TorreVik
 Imports Xunit
 
 ''' <summary>
-''' I dialoghi di dati del programma (stabilita' globale, staffe, info muro) usati col loro codice,
+''' I dialoghi di dati del programma (stabilita' globale, staffe, armatura di fissaggio, info muro) usati col loro codice,
 ''' sul muro di un lavoro nuovo, e il calcolo che ne usa i valori.
 ''' </summary>
 Public Class DialoghiTests
@@ -116,6 +116,33 @@ Public Class DialoghiTests
         Dim d As Double = 30 - cp1_Cprf
         Dim atteso As Double = 0.9 * d * asw / 20 * MAT1_NTC_acc_fyk / MAT1_NTC_acc_gammaS
         Assert.Equal(atteso, RIS_sol_elv_STagVrsd(1, 0), atteso * 0.001)
+    End Sub
+
+    ''' <summary>
+    ''' Le barre di fissaggio date nel dialogo "Arm. di Fissaggio" entrano nella verifica
+    ''' dell'ancoraggio: resistenza a trazione delle barre = n As fyd beta.
+    ''' </summary>
+    <Fact>
+    Public Sub ArmaturaDiFissaggio_DalDialogo_EntraNellaVerifica()
+        Avvio()
+        Using f As New Armatura_di_Fissaggio
+            f.Show()
+            f.c_anccos.Checked = True
+            f.c_anccos_arm_a.Checked = True
+            f.c_anccos_arm_a_beta_ok.Checked = True
+            f.c_anccos_arm_a_nb0.Text = "4"
+            f.c_anccos_arm_a_nb1.Text = "4"
+            f.c_anccos_arm_a_db0.Text = "16"
+            f.c_anccos_arm_a_db1.Text = "16"
+            f.c_anccos_arm_a_beta.Text = "0.8"
+            f.Button1.PerformClick()
+        End Using
+        Assert.True(fe_armF_anccos_si)
+        Assert.Equal(fe_armF_anccos_arm_a_db0, fe_armF_anccos_arm_a_db1)
+        Calcola()
+        Dim atteso As Double = 4 * Math.PI * fe_armF_anccos_arm_a_db0 ^ 2 / 4 * MAT1_NTC_acc_fyd * 0.8
+        Assert.True(atteso > 0)
+        Assert.Equal(atteso, RIS_AFis_arm_a_r2(0), atteso * 0.000001)
     End Sub
 
     ''' <summary>Il prezzo del calcestruzzo dato in Info Muro fa il costo: 2.7 m3 del muro (per modulo di 1 m) per 100.</summary>
