@@ -119,6 +119,28 @@ Public Class DialoghiTests
     End Sub
 
     ''' <summary>
+    ''' Il suggerimento d'armatura (Arm_cmq, dal dialogo delle staffe) da' per ogni sezione del fusto
+    ''' l'area richiesta dai casi SLU: As = M / (0.9 d fyd), con d = 30 cm del fusto.
+    ''' </summary>
+    <Fact>
+    Public Sub SuggerimentoArmatura_DaLAreaRichiesta()
+        Avvio()
+        Calcola()
+        Using f As New Arm_cmq
+            f.Show()
+        End Using
+        Dim i As Integer = RIS_num_elv \ 2
+        Dim atteso As Double = 0
+        For ic As Integer = 0 To CAS1_num - 1
+            If CAS1_tipo(ic) = tipo_cas.SLU OrElse CAS1_tipo(ic) = tipo_cas.SLU_GEO Then
+                atteso = Math.Max(atteso, RIS_sol_elv_Mom(i, ic) / (0.9 * (30 - cp1_Cprf)) / MAT1_NTC_acc_fyd)
+            End If
+        Next
+        Assert.True(atteso > 0)
+        Assert.Equal(atteso, RIS_AreaRic(i), atteso * 0.000001)
+    End Sub
+
+    ''' <summary>
     ''' Le barre di fissaggio date nel dialogo "Arm. di Fissaggio" entrano nella verifica
     ''' dell'ancoraggio: resistenza a trazione delle barre = n As fyd beta.
     ''' </summary>
