@@ -13,9 +13,9 @@ Public Class DialoghiTests
     Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
 
     Private Shared Sub Avvio()
+        Directory.CreateDirectory(m_dir)
         If g_dp Is Nothing Then
             UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
-            Directory.CreateDirectory(m_dir)
             g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
                                         New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
                                         New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
@@ -165,6 +165,35 @@ Public Class DialoghiTests
         Dim atteso As Double = 4 * Math.PI * fe_armF_anccos_arm_a_db0 ^ 2 / 4 * MAT1_NTC_acc_fyd * 0.8
         Assert.True(atteso > 0)
         Assert.Equal(atteso, RIS_AFis_arm_a_r2(0), atteso * 0.000001)
+    End Sub
+
+    ''' <summary>
+    ''' La relazione personalizzata (OpzRelazione) contiene i soli capitoli scelti: con il solo
+    ''' terreno non ha le verifiche strutturali, che tornano scegliendo tutto.
+    ''' </summary>
+    <Fact>
+    Public Sub RelazionePersonalizzata_HaICapitoliScelti()
+        Avvio()
+        Calcola()
+        Dim f As String = Path.Combine(m_dir, "personalizzata.html")
+        Using d As New OpzRelazione
+            d.Show()
+            d.Button2.PerformClick()
+            d.cb_11.Checked = True
+            d.bt_crearel.PerformClick()
+            Assert.Equal(Windows.Forms.DialogResult.OK, d.DialogResult)
+        End Using
+        Rel.GeneraHtml(Relazione.CreaRelazione(), f)
+        Dim solo As String = File.ReadAllText(f)
+        Assert.Contains("- Terreno", solo)
+        Assert.DoesNotContain("Risultante delle spinte", solo)
+        Using d As New OpzRelazione
+            d.Show()
+            d.Button1.PerformClick()
+            d.bt_crearel.PerformClick()
+        End Using
+        Rel.GeneraHtml(Relazione.CreaRelazione(), f)
+        Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
     End Sub
 
     ''' <summary>Il prezzo del calcestruzzo dato in Info Muro fa il costo: 2.7 m3 del muro (per modulo di 1 m) per 100.</summary>
