@@ -922,7 +922,7 @@ Public Class OpzRelazione
         AggiornaAntRel()
     End Sub
 
-    Private Sub cb_24_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cb_24_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cb_24.CheckedChanged
         AggiornaAntRel()
     End Sub
 
