@@ -189,7 +189,7 @@ Partial Module Module1_mur
     For ic = 0 To CAS1_num - 1
       AzzeraRisultati(ic)
     Next
-    ESG1_elev_conc_num = 0 : se2_nro = 0 : feD_num = 0
+    ESG1_elev_conc_num = 0 : se2_nro = 0 : feD_num = 0 : fe1_nrofor = 0
     fe_stf_si = False : fe_stf_intcls_si = False : fe_armT_si = False : fe_atf_si = False
     fe_armF_anccos_si = False : fe_armF_anccos_arm_a_si = False : fe_armF_anccos_arm_a_alfa_si = False
     fe_armF_anccos_arm_a_beta_si = False : fe_armF_anccos_arm_b_si = False
@@ -200,7 +200,7 @@ Partial Module Module1_mur
     CAR1_Tnas_si = False : CAR1_Tnas_num = 0 : CAR1_Tpun_si = False : CAR1_Tpun_num = 0
     CAR1_Snas_si = False : CAR1_Snas_num = 0 : CAR1_Spun_si = False : CAR1_Spun_num = 0
     CAR1_Tst_si = False : CAR1_Tst_1_si = False : CAR1_Tst_2_si = False : CAR1_Tst_3_si = False
-    CAS1_num = 0 : VINC1_num = 0
+    CAS1_num = 0 : VINC1_num = 0 : VINC1_Si = False
     TRF1_prf_M_num = 0 : TRF1_prf_V_num = 0 : TRF1_str_num = 0 : TRF1_ter_num = 0
     TRF1_zona1_si = False : TRF1_zona2_si = False : TRF1_fld_si = False
     STB1_Ctr_num = 0 : STB1_Ctr_rg_num = 0
@@ -210,7 +210,7 @@ Partial Module Module1_mur
     ' muro di un lavoro nuovo: un concio di 300 a sezione rettangolare in c.a. su una fondazione
     ' di 300 x 60, terreno di monte orizzontale di un solo strato, norme e casi predefiniti
     ESG1_tipo = Tipo_Muro.a_ca
-    ESG1_intmod_val = 100.0
+    ESG1_intmod_val = 100.0 : cp1_Cprf = 5.0
     se3_aggiungi_sezione(FormaSezione.Rettangolare)
     se3_sezione_limiti(0, String.Empty, "", 0)
     co3_aggiungi_concio_sotto(False)

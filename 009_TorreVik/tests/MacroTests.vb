@@ -10,22 +10,7 @@ Imports Xunit
 ''' </summary>
 Public Class MacroTests
 
-    Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
 
-    Private Shared Sub Avvio()
-        If g_dp Is Nothing Then
-            UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
-            Directory.CreateDirectory(m_dir)
-            g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
-                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
-                                        New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
-            Assert.True(g_dp.AvvioProgramma())
-            GetType(EstDatiProgramma).GetField("m_dirlav", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(g_dp, m_dir)
-        End If
-        ResetDatabase()
-        AggiornaGeometriaMuro()
-        AggiornaTerrenoProfili()
-    End Sub
 
     ''' <summary>
     ''' Apre la finestra principale (senza il benvenuto), clicca la voce di menu e, quando il

@@ -8,36 +8,6 @@ Imports Xunit
 ''' 30 x 300 su una fondazione di 300 x 60, modulo di 100, copriferro di 5.
 ''' </summary>
 Public Class SchemiTests
-    Implements IDisposable
-
-    Private Shared ReadOnly m_dir As String = Path.Combine(Path.GetTempPath(), "torrevik_" & Guid.NewGuid().ToString("N"))
-    Private m_avviato As Boolean
-
-    ''' <summary>
-    ''' Alla fine della prova il muro resta senza ferri (ResetDatabase non li toglie) e il programma
-    ''' avviato qui si chiude: le altre classi avviano il loro.
-    ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        fe1_nrofor = 0
-        If m_avviato Then g_dp = Nothing
-    End Sub
-
-    Private Sub Avvio()
-        Directory.CreateDirectory(m_dir)
-        If g_dp Is Nothing Then
-            m_avviato = True
-            UMis.SistemaValori = UMis.SistemaUnitàMisura.Tecnico
-            g_dp = New EstDatiProgramma(m_dir, Est.LivelloProtezione.Nessuno, "IS Muri", "mr", "mur", "", "19",
-                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.Muri}, "0001",
-                                        New App.GeneraParametriDefault(AddressOf CreaParametriDefault), New String() {"Generali", "Relazione"}, Nothing, Nothing)
-            Assert.True(g_dp.AvvioProgramma())
-            GetType(EstDatiProgramma).GetField("m_dirlav", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(g_dp, m_dir)
-        End If
-        ResetDatabase()
-        cp1_Cprf = 5.0
-        AggiornaGeometriaMuro()
-        AggiornaTerrenoProfili()
-    End Sub
 
     ''' <summary>
     ''' Lo schema 1 scelto nel dialogo mette nel muro i ferri che lo script descrive per la sua
