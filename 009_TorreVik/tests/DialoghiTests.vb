@@ -10,16 +10,6 @@ Imports Xunit
 ''' </summary>
 Public Class DialoghiTests
 
-
-
-    Private Shared Sub Calcola()
-        FEM_temp_AttrMT = 0
-        FEM_temp_ka = True
-        Dim ritorno As Integer
-        FemLocale.fe3_CalcolaFem(True, ritorno)
-        Assert.Equal(1, ritorno)
-    End Sub
-
     ''' <summary>
     ''' Il metodo scelto (1 Fellenius, 2 Bishop) nel dialogo della stabilita' globale; con maglia, prima
     ''' crea una maglia di 3 x 3 centri con i raggi proposti.

@@ -67,23 +67,14 @@ Public Class MuroTests
         Assert.True(ris_FF_V(ic) > 0)
     End Sub
 
-    ''' <summary>Il muro di un lavoro nuovo calcolato, con la spinta attiva.</summary>
-    Private Shared Sub Calcolato()
-        Avvio()
-        FEM_temp_AttrMT = 0
-        FEM_temp_ka = True
-        Dim ritorno As Integer
-        FemLocale.fe3_CalcolaFem(True, ritorno)
-        Assert.Equal(1, ritorno)
-    End Sub
-
     ''' <summary>
     ''' Le pressioni del caso 1 vanno nelle schede di carico del programma 3D: tre fasce lineari
     ''' lungo Z con le pressioni del terreno alle loro quote, rilette dal lavoro.
     ''' </summary>
     <Fact>
     Public Sub Pressioni_EsportateNelleSchedeDiCarico_SiRileggono()
-        Calcolato()
+        Avvio()
+        Calcola()
         Dim om As String = ""
         Dim desc As String = "sp" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Assert.True(ImportaEsporta.EsportaPressioniInDolmen(0, desc, 0, False, 3, om), om)
@@ -99,7 +90,8 @@ Public Class MuroTests
     ''' <summary>Dopo il calcolo si scrivono il riepilogo delle verifiche e la relazione delle verifiche strutturali.</summary>
     <Fact>
     Public Sub Relazione_DopoIlCalcolo_SiScrive()
-        Calcolato()
+        Avvio()
+        Calcola()
         Dim riass As New RelRelazione
         Dim titolo As String = ""
         Dim ok As Boolean
@@ -116,7 +108,8 @@ Public Class MuroTests
     ''' <summary>Dopo il calcolo la relazione di calcolo intera (con le piante dei conci) si scrive in RTF.</summary>
     <Fact>
     Public Sub RelazioneIntera_DopoIlCalcolo_SiScriveInRtf()
-        Calcolato()
+        Avvio()
+        Calcola()
         Dim f As String = Path.Combine(m_dir, "relazione.rtf")
         Rel.GeneraRtf(Relazione.CreaRelazione(), f, False)
         Assert.StartsWith("{\rtf", File.ReadAllText(f))
@@ -143,7 +136,8 @@ Public Class MuroTests
     ''' <summary>Dopo il calcolo si disegnano i grafici dei risultati, come li mostra Avvio analisi (momenti della fondazione).</summary>
     <Fact>
     Public Sub GraficiRisultati_DopoIlCalcolo_SiDisegnano()
-        Calcolato()
+        Avvio()
+        Calcola()
         Dim dis As New CadDisegno
         PreparaTuttiILayerDelMinicad(dis)
         Disegni.DisegnaSollecitazioni_fnd_Mom_FS(dis, 0, 0, 0, "it", False)
@@ -182,7 +176,8 @@ Public Class MuroTests
     ''' <summary>Il muro su pali si esporta per il programma delle palificate; senza pali l'esportazione e' rifiutata.</summary>
     <Fact>
     Public Sub Palificate_EsportazioneDelMuroSuPali()
-        Calcolato()
+        Avvio()
+        Calcola()
         Dim f As String = Path.Combine(m_dir, "is_palificate_mr.tmp")
         ESG1_pali_si = False
         Assert.NotEmpty(ImportaEsporta.EsportaInPalificate(f))

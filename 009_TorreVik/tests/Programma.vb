@@ -28,4 +28,13 @@ Friend Module Programma
         AggiornaTerrenoProfili()
     End Sub
 
+    ''' <summary>Il calcolo (Calcolo > Avvio analisi) del muro, con la spinta attiva.</summary>
+    Friend Sub Calcola()
+        FEM_temp_AttrMT = 0
+        FEM_temp_ka = True
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
 End Module
