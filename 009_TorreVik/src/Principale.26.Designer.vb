@@ -1297,7 +1297,6 @@ Partial Class Principale
         Me.SplitContainer1.SplitterDistance = 360
         Me.CtrPancolonna_terreno.Dock = System.Windows.Forms.DockStyle.Top
         Me.CtrPancolonna_carichi.Dock = System.Windows.Forms.DockStyle.Top
-        Me.p_ant_rel.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabPage8.Text = "Terreno"
         Me.TabPage7.Text = "Carichi"
         Me.TabPage10.Text = "Risultati"
@@ -1313,18 +1312,76 @@ Partial Class Principale
         Me.SplitContainer1.Panel2.Controls.Add(Me.p_news)
         Me.SplitContainer1.Panel2.Controls.Add(Me.lb_aspetta)
         Me.SplitContainer1.Panel2.Controls.Add(Me.p_riavvioanalisi)
-        Me.SplitContainer1.Panel2.Controls.Add(Me.p_vis_ris)
-        Me.SplitContainer1.Panel2.Controls.Add(Me.TrackBar1)
         Me.p_viste.Controls.Add(Me.cb_albero)
         Me.cb_albero.Location = New System.Drawing.Point(8, 18)
         Me.TabPage8.Controls.Add(Me.CtrPancolonna_terreno)
         Me.CtrPancolonna_terreno.Location = New System.Drawing.Point(8, 18)
         Me.TabPage7.Controls.Add(Me.CtrPancolonna_carichi)
         Me.CtrPancolonna_carichi.Location = New System.Drawing.Point(8, 18)
-        Me.TabPage10.Controls.Add(Me.p_ant_rel)
-        Me.p_ant_rel.Location = New System.Drawing.Point(8, 18)
+        Me.TabPage10.AutoScroll = True
         Me.TabPage10.Controls.Add(Me.p_stab)
-        Me.p_stab.Location = New System.Drawing.Point(8, 44)
+        Me.p_stab.Location = New System.Drawing.Point(6, 268)
+        Me.p_stab.Size = New System.Drawing.Size(334, 86)
+        Me.TabPage10.Controls.Add(Me.p_ant_rel)
+        Me.p_ant_rel.Location = New System.Drawing.Point(5, 565)
+        Me.p_ant_rel.Size = New System.Drawing.Size(335, 180)
+        Me.TabPage10.Controls.Add(Me.Panel7)
+        Me.Panel7.Location = New System.Drawing.Point(6, 356)
+        Me.Panel7.Size = New System.Drawing.Size(334, 64)
+        Me.TabPage10.Controls.Add(Me.p_vis_ris)
+        Me.p_vis_ris.Location = New System.Drawing.Point(6, 137)
+        Me.p_vis_ris.Size = New System.Drawing.Size(334, 128)
+        Me.p_vis_ris.Enabled = False
+        Me.TabPage10.Controls.Add(Me.Label231)
+        Me.TabPage10.Controls.Add(Me.Panel43)
+        Me.TabPage10.Controls.Add(Me.Label216)
+        Me.TabPage10.Controls.Add(Me.Panel38)
+        Me.TabPage10.Controls.Add(Me.Label234)
+        Me.p_stab.Controls.Add(Me.Label298)
+        Me.Label298.Location = New System.Drawing.Point(4, 8)
+        Me.Label298.AutoSize = True
+        Me.Label298.Text = "Metodo :"
+        Me.p_stab.Controls.Add(Me.CheckBox7)
+        Me.CheckBox7.Location = New System.Drawing.Point(4, 32)
+        Me.CheckBox7.AutoSize = True
+        Me.CheckBox7.Text = "pol. orig."
+        Me.p_stab.Controls.Add(Me.CheckBox8)
+        Me.CheckBox8.Location = New System.Drawing.Point(100, 32)
+        Me.CheckBox8.AutoSize = True
+        Me.CheckBox8.Text = "fald. orig."
+        Me.p_stab.Controls.Add(Me.CheckBox10)
+        Me.CheckBox10.Location = New System.Drawing.Point(200, 32)
+        Me.CheckBox10.AutoSize = True
+        Me.CheckBox10.Text = "suddivisione"
+        Me.Panel7.Controls.Add(Me.Label197)
+        Me.Label197.Location = New System.Drawing.Point(4, 6)
+        Me.Label197.AutoSize = True
+        Me.Label197.Text = "  Spinte"
+        Me.Panel7.Controls.Add(Me.CheckBox9)
+        Me.CheckBox9.Location = New System.Drawing.Point(70, 4)
+        Me.CheckBox9.AutoSize = True
+        Me.CheckBox9.Text = "Forze"
+        Me.Panel7.Controls.Add(Me.CheckBox6)
+        Me.CheckBox6.Location = New System.Drawing.Point(140, 4)
+        Me.CheckBox6.AutoSize = True
+        Me.CheckBox6.Text = "info Poligono"
+        Me.Panel7.Controls.Add(Me.Button8)
+        Me.Button8.Location = New System.Drawing.Point(300, 2)
+        Me.Button8.Size = New System.Drawing.Size(25, 25)
+        Me.Panel7.Controls.Add(Me.Label202)
+        Me.Label202.Location = New System.Drawing.Point(4, 38)
+        Me.Label202.AutoSize = True
+        Me.Label202.Text = "testa"
+        Me.Panel7.Controls.Add(Me.Panel23)
+        Me.Panel23.Location = New System.Drawing.Point(50, 30)
+        Me.Panel23.Size = New System.Drawing.Size(200, 30)
+        Me.Panel23.Controls.Add(Me.TrackBar1)
+        Me.TrackBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TrackBar1.Maximum = 100
+        Me.Panel7.Controls.Add(Me.Label203)
+        Me.Label203.Location = New System.Drawing.Point(254, 38)
+        Me.Label203.AutoSize = True
+        Me.Label203.Text = "base"
         Me.CtrPanTendinaCar_Testa.Controls.Add(Me.gb_tst)
         Me.gb_tst.Location = New System.Drawing.Point(8, 18)
         Me.CtrPanTendinaCar_Punt.Controls.Add(Me.gb_TcarP)
@@ -1388,9 +1445,12 @@ Partial Class Principale
         Me.txt_tir_desc.Location = New System.Drawing.Point(8, 44)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_fnd_S)
         Me.p_ant_rel.Controls.Add(Me.WebBrowser1)
-        Me.WebBrowser1.Location = New System.Drawing.Point(8, 18)
+        Me.WebBrowser1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.p_ant_rel.Controls.Add(Me.lb_riassver)
-        Me.lb_riassver.Location = New System.Drawing.Point(8, 44)
+        Me.lb_riassver.Location = New System.Drawing.Point(68, 50)
+        Me.lb_riassver.Size = New System.Drawing.Size(197, 75)
+        Me.lb_riassver.Text = "Riassunto verifiche" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "...eseguire l'analisi..."
+        Me.lb_riassver.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.gb_bulb.Controls.Add(Me.c_tir_bulb_plNum)
         Me.c_tir_bulb_plNum.Location = New System.Drawing.Point(8, 44)
         Me.gb_bulb.Controls.Add(Me.c_tir_bulb_plMed)
@@ -1453,9 +1513,10 @@ Partial Class Principale
         Me.gb_vin.Controls.Add(Me.cmb_vin_listafile)
         Me.cmb_vin_listafile.Location = New System.Drawing.Point(8, 44)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_pal_mom_fs)
-        Me.cb_ris_pal_mom_fs.Location = New System.Drawing.Point(8, 18)
+        Me.cb_ris_pal_mom_fs.Location = New System.Drawing.Point(232, 69)
+        Me.cb_ris_pal_mom_fs.Text = "fs"
         Me.p_vis_ris.Controls.Add(Me.cb_ris_pal_tag_fs)
-        Me.cb_ris_pal_tag_fs.Location = New System.Drawing.Point(8, 44)
+        Me.cb_ris_pal_tag_fs.Location = New System.Drawing.Point(199, 69)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_pal_M)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_pal_T)
         Me.p_vis_ris.Controls.Add(Me.cb_ris_pal_N)
@@ -1564,13 +1625,16 @@ Partial Class Principale
         Me.p_vis_ris.Controls.Add(Me.Label239)
         Me.p_vis_ris.Controls.Add(Me.Label240)
         Me.p_stab.Controls.Add(Me.cb_stab_metodo)
-        Me.cb_stab_metodo.Location = New System.Drawing.Point(8, 18)
+        Me.cb_stab_metodo.Location = New System.Drawing.Point(60, 4)
         Me.cb_stab_metodo.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cb_stab_metodo.Items.AddRange(New Object() {"Bishop semplificato", "Fellenius"})
         Me.gb_vin.Controls.Add(Me.cb_vin_trs)
         Me.cb_vin_trs.Location = New System.Drawing.Point(8, 70)
-        Me.p_vis_ris.Controls.Add(Me.cb_ris_stab)
-        Me.cb_ris_stab.Location = New System.Drawing.Point(8, 70)
+        Me.p_stab.Controls.Add(Me.cb_ris_stab)
+        Me.cb_ris_stab.Location = New System.Drawing.Point(4, 56)
+        Me.cb_ris_stab.Size = New System.Drawing.Size(326, 26)
+        Me.cb_ris_stab.Text = "    Analisi stabilità globale"
+        Me.WebBrowser1.SendToBack()
         Me.gb_ScarP.Controls.Add(Me.bt_ScarP_elim)
         Me.bt_ScarP_elim.Location = New System.Drawing.Point(8, 18)
         Me.gb_ScarP.Controls.Add(Me.bt_ScarP_agg)

@@ -56,8 +56,10 @@ Partial Public Class Principale
             End If
         End If
 
-        ' These k0/ka notices are advisory: the analysis continues whatever the user clicks.
-        If Not VINC1_Si Then
+        ' These k0/ka notices are advisory: the analysis continues whatever the user clicks. Like
+        ' the reinforcement prompt, they are not repeated on the frames of the animation.
+        If anim Then
+        ElseIf Not VINC1_Si Then
             If Not FEM_temp_ka Then
                 Dim scelta As DialogResult
                 If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then

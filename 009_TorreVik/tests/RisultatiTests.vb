@@ -1,0 +1,126 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Windows.Forms
+Imports MideVan
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' La scheda dei risultati della finestra principale dopo Calcolo > Avvio analisi sul muro di un
+''' lavoro nuovo (con i ferri dello schema 1 e la spinta attiva, cosi' che l'analisi non chieda
+''' nulla).
+''' </summary>
+Public Class RisultatiTests
+
+    ''' <summary>La finestra aperta (senza il benvenuto), analizzata dal menu, sulla scheda dei risultati.</summary>
+    Private Shared Function Analizzata() As Principale
+        Avvio()
+        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
+        Dim prc As New Principale
+        prc.Show()
+        Using sch As New SchemiInseriscii
+            sch.FormPrincipale = prc
+            sch.Show()
+            sch.c_lstsch.SelectedIndex = 0
+            sch.Button1.PerformClick()
+        End Using
+        FEM_temp_ka = True
+        prc.AvvioAnalisiToolStripMenuItem.PerformClick()
+        prc.TabControl1.SelectedTab = prc.TabPage10
+        Return prc
+    End Function
+
+    ''' <summary>Quanti elementi ha il livello del disegno della finestra principale.</summary>
+    Private Shared Function Elementi(ByVal prc As Principale, ByVal livello As String) As Integer
+        Dim dis As ICadDisegno = prc.cad_principale.CadDisegno
+        Dim il As Integer = dis.Livelli.IndiceDi(livello)
+        Return dis.Elementi.Where(Function(el) el.Livello = il).Count()
+    End Function
+
+    Private Shared Sub Chiudi(ByVal prc As Principale)
+        prc.Timer1.Stop()
+        prc.Timer2.Stop()
+        prc.Dispose()
+    End Sub
+
+    ''' <summary>Dopo l'analisi la casella delle forze sul fusto si sceglie e ne disegna il grafico.</summary>
+    <Fact>
+    Public Sub VistaForze_DopoLAnalisi_SiSceglieESiDisegna()
+        Dim prc As Principale = Analizzata()
+        Try
+            Assert.True(prc.cb_ris_elv_F.CanSelect)
+            Dim n As Integer = Elementi(prc, "Ris")
+            prc.cb_ris_elv_F.Checked = True
+            Assert.True(Elementi(prc, "Ris") > n)
+        Finally
+            Chiudi(prc)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Con la maglia dei centri data nel suo dialogo, il bottone della stabilita' globale dei
+    ''' risultati disegna le superfici di scorrimento.
+    ''' </summary>
+    <Fact>
+    Public Sub StabilitaGlobale_DalBottoneDeiRisultati_SiDisegna()
+        Dim prc As Principale = Analizzata()
+        Try
+            Using f As New StabPendio
+                f.FormPrincipale = prc
+                f.Show()
+                f.bt_crea.PerformClick()
+                f.bt_proponi.PerformClick()
+                f.bt_cnf.PerformClick()
+            End Using
+            prc.cb_ris_stab.PerformClick()
+            Assert.True(Elementi(prc, "StabPendio") > 0)
+        Finally
+            Chiudi(prc)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Le deformazioni animate partono dal loro bottone e ridisegnano la deformata anche con la
+    ''' spinta a riposo senza vincolo, il cui avviso esce solo all'analisi.
+    ''' </summary>
+    <Fact>
+    Public Sub DeformazioniAnimate_PartonoESiDisegnano()
+        Dim prc As Principale = Analizzata()
+        Try
+            FEM_temp_ka = False
+            prc.cad_principale.CadLivelli.Attiva("DEF")
+            prc.cad_principale.CadSvuotaLivelloAttivo()
+            prc.Button17.PerformClick()
+            Assert.True(timer_defo)
+            Assert.True(Elementi(prc, "DEF") > 0)
+            prc.Button21.PerformClick()
+            Assert.False(timer_defo)
+        Finally
+            Chiudi(prc)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Il bottone che compare sul riassunto delle verifiche apre la sua tabella, con le verifiche
+    ''' che l'analisi ha fatto.
+    ''' </summary>
+    <Fact>
+    Public Sub RiassuntoVerifiche_SiApreConLeVerifiche()
+        Dim prc As Principale = Analizzata()
+        Try
+            ' il bottone compare quando il puntatore e' sul riassunto
+            prc.Timer1.Stop()
+            prc.bt_riassverpiu.Visible = True
+            prc.bt_riassverpiu.PerformClick()
+            Dim rv As RiassVer = prc.OwnedForms.OfType(Of RiassVer)().Single()
+            Assert.True(rv.Visible)
+            ' la pagina che la tabella mostra (il browser di Mono non la carica)
+            Dim testo As String = File.ReadAllText(Path.Combine(Path.GetTempPath(), String.Format("rel_{0}_{1}.html", Process.GetCurrentProcess().Id, rv.WebBrowser1.GetHashCode())))
+            Assert.Contains("scorrimento", testo)
+            Assert.Contains("Fusto(presso-flessione)", testo)
+        Finally
+            Chiudi(prc)
+        End Try
+    End Sub
+
+End Class
