@@ -7,16 +7,16 @@ Public NotInheritable Class WGdi
    Public Shared Function AllineaRettangolo(ByVal rt As Rectangle, ByVal dimensioni As Size, ByVal al As ContentAlignment) As Rectangle
       Dim x As Integer = rt.X
       Dim y As Integer = rt.Y
-      Select Case al
-         Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter
+      Select Case AllOrStringaDaContenuto(al)
+         Case StringAlignment.Center
             x = rt.X + (rt.Width - dimensioni.Width) \ 2
-         Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight
+         Case StringAlignment.Far
             x = rt.Right - dimensioni.Width
       End Select
-      Select Case al
-         Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight
+      Select Case AllVeStringaDaContenuto(al)
+         Case StringAlignment.Center
             y = rt.Y + (rt.Height - dimensioni.Height) \ 2
-         Case ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight
+         Case StringAlignment.Far
             y = rt.Bottom - dimensioni.Height
       End Select
       Return New Rectangle(x, y, dimensioni.Width, dimensioni.Height)

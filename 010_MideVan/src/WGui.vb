@@ -40,10 +40,10 @@ Public NotInheritable Class WGui
 
   ''' <summary>Horizontal text flags of a content alignment.</summary>
   Public Shared Function AllOrTestoDaContenuto(ByVal al As ContentAlignment) As TextFormatFlags
-    Select Case al
-      Case ContentAlignment.TopCenter, ContentAlignment.MiddleCenter, ContentAlignment.BottomCenter
+    Select Case WGdi.AllOrStringaDaContenuto(al)
+      Case StringAlignment.Center
         Return TextFormatFlags.HorizontalCenter
-      Case ContentAlignment.TopRight, ContentAlignment.MiddleRight, ContentAlignment.BottomRight
+      Case StringAlignment.Far
         Return TextFormatFlags.Right
       Case Else
         Return TextFormatFlags.Left
@@ -52,10 +52,10 @@ Public NotInheritable Class WGui
 
   ''' <summary>Vertical text flags of a content alignment.</summary>
   Public Shared Function AllVeTestoDaContenuto(ByVal al As ContentAlignment) As TextFormatFlags
-    Select Case al
-      Case ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight
+    Select Case WGdi.AllVeStringaDaContenuto(al)
+      Case StringAlignment.Center
         Return TextFormatFlags.VerticalCenter
-      Case ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight
+      Case StringAlignment.Far
         Return TextFormatFlags.Bottom
       Case Else
         Return TextFormatFlags.Top
