@@ -54,7 +54,7 @@ Namespace ProGeo
                     Return m_fa.Count
                 End Get
                 Set(value As Integer)
-                    Ridimensiona(m_fa, value, False) : Ridimensiona(m_f0, value, 0.0) : Ridimensiona(m_f1, value, 0.0)
+                    Ridimensiona(m_fa, value, Function() False) : Ridimensiona(m_f0, value, Function() 0.0) : Ridimensiona(m_f1, value, Function() 0.0)
                 End Set
             End Property
             Public Property FalAttiva(ByVal i As Integer) As Boolean
@@ -201,12 +201,7 @@ Namespace ProGeo
                     Return Casi.Count
                 End Get
                 Set(value As Integer)
-                    While Casi.Count < value
-                        Casi.Add(New CasoPalo)
-                    End While
-                    While Casi.Count > value
-                        Casi.RemoveAt(Casi.Count - 1)
-                    End While
+                    Ridimensiona(Casi, value, Function() New CasoPalo)
                 End Set
             End Property
             Private Function Caso(ByVal i As Integer) As CasoPalo
@@ -482,12 +477,7 @@ Namespace ProGeo
                     Return Spt.Count
                 End Get
                 Set(value As Integer)
-                    While Spt.Count < value
-                        Spt.Add(New List(Of Double()))
-                    End While
-                    While Spt.Count > value
-                        Spt.RemoveAt(Spt.Count - 1)
-                    End While
+                    Ridimensiona(Spt, value, Function() New List(Of Double()))
                 End Set
             End Property
             Public Property SptNumeroDati(ByVal i As Integer) As Integer
@@ -495,12 +485,7 @@ Namespace ProGeo
                     Return Spt(i).Count
                 End Get
                 Set(value As Integer)
-                    While Spt(i).Count < value
-                        Spt(i).Add(New Double() {0, 0})
-                    End While
-                    While Spt(i).Count > value
-                        Spt(i).RemoveAt(Spt(i).Count - 1)
-                    End While
+                    Ridimensiona(Spt(i), value, Function() New Double() {0, 0})
                 End Set
             End Property
             Public Property SptZ(ByVal i As Integer, ByVal j As Integer) As Double
@@ -520,9 +505,10 @@ Namespace ProGeo
                 End Set
             End Property
 
-            Private Shared Sub Ridimensiona(Of T)(ByVal l As List(Of T), ByVal n As Integer, ByVal v As T)
+            ''' <summary>Porta l a n elementi: aggiunge in coda quelli dati da nuovo, toglie gli ultimi.</summary>
+            Private Shared Sub Ridimensiona(Of T)(ByVal l As List(Of T), ByVal n As Integer, ByVal nuovo As Func(Of T))
                 While l.Count < n
-                    l.Add(v)
+                    l.Add(nuovo())
                 End While
                 While l.Count > n
                     l.RemoveAt(l.Count - 1)
