@@ -6,24 +6,24 @@ Imports System.Drawing
 ''' </summary>
 Public Class PrmParametri
 
-  Private ReadOnly m_titolo As String
-  Private ReadOnly m_rami As New List(Of PrmParRamo)
+  ''' <summary>Radice dell'albero: i suoi rami sono quelli della categoria, il suo nome il titolo.</summary>
+  Private ReadOnly m_radice As PrmParRamo
   Private ReadOnly m_par As New Dictionary(Of Long, PrmParametro)
   Private ReadOnly m_ord As New List(Of PrmParametro)
 
   Public Sub New(ByVal titolo As String)
-    m_titolo = titolo
+    m_radice = New PrmParRamo(Me, titolo)
   End Sub
 
   Public ReadOnly Property Titolo() As String
     Get
-      Return m_titolo
+      Return m_radice.Nome
     End Get
   End Property
 
   Public ReadOnly Property Rami() As IList(Of PrmParRamo)
     Get
-      Return m_rami.AsReadOnly()
+      Return m_radice.Rami
     End Get
   End Property
 
@@ -37,9 +37,7 @@ Public Class PrmParametri
   End Property
 
   Public Function AggiungiRamo(ByVal nome As String) As PrmParRamo
-    Dim r As New PrmParRamo(Me, nome)
-    m_rami.Add(r)
-    Return r
+    Return m_radice.AggiungiRamo(nome)
   End Function
 
   Private Shared Function Chiave(ByVal tipo As PrmParametro.TipoParametro, ByVal indice As Integer) As Long
@@ -49,7 +47,7 @@ Public Class PrmParametri
   Friend Sub Registra(ByVal p As PrmParametro)
     Dim k As Long = Chiave(p.Tipo, p.Indice)
     If m_par.ContainsKey(k) Then
-      Throw New ArgumentException(String.Format("Parametro {0} {1} gia' presente in ""{2}"".", p.Tipo, p.Indice, m_titolo))
+      Throw New ArgumentException(String.Format("Parametro {0} {1} gia' presente in ""{2}"".", p.Tipo, p.Indice, Titolo))
     End If
     m_par.Add(k, p)
     m_ord.Add(p)
@@ -61,7 +59,7 @@ Public Class PrmParametri
   Public Function Parametro(ByVal tipo As PrmParametro.TipoParametro, ByVal indice As Integer) As PrmParametro
     Dim p As PrmParametro = Nothing
     If Not m_par.TryGetValue(Chiave(tipo, indice), p) Then
-      Throw New KeyNotFoundException(String.Format("Parametro {0} {1} assente in ""{2}"".", tipo, indice, m_titolo))
+      Throw New KeyNotFoundException(String.Format("Parametro {0} {1} assente in ""{2}"".", tipo, indice, Titolo))
     End If
     Return p
   End Function
@@ -148,10 +146,8 @@ Public Class PrmParametri
   ''' Copia indipendente, con lo stesso albero e gli stessi valori.
   ''' </summary>
   Public Function Clone() As PrmParametri
-    Dim c As New PrmParametri(m_titolo)
-    For Each r As PrmParRamo In m_rami
-      CopiaRamo(r, c.AggiungiRamo(r.Nome))
-    Next
+    Dim c As New PrmParametri(Titolo)
+    CopiaRamo(m_radice, c.m_radice)
     c.Copia(Me)
     Return c
   End Function
