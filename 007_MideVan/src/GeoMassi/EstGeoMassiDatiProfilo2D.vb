@@ -59,25 +59,14 @@ Namespace GeoMassi
     Public Sub ConvertiDaXml(ByVal rdr As System.Xml.XmlReader, ByVal ns_uri As String) Implements IXmlConvertibile.ConvertiDaXml
       LeggiAttributi(rdr, "EstGeoMassiDatiProfilo2D")
       m_pnt.Clear()
-      If rdr.IsEmptyElement Then
-        rdr.Read()
-        Exit Sub
-      End If
-      Dim depth As Integer = rdr.Depth
-      rdr.Read()
-      While rdr.Depth > depth AndAlso Not rdr.EOF
-        If rdr.NodeType = Xml.XmlNodeType.Element AndAlso rdr.LocalName = "Punto" Then
+      LeggiElementi(rdr, "Punto",
+        Sub()
           Dim p As New DatiPunto
           p.VertX = Xml.XmlConvert.ToDouble(rdr.GetAttribute("x"))
           p.VertZ = Xml.XmlConvert.ToDouble(rdr.GetAttribute("z"))
           p.Punter = Xml.XmlConvert.ToInt32(rdr.GetAttribute("punter"))
           m_pnt.Add(p)
-          rdr.Skip()
-        Else
-          rdr.Read()
-        End If
-      End While
-      XmlConv.XmlEsciDaElemento(rdr, depth)
+        End Sub)
     End Sub
   End Class
 End Namespace

@@ -43,6 +43,29 @@ Namespace GeoMassi
       Return att
     End Function
 
+    ''' <summary>
+    ''' Legge i figli dell'elemento su cui si trova il lettore chiamando leggi, col lettore sul
+    ''' figlio, per ogni elemento di nome nome (che poi e' saltato). Il lettore resta dopo la fine
+    ''' dell'elemento.
+    ''' </summary>
+    Friend Sub LeggiElementi(ByVal rdr As XmlReader, ByVal nome As String, ByVal leggi As Action)
+      If rdr.IsEmptyElement Then
+        rdr.Read()
+        Exit Sub
+      End If
+      Dim depth As Integer = rdr.Depth
+      rdr.Read()
+      While rdr.Depth > depth AndAlso Not rdr.EOF
+        If rdr.NodeType = XmlNodeType.Element AndAlso rdr.LocalName = nome Then
+          leggi()
+          rdr.Skip()
+        Else
+          rdr.Read()
+        End If
+      End While
+      XmlConv.XmlEsciDaElemento(rdr, depth)
+    End Sub
+
     Friend Function LeggiDouble(ByVal att As Dictionary(Of String, String), ByVal nome As String, ByVal val As Double) As Double
       Return If(att.ContainsKey(nome), XmlConvert.ToDouble(att(nome)), val)
     End Function

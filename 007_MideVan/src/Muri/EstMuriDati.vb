@@ -223,23 +223,12 @@ Namespace Muri
       FondPianoPosaPunto0 = New G2dPunto(LeggiDouble(a, "posax0", 0), LeggiDouble(a, "posay0", 0))
       FondPianoPosaPunto1 = New G2dPunto(LeggiDouble(a, "posax1", 0), LeggiDouble(a, "posay1", 0))
       Dim lh As New List(Of Double), l1 As New List(Of Double), l2 As New List(Of Double)
-      If rdr.IsEmptyElement Then
-        rdr.Read()
-      Else
-        Dim depth As Integer = rdr.Depth
-        rdr.Read()
-        While rdr.Depth > depth AndAlso Not rdr.EOF
-          If rdr.NodeType = XmlNodeType.Element AndAlso rdr.LocalName = "Concio" Then
-            lh.Add(XmlConvert.ToDouble(rdr.GetAttribute("h")))
-            l1.Add(XmlConvert.ToDouble(rdr.GetAttribute("y1")))
-            l2.Add(XmlConvert.ToDouble(rdr.GetAttribute("y2")))
-            rdr.Skip()
-          Else
-            rdr.Read()
-          End If
-        End While
-        XmlConv.XmlEsciDaElemento(rdr, depth)
-      End If
+      LeggiElementi(rdr, "Concio",
+        Sub()
+          lh.Add(XmlConvert.ToDouble(rdr.GetAttribute("h")))
+          l1.Add(XmlConvert.ToDouble(rdr.GetAttribute("y1")))
+          l2.Add(XmlConvert.ToDouble(rdr.GetAttribute("y2")))
+        End Sub)
       m_h = lh.ToArray()
       m_y1 = l1.ToArray()
       m_y2 = l2.ToArray()
@@ -352,14 +341,8 @@ Namespace Muri
     Public Sub ConvertiDaXml(ByVal rdr As XmlReader, ByVal ns_uri As String) Implements IXmlConvertibile.ConvertiDaXml
       LeggiAttributi(rdr, "EstMuriDatiCasi")
       m_casi.Clear()
-      If rdr.IsEmptyElement Then
-        rdr.Read()
-        Exit Sub
-      End If
-      Dim depth As Integer = rdr.Depth
-      rdr.Read()
-      While rdr.Depth > depth AndAlso Not rdr.EOF
-        If rdr.NodeType = XmlNodeType.Element AndAlso rdr.LocalName = "Caso" Then
+      LeggiElementi(rdr, "Caso",
+        Sub()
           Dim c As New DatiCaso
           c.Nome = rdr.GetAttribute("nome")
           c.Descrizione = rdr.GetAttribute("descrizione")
@@ -372,12 +355,7 @@ Namespace Muri
           c.SismaAttivo = XmlConvert.ToBoolean(rdr.GetAttribute("sisma"))
           c.SismaVerticale = XmlConvert.ToInt32(rdr.GetAttribute("sismav"))
           m_casi.Add(c)
-          rdr.Skip()
-        Else
-          rdr.Read()
-        End If
-      End While
-      XmlConv.XmlEsciDaElemento(rdr, depth)
+        End Sub)
     End Sub
   End Class
 
