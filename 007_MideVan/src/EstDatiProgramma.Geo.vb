@@ -11,13 +11,17 @@ Partial Public Class EstDatiProgramma
     Return d
   End Function
 
-  Private Function ScegliDaArchivio(ByVal nome As String, ByVal obj As IXmlConvertibile) As Boolean
-    Using ofd As New OpenFileDialog
-      ofd.Filter = nome & " (*.xml)|*.xml"
-      ofd.InitialDirectory = CartellaArchivio(nome)
-      If ofd.ShowDialog() <> DialogResult.OK Then Return False
+  ''' <summary>
+  ''' Chiede con dlg un file dell'archivio nome e vi esegue azione; False se non e' scelto alcun
+  ''' file o se azione fallisce (l'errore e' mostrato).
+  ''' </summary>
+  Private Function UsaArchivio(ByVal dlg As FileDialog, ByVal nome As String, ByVal azione As Action(Of String)) As Boolean
+    Using dlg
+      dlg.Filter = nome & " (*.xml)|*.xml"
+      dlg.InitialDirectory = CartellaArchivio(nome)
+      If dlg.ShowDialog() <> DialogResult.OK Then Return False
       Try
-        XmlConv.XmlFileLeggiOggetto(ofd.FileName, obj)
+        azione(dlg.FileName)
       Catch ex As Exception
         MessageBox.Show(ex.Message, m_titolo, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Return False
@@ -26,17 +30,12 @@ Partial Public Class EstDatiProgramma
     Return True
   End Function
 
+  Private Function ScegliDaArchivio(ByVal nome As String, ByVal obj As IXmlConvertibile) As Boolean
+    Return UsaArchivio(New OpenFileDialog, nome, Sub(f) XmlConv.XmlFileLeggiOggetto(f, obj))
+  End Function
+
   Private Sub AggiungiAdArchivio(ByVal nome As String, ByVal obj As IXmlConvertibile)
-    Using sfd As New SaveFileDialog
-      sfd.Filter = nome & " (*.xml)|*.xml"
-      sfd.InitialDirectory = CartellaArchivio(nome)
-      If sfd.ShowDialog() <> DialogResult.OK Then Exit Sub
-      Try
-        XmlConv.XmlFileSalvaOggetto(sfd.FileName, obj)
-      Catch ex As Exception
-        MessageBox.Show(ex.Message, m_titolo, MessageBoxButtons.OK, MessageBoxIcon.Error)
-      End Try
-    End Using
+    UsaArchivio(New SaveFileDialog, nome, Sub(f) XmlConv.XmlFileSalvaOggetto(f, obj))
   End Sub
 
   ''' <summary>
