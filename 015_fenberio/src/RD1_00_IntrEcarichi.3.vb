@@ -644,7 +644,7 @@ Partial Class RD1_00_IntrEcarichi
 
         ' scrittura dell'eventuale parte relativa agli allegati
         ' Allegati
-        RD1_00_Allegati.RD1_10_All_leggiSelezione(ritorno)
+        RD1_00_Allegati.RD1_10_All_leggiSelezione(1)
 
         ' This first pass only decides whether any attachment is selected, so the ALLEGATI heading
         ' is written once and only when at least one entry has RD1_34_Imm3DO_selez(0, i) = 1. With

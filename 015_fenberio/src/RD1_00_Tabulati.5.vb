@@ -616,7 +616,7 @@ Partial Public Class RD1_00_tabulati
         End If
 
         ' 18. ALLEGATI -------------------------------------------------------------------------------------------------------------------------------
-        RD1_00_Allegati.RD1_10_All_leggiSelezione(ritorno)
+        RD1_00_Allegati.RD1_10_All_leggiSelezione(1)
         ' The attachment selection must be loaded before this scan. Row 1 of RD1_34_Imm3DO_selez
         ' is the report flag, and the scan only decides whether the ALLEGATI heading is needed.
         For i = 0 To RD1_34_Imm3DO_numImm - 1

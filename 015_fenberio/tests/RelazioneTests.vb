@@ -81,6 +81,11 @@ Public Class RelazioneTests
         frm.RD1_10_quotaTrave()
         frm.RD1_10_leggiNodiAcciaio(ritorno) : If ritorno = 0 Then Return 7
         frm.RD1_10_AperturaFileLog(ritorno) : If ritorno = 0 Then Return 8
+        If RD1_34_TrLette > 0 Then
+            frm.RD1_10_ConfrontoDataTRC()
+            frm.RD1_10_cercaFileVecchiExe(RD1_34_TrLette, RD1_34_ClsFck, RD1_34_TrFlag, RD1_34_TrNomfil, "trave continua")
+            frm.RD1_10_ConfrontoMaterialeTRC()
+        End If
         If RD1_34_PlLetti > 0 Then
             frm.RD1_10_ConfrontoDataSalvataggio(RD1_34_PlLetti, RD1_34_Pl_Data, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
             frm.RD1_10_cercaFileVecchiExe(RD1_34_PlLetti, RD1_34_Pl_fck, RD1_34_PlFlag, RD1_34_PlNomfil, "pilastri")
@@ -113,8 +118,10 @@ Public Class RelazioneTests
     Private Function Capitolo(frm As Form, nome As String, salva As Action(Of String)) As String
         Dim destinazione As String = Path.Combine(Gestionale.ge2_dir.dirlav, "Relazione", nome)
         salva(destinazione)
-        frm.Close()
-        Return File.ReadAllText(destinazione, Text.Encoding.Default)
+        If Not frm.IsDisposed Then frm.Close()
+        Dim testo As String = File.ReadAllText(destinazione, Text.Encoding.Default)
+        Assert.DoesNotContain("|pedice=", testo)
+        Return testo
     End Function
 
     <Fact>
@@ -142,13 +149,10 @@ Public Class RelazioneTests
         testo.Show()
         testo.Tb_testo.Text = "Pilastro isolato in calcestruzzo armato."
         testo.Bt_salvaEchiudi.PerformClick()
-        RD1_34_Imm3DO_dadove = 0
-        Dim allegati = Global.fenberio.My.MyProject.Forms.RD1_00_Allegati
-        allegati.Show()
-        allegati.Bt_salvaEchiudi.PerformClick()
+        ' no attachments chosen yet: the job has no RD_allegati.imp
         Dim frm = Global.fenberio.My.MyProject.Forms.RD1_00_IntrEcarichi
         frm.Show()
-        Dim rtf = Capitolo(frm, "RD_rel_illustrativa.rtf", Sub(d) frm.RD1_10_SalvataggioRelIntr(d, 0))
+        Dim rtf = Capitolo(frm, "RD_rel_illustrativa.rtf", Sub(d) frm.Bt_SalvaChiu_intr.PerformClick())
         Assert.Contains("PILASTRO 30X30 DI PROVA", rtf)
         Assert.Contains("Pilastro isolato in calcestruzzo armato.", rtf)
         Assert.Contains("Condizione 1 - Peso proprio", rtf)
@@ -164,6 +168,12 @@ Public Class RelazioneTests
         Dim rtf = Capitolo(frm, "RD_materiali.rtf", Sub(d) frm.RD1_10_SalvataggioRelMat(d, 0))
         Assert.Contains("PILASTRO 30X30 DI PROVA", rtf)
         Assert.Contains("CARATTERISTICHE MECCANICHE DEI MATERIALI", rtf)
+        ' the job's concrete and steel, from its continuous beam T1.trc, in N/mm2
+        Assert.Contains("membrature in elevazione, C25/30", rtf)
+        Assert.Contains("f{\sub ck} = 25 ", rtf)
+        Assert.Contains("f{\sub cd} = 14.17", rtf)
+        Assert.Contains("di tipo B450C,", rtf)
+        Assert.Contains("f{\sub yk} = 450 ", rtf)
         Assert.Empty(messaggi)
     End Sub
 
@@ -188,6 +198,7 @@ Public Class RelazioneTests
         Dim rtf = File.ReadAllText(RL1.RL5_nomefile_tmp_(1), Text.Encoding.Default)
         Assert.Contains("qs = 1.20 kN/m", rtf)
         Assert.Contains("p = 0.53 kN/m", rtf)
+        Assert.DoesNotContain("|pedice=", rtf)
     End Sub
 
     <Fact>
@@ -213,14 +224,15 @@ Public Class RelazioneTests
     <Fact>
     Public Sub Tabulati()
         Assert.Equal(99, AvviaDopoControlloChiave())
-        RD1_34_Imm3DO_dadove = 1
-        Dim allegati = Global.fenberio.My.MyProject.Forms.RD1_00_Allegati
-        allegati.Show()
-        allegati.Bt_salvaEchiudi.PerformClick()
         Dim frm = Global.fenberio.My.MyProject.Forms.RD1_00_tabulati
         frm.Show()
+        ' the attachments window opens on the job's user image; closed without a choice, no RD_allegati.imp
+        frm.Bt_allegati_tab.PerformClick()
+        Dim allegati = Global.fenberio.My.MyProject.Forms.RD1_00_Allegati
+        Assert.Equal("Pilastro P1 in elevazione", allegati.Pn_elenco_all.Controls.OfType(Of CheckBox)().Single().Text)
+        allegati.Close()
         frm.Ck_DatiStr_tab.Checked = True
-        Dim rtf = Capitolo(frm, "RD_tabulati.rtf", Sub(d) frm.RD1_10_SalvataggioRelTab(d, 0))
+        Dim rtf = Capitolo(frm, "RD_tabulati.rtf", Sub(d) frm.Bt_SalvaChiu_tab.PerformClick())
         Assert.Contains("DATI DELLA STRUTTURA", rtf)
         Assert.Contains("R 30x30 cm   calcestruzzo C25/30", rtf)
         Assert.Empty(messaggi)

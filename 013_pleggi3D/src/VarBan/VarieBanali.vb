@@ -112,7 +112,7 @@ Public Module VarieBanali
                                           Optional ByVal opz As Integer = 0,
                                           Optional ByVal finoInFondo As Integer = 0) As String
         'come estraistringadatesto_ ma restituisce direttamente il valore ("" se assente)
-        'finoInFondo=1: il valore prosegue fino alla fine del testo (puo' contenere separatori)
+        'finoInFondo=1: il valore puo' contenere separatori e finisce prima del campo seguente (|chiave=) o del separatore finale
         Dim valore As String = ""
         Dim i As Integer
         If separatori = "" Then separatori = "|"
@@ -120,7 +120,11 @@ Public Module VarieBanali
             If testo Is Nothing Then Return ""
             i = InStr(1, testo, chiave & "=", If(opz = 1, CompareMethod.Binary, CompareMethod.Text))
             If i = 0 Then Return ""
-            Return Mid(testo, i + Len(chiave) + 1)
+            valore = Mid(testo, i + Len(chiave) + 1)
+            For i = 1 To Len(valore)
+                If InStr(separatori, Mid(valore, i, 1)) > 0 AndAlso System.Text.RegularExpressions.Regex.IsMatch(Mid(valore, i + 1), "^\s*(\w+=|$)") Then Return Left(valore, i - 1)
+            Next
+            Return valore
         End If
         If estraistringadatesto_(testo, chiave, valore, "=", separatori, opz) = 1 Then Return valore
         Return ""
