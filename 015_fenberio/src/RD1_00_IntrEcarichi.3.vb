@@ -6,9 +6,8 @@ Partial Class RD1_00_IntrEcarichi
     ''' <summary>
     ''' Writes the whole illustrative report into one file, which is opened here and closed at the
     ''' end. ritorno starts at 1 and then holds the result of the opening. On 0 the method returns
-    ''' at once. ritorno is also passed to the later text-file inserts and to
-    ''' RD1_10_All_leggiSelezione, so on return its value may come from one of those calls rather
-    ''' than from the opening.
+    ''' at once. ritorno is also passed to the later text-file inserts, so on return its value may
+    ''' come from one of those calls rather than from the opening.
     ''' </summary>
     Sub RD1_10_Scrivi_rel_introduzione(ByRef ritorno As Integer)
 
