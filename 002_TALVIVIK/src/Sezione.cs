@@ -129,7 +129,11 @@ namespace TALVIVIK
 			return p;
 		}
 
-		/// <summary>Properties from the outline given by CreaContorno (holes subtracted).</summary>
+		/// <summary>
+		/// Properties from the outline given by CreaContorno (holes subtracted). A vertex with a
+		/// third value r makes the side to the next vertex an arc of radius |r|, bulging to the
+		/// right of the walk for r &gt; 0 and to the left for r &lt; 0.
+		/// </summary>
 		protected void CalgeoDaContorno()
 		{
 			double[][][][] c;
@@ -143,9 +147,15 @@ namespace TALVIVIK
 					for (int i = 0; i < n; i++) { x[i] = comp[k][i][0]; y[i] = comp[k][i][1]; }
 					double a = 0, xg = 0, yg = 0, jx = 0, jy = 0;
 					inerzi(n, x, y, ref a, ref xg, ref yg, ref jx, ref jy);
+					// inerzi gives the polygon's values as for a counter-clockwise walk; the arcs'
+					// circular segments are added with the same turn.
+					double[] m = { a, a * xg, a * yg, jx + a * yg * yg, jy + a * xg * xg };
+					double verso = MyGeomUtil.Area(comp[k]) < 0 ? -1 : 1;
+					for (int i = 0; i < n; i++)
+						if (comp[k][i].Length > 2 && comp[k][i][2] != 0) Segmento(comp[k][i], comp[k][(i + 1) % n], verso, m);
 					double sg = k == 0 ? 1 : -1;
-					at += sg * a; sx += sg * a * xg; sy += sg * a * yg;
-					jxo += sg * (jx + a * yg * yg); jyo += sg * (jy + a * xg * xg);
+					at += sg * m[0]; sx += sg * m[1]; sy += sg * m[2];
+					jxo += sg * m[3]; jyo += sg * m[4];
 				}
 			area[0] = at;
 			if (at > 0)
@@ -154,6 +164,31 @@ namespace TALVIVIK
 				inerzia[2] = jxo - at * ygt * ygt;
 				inerzia[1] = jyo - at * xgt * xgt;
 			}
+		}
+
+		/// <summary>
+		/// Adds to m (area, static moments about y = 0 and x = 0, second moments about y = 0 and
+		/// x = 0) the circular segment between the side p-q and its arc of radius |p[2]|, with
+		/// the sign of the arc's bulge (right of the walk for p[2] &gt; 0) times verso.
+		/// </summary>
+		static void Segmento(double[] p, double[] q, double verso, double[] m)
+		{
+			double r = Math.Abs(p[2]), dx = q[0] - p[0], dy = q[1] - p[1], c = Math.Sqrt(dx * dx + dy * dy);
+			if (c <= 0 || c > 2 * r) return;
+			double al = Math.Asin(c / (2 * r)), h = c / 2, d = Math.Sqrt(r * r - h * h);
+			// u: unit bisector from the arc's centre toward the bulge, v along the side.
+			double s = p[2] > 0 ? 1 : -1, ux = s * dy / c, uy = -s * dx / c, vx = dx / c, vy = dy / c;
+			double cx = 0.5 * (p[0] + q[0]) - d * ux, cy = 0.5 * (p[1] + q[1]) - d * uy;
+			double a = r * r * (al - Math.Sin(al) * Math.Cos(al));
+			double su = 2.0 / 3.0 * Math.Pow(r * Math.Sin(al), 3);
+			double juu = Math.Pow(r, 4) / 8 * (2 * al + Math.Sin(2 * al)) - h * d * d * d / 2;
+			double jvv = Math.Pow(r, 4) / 8 * (2 * al - Math.Sin(2 * al)) - h * h * h * d / 6;
+			s *= verso;
+			m[0] += s * a;
+			m[1] += s * (cx * a + ux * su);
+			m[2] += s * (cy * a + uy * su);
+			m[3] += s * (cy * cy * a + 2 * cy * uy * su + uy * uy * juu + vy * vy * jvv);
+			m[4] += s * (cx * cx * a + 2 * cx * ux * su + ux * ux * juu + vx * vx * jvv);
 		}
 	}
 }

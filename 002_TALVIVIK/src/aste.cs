@@ -193,16 +193,17 @@ namespace TALVIVIK {
 			return true;
 			}
 		/// <summary>
-		/// The local frame as origin, bar axis, section height axis (Altezza) and section base axis
-		/// (Base); with versobase false the base axis is given reversed, so that the bar axis, the
-		/// height axis and the fourth vector make a right-handed set.
+		/// The local frame as origin, bar axis, section height axis (Altezza: the growtop axis,
+		/// vertical for a horizontal bar) and section base axis (Base: the horizontal axis, -zloc);
+		/// with versobase false the base axis is given reversed, so that the bar axis, the height
+		/// axis and the fourth vector make a right-handed set.
 		/// </summary>
 		public bool SistemaLocale (ref double[] v0, ref double[] v1, ref double[] v2, ref double[] v3, bool versobase) {
 			double[] ori = new double[3], xl = new double[3], yl = new double[3], zl = new double[3];
 			if (!SistemaLocale(ref ori, ref xl, ref yl, ref zl)) return false;
 			for (int i=0; i<3; i++) {
-				v0[i] = ori[i];  v1[i] = xl[i];  v2[i] = zl[i];
-				v3[i] = versobase ? yl[i] : -yl[i];
+				v0[i] = ori[i];  v1[i] = xl[i];  v2[i] = yl[i];
+				v3[i] = versobase ? -zl[i] : zl[i];
 				}
 			return true;
 			}

@@ -161,9 +161,9 @@ namespace IFCImport
                             string parole2 = parole[i].TrimStart('(');
                             ArrayList vett = new ArrayList();
                             string line2 = Lui.CloseLeft(")", parole2);
-                            // Text after the closing ')' is kept in resto and parsed again by
-                            // stepping i back, so later arguments in the same piece are not lost.
-                            resto = Lui.ShiftAfter(")", parole[i]);
+                            // Text after the closing ')' and its comma is kept in resto and parsed
+                            // again by stepping i back, so later arguments in the same piece are not lost.
+                            resto = Lui.ShiftAfter(")", parole[i]).TrimStart(',');
                             string[] temp = line2.Split(split, StringSplitOptions.RemoveEmptyEntries);
                             for (int k = 0; k < temp.Length; k++)
                             {

@@ -739,7 +739,8 @@ namespace IFCImport
 				locsez = new SezioneUtente(locn, ipsez, quadsez);
 				DW1Data.SezUtenteLoc.Add(locsez);
 			}
-			else locsez = (SezioneUtente) DW1Data.SezUtenteLoc[locin];
+			// A section found again keeps its name and takes this element's material.
+			else locsez = new SezioneUtente(((SezioneUtente) DW1Data.SezUtenteLoc[locin]).Nome(), ipsez, quadsez);
 
 			if (locsez == null) return false ;
 			iportip = DW1Data.tipsez.Create(locsez);

@@ -721,6 +721,12 @@ namespace IFCImport
                     }
                 }
             }
+            // The non-uniform operator carries a scale for each axis.
+            if (ctrasf3D is IfcCartesianTransformationOperator3DNonUniform)
+            {
+                IfcCartesianTransformationOperator3DNonUniform nonuni = (IfcCartesianTransformationOperator3DNonUniform)ctrasf3D;
+                return new CartesianTranformation3D(trasfrul, nonuni.scalefact, nonuni.scala2, nonuni.scala3);
+            }
             CartesianTranformation3D crasf3D = new CartesianTranformation3D(trasfrul, ctrasf3D.scalefact);
             return crasf3D;
         }
@@ -1546,8 +1552,10 @@ namespace IFCImport
                                 continue;
                             }
                         }
-                        else if (line.Contains("IFCFACEOUTERBOUND"))
+                        else if (line.Contains("IFCFACEOUTERBOUND") || line.Contains("IFCFACEBOUND"))
                         {
+                            // Outer and plain bounds go into the same list, ahead of IFCFACE, whose
+                            // name they contain.
                             IfcFaceBound pole = IfcFaceBound.DecodeLine(fileic, line);
                             if (pole != null)
                             {
@@ -1588,6 +1596,17 @@ namespace IFCImport
                             if (pole != null)
                             {
                                 IfcRepMaps.Add(pole);
+                                continue;
+                            }
+                        }
+                        else if (line.Contains("IFCCARTESIANTRANSFORMATIONOPERATOR3DNONUNIFORM"))
+                        {
+                            // The non-uniform name contains the plain 3D operator's, so it is tested
+                            // first; both kinds share IfcCartTransf3D.
+                            IfcCartesianTransformationOperator3DNonUniform pole = IfcCartesianTransformationOperator3DNonUniform.DecodeLine(fileic, line);
+                            if (pole != null)
+                            {
+                                IfcCartTransf3D.Add(pole);
                                 continue;
                             }
                         }

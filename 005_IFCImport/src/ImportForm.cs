@@ -74,6 +74,8 @@ namespace IFCImport
 			progresso.Maximum = Math.Max(ifcin.IfcStructElements.Count, 1);
 			progresso.Value = 0;
 			Strutt3d strutt = new Strutt3d(Path.GetDirectoryName(Path.GetFullPath(filestr)));
+			// The job's user sections: found again, they are reused, and sezio_ut keeps them all.
+			SezioneUtente.Leggi(strutt.pathlav + @"\sezio_ut", strutt.SezUtenteLoc);
 			bool ok = ifcin.AddIfcObjs(strutt, filestr, null);
 			statoLabel.Text = ok ? "Scritto " + filestr : "Traduzione non riuscita";
 			return ok;

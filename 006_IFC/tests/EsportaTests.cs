@@ -68,26 +68,70 @@ public class EsportaTests
 		});
 	}
 
+	// A frame: columns of 40 x 40, 30 x 30 and D 50 in C25/30, 3 m high and 5 m apart, the first
+	// two joined at their tops by a beam of 30 x 60 in C30/37.
+	static string ScriviTelaio(string dir)
+	{
+		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+		Strutt3d strutt = new Strutt3d(dir);
+		strutt.macoor = new double[][] { new double[] { 0, 0, 0 }, new double[] { 0, 0, 300 }, new double[] { 500, 0, 0 },
+			new double[] { 500, 0, 300 }, new double[] { 1000, 0, 0 }, new double[] { 1000, 0, 300 } };
+		strutt.nodi = new Nodo[6];
+		for (int i = 0; i < 6; i++) strutt.nodi[i] = new Nodo(i, 0, 0, i + 1, 0);
+		int c25 = strutt.tipmat.Create(new Materiale("C25/30", "calcestruzzo", 314000, 0.2, 130000, 1.0e-5, 0.0025));
+		int c30 = strutt.tipmat.Create(new Materiale("C30/37", "calcestruzzo", 330000, 0.2, 137000, 1.0e-5, 0.0025));
+		strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneRettangolare(c25, 40, 40)), 0),
+			new Aste(2, 3, 0, 2, strutt.tipsez.Create(new SezioneRettangolare(c25, 30, 30)), 0),
+			new Aste(4, 5, 0, 3, strutt.tipsez.Create(new SezioneCircolare(c25, 50)), 0),
+			new Aste(1, 3, 0, 4, strutt.tipsez.Create(new SezioneRettangolare(c30, 30, 60)), 0) };
+		strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
+		strutt.HookMyWorld();
+		IFCOut uscita = new IFCOut(dir, dir, strutt);
+		uscita.SetIfcEnvVars(false, false, false);
+		string file = Path.Combine(dir, "telaio.ifc");
+		Assert.True(uscita.WriteToFile(file, 18));
+		return file;
+	}
+
 	[Fact]
-	public void RilettoDaImportaStessaAsta()
+	public void RilettoDaImportaStessoTelaio()
 	{
 		InCartella(dir =>
 		{
-			string file = Scrivi(dir);
+			string file = ScriviTelaio(dir);
 			File.WriteAllText(dir + "\\sezio_ut", "0\n");
 			string str = Path.Combine(dir, "struttur.str");
-			IFCin lettore = new IFCin();
-			Assert.True(lettore.ReadIfcObjs(file));
-			Assert.True(lettore.AddIfcObjs(new Strutt3d(dir), str, null));
-			string[] r = File.ReadAllText(str).Replace("\r", "").Split('\n');
-			Assert.Equal("2              [coordinate]", r[1]);
-			Assert.Equal(new[] { "0   0   300", "400   0   300" }, new[] { r[2], r[3] });
-			int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
-			Assert.Equal("1", r[il].Split(' ')[0]);
-			Assert.StartsWith("0   1 ", r[il + 1]);
-			// The section read back: 30 x 50.
-			string[] sez = File.ReadAllLines(Path.Combine(dir, "sezioni"));
-			Assert.Equal(new[] { "30", "50" }, sez[2].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries).OrderBy(x => x).ToArray());
+			using (ImportForm f = new ImportForm())
+			{
+				Assert.True(f.LeggiIfc(file));
+				Assert.True(f.Traduci(str));
+				string[] r = File.ReadAllText(str).Replace("\r", "").Split('\n');
+				int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+				Assert.Equal("4", r[il].Split(' ')[0]);
+				// Per bar its material and its section's base, height, area and inertia about the base axis.
+				int n = 0;
+				Materiale[] mat = new Materiale[5];
+				Assert.True(Materiale.Leggi(Path.Combine(dir, "materiali"), ref n, ref mat));
+				string[] sez = File.ReadAllLines(Path.Combine(dir, "sezioni"));
+				string[] letto = new string[4];
+				for (int i = 0; i < 4; i++)
+				{
+					int s = 1 + 3 * int.Parse(r[il + 2 + 2 * i].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]);
+					double[] v = (sez[s + 1] + " " + sez[s + 2]).Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)
+						.Select(x => double.Parse(x, CultureInfo.InvariantCulture)).ToArray();
+					letto[i] = mat[int.Parse(sez[s].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]) - 1].descri
+						+ " " + string.Join(" ", new[] { v[0], v[1], v[2], v[7] }.Select(x => x.ToString("0.#", CultureInfo.InvariantCulture)));
+				}
+				Assert.Equal(new[] { "C25/30 40 40 1600 213333.3", "C25/30 30 30 900 67500", "C25/30 50 50 1963.5 306796.2",
+					"C30/37 30 60 1800 540000" }, letto);
+				Assert.Equal("4", File.ReadAllLines(dir + "\\sezio_ut")[0]);
+
+				// Read again into the same folder: the four user sections are found in sezio_ut and reused.
+				Assert.True(f.Traduci(str));
+				string[] ut = File.ReadAllLines(dir + "\\sezio_ut");
+				Assert.Equal("4", ut[0]);
+				Assert.Equal(4, ut.Count(x => x.StartsWith("c ")));
+			}
 		});
 	}
 }
