@@ -1,6 +1,7 @@
 using System;
 using System.Globalization;
 using System.IO;
+using System.Linq;
 using System.Threading;
 using IFCImport;
 using Xunit;
@@ -48,7 +49,7 @@ ENDSEC;
 END-ISO-10303-21;
 ";
 
-	static string Traduci(Action<ImportForm> scelta)
+	static string Traduci(Action<ImportForm> scelta, string modello = Modello)
 	{
 		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
 		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
@@ -56,7 +57,7 @@ END-ISO-10303-21;
 		try
 		{
 			string ifc = Path.Combine(dir, "prova.ifc");
-			File.WriteAllText(ifc, Modello);
+			File.WriteAllText(ifc, modello);
 			// The job folder's user-section library, empty; named as the program names it.
 			File.WriteAllText(dir + "\\sezio_ut", "0\n");
 			using (ImportForm f = new ImportForm())
@@ -65,7 +66,8 @@ END-ISO-10303-21;
 				scelta(f);
 				Assert.True(f.Traduci(Path.Combine(dir, "struttur.str")));
 			}
-			return File.ReadAllText(Path.Combine(dir, "struttur.str"));
+			// The structure file, then the section library written beside it.
+			return File.ReadAllText(Path.Combine(dir, "struttur.str")) + File.ReadAllText(Path.Combine(dir, "sezioni"));
 		}
 		finally
 		{
@@ -89,6 +91,45 @@ END-ISO-10303-21;
 		Assert.StartsWith("1   2 ", r[il + 3]);
 		Assert.NotEqual(r[il + 2].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1],
 			r[il + 4].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]);
+	}
+
+	[Fact]
+	public void PilastroAFacceConIfcFaceBound()
+	{
+		// The 300 x 300 column of the model as a faceted solid whose six faces have plain bounds.
+		string[] p = { "-150.,-150.", "150.,-150.", "150.,150.", "-150.,150." };
+		string facce = "";
+		for (int i = 0; i < 8; i++)
+			facce += "#" + (100 + i) + "=IFCCARTESIANPOINT((" + p[i % 4] + (i < 4 ? ",0." : ",3000.") + "));\n";
+		int[][] giri = { new[] { 0, 3, 2, 1 }, new[] { 4, 5, 6, 7 }, new[] { 0, 1, 5, 4 }, new[] { 1, 2, 6, 5 }, new[] { 2, 3, 7, 6 }, new[] { 3, 0, 4, 7 } };
+		for (int i = 0; i < 6; i++)
+			facce += "#" + (110 + i) + "=IFCPOLYLOOP((" + string.Join(",", giri[i].Select(k => "#" + (100 + k))) + "));\n"
+				+ "#" + (120 + i) + "=IFCFACEBOUND(#" + (110 + i) + ",.T.);\n#" + (130 + i) + "=IFCFACE((#" + (120 + i) + "));\n";
+		facce += "#140=IFCCLOSEDSHELL((#130,#131,#132,#133,#134,#135));\n#141=IFCFACETEDBREP(#140);\n"
+			+ "#24=IFCSHAPEREPRESENTATION(#6,'Body','Brep',(#141));\n";
+		string modello = Modello.Replace("#24=IFCSHAPEREPRESENTATION(#6,'Body','SweptSolid',(#23));\n", facce);
+		string[] r = Traduci(f => f.SelectType(ifcObj.ifcBeam, false), modello).Replace("\r", "").Split('\n');
+		// Its ends are not walked alike, so it stays a wireframe: its 8 corners in cm and 12 edges.
+		Assert.Equal("8              [coordinate]", r[1]);
+		Assert.Equal(new[] { "-15   -15   0", "-15   15   0", "15   15   0", "15   -15   0" }, new[] { r[2], r[3], r[4], r[5] });
+		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+		Assert.Equal("12", r[il].Split(' ')[0]);
+	}
+
+	[Fact]
+	public void PilastroMappatoConScalaNonUniforme()
+	{
+		// The column's solid placed by a mapped item whose operator doubles the y axis: its section, base
+		// along global y, comes out 60 x 30.
+		string modello = Modello.Replace("#24=IFCSHAPEREPRESENTATION(#6,'Body','SweptSolid',(#23));",
+			"#50=IFCSHAPEREPRESENTATION(#6,'Body','SweptSolid',(#23));\n#51=IFCREPRESENTATIONMAP(#13,#50);\n"
+			+ "#52=IFCCARTESIANTRANSFORMATIONOPERATOR3DNONUNIFORM(#12,#31,#10,1.,#11,2.,1.);\n#53=IFCMAPPEDITEM(#51,#52);\n"
+			+ "#24=IFCSHAPEREPRESENTATION(#6,'Body','MappedRepresentation',(#53));");
+		string[] r = Traduci(f => f.SelectType(ifcObj.ifcBeam, false), modello).Replace("\r", "").Split('\n');
+		Assert.Equal(new[] { "0   0   0", "0   0   300" }, new[] { r[2], r[3] });
+		int s = Array.FindIndex(r, x => x.StartsWith("U   1   "));
+		Assert.Equal("60   30", r[s + 1]);
+		Assert.StartsWith("1800   ", r[s + 2]);
 	}
 
 	[Fact]
