@@ -174,8 +174,8 @@ namespace TALVIVIK
 		static void Segmento(double[] p, double[] q, double verso, double[] m)
 		{
 			double r = Math.Abs(p[2]), dx = q[0] - p[0], dy = q[1] - p[1], c = Math.Sqrt(dx * dx + dy * dy);
-			if (c <= 0 || c > 2 * r) return;
-			double al = Math.Asin(c / (2 * r)), h = c / 2, d = Math.Sqrt(r * r - h * h);
+			if (c <= 0) return;
+			double h = Math.Min(c / 2, r), al = Math.Asin(h / r), d = Math.Sqrt(r * r - h * h);
 			// u: unit bisector from the arc's centre toward the bulge, v along the side.
 			double s = p[2] > 0 ? 1 : -1, ux = s * dy / c, uy = -s * dx / c, vx = dx / c, vy = dy / c;
 			double cx = 0.5 * (p[0] + q[0]) - d * ux, cy = 0.5 * (p[1] + q[1]) - d * uy;

@@ -105,25 +105,28 @@ public class EsportaTests
 			{
 				Assert.True(f.LeggiIfc(file));
 				Assert.True(f.Traduci(str));
-				string[] r = File.ReadAllText(str).Replace("\r", "").Split('\n');
-				int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
-				Assert.Equal("4", r[il].Split(' ')[0]);
 				// Per bar its material and its section's base, height, area and inertia about the base axis.
-				int n = 0;
-				Materiale[] mat = new Materiale[5];
-				Assert.True(Materiale.Leggi(Path.Combine(dir, "materiali"), ref n, ref mat));
-				string[] sez = File.ReadAllLines(Path.Combine(dir, "sezioni"));
-				string[] letto = new string[4];
-				for (int i = 0; i < 4; i++)
+				Func<string[]> letto = () =>
 				{
-					int s = 1 + 3 * int.Parse(r[il + 2 + 2 * i].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]);
-					double[] v = (sez[s + 1] + " " + sez[s + 2]).Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)
-						.Select(x => double.Parse(x, CultureInfo.InvariantCulture)).ToArray();
-					letto[i] = mat[int.Parse(sez[s].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]) - 1].descri
-						+ " " + string.Join(" ", new[] { v[0], v[1], v[2], v[7] }.Select(x => x.ToString("0.#", CultureInfo.InvariantCulture)));
-				}
-				Assert.Equal(new[] { "C25/30 40 40 1600 213333.3", "C25/30 30 30 900 67500", "C25/30 50 50 1963.5 306796.2",
-					"C30/37 30 60 1800 540000" }, letto);
+					string[] r = File.ReadAllText(str).Replace("\r", "").Split('\n');
+					int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+					Assert.Equal("4", r[il].Split(' ')[0]);
+					int n = 0;
+					Materiale[] mat = new Materiale[5];
+					Assert.True(Materiale.Leggi(Path.Combine(dir, "materiali"), ref n, ref mat));
+					string[] sez = File.ReadAllLines(Path.Combine(dir, "sezioni"));
+					return Enumerable.Range(0, 4).Select(i =>
+					{
+						int s = 1 + 3 * int.Parse(r[il + 2 + 2 * i].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]);
+						double[] v = (sez[s + 1] + " " + sez[s + 2]).Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)
+							.Select(x => double.Parse(x, CultureInfo.InvariantCulture)).ToArray();
+						return mat[int.Parse(sez[s].Split(new[] { ' ' }, StringSplitOptions.RemoveEmptyEntries)[1]) - 1].descri + " "
+							+ string.Join(" ", new[] { v[0], v[1], v[2], v[7] }.Select(x => x.ToString("0.#", CultureInfo.InvariantCulture)));
+					}).ToArray();
+				};
+				string[] atteso = { "C25/30 40 40 1600 213333.3", "C25/30 30 30 900 67500", "C25/30 50 50 1963.5 306796.2",
+					"C30/37 30 60 1800 540000" };
+				Assert.Equal(atteso, letto());
 				Assert.Equal("4", File.ReadAllLines(dir + "\\sezio_ut")[0]);
 
 				// Read again into the same folder: the four user sections are found in sezio_ut and reused.
@@ -131,6 +134,7 @@ public class EsportaTests
 				string[] ut = File.ReadAllLines(dir + "\\sezio_ut");
 				Assert.Equal("4", ut[0]);
 				Assert.Equal(4, ut.Count(x => x.StartsWith("c ")));
+				Assert.Equal(atteso, letto());
 			}
 		});
 	}
