@@ -783,16 +783,16 @@ Partial Public Class NA1_00_principale
         '---------------------------------------------
         Dim dlgsalva As New SaveFileDialog()
         dlgsalva.InitialDirectory = gest.Gestionale.ge2_dir.dirlav
-        ' The default name has no folder, which the backslash test below relies on to detect a
+        ' The default name has no folder, which the folder separator test below relies on to detect a
         ' cancelled dialog.
         dlgsalva.FileName = NA1_50_nomefile_default_rel_() & ".grb"
         dlgsalva.Title = "FILE DISEGNO DA GENERARE - TECNOGRAF"
         dlgsalva.ShowDialog()
         ' The return value of ShowDialog is not read. On cancel, FileName keeps the default name
-        ' set above, which has no folder, so the backslash test below ends the method.
+        ' set above, which has no folder, so the folder separator test below ends the method.
         nomeGrb = dlgsalva.FileName
         '-------------------------
-        If InStr(nomeGrb, "\") = 0 Then Exit Sub
+        If InStr(nomeGrb, "\") + InStr(nomeGrb, "/") = 0 Then Exit Sub
         '---------------------------------------
         Call NA1_10_fil_salvaDisegno(nomeGrb, P_destinazione)
         If P_destinazione = 0 Then Exit Sub

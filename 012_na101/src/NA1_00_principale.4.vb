@@ -33,8 +33,8 @@ Partial Public Class NA1_00_principale
 
         nomefile = FileChRiferimento.FileName
         ' The result of ShowDialog is not read; the save goes ahead only when the name holds a
-        ' backslash, that is, a full path.
-        If InStr(nomefile, "\") = 0 Then Exit Sub
+        ' folder separator (\ or /), that is, a full path.
+        If InStr(nomefile, "\") + InStr(nomefile, "/") = 0 Then Exit Sub
         Dim FormatoFile As Drawing.Imaging.ImageFormat
         ' Only the last three letters are compared, ignoring case; any other ending, jpg included,
         ' is saved as Jpeg.
@@ -88,8 +88,8 @@ Partial Public Class NA1_00_principale
         FileChRiferimento.ShowDialog()
 
         nomout = FileChRiferimento.FileName
-        ' Goes on only when the name holds a backslash, as for the image export.
-        If InStr(nomout, "\") = 0 Then Exit Sub
+        ' Goes on only when the name holds a folder separator, as for the image export.
+        If InStr(nomout, "\") + InStr(nomout, "/") = 0 Then Exit Sub
 
         ' The chosen extension updates the stored format: only a name ending in "txt" gives 0,
         ' anything else counts as rtf.
@@ -170,7 +170,7 @@ Partial Public Class NA1_00_principale
         FileChRiferimento.ShowDialog()
 
         nomefile = FileChRiferimento.FileName
-        If InStr(nomefile, "\") = 0 Then Exit Sub
+        If InStr(nomefile, "\") + InStr(nomefile, "/") = 0 Then Exit Sub
 
         ' The steps run in order and stop at the first one that returns 0, so profile data and the
         ' panel are only refreshed for a file that loaded.
@@ -203,7 +203,7 @@ Partial Public Class NA1_00_principale
         ' settings file name as extension.
         nomefile = Gestionale.ge2_dir.dirlav + "\" + VarieBanali.nomebase_(NA1_31_nomenodo, 0) & "." & nomedolmen
 
-        If InStr(nomefile, "\") = 0 Then Exit Sub
+        If InStr(nomefile, "\") + InStr(nomefile, "/") = 0 Then Exit Sub
 
         NA1_10_fil_salvafile(nomefile, ritorno)
 
@@ -227,7 +227,7 @@ Partial Public Class NA1_00_principale
         FileChRiferimento.ShowDialog()
 
         nomefile = FileChRiferimento.FileName
-        If InStr(nomefile, "\") = 0 Then Exit Sub
+        If InStr(nomefile, "\") + InStr(nomefile, "/") = 0 Then Exit Sub
 
         NA1_10_fil_salvafile(nomefile, ritorno)
 

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 Imports p_gest.gest
 Imports na101
@@ -62,6 +63,23 @@ Public Class NodoTests
         NA1_02_Module1.NA1_50_sol_punmax(0)
     End Sub
 
+    ''' <summary>Answers the next file dialog with nome typed in and its accept button; any later window is closed.</summary>
+    Private Shared Function Sceglie(ByVal nome As String) As Timer
+        Dim fatto As Boolean
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Modal Then Continue For
+                                   If fatto Then f.Close() : Continue For
+                                   f.ActiveControl.Text = nome
+                                   f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                   fatto = True
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
     <Fact>
     Public Sub NodoVerificatoConLeVerificheDelCodice()
         Dim ritorno As Integer
@@ -91,8 +109,8 @@ Public Class NodoTests
     Public Sub SalvaEApreLoStessoNodo()
         Dim ritorno As Integer
         Dim frm As NA1_00_principale = AvviaDopoChiave()
-        Dim nomfil As String = Gestionale.ge2_dir.dirlav & "
-odo.na101"
+        ' the name as the file dialogs give it under Mono, with "/" only
+        Dim nomfil As String = Gestionale.ge2_dir.dirlav.Replace("\", "/") & "/nodo.na101"
 
         NA1_02_Module1.NA1_32_trv.Nome = "HEA240"
         NA1_02_Module1.NA1_31_pia_spe = 15
@@ -101,13 +119,15 @@ odo.na101"
         MA1_modulo.MA4_acc_tipo(0) = 2
         MA1_modulo.MA4_viti_classe_tipo(0) = 4
         Sollecitazione(-1200, 340.5, 0)
-        frm.NA1_10_fil_salvafile(nomfil, ritorno)
-        Assert.Equal(1, ritorno)
+        Using Sceglie(nomfil)
+            frm.fm1_filsalvConNome()
+        End Using
 
         frm.NA1_10_reset_database(ritorno)
         Assert.Equal("IPE360", NA1_02_Module1.NA1_32_trv.Nome)
-        frm.NA1_10_fil_aprifile(nomfil, ritorno)
-        Assert.Equal(1, ritorno)
+        Using Sceglie(nomfil)
+            frm.fm1_filapri()
+        End Using
         Assert.Equal("HEA240", NA1_02_Module1.NA1_32_trv.Nome)
         Assert.Equal(15.0, NA1_02_Module1.NA1_31_pia_spe)
         Assert.Equal(35.0, NA1_02_Module1.NA1_31_bul_e2)
@@ -126,8 +146,7 @@ odo.na101"
 
         Sollecitazione(-500, 200, 100)
         For Each rtf As Integer In {1, 0}
-            Dim nomout As String = Gestionale.ge2_dir.dirlav & "
-elazione" & rtf & If(rtf = 1, ".rtf", ".txt")
+            Dim nomout As String = Gestionale.ge2_dir.dirlav & "\relazione" & rtf & If(rtf = 1, ".rtf", ".txt")
             NA1_02_Module1.NA1_34_rel_rtf = rtf
             frm.NA1_10_crea_relazione(nomout, ritorno)
             Assert.Equal(1, ritorno)

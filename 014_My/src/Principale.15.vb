@@ -131,9 +131,9 @@ Partial Class Principale
         dialogoSalvaConNome.Title = "SALVA DATI PILASTRO"
         dialogoSalvaConNome.ShowDialog()
         nomeFile = dialogoSalvaConNome.FileName
-        ' The dialog result is not read. A file name without a backslash counts as no choice, and
+        ' The dialog result is not read. A file name without a folder separator counts as no choice, and
         ' nothing is saved.
-        If InStr(nomeFile, "\") = 0 Then Exit Sub
+        If InStr(nomeFile, "\") + InStr(nomeFile, "/") = 0 Then Exit Sub
         salvafile(nomeFile, st1, "Relaz_Non_Presente", "Esec_Non_Presente")
     End Sub
 
@@ -393,9 +393,9 @@ Partial Class Principale
         dialogoSalvaDisegno.Title = "FILE DISEGNO DA GENERARE - DOLMENPLAN"
         dialogoSalvaDisegno.ShowDialog()
         nomeFile = dialogoSalvaDisegno.FileName
-        ' Same rule as for the project file: a name without a backslash stops before salvaDisegno.
+        ' Same rule as for the project file: a name without a folder separator stops before salvaDisegno.
         ' A zero st12 ends the handler.
-        If InStr(nomeFile, "\") = 0 Then Exit Sub
+        If InStr(nomeFile, "\") + InStr(nomeFile, "/") = 0 Then Exit Sub
         salvaDisegno(nomeFile, st12)
         If st12 = 0 Then Exit Sub
     End Sub

@@ -472,9 +472,9 @@ Partial Friend Class Principale
         dialogApriFile.ShowDialog()
         filestro = dialogApriFile.FileName
 
-        ' The dialog result is not read; a name without a backslash is taken as no file chosen,
+        ' The dialog result is not read; a name without a folder separator is taken as no file chosen,
         ' since a chosen file comes back as a full path.
-        If InStr(filestro, "\") = 0 Then Exit Sub
+        If InStr(filestro, "\") + InStr(filestro, "/") = 0 Then Exit Sub
         apriFilPilastro(filestro, ritorno)
         ' The info panel is hidden whatever apriFilPilastro returned.
         c_pannInfo.Visible = False
@@ -517,8 +517,8 @@ ese_:
         dialogSalva.ShowDialog()
         filestro = dialogSalva.FileName
 
-        ' A name without a backslash is taken as no file chosen.
-        If InStr(filestro, "\") = 0 Then Exit Sub
+        ' A name without a folder separator is taken as no file chosen.
+        If InStr(filestro, "\") + InStr(filestro, "/") = 0 Then Exit Sub
 
         verificaTutto(ritorno)
         If ritorno = 0 Then GoTo ese_

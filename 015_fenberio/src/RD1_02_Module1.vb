@@ -462,7 +462,7 @@ Module RD1_02_Module1
         nfile = apri_file.FileName
 
         'esce se non ha filename
-        Dim ritorno As Integer = InStr(nfile, "\")
+        Dim ritorno As Integer = InStr(nfile, "\") + InStr(nfile, "/")
         ' When the dialog is cancelled, FileName is empty and holds no backslash, so the Sub ends
         ' without touching the PictureBox.
         If ritorno = 0 Then
