@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports p_gest.gest
 Imports Xunit
 
@@ -136,6 +137,23 @@ Public Class PilastroTests
         Assert.Equal(0, rl1_verificato)
     End Sub
 
+    ''' <summary>Risponde al prossimo dialogo dei file scrivendo nome e premendo il suo tasto; chiude le finestre che seguono.</summary>
+    Private Shared Function Sceglie(ByVal nome As String) As Timer
+        Dim fatto As Boolean
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Modal Then Continue For
+                                   If fatto Then f.Close() : Continue For
+                                   f.ActiveControl.Text = nome
+                                   f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                   fatto = True
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
     Private Shared Function EntitaDisegnate() As Integer
         Return dgr(0).nrolin + dgr(0).nrotes
     End Function
@@ -163,9 +181,10 @@ Public Class PilastroTests
     <Fact>
     Public Sub SalvaERiapreGliStessiDati()
         Dim ritorno As Integer = 1
-        Dim nomfil As String = Gestionale.ge2_dir.dirlav & "\prova.pls"
 
         PilastroDiProva(-15000)
+        ' il nome come lo danno i dialoghi dei file sotto Mono, con "/" soltanto
+        Dim nomfil As String = Gestionale.ge2_dir.dirlav.Replace("\", "/") & "/prova.pls"
         Pr.progettoPilastro(ritorno)
         Assert.Equal(1, ritorno)
         Dim nroFer As Integer = fse(1).nroFer
@@ -174,13 +193,15 @@ Public Class PilastroTests
         Dim passo As Double = pi2_pasStC(0, 1)
         Dim Fx As Double = po1_Fx(po1_nrosol - 1, 2)
 
-        salvafile(nomfil, ritorno)
-        Assert.Equal(1, ritorno)
+        Using Sceglie(nomfil)
+            Pr.m_filSalvConNome.PerformClick()
+        End Using
         Pr.fm1_nuovolavoro(1)
         pi2_lunast(0) = 350
         po1_nrosol = 0
-        Pr.apriFilPilastro(nomfil, ritorno)
-        Assert.Equal(1, ritorno)
+        Using Sceglie(nomfil)
+            Pr.m_filApri.PerformClick()
+        End Using
 
         Assert.Equal(2, pi2_nroast)
         Assert.Equal(250.0, pi2_lunast(0))
