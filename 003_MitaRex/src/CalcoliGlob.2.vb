@@ -7,11 +7,30 @@ Partial Module CalcoliGlob
     ''' motore riceve terreni, foreste, versante, zone di distacco, opzioni, i moduli delle barriere
     ''' (uno per ogni tratto tra due montanti, nell'ordine di ba3_indice_modulo_; quelli delle
     ''' barriere disattivate senza triangoli) e le sezioni di controllo. Le lunghezze sono in cm,
-    ''' quindi la gravita' e' gn in cm/s².
+    ''' quindi la gravita' e' gn in cm/s². Le opzioni di calcolo (durata e numero di eventi massimi
+    ''' di una traiettoria, buche, traiettorie uscite dal versante disattivate) vengono dalla
+    ''' categoria MitaRex_Calcolo. Se manca l'adiacenza della mesh (ve2_adi diverso da 0) la
+    ''' calcola qui: per ogni lato di ogni triangolo, il triangolo oltre il lato e il suo lato.
     ''' </summary>
     Friend Sub calcola_traiettorie(ByVal db As DBGeoMassi, ByVal ri As DBRisultati, ByVal ies As MideVan.IMsgEsecuzione)
         Const gn As Double = 9.80665 * 100.0
         Dim cm3d As New MideVan.GeoCadutaMassi3D
+        Dim opc As MideVan.PrmParametri = g_dp.ParGlo(Module1Glob.eGruppo.Calcolo)
+
+        If db.ve2_adi <> 0 Then
+            Dim lati As New Dictionary(Of Long, Integer)
+            For il As Integer = 0 To db.ve2_nind - 1
+                Dim ia As Integer, v0 As Long = db.ve2_ind(il), v1 As Long = db.ve2_ind(il - il Mod 3 + (il + 1) Mod 3)
+                If lati.TryGetValue(Math.Min(v0, v1) * Module1Glob.VE1001 + Math.Max(v0, v1), ia) Then
+                    db.ve3_adi_tri(il \ 3, il Mod 3, ia \ 3) : db.ve3_adi_lat(il \ 3, il Mod 3, ia Mod 3)
+                    db.ve3_adi_tri(ia \ 3, ia Mod 3, il \ 3) : db.ve3_adi_lat(ia \ 3, ia Mod 3, il Mod 3)
+                Else
+                    lati.Add(Math.Min(v0, v1) * Module1Glob.VE1001 + Math.Max(v0, v1), il)
+                    db.ve3_adi_tri(il \ 3, il Mod 3, -1) : db.ve3_adi_lat(il \ 3, il Mod 3, -1)
+                End If
+            Next
+            db.ve2_adi = 0
+        End If
 
         ImpostaTerreni(db, cm3d)
         ImpostaForeste(db, cm3d)
@@ -19,6 +38,11 @@ Partial Module CalcoliGlob
         ImpostaPuntiDisgaggio(db, cm3d, gn)
         ImpostaOpzioniDistacchi(db, cm3d.Opzioni)
         cm3d.Opzioni.Gravita = gn
+        cm3d.Opzioni.TempoMassimo = opc.ParDouble(1)
+        cm3d.Opzioni.EventiMassimi = opc.ParInteger(1)
+        cm3d.Opzioni.EventiBuca = opc.ParInteger(2)
+        cm3d.Opzioni.DistanzaBuca = opc.ParDouble(2)
+        cm3d.Opzioni.TempoBuca = opc.ParDouble(3)
 
         cm3d.SvuotaBarriere()
         For ib As Integer = 0 To db.ba2_nro - 1
@@ -40,6 +64,9 @@ Partial Module CalcoliGlob
         Next
 
         ri.cm2_da = cm3d.Calcola(ies)
+        For itr As Integer = 0 To ri.cm2_da.DatiTraiettorie.NumeroTraiettorie - 1
+            ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Disattiva = opc.ParBoolean(3) AndAlso ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Arresto = MideVan.GeoCadutaMassi3D.TipoArresto.FuoriVersante
+        Next
     End Sub
 
 End Module

@@ -250,9 +250,14 @@ Partial Public Class GeoCadutaMassi3D
         Dim fine As Boolean = False
 
         While Not fine
-            If t > Opzioni.TempoMassimo Then
-                tr.Arresto = TipoArresto.TempoMassimo
+            ' nessun passo porta oltre TempoMassimo, né oltre EventiMassimi eventi con quello d'arresto
+            If t + h > Opzioni.TempoMassimo OrElse tr.Eventi.Count + 1 >= Opzioni.EventiMassimi Then
+                tr.Arresto = If(t + h > Opzioni.TempoMassimo, TipoArresto.TempoMassimo, TipoArresto.EventiMassimi)
                 tr.Eventi.Add(Evento(TipoEvento.Arresto, t, p, v, v, moto, TipoMoto.Nessuno, it, massa, p.z - zt + r))
+                Exit While
+            End If
+            If Buca(tr.Eventi) Then
+                Arresta(tr, t, p, v, moto, it, massa, r, da)
                 Exit While
             End If
             ' passo di moto: volo (gravità) o contatto (piano del triangolo con attrito)
@@ -475,6 +480,21 @@ Partial Public Class GeoCadutaMassi3D
         tr.Eventi.Add(Evento(TipoEvento.Arresto, t, p, v, G3dVettoreZero(), moto, TipoMoto.Nessuno, it, massa, r))
         tr.Arresto = TipoArresto.VelocitaNulla
     End Sub
+
+    ' Buca: gli ultimi EventiBuca eventi, ciascuno entro TempoBuca dal precedente, distano in pianta al più DistanzaBuca
+    Private Function Buca(ByVal ev As List(Of DatiEvento)) As Boolean
+        Dim n0 As Integer = ev.Count - Opzioni.EventiBuca
+        If Opzioni.EventiBuca < 2 OrElse n0 < 0 Then Return False
+        For i As Integer = n0 + 1 To ev.Count - 1
+            If ev(i).Tempo - ev(i - 1).Tempo > Opzioni.TempoBuca Then Return False
+        Next
+        For i As Integer = n0 + 1 To ev.Count - 1
+            For j As Integer = n0 To i - 1
+                If Math.Sqrt((ev(i).Punto.x - ev(j).Punto.x) ^ 2 + (ev(i).Punto.y - ev(j).Punto.y) ^ 2) > Opzioni.DistanzaBuca Then Return False
+            Next
+        Next
+        Return True
+    End Function
 
     Private Function TerrenoTri(ByVal it As Integer) As DatiTerreno
         Dim i As Integer = Profilo.Terreno(it)

@@ -63,6 +63,7 @@ Partial Public Class GeoCadutaMassi3D
         Barriera = 2
         FuoriVersante = 3
         TempoMassimo = 4
+        EventiMassimi = 5
     End Enum
 
     Public Enum ZonaBarriera
@@ -297,6 +298,12 @@ Partial Public Class GeoCadutaMassi3D
         ''' <summary>Passo di integrazione del moto a contatto e della ricerca dell'urto in volo.</summary>
         Public PassoTempo As Double = 0.01
         Public TempoMassimo As Double = 600.0
+        ''' <summary>Numero massimo di eventi registrati per una traiettoria.</summary>
+        Public EventiMassimi As Integer = 2000
+        ''' <summary>Buca: gli ultimi EventiBuca eventi (0 nessun controllo), ciascuno entro TempoBuca dal precedente, distano in pianta al più DistanzaBuca.</summary>
+        Public EventiBuca As Integer = 0
+        Public DistanzaBuca As Double
+        Public TempoBuca As Double
         ''' <summary>Velocità sotto la quale il masso a contatto si considera fermo.</summary>
         Public VelocitaArresto As Double = 0.01
         ''' <summary>Seme dei numeri casuali (stessi dati e seme, stessi risultati).</summary>
@@ -315,6 +322,7 @@ Partial Public Class GeoCadutaMassi3D
             Case TipoArresto.Barriera : Return If(en, "stopped by a barrier", "fermato da una barriera")
             Case TipoArresto.FuoriVersante : Return If(en, "left the slope", "uscito dal versante")
             Case TipoArresto.TempoMassimo : Return If(en, "maximum time reached", "tempo massimo raggiunto")
+            Case TipoArresto.EventiMassimi : Return If(en, "maximum number of events reached", "numero massimo di eventi raggiunto")
             Case Else : Return If(en, "not stopped", "non arrestato")
         End Select
     End Function

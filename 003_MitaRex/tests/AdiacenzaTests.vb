@@ -1,0 +1,50 @@
+Imports MideVan
+Imports MitaRex
+Imports Xunit
+
+''' <summary>Adiacenza della mesh data dall'analisi, come la chiedono "Eleva" e l'infittimento dei rilevati.</summary>
+Partial Public Class LavoroTests
+
+  <Fact>
+  Public Sub Analisi_AdiacenzaDellaMesh_ElevaRilevato()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    Assert.NotEqual(0, db.ve2_adi)
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    ' senza rilevato i massi scendono oltre quota 70 m
+    Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(Fine(i).z < 7000))
+    Assert.Equal(0, db.ve2_adi)
+    ' ogni lato ha il triangolo oltre di esso (e quel lato rimanda indietro) o -1 sul bordo
+    For it As Integer = 0 To db.ve2_nind \ 3 - 1
+      For il As Integer = 0 To 2
+        Dim ia As Integer = db.ve3_adi_tri_(it, il)
+        If ia < 0 Then Continue For
+        Assert.Equal(it, db.ve3_adi_tri_(ia, db.ve3_adi_lat_(it, il)))
+        Assert.Equal(db.ve2_ind(3 * it + il), db.ve2_ind(3 * ia + (db.ve3_adi_lat_(it, il) + 1) Mod 3))
+      Next
+    Next
+    Assert.Equal(2 * 11 + 2 * 19, Enumerable.Range(0, db.ve2_nind).Count(Function(k) db.ve3_adi_tri_(k \ 3, k Mod 3) < 0))
+
+    ' rilevato alto 4 m attraverso il versante a y = 152 m (quota 76 m), poi "Eleva" come c_rpa_rver_Click
+    db.rp3_aggiungi_rilevato()
+    db.rp2_rht(0) = 400 : db.rp2_npt(0) = 2
+    db.rp2_xi(0, 0) = 1000 : db.rp2_yi(0, 0) = 15200 : db.rp2_zi(0, 0) = 7600
+    db.rp2_xi(0, 1) = 10000 : db.rp2_yi(0, 1) = 15200 : db.rp2_zi(0, 1) = 7600
+    Assert.Equal(0, db.rp3_infittisci_tri_rilevato_(0, Module1.g_dp.ParGlo(0).ParDouble(2), Module1.g_dp.ParGlo(0).ParDouble(3)))
+    db.rp3_trasla_vertici_su_rilevato(0)
+    ' i vertici sotto la cresta (y = 150 m, quota 75 m) salgono alla cresta: 76 + 4 m
+    Dim sotto As IEnumerable(Of Integer) = Enumerable.Range(0, db.ve2_nro).Where(Function(i) db.ve2_y(i) = 15000 AndAlso db.ve2_x(i) >= 1000 AndAlso db.ve2_x(i) <= 10000)
+    Assert.Equal(10, sotto.Count)
+    Assert.All(sotto, Sub(i) Assert.Equal(8000.0, db.ve2_z(i)))
+    ' e l'analisi seguente ne tiene conto: massi fermati contro il rilevato
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Assert.Contains(Enumerable.Range(0, 5), Function(i) Fine(i).y > 15000 AndAlso Fine(i).z > 7900)
+  End Sub
+
+  Private Function Fine(ByVal itr As Integer) As G3dPunto
+    Dim tr As GeoCadutaMassi3D.DatiTraiettoria = Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(itr)
+    Return tr.Evento(tr.NumeroEventi - 1).Punto
+  End Function
+
+End Class
