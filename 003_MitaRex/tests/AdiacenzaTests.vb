@@ -12,8 +12,8 @@ Partial Public Class LavoroTests
     ZonaInAlto(db)
     Assert.NotEqual(0, db.ve2_adi)
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
-    ' senza rilevato i massi scendono oltre quota 70 m
-    Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(Fine(i).z < 7000))
+    ' senza rilevato i massi scendono oltre y = 140 m, sempre sul piano (quota y / 2)
+    Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(Fine(i).y < 14000 AndAlso SulRilevato(i) = 0))
     Assert.Equal(0, db.ve2_adi)
     ' ogni lato ha il triangolo oltre di esso (e quel lato rimanda indietro) o -1 sul bordo
     For it As Integer = 0 To db.ve2_nind \ 3 - 1
@@ -37,14 +37,20 @@ Partial Public Class LavoroTests
     Dim sotto As IEnumerable(Of Integer) = Enumerable.Range(0, db.ve2_nro).Where(Function(i) db.ve2_y(i) = 15000 AndAlso db.ve2_x(i) >= 1000 AndAlso db.ve2_x(i) <= 10000)
     Assert.Equal(10, sotto.Count)
     Assert.All(sotto, Sub(i) Assert.Equal(8000.0, db.ve2_z(i)))
-    ' e l'analisi seguente ne tiene conto: massi fermati contro il rilevato
+    ' e l'analisi seguente ne tiene conto: i massi urtano il rilevato e vi si fermano o ne sono deviati
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
-    Assert.Contains(Enumerable.Range(0, 5), Function(i) Fine(i).y > 15000 AndAlso Fine(i).z > 7900)
+    Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(SulRilevato(i) > 0))
   End Sub
 
   Private Function Fine(ByVal itr As Integer) As G3dPunto
     Dim tr As GeoCadutaMassi3D.DatiTraiettoria = Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(itr)
     Return tr.Evento(tr.NumeroEventi - 1).Punto
+  End Function
+
+  ' eventi della traiettoria piu' di 1 m sopra il piano inclinato
+  Private Function SulRilevato(ByVal itr As Integer) As Integer
+    Dim tr As GeoCadutaMassi3D.DatiTraiettoria = Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(itr)
+    Return Enumerable.Range(0, tr.NumeroEventi).Count(Function(k) tr.Evento(k).Punto.z > tr.Evento(k).Punto.y / 2 + 100)
   End Function
 
 End Class
