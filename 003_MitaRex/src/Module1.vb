@@ -153,9 +153,10 @@ Module Module1
     ''' <summary>
     ''' Builds the defaults for the "MitaRex" category. The first number of every Aggiungi call
     ''' is the parameter's index within its type. Indices are unique per type across the whole
-    ''' category, not per folder. Booleans 0 to 15, colors 0 to 37, integers 0 to 7 and doubles 0 to
-    ''' 4 are all taken, so the next free ones are 16, 38, 8 and 5. Both branches of each language
-    ''' pair use the same index, default and bounds; keep them in step so only the labels differ.
+    ''' category, not per folder. Booleans 0 to 15, colors 0 to 37 (and 43 to 46, colpar.ideg1-4),
+    ''' integers 0 to 7 and doubles 0 to 4 are all taken, so the next free ones are 16, 38, 8 and 5.
+    ''' Both branches of each language pair use the same index, default and bounds; keep them in
+    ''' step so only the labels differ.
     ''' </summary>
     Private Function GeneraParametriGlobaliDefaultGenerali() As PrmParametri
         Dim cart As PrmParCartella
@@ -277,8 +278,16 @@ Module Module1
         ' --- Parametri ----------------------------------------------------------------------------------------------------------------------
         If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
             cart.AggiungiParColor(0, "Neutral color (data).", System.Drawing.Color.FromArgb(255, 34, 84, 238))
+            cart.AggiungiParColor(43, "Color 1, for new terrain types.", System.Drawing.Color.Gray)
+            cart.AggiungiParColor(44, "Color 2, for new terrain types.", System.Drawing.Color.LightGreen)
+            cart.AggiungiParColor(45, "Color 3, for new terrain types.", System.Drawing.Color.Orange)
+            cart.AggiungiParColor(46, "Color 4, for new terrain types.", System.Drawing.Color.Blue)
         Else
             cart.AggiungiParColor(0, "Colore neutro (dati).", System.Drawing.Color.FromArgb(255, 34, 84, 238))
+            cart.AggiungiParColor(43, "Colore 1, per nuovi tipi terreno.", System.Drawing.Color.Gray)
+            cart.AggiungiParColor(44, "Colore 2, per nuovi tipi terreno.", System.Drawing.Color.LightGreen)
+            cart.AggiungiParColor(45, "Colore 3, per nuovi tipi terreno.", System.Drawing.Color.Orange)
+            cart.AggiungiParColor(46, "Colore 4, per nuovi tipi terreno.", System.Drawing.Color.Blue)
         End If
         ' === Cartelle ===
         If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Globalization
+Imports System.Reflection
 Imports MideVan
 Imports MitaRex
 Imports Xunit
@@ -131,6 +132,61 @@ Public Class LavoroTests
     End Try
   End Sub
 
+  ''' <summary>
+  ''' Versante di 60 x 100 m: piano a 3° per y da 0 a 30 m, poi a 30°; zona di distacco per x da 20 a 40 m
+  ''' a y 95 m, massi lanciati lungo il pendio a 8 m/s.
+  ''' </summary>
+  <Fact>
+  Public Sub Analisi_DeltaDelTerrenoComeAngoloDiRotolamento()
+    Dim z As Func(Of Integer, Double) = Function(y) If(y <= 30, y * Math.Tan(3 * Math.PI / 180), 30 * Math.Tan(3 * Math.PI / 180) + (y - 30) * Math.Tan(30 * Math.PI / 180))
+    Dim r As New List(Of String) From {"ncols 13", "nrows 21", "xllcorner 0", "yllcorner 0", "cellsize 5"}
+    For i As Integer = 20 To 0 Step -1
+      r.Add(String.Join(" ", Enumerable.Repeat(z(5 * i).ToString(CultureInfo.InvariantCulture), 13)))
+    Next
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, Scrivi("pendio.asc", r)))
+    ZonaInAlto(db)
+    db.zd2_x0(0) = 2000 : db.zd2_y0(0) = 9500 : db.zd2_x1(0) = 4000 : db.zd2_y1(0) = 9500
+    db.zd2_z0(0) = 100 * z(95) - 1 : db.zd2_z1(0) = db.zd2_z0(0)
+    db.zd2_di_vely(0) = -800 * Math.Cos(Math.PI / 6) : db.zd2_di_velz(0) = -800 * Math.Sin(Math.PI / 6)
+    Dim yFine As New List(Of Double)
+    For Each delta As Double In {20.0, 38.0}
+      db.te2_de(0) = delta
+      CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+      Dim tr As GeoCadutaMassi3D.DatiTraiettoria = Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(0)
+      yFine.Add(tr.Evento(tr.NumeroEventi - 1).Punto.y)
+    Next
+    ' Delta 20° < 30°: il masso scende fino al piano a 3°
+    Assert.True(yFine(0) < 3000, yFine(0).ToString())
+    ' Delta 38° > 30°: frena sul pendio, a 8 m/s = 800 cm/s ^ 2 / (2 * 5/7 g (tan 38° cos 30° - sin 30°)) da y 95 m
+    Dim dec As Double = 5 / 7 * 980.665 * (Math.Tan(38 * Math.PI / 180) * Math.Cos(Math.PI / 6) - 0.5)
+    Assert.InRange(yFine(1), 9500 - 800 ^ 2 / (2 * dec) * Math.Cos(Math.PI / 6) - 100, 9500 - 800 ^ 2 / (2 * dec) * Math.Cos(Math.PI / 6) + 100)
+  End Sub
+
+  ''' <summary>Dati > Terreni > Aggiungi con le opzioni generali che Sub Main dà al programma.</summary>
+  <Fact>
+  Public Sub Terreni_AggiungiUnTipoColSuoColore()
+    Dim gen As MethodInfo = GetType(Module1).GetMethod("GeneraParametriGlobaliDefault", BindingFlags.NonPublic Or BindingFlags.Static)
+    Module1.g_dp = New EstDatiProgramma(Path.Combine(m_dir, "prog3"), Est.LivelloProtezione.Premium, "IS GeoMassi", "gm", "gms", "17",
+                                        New MideVan03.Chiave.IndiceModulo() {MideVan03.Chiave.IndiceModulo.IS_Ge_Massi}, "YOUR_INSTALL_KEY",
+                                        DirectCast([Delegate].CreateDelegate(GetType(App.GeneraParametriDefault), gen), App.GeneraParametriDefault),
+                                        New String() {"MitaRex", "MitaRex_Relazione", "MitaRex_Calcolo"}, Nothing, Nothing)
+    Assert.True(Module1.g_dp.AvvioProgramma())
+    Dim db As DBGeoMassi = Module1.g_db
+    Dim n As Integer = db.te2_nro
+    Using prc As New Principale
+      GetType(Principale).GetMethod("c_tter_agg_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(prc, {prc.c_tter_agg, EventArgs.Empty})
+      Assert.Equal(n + 1, db.te2_nro)
+      Assert.Equal(n + 1, prc.c_tter.GriNumRig)
+      Assert.Equal(20.0, db.te2_de(n))
+    End Using
+    ' il colore sta fra due colori consecutivi dei quattro dei nuovi tipi (Gray, LightGreen, Orange, Blue)
+    Dim cc As Drawing.Color() = {Drawing.Color.Gray, Drawing.Color.LightGreen, Drawing.Color.Orange, Drawing.Color.Blue}
+    Dim c As Drawing.Color = db.te2_colr(n)
+    Dim fra As Func(Of Integer, Integer, Integer, Boolean) = Function(v, a, b) v >= Math.Min(a, b) - 1 AndAlso v <= Math.Max(a, b) + 1
+    Assert.Contains(Enumerable.Range(0, 4), Function(k) fra(c.R, cc(k).R, cc((k + 1) Mod 4).R) AndAlso fra(c.G, cc(k).G, cc((k + 1) Mod 4).G) AndAlso fra(c.B, cc(k).B, cc((k + 1) Mod 4).B))
+  End Sub
+
   <Fact>
   Public Sub Analisi_RisultatiVista3dJpgShapefileRelazioneSezione2d()
     Dim db As DBGeoMassi = Module1.g_db
@@ -140,9 +196,12 @@ Public Class LavoroTests
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
     Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
     Assert.Equal(5, da.DatiTraiettorie.NumeroTraiettorie)
-    ' i massi partono in alto e scendono
-    Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(0)
-    Assert.True(tr.Evento(tr.NumeroEventi - 1).Punto.z < tr.Evento(0).Punto.z)
+    ' i massi partono in alto e, col Delta del terreno (20°) sotto la pendenza (26.6°), rotolano fino al piede
+    For i As Integer = 0 To 4
+      Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(i)
+      Assert.Equal(GeoCadutaMassi3D.TipoArresto.FuoriVersante, tr.Arresto)
+      Assert.InRange(tr.Evento(tr.NumeroEventi - 1).Punto.z, -100.0, 100.0)
+    Next
 
     ' vista 3D: un poligono per triangolo, colorato col risultato
     Dim ele As New List(Of XnaElemento)

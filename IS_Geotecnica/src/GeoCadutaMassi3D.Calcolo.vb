@@ -248,6 +248,7 @@ Partial Public Class GeoCadutaMassi3D
         Dim tUltimo As Double = 0.0
         Dim itUltimo As Integer = it
         Dim fine As Boolean = False
+        Dim muRot As Double = 0.0, itRot As Integer = -1
 
         While Not fine
             If t > Opzioni.TempoMassimo Then
@@ -258,14 +259,15 @@ Partial Public Class GeoCadutaMassi3D
             ' passo di moto: volo (gravità) o contatto (piano del triangolo con attrito)
             Dim p1 As MideVan.G3dPunto, v1 As MideVan.G3dVettore
             Dim ter As DatiTerreno = TerrenoTri(it)
-            Dim muRot As Double = 0.0, muScv As Double = 0.0
+            Dim muScv As Double = 0.0
             Dim a As MideVan.G3dVettore = m_g
             Dim hp As Double = h
             If moto <> TipoMoto.Volo Then
                 Dim n As MideVan.G3dVettore = m_tri(it).N
                 Dim gn As Double = -(m_g * n)
                 Dim gt As MideVan.G3dVettore = m_g + gn * n
-                muRot = ter.Delta / r
+                ' resistenza al rotolamento tan(Delta), con Delta estratto per ogni triangolo percorso
+                If it <> itRot Then itRot = it : muRot = Math.Tan(NormalePos(ter.Delta, ter.DevDelta) * Math.PI / 180.0)
                 muScv = ter.Mu
                 ' rotola se l'attrito impedisce lo slittamento di una sfera piena, altrimenti scivola
                 moto = If(muScv * gn >= 2.0 / 7.0 * gt.Modulo, TipoMoto.Rotolamento, TipoMoto.Attritivo)

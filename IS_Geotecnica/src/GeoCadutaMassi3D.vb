@@ -80,7 +80,7 @@ Partial Public Class GeoCadutaMassi3D
         Public DevRn As Double
         Public Rt As Double
         Public DevRt As Double
-        ''' <summary>Braccio della resistenza al rotolamento (stesse unità delle lunghezze).</summary>
+        ''' <summary>Angolo (gradi) della resistenza al rotolamento: coefficiente tan(Delta); DevDelta è la sua deviazione standard (gradi).</summary>
         Public Delta As Double
         Public DevDelta As Double
         ''' <summary>Coefficiente d'attrito radente.</summary>

@@ -11,7 +11,7 @@ Public Class CadutaMassiTests
         Dim cm As New GeoCadutaMassi3D
         cm.AggiungiTerreno()
         With cm.Terreno(0)
-            .Rn = 0.3 : .Rt = 0.8 : .Mu = 0.6 : .Delta = 0.25
+            .Rn = 0.3 : .Rt = 0.8 : .Mu = 0.6 : .Delta = 30.0
         End With
         Dim nx As Integer = 10, ny As Integer = 4
         For j As Integer = 0 To ny
@@ -41,9 +41,9 @@ Public Class CadutaMassiTests
         Return cm
     End Function
 
-    ' Decelerazione di una sfera che rotola con braccio di resistenza Delta (energia di rotazione compresa)
+    ' Decelerazione di una sfera che rotola con angolo di resistenza Delta (energia di rotazione compresa)
     Private Shared Function Decelerazione() As Double
-        Return 5.0 / 7.0 * 9.81 * (0.25 / 0.5 * Math.Cos(Teta) - Math.Sin(Teta))
+        Return 5.0 / 7.0 * 9.81 * (Math.Tan(30.0 * Math.PI / 180.0) * Math.Cos(Teta) - Math.Sin(Teta))
     End Function
 
     <Fact>
