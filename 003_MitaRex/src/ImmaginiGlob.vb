@@ -44,13 +44,38 @@ Friend Module ImmaginiGlob
         Dim opzi As New GeoCadutaMassi3DDisegnoCad.OpzioniIsolinee With {.TipoGrafico = cl, .UMConvenzioni = umcon, .UMSistema = umsis,
                                                                         .ColoreMin = g_dp.ParGlo(0).ParColor(25), .ColoreMax = g_dp.ParGlo(0).ParColor(26)}
         Return img_salva_mappa_(db, ri, nf, umcon, umsis, npx, imf,
-                                Sub(cd As CadDisegno, rett As G2dRett) GeoCadutaMassi3DDisegnoCad.DisegnaMappaIsolinee(ri.cm2_da, cd, rett, opzi))
+            Sub(cd As CadDisegno, rett As G2dRett)
+                If cl = GeoCadutaMassi3DDisegnoCad.ClasseIsolinea.Elevazione Then img_isoipse_(db, cd, opzi.ColoreMin, opzi.ColoreMax) Else GeoCadutaMassi3DDisegnoCad.DisegnaMappaIsolinee(ri.cm2_da, cd, rett, opzi)
+            End Sub)
     End Function
     Friend Function img_salva_is2_(ByVal db As DBGeoMassi, ByVal ri As DBRisultati, ByVal nf As String,
                                    ByVal cl As GeoCadutaMassi3DDisegnoCad.ClasseIsolinea, ByVal lc As String,
                                    ByVal npx As Integer, ByVal imf As ImageFormat) As Boolean
         Return img_salva_is2_(db, ri, nf, cl, g_dp.UnitaMisura, New UMisSistema, lc, npx, imf)
     End Function
+
+    ''' <summary>Isoipse del versante: dieci quote fra la minima e la massima dei vertici, colorate dalla più bassa (c0) alla più alta (c1).</summary>
+    Private Sub img_isoipse_(ByVal db As DBGeoMassi, ByVal cd As CadDisegno, ByVal c0 As Color, ByVal c1 As Color)
+        Dim zmin As Double = Enumerable.Range(0, db.ve2_nro).Min(Function(i) db.ve2_z(i))
+        Dim zmax As Double = Enumerable.Range(0, db.ve2_nro).Max(Function(i) db.ve2_z(i))
+        For il As Integer = 1 To 10
+            Dim lz As Double = zmin + (zmax - zmin) * il / 11
+            Dim cl As Color = Col.ColoreMedio(c0, c1, CSng((il - 1) / 9))
+            Dim etichetta As Boolean = False
+            For it As Integer = 0 To db.ve2_nind \ 3 - 1
+                Dim pt As New List(Of G2dPunto)
+                For k As Integer = 0 To 2
+                    Dim i0 As Integer = db.ve2_ind(3 * it + k), i1 As Integer = db.ve2_ind(3 * it + (k + 1) Mod 3)
+                    If (db.ve2_z(i0) < lz) = (db.ve2_z(i1) < lz) Then Continue For
+                    Dim s As Double = (lz - db.ve2_z(i0)) / (db.ve2_z(i1) - db.ve2_z(i0))
+                    pt.Add(New G2dPunto(db.ve2_x(i0) + s * (db.ve2_x(i1) - db.ve2_x(i0)), db.ve2_y(i0) + s * (db.ve2_y(i1) - db.ve2_y(i0))))
+                Next
+                If pt.Count <> 2 Then Continue For
+                cd.AggiungiSegmento(pt(0), pt(1), "isoipsa", cl)
+                If Not etichetta Then cd.AggiungiTesto(pt(0), String.Format("{0:N2} [m]", lz / 100), 0, Nothing, "livello", cl) : etichetta = True
+            Next
+        Next
+    End Sub
 
     ''' <summary>
     ''' Mappa del versante con le zone d'arresto (cz) dei soli massi partiti dalla zona di distacco iz:

@@ -81,6 +81,18 @@ Public Class BatchTests
     Assert.Contains(Path.Combine(outf, "gm_Pstop.shp"), files)
     Assert.Contains(Path.Combine(outf, "img_trmaxE.jpg"), files)
     Assert.Contains(Path.Combine(outf, "img_zr001.jpg"), files)
+    ' mappa delle quote: isoipse dal colore del minimo (a valle, in basso) a quello del massimo (a monte, in alto)
+    Assert.Contains(Path.Combine(outf, "img_e.jpg"), files)
+    Using bmp As New Drawing.Bitmap(Path.Combine(outf, "img_e.jpg"))
+      Dim cmin As Drawing.Color = Module1.g_dp.ParGlo(0).ParColor(25), cmax As Drawing.Color = Module1.g_dp.ParGlo(0).ParColor(26)
+      Dim px As Func(Of Integer, Drawing.Color) = Function(j) bmp.GetPixel(bmp.Width \ 6, j)
+      Dim d As Func(Of Drawing.Color, Drawing.Color, Integer) = Function(a, b) Math.Abs(CInt(a.R) - b.R) + Math.Abs(CInt(a.G) - b.G) + Math.Abs(CInt(a.B) - b.B)
+      ' righe non bianche della colonna, senza la cornice
+      Dim linee As List(Of Integer) = Enumerable.Range(bmp.Height \ 20, bmp.Height * 9 \ 10).Where(Function(j) Math.Min(px(j).R, Math.Min(px(j).G, px(j).B)) < 200).ToList()
+      Assert.InRange(linee.Count, 10, 40)
+      Assert.True(d(px(linee.Last()), cmin) < d(px(linee.Last()), cmax))
+      Assert.True(d(px(linee.First()), cmax) < d(px(linee.First()), cmin))
+    End Using
     Assert.StartsWith("{\rtf", File.ReadAllText(Path.Combine(outf, "relazione")))
   End Sub
 
