@@ -156,7 +156,8 @@ Public Class FrmMsgEsecuzioneBgt
     If IsDisposed Then Return
     If tipo = Msg.TipoMessaggio.Errore Then testo = "ERRORE: " & testo
     c_lst.Items.Add(testo)
-    c_lst.TopIndex = c_lst.Items.Count - 1
+    ' no scrolling while the job runs: under Mono a job's DoEvents takes the events the scroll waits for
+    If Not m_ese Then c_lst.TopIndex = c_lst.Items.Count - 1
     If Not String.IsNullOrEmpty(m_log) Then
       Try
         IO.File.AppendAllText(m_log, testo & Environment.NewLine)
