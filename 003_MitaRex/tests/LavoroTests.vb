@@ -193,6 +193,8 @@ Public Class LavoroTests
     Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
     ZonaInAlto(db)
     Assert.Equal(String.Empty, CalcoliGlob.controllo_modello_(db, "it"))
+    ' il versante non ha piede: le traiettorie che ne escono restano attive, per la relazione
+    Module1.g_dp.ParGlo(Module1Glob.eGruppo.Calcolo).ParBoolean(3) = False
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
     Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
     Assert.Equal(5, da.DatiTraiettorie.NumeroTraiettorie)

@@ -71,6 +71,8 @@ Public Class BatchTests
       .tl2_02_resav = True : .tl2_02_resnf = "relazione"
       .tl2_02_imsav = True : .tl2_02_imsnf = "img.jpg" : .tl2_02_imnpx = 200
     End With
+    ' il versante non ha piede: le traiettorie che ne escono restano attive, per immagini e shapefile
+    Module1.g_dp.ParGlo(Module1Glob.eGruppo.Calcolo).ParBoolean(3) = False
     Dim reg As New Registro
     Calcoli.esegui_calcolo_tl2(reg)
 
