@@ -233,6 +233,8 @@ Partial Module Module1_mur
     FEM_temp_Winkler = 5.0
     ' stabilita' globale con l'attrito pieno del terreno (fattore fra 0 e 1)
     FEM_temp_AttrSG = 1.0
+    ' attriti muro-terreno, tirante-terreno e fondazione-terreno proposti dalle caselle delle opzioni
+    FEM_temp_AttrMT = 0.67 : FEM_temp_AttrTT = 0.67 : FEM_temp_AttrFT = 0.75
     TRF1_ter_col(0) = Drawing.Color.FromArgb(255, 248, 217, 143)
     TRF1_str_num = 1
     TRF1_str_des(0) = "strato 1" : TRF1_str_h(0) = 0 : TRF1_str_punter(0) = 0
@@ -245,6 +247,10 @@ Partial Module Module1_mur
     ' una fila di pali, un tirante, un bulbo, un vincolo e un carico di ogni tipo predefiniti, non attivi
     ESG1_pali_num = 1 : ESG1_tirt_num = 1 : ESG1_bulb_nrosva = 1 : VINC1_num = 1
     CAR1_Tpun_num = 1 : CAR1_Tnas_num = 1 : CAR1_Spun_num = 1 : CAR1_Snas_num = 1
+    ' casi di carico proposti in automatico (SLU A2 con i centri della stabilita' globale, sismici col sisma)
+    CAS1_auto = True
+    ' sisma: kh e kv calcolati dai valori di default del dialogo Sisma
+    SSM1_Fov = 2.46 : SSM1_agv = 1.33 : SSM1_Fod = 2.428 : SSM1_agd = 0.517 : SSm1_k_manI = 1
     ImpostaCasiDefault()
     ' quote della macro del muro prefabbricato su contrafforte: i valori di default della macro
     bk_c_5_B = 250.0 : bk_c_5_h0 = 40.0 : bk_c_5_h1 = 500.0 : bk_c_5_A0 = 12.0 : bk_c_5_A2 = 27.0 : bk_c_5_A3 = 100.0

@@ -1261,39 +1261,40 @@ Partial Class Principale
         Me.Panel14.SuspendLayout()
         Me.SuspendLayout()
         Me.cb_albero.CheckBoxes = True
-        Me.cb_albero.Nodes.Add("Muro", "Muro")
-        Me.cb_albero.Nodes("Muro").Nodes.Add("Conci", "Conci")
+        Me.cb_albero.Nodes.Add("Muro", "Muro").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes.Add("Conci", "Conci").Checked = True
         Me.cb_albero.Nodes("Muro").Nodes("Conci").Nodes.Add("Vertici", "Vertici")
-        Me.cb_albero.Nodes("Muro").Nodes("Conci").Nodes.Add("Quote_conci", "Quote_conci")
-        Me.cb_albero.Nodes("Muro").Nodes("Conci").Nodes.Add("Rivestimento", "Rivestimento")
-        Me.cb_albero.Nodes("Muro").Nodes.Add("Fondazione", "Fondazione")
-        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Quote_fond", "Quote_fond")
-        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Pali", "Pali")
-        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Nodes.Add("Etichette_pal", "Etichette_pal")
-        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Dente", "Dente")
-        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Nodes.Add("Etichetta", "Etichetta")
-        Me.cb_albero.Nodes("Muro").Nodes.Add("Tiranti", "Tiranti")
-        Me.cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes.Add("Etichette_tir", "Etichette_tir")
+        Me.cb_albero.Nodes("Muro").Nodes("Conci").Nodes.Add("Quote_conci", "Quote_conci").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Conci").Nodes.Add("Rivestimento", "Rivestimento").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes.Add("Fondazione", "Fondazione").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Quote_fond", "Quote_fond").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Pali", "Pali").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Pali").Nodes.Add("Etichette_pal", "Etichette_pal").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes.Add("Dente", "Dente").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Fondazione").Nodes("Dente").Nodes.Add("Etichetta", "Etichetta").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes.Add("Tiranti", "Tiranti").Checked = True
+        Me.cb_albero.Nodes("Muro").Nodes("Tiranti").Nodes.Add("Etichette_tir", "Etichette_tir").Checked = True
         Me.cb_albero.Nodes.Add("Armatura", "Armatura")
-        Me.cb_albero.Nodes("Armatura").Nodes.Add("Esplosi", "Esplosi")
-        Me.cb_albero.Nodes("Armatura").Nodes.Add("Quote_arm", "Quote_arm")
-        Me.cb_albero.Nodes("Armatura").Nodes("Quote_arm").Nodes.Add("Gruppi", "Gruppi")
-        Me.cb_albero.Nodes.Add("Terreno", "Terreno")
-        Me.cb_albero.Nodes("Terreno").Nodes.Add("Retini", "Retini")
-        Me.cb_albero.Nodes("Terreno").Nodes.Add("Vertici_prf", "Vertici_prf")
+        Me.cb_albero.Nodes("Armatura").Nodes.Add("Esplosi", "Esplosi").Checked = True
+        Me.cb_albero.Nodes("Armatura").Nodes.Add("Quote_arm", "Quote_arm").Checked = True
+        Me.cb_albero.Nodes("Armatura").Nodes("Quote_arm").Nodes.Add("Gruppi", "Gruppi").Checked = True
+        Me.cb_albero.Nodes.Add("Terreno", "Terreno").Checked = True
+        Me.cb_albero.Nodes("Terreno").Nodes.Add("Retini", "Retini").Checked = True
+        Me.cb_albero.Nodes("Terreno").Nodes.Add("Vertici_prf", "Vertici_prf").Checked = True
         Me.cb_albero.Nodes("Terreno").Nodes("Vertici_prf").Nodes.Add("Valori_prf", "Valori_prf")
-        Me.cb_albero.Nodes("Terreno").Nodes.Add("Etichette_ter", "Etichette_ter")
-        Me.cb_albero.Nodes("Terreno").Nodes.Add("Falda", "Falda")
-        Me.cb_albero.Nodes.Add("Carichi", "Carichi")
-        Me.cb_albero.Nodes("Carichi").Nodes.Add("sul Terreno", "sul Terreno")
-        Me.cb_albero.Nodes("Carichi").Nodes("sul Terreno").Nodes.Add("Valori_car", "Valori_car")
-        Me.cb_albero.Nodes.Add("Centri", "Centri")
+        Me.cb_albero.Nodes("Terreno").Nodes.Add("Etichette_ter", "Etichette_ter").Checked = True
+        Me.cb_albero.Nodes("Terreno").Nodes.Add("Falda", "Falda").Checked = True
+        Me.cb_albero.Nodes.Add("Carichi", "Carichi").Checked = True
+        Me.cb_albero.Nodes("Carichi").Nodes.Add("sul Terreno", "sul Terreno").Checked = True
+        Me.cb_albero.Nodes("Carichi").Nodes("sul Terreno").Nodes.Add("Valori_car", "Valori_car").Checked = True
+        Me.cb_albero.Nodes.Add("Centri", "Centri").Checked = True
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponentPart9()
         Me.ToolStripContainer1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Size = New System.Drawing.Size(1124, 947)
         Me.SplitContainer1.SplitterDistance = 360
         Me.CtrPancolonna_terreno.Dock = System.Windows.Forms.DockStyle.Top
         Me.CtrPancolonna_carichi.Dock = System.Windows.Forms.DockStyle.Top

@@ -366,7 +366,8 @@ Module SpinTer
                 zq(j) = zatt - (zatt - zbas) * (j - nf) / (nq - nf)
             End If
             If attiva Then
-                SpintaInQuota(dati, zq(j), sh(j), sv(j))
+                ' alla sommita' del paramento (altezza nulla) il cuneo non da' spinta
+                If j > 0 Then SpintaInQuota(dati, zq(j), sh(j), sv(j))
                 ' acqua sul paramento
                 If TRF1_fld_si AndAlso zq(j) < TRF1_fld_h_M Then
                     Dim hw As Double = Math.Min(TRF1_fld_h_M, ztop) - zq(j)

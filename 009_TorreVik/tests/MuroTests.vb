@@ -116,6 +116,48 @@ Public Class MuroTests
     End Sub
 
     ''' <summary>
+    ''' La relazione di calcolo completa come la scrive il menu (ProgSalvaRelazione, con il file
+    ''' scelto nel suo dialogo) riesce anche se nessun programma apre l'RTF, e porta l'attrito
+    ''' fondazione-terreno del lavoro nuovo.
+    ''' </summary>
+    <Fact>
+    Public Sub RelazioneCompleta_DalMenu_RiesceEScriveLAttrito()
+        Avvio()
+        Calcola()
+        Using sfd As New Windows.Forms.SaveFileDialog
+            AddHandler Windows.Forms.Application.Idle, AddressOf SalvaNelDialogo
+            Try
+                Assert.True(g_dp.ProgSalvaRelazione(sfd, AddressOf Relazione.CreaRelazione, True, True, String.Empty))
+            Finally
+                RemoveHandler Windows.Forms.Application.Idle, AddressOf SalvaNelDialogo
+            End Try
+            Assert.Contains("o Cu = 0.75", File.ReadAllText(sfd.FileName))
+        End Using
+    End Sub
+
+    ''' <summary>Conferma il dialogo del file aperto con il suo bottone Salva.</summary>
+    Private Shared Sub SalvaNelDialogo(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+            If f.Modal AndAlso f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() : Return
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Lo scorrimento sul piano di posa di un lavoro nuovo: la resistenza e' v tan(fi) per il
+    ''' rapporto d'attrito fondazione-terreno (0.75), e il fattore di sicurezza lo segue.
+    ''' </summary>
+    <Fact>
+    Public Sub Scorrimento_LavoroNuovo_SegueLAttritoFondazioneTerreno()
+        Avvio()
+        Calcola()
+        Dim fs As Double = RIS_Sc_Fs_d(0)
+        Assert.True(fs > 0)
+        FEM_temp_AttrFT = 0.375
+        Calcola()
+        Assert.Equal(fs / 2, RIS_Sc_Fs_d(0), 9)
+    End Sub
+
+    ''' <summary>
     ''' Le caselle mostrano i valori del programma (daN, cm) nell'unita' che le etichette nominano:
     ''' la suola di 300 cm come 300, un diametro di 1.2 cm in mm come 12.
     ''' </summary>

@@ -12,8 +12,11 @@ Imports Xunit
 ''' </summary>
 Public Class RisultatiTests
 
-    ''' <summary>La finestra aperta (senza il benvenuto), analizzata dal menu, sulla scheda dei risultati.</summary>
-    Private Shared Function Analizzata() As Principale
+    ''' <summary>
+    ''' La finestra aperta (senza il benvenuto), analizzata dal menu, sulla scheda dei risultati;
+    ''' prima dell'analisi, se data, un'azione sui dati del lavoro.
+    ''' </summary>
+    Private Shared Function Analizzata(Optional ByVal prima As Action = Nothing) As Principale
         Avvio()
         File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
         Dim prc As New Principale
@@ -24,6 +27,7 @@ Public Class RisultatiTests
             sch.c_lstsch.SelectedIndex = 0
             sch.Button1.PerformClick()
         End Using
+        If prima IsNot Nothing Then prima()
         FEM_temp_ka = True
         prc.AvvioAnalisiToolStripMenuItem.PerformClick()
         prc.TabControl1.SelectedTab = prc.TabPage10
@@ -118,6 +122,32 @@ Public Class RisultatiTests
             Dim testo As String = File.ReadAllText(Path.Combine(Path.GetTempPath(), String.Format("rel_{0}_{1}.html", Process.GetCurrentProcess().Id, rv.WebBrowser1.GetHashCode())))
             Assert.Contains("scorrimento", testo)
             Assert.Contains("Fusto(presso-flessione)", testo)
+        Finally
+            Chiudi(prc)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Il sisma dato nel suo dialogo (Dati > Sisma: attivo, kh e kv manuali, kh = 0.1, Conferma)
+    ''' entra nell'analisi del menu: ai casi proposti in automatico si aggiungono quelli sismici, e
+    ''' la spinta del caso SLV supera quella del caso caratteristico.
+    ''' </summary>
+    <Fact>
+    Public Sub Sisma_DalDialogo_DaICasiSismiciEUnaSpintaMaggiore()
+        Dim prc As Principale = Analizzata(Sub()
+                                               Using f As New SismaNTC
+                                                   f.Show()
+                                                   f.Cb_sisma_si.Checked = True
+                                                   f.rb_2.Checked = True
+                                                   f.c_khv.Text = "0.1"
+                                                   f.Button1.PerformClick()
+                                               End Using
+                                           End Sub)
+        Try
+            Dim slv As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLV)
+            Dim rara As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.Caratteristica)
+            Assert.InRange(slv, 0, CAS1_num - 1)
+            Assert.True(RIS_FT_att_H(slv) > RIS_FT_att_H(rara))
         Finally
             Chiudi(prc)
         End Try

@@ -56,11 +56,16 @@ Public Module Rel
   End Sub
   ''' <summary>
   ''' Writes the report to nomeFile as an RTF document and, with apri, opens it in the program the
-  ''' system has for RTF files.
+  ''' system has for RTF files, when there is one.
   ''' </summary>
   Public Sub GeneraRtf(ByVal rel As RelRelazione, ByVal nomeFile As String, ByVal apri As Boolean)
     IO.File.WriteAllText(nomeFile, New RelScrittoreRtf(rel).Documento(), Text.Encoding.ASCII)
-    If apri Then Process.Start(nomeFile)
+    If Not apri Then Exit Sub
+    ' the report is written: a system with no program for RTF files leaves it unopened
+    Try
+      Process.Start(nomeFile)
+    Catch ex As ComponentModel.Win32Exception
+    End Try
   End Sub
   ''' <summary>
   ''' Writes the report to nomeFile as one HTML page (pictures linked by their path).
