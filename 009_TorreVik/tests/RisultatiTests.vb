@@ -138,6 +138,7 @@ Public Class RisultatiTests
                                                Using f As New SismaNTC
                                                    f.Show()
                                                    f.Cb_sisma_si.Checked = True
+                                                   f.rbeta_1.Checked = True
                                                    f.rb_2.Checked = True
                                                    f.c_khv.Text = "0.1"
                                                    f.Button1.PerformClick()

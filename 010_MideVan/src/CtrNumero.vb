@@ -266,7 +266,12 @@ Public Class CtrNumero
     End If
     Segnala(False)
     m_val = v
-    RaiseEvent ISNumTextChanged(Me, EventArgs.Empty)
+    s_cambi += 1
+    Try
+      RaiseEvent ISNumTextChanged(Me, EventArgs.Empty)
+    Finally
+      s_cambi -= 1
+    End Try
   End Sub
   Private m_vnu As Double?
   ''' <summary>How many boxes are raising their change.</summary>
