@@ -21,11 +21,12 @@ Partial Module CalcoliGlob
             Dim lati As New Dictionary(Of Long, Integer)
             For il As Integer = 0 To db.ve2_nind - 1
                 Dim ia As Integer, v0 As Long = db.ve2_ind(il), v1 As Long = db.ve2_ind(il - il Mod 3 + (il + 1) Mod 3)
-                If lati.TryGetValue(Math.Min(v0, v1) * Module1Glob.VE1001 + Math.Max(v0, v1), ia) Then
+                Dim lato As Long = Math.Min(v0, v1) * Module1Glob.VE1001 + Math.Max(v0, v1)
+                If lati.TryGetValue(lato, ia) Then
                     db.ve3_adi_tri(il \ 3, il Mod 3, ia \ 3) : db.ve3_adi_lat(il \ 3, il Mod 3, ia Mod 3)
                     db.ve3_adi_tri(ia \ 3, ia Mod 3, il \ 3) : db.ve3_adi_lat(ia \ 3, ia Mod 3, il Mod 3)
                 Else
-                    lati.Add(Math.Min(v0, v1) * Module1Glob.VE1001 + Math.Max(v0, v1), il)
+                    lati.Add(lato, il)
                     db.ve3_adi_tri(il \ 3, il Mod 3, -1) : db.ve3_adi_lat(il \ 3, il Mod 3, -1)
                 End If
             Next
