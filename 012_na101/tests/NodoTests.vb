@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms
 Imports Xunit
 Imports p_gest.gest
 Imports na101
@@ -62,23 +61,6 @@ Public Class NodoTests
         End With
         NA1_02_Module1.NA1_50_sol_punmax(0)
     End Sub
-
-    ''' <summary>Answers the next file dialog with nome typed in and its accept button; any later window is closed.</summary>
-    Private Shared Function Sceglie(ByVal nome As String) As Timer
-        Dim fatto As Boolean
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Modal Then Continue For
-                                   If fatto Then f.Close() : Continue For
-                                   f.ActiveControl.Text = nome
-                                   f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
-                                   fatto = True
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
 
     <Fact>
     Public Sub NodoVerificatoConLeVerificheDelCodice()

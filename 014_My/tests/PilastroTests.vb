@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms
 Imports p_gest.gest
 Imports Xunit
 
@@ -136,23 +135,6 @@ Public Class PilastroTests
         Assert.Equal(1, ritorno)
         Assert.Equal(0, rl1_verificato)
     End Sub
-
-    ''' <summary>Risponde al prossimo dialogo dei file scrivendo nome e premendo il suo tasto; chiude le finestre che seguono.</summary>
-    Private Shared Function Sceglie(ByVal nome As String) As Timer
-        Dim fatto As Boolean
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If Not f.Modal Then Continue For
-                                   If fatto Then f.Close() : Continue For
-                                   f.ActiveControl.Text = nome
-                                   f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
-                                   fatto = True
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
 
     Private Shared Function EntitaDisegnate() As Integer
         Return dgr(0).nrolin + dgr(0).nrotes
