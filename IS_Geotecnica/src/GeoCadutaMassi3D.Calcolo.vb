@@ -532,7 +532,8 @@ Partial Public Class GeoCadutaMassi3D
     End Sub
 
     ' Isolinee di un risultato per triangolo: valori ai vertici come media dei triangoli adiacenti,
-    ' poi un segmento per ogni triangolo attraversato da ciascun livello.
+    ' poi i segmenti dei triangoli attraversati da ciascun livello, uniti in polilinee: due segmenti che
+    ' attraversano lo stesso lato ne condividono il punto; una linea chiusa torna al suo primo punto.
     Private Sub Isolinee(ByVal lista As List(Of DatiIsolinea), ByVal da As DatiAnalisi, ByVal f As Func(Of DatiTriangolo, Double), ByVal livelli() As Double)
         Dim pr As DatiProfilo = Profilo
         If pr.NumeroTriangoli = 0 Then Return
@@ -558,21 +559,45 @@ Partial Public Class GeoCadutaMassi3D
         End If
         For Each lv As Double In livelli
             Dim di As New DatiIsolinea With {.Livello = lv}
+            ' punto di ogni lato attraversato (chiave: i suoi due vertici), segmenti per lato, lati di ogni segmento
+            Dim pun As New Dictionary(Of Long, MideVan.G3dPunto), lati As New Dictionary(Of Long, List(Of Integer)), seg As New List(Of List(Of Long))
             For it As Integer = 0 To pr.NumeroTriangoli - 1
-                Dim pts As New List(Of MideVan.G3dPunto)
+                Dim lt As New List(Of Long)
                 For k As Integer = 0 To 2
                     Dim i0 As Integer = pr.Indice(3 * it + k), i1 As Integer = pr.Indice(3 * it + (k + 1) Mod 3)
                     Dim f0 As Double = fv(i0) - lv, f1 As Double = fv(i1) - lv
                     If (f0 < 0.0 AndAlso f1 >= 0.0) OrElse (f0 >= 0.0 AndAlso f1 < 0.0) Then
-                        Dim s As Double = f0 / (f0 - f1)
-                        pts.Add(pr.Vertice(i0) + s * (pr.Vertice(i1) - pr.Vertice(i0)))
+                        Dim s As Double = f0 / (f0 - f1), kl As Long = CLng(Math.Min(i0, i1)) * pr.NumeroVertici + Math.Max(i0, i1)
+                        pun(kl) = pr.Vertice(i0) + s * (pr.Vertice(i1) - pr.Vertice(i0))
+                        lt.Add(kl)
                     End If
                 Next
-                If pts.Count = 2 Then
-                    Dim pl As New MideVan.G3dPolilinea
-                    pl.Aggiungi(pts(0)) : pl.Aggiungi(pts(1))
-                    di.Linee.Add(pl)
+                If lt.Count = 2 Then
+                    For Each kl As Long In lt
+                        If Not lati.ContainsKey(kl) Then lati.Add(kl, New List(Of Integer))
+                        lati(kl).Add(seg.Count)
+                    Next
+                    seg.Add(lt)
                 End If
+            Next
+            ' da ogni segmento non ancora usato la linea prosegue in avanti, poi all'indietro, per i lati in comune
+            Dim usato(seg.Count - 1) As Boolean
+            For i As Integer = 0 To seg.Count - 1
+                If usato(i) Then Continue For
+                usato(i) = True
+                Dim cat As New List(Of Long)(seg(i))
+                For verso As Integer = 0 To 1
+                    Do
+                        Dim j As Integer = lati(cat.Last()).Find(Function(n) Not usato(n))
+                        If usato(j) Then Exit Do ' nessun segmento libero: Find dà 0, il primo, già usato
+                        usato(j) = True
+                        cat.Add(If(seg(j)(0) = cat.Last(), seg(j)(1), seg(j)(0)))
+                    Loop
+                    cat.Reverse()
+                Next
+                Dim pl As New MideVan.G3dPolilinea
+                cat.ForEach(Sub(kl) pl.Aggiungi(pun(kl)))
+                di.Linee.Add(pl)
             Next
             lista.Add(di)
         Next

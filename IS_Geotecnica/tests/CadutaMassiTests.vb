@@ -57,6 +57,23 @@ Public Class CadutaMassiTests
         Assert.Equal(1.0, da.DatiTriangoli.ProMaxNumFe)
     End Sub
 
+    ' Il masso si ferma in un triangolo interno: i suoi tre vertici valgono 1/6 (sei triangoli per vertice),
+    ' gli altri 0: dieci livelli k/66. Ognuno attraversa i 12 triangoli attorno (13 toccano quei vertici, meno il suo):
+    ' una sola linea chiusa di 12 lati, 13 vertici, l'ultimo uguale al primo.
+    <Fact>
+    Public Sub IsolineeDeiMassiFermatiUnaLineaChiusaAttornoAlTriangoloDArresto()
+        Dim dt As GeoCadutaMassi3D.DatiTriangoli = Versante().Calcola(Nothing).DatiTriangoli
+        Assert.Equal(10, dt.NumeroIsoProfiloNumFe)
+        For i As Integer = 0 To 9
+            Assert.Equal((i + 1) / 66.0, dt.IsoProfiloNumFe(i).Livello, 12)
+            Assert.Equal(1, dt.IsoProfiloNumFe(i).NumeroLinee)
+            Dim l As G3dPolilinea = dt.IsoProfiloNumFe(i).Linea(0)
+            Assert.Equal(13, l.NumVertici)
+            Assert.Equal(l.Vertice(0), l.Vertice(12))
+            Assert.Equal(12, Enumerable.Range(0, 12).Select(Function(k) l.Vertice(k)).Distinct().Count())
+        Next
+    End Sub
+
     <Fact>
     Public Sub BarrieraIntercettaIlMassoERegistraLEnergia()
         Dim cm As GeoCadutaMassi3D = Versante()
