@@ -81,6 +81,12 @@ Public Class BatchTests
     Dim files As String() = Directory.GetFiles(outf, "*", SearchOption.AllDirectories)
     Assert.Contains(Path.Combine(outf, "gm_path.shp"), files)
     Assert.Contains(Path.Combine(outf, "gm_Pstop.shp"), files)
+    ' isolinee dell'energia: un record (poligono) per ogni pezzo di isolinea
+    Dim dt As GeoCadutaMassi3D.DatiTriangoli = Module1.g_ri.cm2_da.DatiTriangoli
+    Dim nl As Integer = Enumerable.Range(0, dt.NumeroIsoProfiloEcin).Sum(Function(i) dt.IsoProfiloEcin(i).NumeroLinee)
+    Dim shp As New LeggiShp : shp.Leggi(Path.Combine(outf, "gm_isoE.shp"), True, True)
+    Assert.NotEqual(0, nl)
+    Assert.Equal(nl, shp.RecuperaPolygonZ().Length)
     Assert.Contains(Path.Combine(outf, "img_trmaxE.jpg"), files)
     Assert.Contains(Path.Combine(outf, "img_zr001.jpg"), files)
     ' mappa delle quote: isoipse dal colore del minimo (a valle, in basso) a quello del massimo (a monte, in alto)
