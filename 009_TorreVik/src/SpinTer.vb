@@ -375,9 +375,11 @@ Module SpinTer
                 End If
             Else
                 ' spinta a riposo: k0 dello strato per la pressione verticale efficace, piu' l'acqua
-                ' (la pressione totale e' negativa, di compressione; l'acqua positiva)
+                ' (la pressione totale e' negativa, di compressione; l'acqua positiva) e nei casi
+                ' sismici la sovraspinta uniforme di Wood fino al piano di posa
                 Dim u As Double = CalcolaPressioneFaldaDaQuota_(zq(j), ic)
                 pk(j) = -K0Quota(zq(j), ic) * (CalcolaPressioneTotaleDaQuota_(zq(j), ic) + u) + u
+                If CAS1_Ssm_SI(ic) Then pk(j) += CalcolaSvpSism_Wood(ic)
                 If j > 0 Then sh(j) = sh(j - 1) + 0.5 * (pk(j - 1) + pk(j)) * (zq(j - 1) - zq(j))
             End If
         Next j

@@ -36,6 +36,50 @@ Public Class MuroTests
         Assert.Equal(riposo, RIS_FT_att_H(ic), riposo * 0.005)
     End Sub
 
+    ''' <summary>Analisi come la avvia il menu (casi proposti in automatico), con l'attrito muro-terreno del lavoro nuovo (0.67).</summary>
+    Private Shared Sub Analisi(ByVal ka As Boolean)
+        FEM_temp_ka = ka
+        ImpostaCasiDefault()
+        Dim ritorno As Integer
+        FemLocale.fe3_CalcolaFem(True, ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
+    ''' <summary>Dati > Sisma attivo e confermato; con kh dato, kh manuale.</summary>
+    Private Shared Sub SismaAttivo(Optional ByVal kh As String = Nothing)
+        Using f As New SismaNTC
+            f.Show()
+            f.Cb_sisma_si.Checked = True
+            If kh IsNot Nothing Then
+                f.rbeta_1.Checked = True
+                f.rb_2.Checked = True
+                f.c_khv.Text = kh
+            End If
+            f.Button1.PerformClick()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Con la spinta a riposo (k0) e il sisma del dialogo, il caso SLV porta la sovraspinta di
+    ''' Wood: al piano di posa supera la spinta dello stesso lavoro con kh = 0 di kh gamma H², con H
+    ''' dal piano campagna al piano di posa, per il coefficiente del terreno del caso.
+    ''' </summary>
+    <Fact>
+    Public Sub SismaARiposo_SovraspintaDiWoodAlPianoDiPosa()
+        Avvio()
+        SismaAttivo()
+        Analisi(False)
+        Dim slv As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLV)
+        Dim kh As Double = SismaKhCaso(slv, 0)
+        Assert.True(kh > 0)
+        Dim sismica As Double = RIS_FT_ppb_H(slv)
+        SismaAttivo("0")
+        Analisi(False)
+        Dim h As Double = poldb_prfM.Vertice(0).y - cp2_cz(2, 0)
+        Dim atteso As Double = kh * 0.0018 * h * h * CAS1_cM_terC(slv) * ESG1_intmod_val
+        Assert.Equal(atteso, sismica - RIS_FT_ppb_H(slv), atteso * 0.01)
+    End Sub
+
     ''' <summary>
     ''' Un muro salvato e riaperto si calcola: le pressioni sul fusto crescono con la profondita'
     ''' e la spinta all'attacco del fusto e' la risultante di Rankine per il modulo di calcolo.
