@@ -127,7 +127,7 @@ Module SpinTer
             Next iti
         End If
 
-        ' sisma: kv positivo verso il basso col segno 0 del caso, verso l'alto col segno 1
+        ' sisma: kv positivo verso l'alto col segno 0 del caso (su), verso il basso col segno 1 (giu')
         If sisma = 1 AndAlso CAS1_Ssm_SI(icas) Then
             msp.SismaKh = SismaKhCaso(icas, 0)
             Dim kv As Double = Math.Abs(SismaKvCaso(icas, 0))
@@ -196,7 +196,8 @@ Module SpinTer
     Private Sub SpintaInQuota(ByVal dati As GeoMuroSpintaCuneo, ByVal z As Double, ByRef sh As Double, ByRef sv As Double)
         sh = 0 : sv = 0
         Dim ds As GeoMuroSpintaCuneo.DatiSpinta = CalcolaSpintaAttiva(dati, z)
-        If ds Is Nothing Then Return
+        ' una trazione (terreno coesivo) non e' spinta
+        If ds Is Nothing OrElse ds.Spinta.u * If(dati.TerrenoADestra, 1, -1) > 0 Then Return
         sh = Math.Abs(ds.Spinta.u)
         sv = -ds.Spinta.v
     End Sub
@@ -383,9 +384,9 @@ Module SpinTer
                 If j > 0 Then sh(j) = sh(j - 1) + 0.5 * (pk(j - 1) + pk(j)) * (zq(j - 1) - zq(j))
             End If
         Next j
-        ' pressioni: derivata della risultante, ai punti medi dei tratti
-        Dim zm(nq - 1) As Double, ph(nq - 1) As Double, pv(nq - 1) As Double
-        For j As Integer = 0 To nq - 1
+        ' pressioni sul fusto: derivata della risultante, ai punti medi dei tratti del fusto
+        Dim zm(nf - 1) As Double, ph(nf - 1) As Double, pv(nf - 1) As Double
+        For j As Integer = 0 To nf - 1
             Dim dz As Double = zq(j) - zq(j + 1)
             zm(j) = 0.5 * (zq(j) + zq(j + 1))
             If dz > 0 Then

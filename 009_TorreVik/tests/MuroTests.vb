@@ -59,6 +59,18 @@ Public Class MuroTests
         End Using
     End Sub
 
+    ''' <summary>Mononobe-Okabe (Coulomb con theta = 0) per paramento verticale, terreno orizzontale, attrito delta.</summary>
+    Private Shared Function KaMO(ByVal fi As Double, ByVal delta As Double, ByVal theta As Double) As Double
+        Return Math.Cos(fi - theta) ^ 2 / (Math.Cos(theta) * Math.Cos(delta + theta) *
+               (1 + Math.Sqrt(Math.Sin(fi + delta) * Math.Sin(fi - theta) / Math.Cos(delta + theta))) ^ 2)
+    End Function
+
+    ''' <summary>Taglio del fusto all'attacco con la fondazione nel caso ic.</summary>
+    Private Shared Function TaglioAttacco(ByVal ic As Integer) As Double
+        Dim zatt As Double = poldb_prfM_muro.Vertice(poldb_prfM_muro.NumVertici - 1).y
+        Return Math.Abs(RIS_sol_elv_Tag(Array.FindIndex(RIS_quo_elv, Function(q) Math.Abs(q - zatt) < 0.01), ic))
+    End Function
+
     ''' <summary>
     ''' Con la spinta a riposo (k0) e il sisma del dialogo, il caso SLV porta la sovraspinta di
     ''' Wood: al piano di posa supera la spinta dello stesso lavoro con kh = 0 di kh gamma H², con H
@@ -78,6 +90,63 @@ Public Class MuroTests
         Dim h As Double = poldb_prfM.Vertice(0).y - cp2_cz(2, 0)
         Dim atteso As Double = kh * 0.0018 * h * h * CAS1_cM_terC(slv) * ESG1_intmod_val
         Assert.Equal(atteso, sismica - RIS_FT_ppb_H(slv), atteso * 0.01)
+    End Sub
+
+    ''' <summary>
+    ''' Spinta attiva (ka, delta = 0.67 fi): al piano di posa e' quella di Coulomb sulla verticale per
+    ''' l'estremo della mensola di monte (H 360: 3256.07 / 1191.55, SLU per 1.3: 4232.89 / 1549.02);
+    ''' il taglio del fusto all'attacco e' la spinta di Coulomb sul fusto (H 300: 2261.16).
+    ''' </summary>
+    <Fact>
+    Public Sub SpintaAttiva_PianoDiPosaETaglioAllAttacco_DiCoulomb()
+        Avvio()
+        Analisi(True)
+        Dim fi As Double = Math.PI / 6, de As Double = 0.67 * fi
+        Dim pa As Double = 0.5 * 0.0018 * KaMO(fi, de, 0) * ESG1_intmod_val
+        Dim rara As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.Caratteristica)
+        Dim slu As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLU)
+        Assert.Equal(pa * 360 ^ 2 * Math.Cos(de), RIS_FT_ppb_H(rara), 0.1)
+        Assert.Equal(pa * 360 ^ 2 * Math.Sin(de), RIS_FT_ppb_V(rara), 0.1)
+        Assert.Equal(1.3 * pa * 360 ^ 2 * Math.Cos(de), RIS_FT_ppb_H(slu), 0.1)
+        Assert.Equal(1.3 * pa * 360 ^ 2 * Math.Sin(de), RIS_FT_ppb_V(slu), 0.1)
+        Assert.Equal(pa * 300 ^ 2 * Math.Cos(de), TaglioAttacco(rara), 0.5)
+    End Sub
+
+    ''' <summary>
+    ''' Sisma con kh 0.1 e la spinta attiva: all'attacco del fusto il caso SISMA_SU (kv verso l'alto,
+    ''' come per il peso del muro) ha la spinta di Mononobe-Okabe con 1 - kv (2726.84 / 997.88),
+    ''' SISMA_GIU con 1 + kv (2839.98 / 1039.29).
+    ''' </summary>
+    <Fact>
+    Public Sub SpintaAttivaSismica_SuEGiu_ColSegnoDiKvDelMuro()
+        Avvio()
+        SismaAttivo("0.1")
+        Analisi(True)
+        Dim fi As Double = Math.PI / 6, de As Double = 0.67 * fi
+        For Each sg As Integer In {0, 1}
+            Dim ic As Integer = Enumerable.Range(0, CAS1_num).First(Function(i) CAS1_tipo(i) = tipo_cas.SLV AndAlso CAS1_Ssm_SI_sg(i) = sg)
+            Dim kv As Double = If(sg = 0, -1, 1) * SismaKvCaso(ic, 0)
+            Dim p As Double = 0.5 * 0.0018 * 300 ^ 2 * (1 + kv) * KaMO(fi, de, Math.Atan(0.1 / (1 + kv))) * ESG1_intmod_val
+            Assert.Equal(p * Math.Cos(de), RIS_FT_att_H(ic), 0.1)
+            Assert.Equal(p * Math.Sin(de), RIS_FT_att_V(ic), 0.1)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Con la coesione c = 0.03 il cuneo in alto tira il muro: una trazione non e' spinta, le
+    ''' pressioni in sommita' sono nulle, e il taglio all'attacco e' entro l'1% la spinta del cuneo
+    ''' coesivo (massimo su theta di (W sin(theta - fi) - c L cos fi) / cos(theta - fi - delta), H 300:
+    ''' 1381.54 orizzontale).
+    ''' </summary>
+    <Fact>
+    Public Sub SpintaAttivaCoesiva_TrazioneNonESpinta()
+        Avvio()
+        TRF1_ter_coe(TRF1_str_punter(0)) = 0.03
+        Analisi(True)
+        Dim rara As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.Caratteristica)
+        Assert.Equal(0, ris_P_H(1, rara))
+        Assert.Equal(0, ris_P_V(1, rara))
+        Assert.Equal(1381.54, TaglioAttacco(rara), 1381.54 * 0.01)
     End Sub
 
     ''' <summary>

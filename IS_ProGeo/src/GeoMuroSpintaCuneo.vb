@@ -33,7 +33,7 @@ Public Class GeoMuroSpintaCuneo
     Public Property FaldaQuota As Double
     Public Property FaldaGw As Double = 0.000981
     Public Property SismaKh As Double
-    ''' <summary>Coefficiente sismico verticale, positivo verso il basso.</summary>
+    ''' <summary>Coefficiente sismico verticale, positivo verso l'alto.</summary>
     Public Property SismaKv As Double
     ''' <summary>Numero di tratti del paramento in cui si calcola la distribuzione della spinta.</summary>
     Public Property NumeroStrisce As Integer = 10
@@ -319,11 +319,11 @@ Public Class GeoMuroSpintaCuneo
         Dim tanFi As Double = sTan / sL
         Dim fi As Double = Math.Atan(tanFi)
         cu.C = sC
-        Dim fx As Double = 0, fy As Double = -(cu.W + cu.Q) * (1 + SismaKv)
+        Dim fx As Double = 0, fy As Double = -(cu.W + cu.Q) * (1 - SismaKv)
         ' sisma verso il muro per la spinta attiva, verso il terreno per la passiva
         Dim kdir As Double = If(tipo = TipoSpinta.SpintaAttiva, -sx, sx)
         cu.Sx = kdir * SismaKh * (cu.W + cu.Q)
-        cu.Sy = -SismaKv * (cu.W + cu.Q)
+        cu.Sy = SismaKv * (cu.W + cu.Q)
         fx += cu.Sx
         ' acqua sul piano e sul paramento
         If FaldaAttiva AndAlso FaldaQuota > pz.y Then
@@ -357,6 +357,14 @@ Public Class GeoMuroSpintaCuneo
         Dim pz As G2dPunto
         If Not PuntoParamento(z, pz) Then Return Nothing
         Dim ptop As G2dPunto = ParamentoMuro.Vertice(0)
+        ' sotto l'ultimo tratto piatto del paramento (la mensola di fondazione) il cuneo ha per
+        ' parete la verticale per il punto
+        For i As Integer = ParamentoMuro.NumVertici - 2 To 0 Step -1
+            Dim a As G2dPunto = ParamentoMuro.Vertice(i), b As G2dPunto = ParamentoMuro.Vertice(i + 1)
+            If Math.Abs(b.y - a.y) >= Math.Abs(b.x - a.x) Then Continue For
+            If z < Math.Min(a.y, b.y) Then ptop = New G2dPunto(pz.x, ptop.y)
+            Exit For
+        Next
         If angoloPiano > 0 Then Return ProvaCuneo(pz, ptop, angoloPiano * Math.PI / 180, tipo)
         Dim best As Cuneo = Nothing
         For k As Integer = 1 To 178

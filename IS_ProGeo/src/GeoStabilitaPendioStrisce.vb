@@ -89,7 +89,7 @@ Public Class GeoStabilitaPendioStrisce
 
     ''' <summary>
     ''' Coefficienti dei pesi (statici) e delle masse (sismici) di terreno e acqua, coefficienti
-    ''' sismici: kh nel verso dello scivolamento, kv positivo verso il basso.
+    ''' sismici: kh nel verso dello scivolamento, kv positivo verso l'alto.
     ''' </summary>
     Public Class DatiAzioni
         Public Property CoefficienteTerrenoStatico As Double = 1
@@ -585,7 +585,7 @@ Public Class GeoStabilitaPendioStrisce
         If az.SismaAttivo Then
             For Each s As Striscia In lst
                 For Each mm As Tuple(Of Double, G2dPunto) In s.Masse
-                    AggiungiForza(s, c, mm.Item2, sv * az.SismaKh * mm.Item1, -az.SismaKv * mm.Item1)
+                    AggiungiForza(s, c, mm.Item2, sv * az.SismaKh * mm.Item1, az.SismaKv * mm.Item1)
                 Next
             Next
         End If

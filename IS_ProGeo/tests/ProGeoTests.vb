@@ -38,6 +38,11 @@ Public Class PendioTests
             Assert.Equal(atteso, f.FattoreDiSicurezza, 2)
         Next
         Assert.Null(an.DatiSuperficie(0).ForzeIncognite(MCalPendioEquLimite.CpTauMedio))
+        ' sisma con kv 0,1 positivo verso l'alto (kh nullo): il peso che muove e' (1 - kv) W,
+        ' Fs = atteso / 0,9 = 1,0472
+        pnd.Azioni.SismaAttivo = True
+        pnd.Azioni.SismaKv = 0.1
+        Assert.Equal(atteso / 0.9, pnd.CalcolaFattoriSicurezza(MCalPendioEquLimite.Fellenius).DatiSuperficie(0).ForzeIncognite(MCalPendioEquLimite.Fellenius).FattoreDiSicurezza, 2)
         ' estremi della superficie: dal ciglio a monte (-5; 0) al piede dello scavo (0; -5)
         Dim n As Integer = an.DatiPendio.SuperficieNumeroStrisce(0)
         Assert.Equal(-5, an.DatiPendio.SuperficiePuntoInf0(0, 0).x, 2)
@@ -106,6 +111,35 @@ Public Class SpintaTests
         Dim fi As Double = Math.PI / 6, de As Double = 20 * Math.PI / 180
         Dim ka As Double = Math.Cos(fi) ^ 2 / (Math.Cos(de) * (1 + Math.Sqrt(Math.Sin(fi + de) * Math.Sin(fi) / Math.Cos(de))) ^ 2)
         Assert.Equal(0.5 * 18 * 25 * ka, msp.CalcolaSpinta(-5, GeoMuroSpintaCuneo.TipoSpinta.SpintaAttiva, 0).Spinta.Modulo, 1)
+        ' sisma, Mononobe-Okabe: kh 0,1 e kv 0,05 positivo verso l'alto danno (1 - kv) KAE con
+        ' theta = atan(kh / (1 - kv)) -> 79,09; kv -0,05 (verso il basso) (1 + kv) KAE -> 85,59
+        msp.SismaKh = 0.1
+        For Each kv As Double In {0.05, -0.05}
+            msp.SismaKv = kv
+            Dim th As Double = Math.Atan(0.1 / (1 - kv))
+            Dim kae As Double = Math.Cos(fi - th) ^ 2 / (Math.Cos(th) * Math.Cos(de + th) * (1 + Math.Sqrt(Math.Sin(fi + de) * Math.Sin(fi - th) / Math.Cos(de + th))) ^ 2)
+            Assert.Equal(0.5 * 18 * 25 * (1 - kv) * kae, msp.CalcolaSpinta(-5, GeoMuroSpintaCuneo.TipoSpinta.SpintaAttiva, 0).Spinta.Modulo, 1)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub MuroConMensolaDiFondazione_SottoLaMensolaCoulombSullaVerticale()
+        ' Fusto alto 3 su una mensola di monte lunga 0,5 e alta 0,6, gamma 18, fi 30, delta 20:
+        ' all'attacco la spinta e' di Coulomb sul fusto (H 3: 0,5 gamma H² Ka = 24,08); sotto la
+        ' mensola il cuneo ha per parete la verticale per l'estremo della mensola (H 3,6: 34,68).
+        Dim msp As New GeoMuroSpintaCuneo With {.AngoloAttritoMuro = 20}
+        For Each p As Double() In {New Double() {0, 0}, New Double() {0, -3}, New Double() {0.5, -3}, New Double() {0.5, -3.6}}
+            msp.ParamentoMuro.Aggiungi(p(0), p(1))
+        Next
+        Dim pol As New G2dPoligono
+        For Each p As Double() In {New Double() {0, 0}, New Double() {0, -3}, New Double() {0.5, -3}, New Double() {0.5, -30}, New Double() {60, -30}, New Double() {60, 0}}
+            pol.Aggiungi(p(0), p(1))
+        Next
+        msp.AggiungiStrato(New GeoMuroSpintaCuneo.DatiStrato With {.Fi = 30, .Gd = 18, .Gt = 20, .PoligonoStrato = pol})
+        Dim fi As Double = Math.PI / 6, de As Double = 20 * Math.PI / 180
+        Dim ka As Double = Math.Cos(fi) ^ 2 / (Math.Cos(de) * (1 + Math.Sqrt(Math.Sin(fi + de) * Math.Sin(fi) / Math.Cos(de))) ^ 2)
+        Assert.Equal(0.5 * 18 * 9 * ka, msp.CalcolaSpinta(-3, GeoMuroSpintaCuneo.TipoSpinta.SpintaAttiva, 0).Spinta.Modulo, 2)
+        Assert.Equal(0.5 * 18 * 3.6 ^ 2 * ka, msp.CalcolaSpinta(-3.6, GeoMuroSpintaCuneo.TipoSpinta.SpintaAttiva, 0).Spinta.Modulo, 2)
     End Sub
 
 End Class
