@@ -7,7 +7,8 @@ Partial Module CalcoliGlob
     ''' motore riceve terreni, foreste, versante, zone di distacco, opzioni, i moduli delle barriere
     ''' (uno per ogni tratto tra due montanti, nell'ordine di ba3_indice_modulo_; quelli delle
     ''' barriere disattivate senza triangoli) e le sezioni di controllo. Le lunghezze sono in cm,
-    ''' quindi la gravita' e' gn in cm/s². Le opzioni di calcolo (durata e numero di eventi massimi
+    ''' quindi la gravita' e' gn in cm/s² e l'unita' di lunghezza 0.01 m (energie in J).
+    ''' Le opzioni di calcolo (durata e numero di eventi massimi
     ''' di una traiettoria, buche, traiettorie uscite dal versante disattivate) vengono dalla
     ''' categoria MitaRex_Calcolo. Se manca l'adiacenza della mesh (ve2_adi diverso da 0) la
     ''' calcola qui: per ogni lato di ogni triangolo, il triangolo oltre il lato e il suo lato.
@@ -39,6 +40,7 @@ Partial Module CalcoliGlob
         ImpostaPuntiDisgaggio(db, cm3d, gn)
         ImpostaOpzioniDistacchi(db, cm3d.Opzioni)
         cm3d.Opzioni.Gravita = gn
+        cm3d.Opzioni.UnitaLunghezza = 0.01
         cm3d.Opzioni.TempoMassimo = opc.ParDouble(1)
         cm3d.Opzioni.EventiMassimi = opc.ParInteger(1)
         cm3d.Opzioni.EventiBuca = opc.ParInteger(2)

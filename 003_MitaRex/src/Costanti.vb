@@ -47,14 +47,14 @@ Module Costanti
         End Enum
     End Class
 
-    ''' <summary>Energia di un masso: cinetica da velocita' [m/s] e massa [kg].</summary>
+    ''' <summary>Energia di un masso: cinetica da velocita' [cm/s], come la danno le traiettorie, e massa [kg].</summary>
     Friend NotInheritable Class NEnergia
         Friend Enum Tipo
             Cinetica
         End Enum
         Private ReadOnly m_j As Double
         Friend Sub New(ByVal v As Double, ByVal m As Double, ByVal t As Tipo)
-            m_j = 0.5 * m * v * v
+            m_j = 0.5 * m * (v / 100.0) ^ 2
         End Sub
         Friend ReadOnly Property Kilojoule As Double
             Get

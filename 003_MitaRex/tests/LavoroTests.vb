@@ -244,4 +244,39 @@ Public Class LavoroTests
     Assert.Equal(19000.0, Math.Abs(sez.Profilo.Punto(pu).VertX - sez.Profilo.Punto(0).VertX), 3)
   End Sub
 
+  ''' <summary>
+  ''' Masso di 40 cm col peso di volume predefinito (85.43 kg), fermo a 500 cm sopra un piano: all'urto
+  ''' m g h = 4188.8 J, 4.19 kJ nello shapefile; la verifica d'impatto ha diametro e velocita' in m e m/s.
+  ''' </summary>
+  <Fact>
+  Public Sub Analisi_CadutaLibera_EnergiaInJouleVerificaImpattoInMetri()
+    Dim db As DBGeoMassi = Module1.g_db
+    Dim righe As New List(Of String) From {"ncols 11", "nrows 11", "xllcorner 0", "yllcorner 0", "cellsize 1"}
+    righe.AddRange(Enumerable.Repeat(String.Join(" ", Enumerable.Repeat("0", 11)), 11))
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, Scrivi("piano.asc", righe)))
+    ZonaInAlto(db)
+    db.zd2_tipo(0) = Module1Glob.TipoDistacco.Punto
+    db.zd2_x0(0) = 520 : db.zd2_y0(0) = 530 : db.zd2_z0(0) = 500 : db.zd2_di_nro(0) = 1
+    db.zd2_di_vely(0) = 0 : db.zd2_di_velx_sdev(0) = 0
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
+    Assert.InRange(da.DatiTraiettorie.Traiettoria(0).Evento(1).EnergiaTr0, 4188.8 * 0.999, 4188.8 * 1.001)
+    Assert.InRange(da.TraiettoriaEmax(0), 4188.8 * 0.999, 4188.8 * 1.001)
+
+    ImportaEsporta.EsportaDatiShpMulti(db, Module1.g_ri, Path.Combine(m_dir, "gm"))
+    Dim shp As New LeggiShp
+    shp.Leggi(Path.Combine(m_dir, "gm_path.shp"), True, True)
+    Assert.Equal(4.19, Math.Round(CDbl(shp.RecuperaPolyLineZ()(0).Item2(1)), 2))
+
+    ' Berezantzev (Csi 1, Gamma 20 kN/m³): penetrazione sqrt(m v² / (Csi Gamma 1000 pi 0.2²)) = sqrt(8377.6 / 2513.3) m
+    Dim rel As New RelRelazione
+    Dim ber As New GeoImpattiMassi.DatiBerezanTerreno(1.0, 20.0) With {.Attivo = True}
+    GeoCadutaMassi3DRelazione.RelazioneVerificaImpatti(New GeoCadutaMassi3DRelazione.OpzRelazione(rel), da, 0, New GeoCadutaMassi3D.FsImpatti, Nothing, Nothing, ber, Nothing, Nothing, Nothing)
+    Dim nrel As String = Path.Combine(m_dir, "impatti.rtf")
+    MideVan.Rel.GeneraRtf(rel, nrel, False)
+    Dim testo As String = File.ReadAllText(nrel)
+    Assert.Contains(String.Format("{0}, diametro {1}.", 9.9029.ToString("G5"), 0.4.ToString("G5")), testo)
+    Assert.Contains(Math.Sqrt(2 * 4188.8 / (20000.0 * Math.PI * 0.04)).ToString("G5"), testo)
+  End Sub
+
 End Class

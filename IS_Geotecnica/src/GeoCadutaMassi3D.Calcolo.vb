@@ -147,7 +147,7 @@ Partial Public Class GeoCadutaMassi3D
         m_g = New MideVan.G3dVettore(0.0, 0.0, -Opzioni.Gravita)
         PreparaVersante()
 
-        Dim da As New DatiAnalisi With {.Gravita = m_g}
+        Dim da As New DatiAnalisi With {.Gravita = m_g, .UnitaLunghezza = Opzioni.UnitaLunghezza}
         da.TerrenoTriangolo = Enumerable.Range(0, m_tri.Length).Select(Function(i) Profilo.Terreno(i)).ToArray()
         da.DatiTraiettorie = New DatiTraiettorie
         da.DatiTriangoli = New DatiTriangoli
@@ -199,7 +199,7 @@ Partial Public Class GeoCadutaMassi3D
     Private Function Evento(ByVal tipo As TipoEvento, ByVal t As Double, ByVal p As MideVan.G3dPunto, ByVal v0 As MideVan.G3dVettore, ByVal v1 As MideVan.G3dVettore,
                             ByVal m0 As TipoMoto, ByVal m1 As TipoMoto, ByVal ia As Integer, ByVal massa As Double, ByVal h As Double) As DatiEvento
         Return New DatiEvento With {.Tipo = tipo, .Tempo = t, .Punto = p, .Velocita0 = v0, .Velocita1 = v1, .Moto0 = m0, .Moto1 = m1,
-                                    .IndiceA = ia, .Massa = massa, .Altezza = h}
+                                    .IndiceA = ia, .Massa = massa, .Altezza = h, .UnitaLunghezza = Opzioni.UnitaLunghezza}
     End Function
 
     Private Function Simula(ByVal pd As DatiPuntoDisgaggio, ByVal ipd As Integer, ByVal da As DatiAnalisi) As DatiTraiettoria
@@ -211,6 +211,8 @@ Partial Public Class GeoCadutaMassi3D
         ms.IndiceOrigine = ipd
         tr.Masso = ms
         Dim massa As Double = ms.Massa
+        ' energia cinetica in J = ke · v² (v nell'unità di lunghezza dei dati al secondo)
+        Dim ke As Double = 0.5 * massa * Opzioni.UnitaLunghezza ^ 2
         Dim r As Double = ms.Diametro / 2.0
 
         ' punto di partenza
@@ -328,7 +330,7 @@ Partial Public Class GeoCadutaMassi3D
                     Dim vs As MideVan.G3dVettore = v + s * hp * a
                     Dim its As Integer
                     Dim zs As Double = Quota(ps.x, ps.y, its)
-                    da.DatiSezioni.Lista(isz).Registra(0.5 * massa * vs.Modulo2(), vs.Modulo, If(Double.IsNaN(zs), 0.0, ps.z - zs) + r)
+                    da.DatiSezioni.Lista(isz).Registra(ke * vs.Modulo2(), vs.Modulo, If(Double.IsNaN(zs), 0.0, ps.z - zs) + r)
                     sezFatte.Add(isz)
                 End If
             Next
@@ -343,7 +345,7 @@ Partial Public Class GeoCadutaMassi3D
                 Dim ev As DatiEvento = Evento(TipoEvento.Barriera, t, pb, vb, G3dVettoreZero(), moto, TipoMoto.Nessuno, ib, massa, hb)
                 ev.IndiceB = kb
                 tr.Eventi.Add(ev)
-                da.DatiBarriere.Lista(ib).Registra(0.5 * massa * vb.Modulo2(), vb.Modulo, hb)
+                da.DatiBarriere.Lista(ib).Registra(ke * vb.Modulo2(), vb.Modulo, hb)
                 tr.Arresto = TipoArresto.Barriera
                 Chiudi(pasTri, pasGru, da)
                 Return tr
@@ -370,7 +372,7 @@ Partial Public Class GeoCadutaMassi3D
                         t += hp : p = p1 : v = v1
                     End If
                     it = it1b : zt = z1b
-                    Registra(pasTri, pasGru, it, 0.5 * massa * v.Modulo2(), v.Modulo, p.z - zt + r)
+                    Registra(pasTri, pasGru, it, ke * v.Modulo2(), v.Modulo, p.z - zt + r)
                     Continue While
                 End If
                 ' urto: ricerca per bisezione dell'istante di contatto
@@ -417,7 +419,7 @@ Partial Public Class GeoCadutaMassi3D
                 tr.Eventi.Add(ev)
                 p = pi : v = vr : moto = m1 : it = iti : zt = zi
                 itUltimo = it : tUltimo = t
-                Registra(pasTri, pasGru, it, 0.5 * massa * Math.Max(vi.Modulo2(), vr.Modulo2()), Math.Max(vi.Modulo, vr.Modulo), r)
+                Registra(pasTri, pasGru, it, ke * Math.Max(vi.Modulo2(), vr.Modulo2()), Math.Max(vi.Modulo, vr.Modulo), r)
                 Continue While
             End If
 
@@ -463,7 +465,7 @@ Partial Public Class GeoCadutaMassi3D
             End If
             v1 = Foresta(it1b, r, v1, hp)
             p = p1 : v = v1 : it = it1b : zt = z1b
-            Registra(pasTri, pasGru, it, 0.5 * massa * v.Modulo2(), v.Modulo, p.z - zt + r)
+            Registra(pasTri, pasGru, it, ke * v.Modulo2(), v.Modulo, p.z - zt + r)
         End While
         Chiudi(pasTri, pasGru, da)
         If tr.Arresto = TipoArresto.VelocitaNulla AndAlso it >= 0 Then

@@ -61,6 +61,8 @@ Partial Public Class GeoCadutaMassi3D
         Public ParamRt As Double
         Public ParamDelta1 As Double
         Public ParamSr As Double
+        ''' <summary>Metri per unità di lunghezza (OpzioniCalcolo.UnitaLunghezza): le energie sono in J.</summary>
+        Public UnitaLunghezza As Double = 1.0
 
         Public ReadOnly Property Velocita As MideVan.G3dVettore
             Get
@@ -75,12 +77,12 @@ Partial Public Class GeoCadutaMassi3D
         ''' <summary>Energia cinetica di traslazione prima e dopo l'evento.</summary>
         Public ReadOnly Property EnergiaTr0 As Double
             Get
-                Return 0.5 * Massa * Velocita0.Modulo2()
+                Return 0.5 * Massa * Velocita0.Modulo2() * UnitaLunghezza ^ 2
             End Get
         End Property
         Public ReadOnly Property EnergiaTr1 As Double
             Get
-                Return 0.5 * Massa * Velocita1.Modulo2()
+                Return 0.5 * Massa * Velocita1.Modulo2() * UnitaLunghezza ^ 2
             End Get
         End Property
         Public ReadOnly Property EnergiaTr As Double
@@ -473,6 +475,8 @@ Partial Public Class GeoCadutaMassi3D
         Public DatiBarriere As DatiBarriere
         Public DatiSezioni As DatiSezioni
         Public Gravita As MideVan.G3dVettore
+        ''' <summary>Metri per unità di lunghezza dei dati (OpzioniCalcolo.UnitaLunghezza).</summary>
+        Public UnitaLunghezza As Double = 1.0
         ''' <summary>Terreno di ciascun triangolo del versante.</summary>
         Public TerrenoTriangolo As Integer()
 
@@ -523,7 +527,7 @@ Partial Public Class GeoCadutaMassi3D
             End If
             p = e0.Punto + (t * e0.Velocita1 + 0.5 * t * t * a)
             v = e0.Velocita1 + t * a
-            ene = 0.5 * e0.Massa * v.Modulo2()
+            ene = 0.5 * e0.Massa * v.Modulo2() * e0.UnitaLunghezza ^ 2
         End Sub
 
         ''' <summary>

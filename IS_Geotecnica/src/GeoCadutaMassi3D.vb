@@ -2,7 +2,8 @@
 ''' Caduta massi su versante tridimensionale triangolato: modello a massa concentrata.
 ''' Il masso vola (moto parabolico), urta i triangoli del versante (coefficienti di restituzione
 ''' normale Rn e tangenziale Rt), rotola o scivola con attrito, attraversa foreste, barriere e
-''' sezioni di controllo e si arresta. Le unità sono quelle dei dati (la gravità è in OpzioniCalcolo).
+''' sezioni di controllo e si arresta. Le unità sono quelle dei dati (la gravità è in OpzioniCalcolo),
+''' le energie in J (OpzioniCalcolo.UnitaLunghezza).
 ''' </summary>
 Partial Public Class GeoCadutaMassi3D
 
@@ -295,6 +296,8 @@ Partial Public Class GeoCadutaMassi3D
         ''' <summary>Percentuali dei massi arrestati che delimitano le zone d'arresto.</summary>
         Public ZoneArrestoPercentuale As Double() = {50.0, 90.0, 95.0, 99.0, 100.0}
         Public Gravita As Double = 9.81
+        ''' <summary>Metri per unità di lunghezza dei dati (0.01 se in cm): le energie cinetiche sono in J.</summary>
+        Public UnitaLunghezza As Double = 1.0
         ''' <summary>Passo di integrazione del moto a contatto e della ricerca dell'urto in volo.</summary>
         Public PassoTempo As Double = 0.01
         Public TempoMassimo As Double = 600.0

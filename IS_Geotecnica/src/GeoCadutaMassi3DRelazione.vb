@@ -1,7 +1,8 @@
 ''' <summary>
 ''' Paragrafi e tabelle della relazione sui risultati della caduta massi: statistiche di barriere,
 ''' sezioni e gruppi di terreno, verifica delle barriere e dei rilevati all'impatto.
-''' I valori sono nelle unità dei dati dell'analisi (le verifiche d'impatto le vogliono SI).
+''' I valori sono nelle unità dei dati dell'analisi, le energie in J; le verifiche d'impatto hanno
+''' diametro e velocità in m e m/s (DatiAnalisi.UnitaLunghezza).
 ''' </summary>
 Public NotInheritable Class GeoCadutaMassi3DRelazione
 
@@ -89,7 +90,7 @@ Public NotInheritable Class GeoCadutaMassi3DRelazione
         Dim gf As Double = fs.GammaTr * fs.GammaDp
         Dim md As Double = massa * fs.GammaVol * fs.GammaGamma
         Dim vd As Double = pa.StatVel95 * gf
-        Dim ed As Double = 0.5 * md * vd * vd
+        Dim ed As Double = 0.5 * md * (vd * da.UnitaLunghezza) ^ 2
         Dim hd As Double = pa.StatHpr95 * gf
         Dim tb As New RelETabella(opz.Relazione)
         Riga(tb, opz.T("Massa di progetto", "Design mass"), F(md))
@@ -175,17 +176,18 @@ Public NotInheritable Class GeoCadutaMassi3DRelazione
             Return righe
         End If
         Dim md As Double = ms.Massa * fs.GammaVol * fs.GammaGamma
-        Dim vd As Double = ev.Velocita0.Modulo * fs.GammaTr * fs.GammaDp
+        Dim vd As Double = ev.Velocita0.Modulo * da.UnitaLunghezza * fs.GammaTr * fs.GammaDp
+        Dim dm As Double = ms.Diametro * da.UnitaLunghezza
         righe.Add({String.Format(T("Impatto più gravoso: massa di progetto {0}, velocità di progetto {1}, diametro {2}.",
-                                   "Worst impact: design mass {0}, design velocity {1}, diameter {2}."), F(md), F(vd), F(ms.Diametro))})
+                                   "Worst impact: design mass {0}, design velocity {1}, diameter {2}."), F(md), F(vd), F(dm))})
         righe.Add({Nothing, T("Penetrazione", "Penetration"), T("Penetrazione di progetto", "Design penetration"), T("Forza", "Force")})
         Dim metodi As New List(Of KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto))
-        If kt IsNot Nothing AndAlso kt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Kar, terreno", "Kar, soil"), kt.Calcola(md, ms.Diametro, vd)))
-        If kc IsNot Nothing AndAlso kc.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Kar, calcestruzzo", "Kar, concrete"), kc.Calcola(md, ms.Diametro, vd)))
-        If bt IsNot Nothing AndAlso bt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Berezantzev, terreno", "Berezantzev, soil"), bt.Calcola(md, ms.Diametro, vd)))
-        If yt IsNot Nothing AndAlso yt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, terreno", "Young, soil"), yt.Calcola(md, ms.Diametro, vd)))
-        If yr IsNot Nothing AndAlso yr.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, roccia", "Young, rock"), yr.Calcola(md, ms.Diametro, vd)))
-        If yc IsNot Nothing AndAlso yc.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, calcestruzzo", "Young, concrete"), yc.Calcola(md, ms.Diametro, vd)))
+        If kt IsNot Nothing AndAlso kt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Kar, terreno", "Kar, soil"), kt.Calcola(md, dm, vd)))
+        If kc IsNot Nothing AndAlso kc.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Kar, calcestruzzo", "Kar, concrete"), kc.Calcola(md, dm, vd)))
+        If bt IsNot Nothing AndAlso bt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Berezantzev, terreno", "Berezantzev, soil"), bt.Calcola(md, dm, vd)))
+        If yt IsNot Nothing AndAlso yt.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, terreno", "Young, soil"), yt.Calcola(md, dm, vd)))
+        If yr IsNot Nothing AndAlso yr.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, roccia", "Young, rock"), yr.Calcola(md, dm, vd)))
+        If yc IsNot Nothing AndAlso yc.Attivo Then metodi.Add(New KeyValuePair(Of String, GeoImpattiMassi.DatiImpatto)(T("Young, calcestruzzo", "Young, concrete"), yc.Calcola(md, dm, vd)))
         For Each m In metodi
             righe.Add({m.Key, F(m.Value.Penetrazione), F(m.Value.Penetrazione * fs.GammaR), F(m.Value.Forza)})
         Next
