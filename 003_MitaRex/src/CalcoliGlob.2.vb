@@ -46,6 +46,7 @@ Partial Module CalcoliGlob
         cm3d.Opzioni.EventiBuca = opc.ParInteger(2)
         cm3d.Opzioni.DistanzaBuca = opc.ParDouble(2)
         cm3d.Opzioni.TempoBuca = opc.ParDouble(3)
+        cm3d.Opzioni.DisattivaFuoriVersante = opc.ParBoolean(3)
 
         cm3d.SvuotaBarriere()
         For ib As Integer = 0 To db.ba2_nro - 1
@@ -67,9 +68,6 @@ Partial Module CalcoliGlob
         Next
 
         ri.cm2_da = cm3d.Calcola(ies)
-        For itr As Integer = 0 To ri.cm2_da.DatiTraiettorie.NumeroTraiettorie - 1
-            ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Disattiva = opc.ParBoolean(3) AndAlso ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Arresto = MideVan.GeoCadutaMassi3D.TipoArresto.FuoriVersante
-        Next
     End Sub
 
 End Module

@@ -584,11 +584,17 @@ Module Disegni
         ' Energy values are divided by 1000 to show kJ.
         s &= Environment.NewLine & String.Format("MEL={0:N1} [kJ]", db.ba2_Mel(ibar) / 1000)
 
-        ' Result values are added only when the results hold at least as many barriers as this
-        ' index. With fewer, the label shows just the model data.
-        If Not ri.cm2_da Is Nothing AndAlso Not ri.cm2_da.DatiBarriere Is Nothing AndAlso ibar < ri.cm2_da.DatiBarriere.NumeroBarriere Then
-            s &= Environment.NewLine & String.Format("Emax={0:N1} [kJ]", ri.cm2_da.DatiBarriere.MaxEcin(ibar) / 1000)
-            s &= Environment.NewLine & String.Format("E0.95={0:N1} [kJ]", ri.cm2_da.DatiBarriere.StatEtr95(ibar) / 1000)
+        ' Results are stored per module (ba3_indice_modulo_): the label gathers the impacts on all
+        ' the barrier's modules, when the results hold its last module; otherwise it shows just the
+        ' model data.
+        If Not ri.cm2_da Is Nothing AndAlso Not ri.cm2_da.DatiBarriere Is Nothing AndAlso db.ba3_indice_modulo_(ibar, db.ba2_npt(ibar) - 2) < ri.cm2_da.DatiBarriere.NumeroBarriere Then
+            Dim st As New GeoCadutaMassi3D.DatiStatistica
+            For ip As Integer = 0 To db.ba2_npt(ibar) - 2
+                Dim sm As GeoCadutaMassi3D.DatiStatistica = ri.cm2_da.DatiBarriere.StatEtr(db.ba3_indice_modulo_(ibar, ip))
+                For k As Integer = 0 To sm.Numero - 1 : st.Aggiungi(sm.Valore(k)) : Next
+            Next
+            s &= Environment.NewLine & String.Format("Emax={0:N1} [kJ]", st.IndiciPosizione.Massimo / 1000)
+            s &= Environment.NewLine & String.Format("E0.95={0:N1} [kJ]", st.Percentile(0.95) / 1000)
 
         End If
 
@@ -1044,10 +1050,11 @@ Module Disegni
             String.Format(lin_txt_("Triangolo [{0}]", "Triangle [{0}]", g_dp.CodiceLingua), _
                     ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Evento(iev).IndiceA)
         ElseIf (ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Evento(iev).Tipo = GeoCadutaMassi3D.TipoEvento.Barriera) Then
-            ' Barrier numbers are shown from 1; triangle indices are shown as stored.
+            ' IndiceA is the barrier module; barrier numbers are shown from 1, triangle indices as stored.
+            Dim ib, im As Integer
+            db.ba3_modulo_da_indice(ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Evento(iev).IndiceA, ib, im)
             s &= Environment.NewLine & _
-            String.Format(lin_txt_("Barriera [{0}]", "Barrier [{0}]", g_dp.CodiceLingua), _
-                    ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Evento(iev).IndiceA + 1)
+            String.Format(lin_txt_("Barriera [{0}]", "Barrier [{0}]", g_dp.CodiceLingua), ib + 1)
             s &= Environment.NewLine & _
             String.Format(lin_txt_("Triangolo [{0}]", "Triangle [{0}]", g_dp.CodiceLingua), _
                     ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Evento(iev).IndiceB)

@@ -95,7 +95,7 @@ Friend Module ImmaginiGlob
                     Dim tr As GeoCadutaMassi3D.DatiTraiettoria = ri.cm2_da.DatiTraiettorie.Traiettoria(i)
                     If tr.NumeroEventi = 0 OrElse tr.Masso Is Nothing OrElse tr.Masso.IndiceOrigine <> iz Then Continue For
                     pd.Add(New G2dPunto(tr.Evento(0).Punto.x, tr.Evento(0).Punto.y))
-                    If tr.Arresto <> GeoCadutaMassi3D.TipoArresto.NoArresto Then
+                    If tr.Arresto = GeoCadutaMassi3D.TipoArresto.VelocitaNulla OrElse tr.Arresto = GeoCadutaMassi3D.TipoArresto.Barriera Then
                         Dim pf As G3dPunto = tr.Evento(tr.NumeroEventi - 1).Punto
                         pa.Add(New G2dPunto(pf.x, pf.y))
                     End If

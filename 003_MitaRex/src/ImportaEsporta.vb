@@ -1055,16 +1055,16 @@ Friend Module ImportaEsporta
                 med = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatEtr.IndiciPosizione.MediaAritmetica / 1000.0
                 e095 = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatEtr95 / 1000.0
 
-                bmin = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.Minimo / 1000.0
-                bmax = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.Massimo / 1000.0
+                bmin = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.Minimo / 100.0
+                bmax = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.Massimo / 100.0
                 Dim bmed As Double
-                bmed = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.MediaAritmetica / 1000.0
+                bmed = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel.IndiciPosizione.MediaAritmetica / 100.0
                 Dim b095 As Double
                 b095 = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatVel95 / 100.0
 
-                hmin = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.Minimo / 1000.0
-                hmax = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.Massimo / 1000.0
-                hmed = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.MediaAritmetica / 1000.0
+                hmin = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.Minimo / 100.0
+                hmax = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.Massimo / 100.0
+                hmed = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr.IndiciPosizione.MediaAritmetica / 100.0
                 Dim h095 As Double
                 h095 = dr.cm2_da.DatiTriangoli.TriangoloProfilo(i \ 3).TrStatHpr95 / 100.0
 

@@ -1821,8 +1821,8 @@ Module Relazione
         ' The modulus of the (u, v) pair, so u = 3 and v = 4 give 5.
         cl.Inserisci(vu.Modulo, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
         cl.Inserisci("x: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.u, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
-        cl.Inserisci("y: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.u, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
-        cl.Inserisci("z: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.v, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero)
+        cl.Inserisci("y: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.v, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
+        cl.Inserisci("z: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.w, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero)
         cl = New RelTabCella(rg) : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).EnergiaTr0, UMisGrandezza.Energia, umsis, ofr.OpzioniNumero)
         cl = New RelTabCella(rg)
         If j > 0 Then

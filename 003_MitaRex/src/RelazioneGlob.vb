@@ -1972,9 +1972,10 @@ Friend Module RelazioneGlob
                             If Not String.IsNullOrWhiteSpace(db.te2_desc(id)) Then t = db.te2_desc(id)
                         End If
                     Case MideVan.GeoCadutaMassi3D.TipoEvento.Barriera
-                        ' For a barrier event, IndiceA is used directly as the barrier index. It
-                        ' is not mapped through ve2_iter.
-                        Dim id As Integer = ri.cm2_da.DatiTraiettorie.Traiettoria(itr_tmax).Evento(i).IndiceA
+                        ' For a barrier event, IndiceA is the barrier module: ba3_modulo_da_indice
+                        ' gives its barrier id (and module im).
+                        Dim id, im As Integer
+                        db.ba3_modulo_da_indice(ri.cm2_da.DatiTraiettorie.Traiettoria(itr_tmax).Evento(i).IndiceA, id, im)
                         If (id >= 0) Then
                             If Not String.IsNullOrWhiteSpace(db.ba3_nome_barriera_(id)) Then t = db.ba3_nome_barriera_(id)
                         End If
@@ -2012,8 +2013,8 @@ Friend Module RelazioneGlob
                 cel.Inserisci(vt, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero)
                 cel.ACapo()
                 cel.Inserisci("x: ") : cel.Inserisci(vx, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero) : cel.ACapo()
-                cel.Inserisci("y: ") : cel.Inserisci(vx, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero) : cel.ACapo()
-                cel.Inserisci("z: ") : cel.Inserisci(vy, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero)
+                cel.Inserisci("y: ") : cel.Inserisci(vy, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero) : cel.ACapo()
+                cel.Inserisci("z: ") : cel.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itr_tmax).Evento(i).Velocita1.w, UMisGrandezza.Velocita, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero)
 
                 cel = New RelTabCella(row)
                 cel.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itr_tmax).Evento(i).EnergiaTr0, UMisGrandezza.Energia, umsis, UMis.OpzTesto.Predefinito.OpzioniNumero)

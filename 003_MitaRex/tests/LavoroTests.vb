@@ -246,7 +246,8 @@ Public Class LavoroTests
 
   ''' <summary>
   ''' Masso di 40 cm col peso di volume predefinito (85.43 kg), fermo a 500 cm sopra un piano: all'urto
-  ''' m g h = 4188.8 J, 4.19 kJ nello shapefile; la verifica d'impatto ha diametro e velocita' in m e m/s.
+  ''' m g h = 4188.8 J, 4.19 kJ nello shapefile delle traiettorie, 9.90 m/s in quello dei triangoli; la
+  ''' verifica d'impatto ha diametro e velocita' in m e m/s.
   ''' </summary>
   <Fact>
   Public Sub Analisi_CadutaLibera_EnergiaInJouleVerificaImpattoInMetri()
@@ -268,6 +269,20 @@ Public Class LavoroTests
     shp.Leggi(Path.Combine(m_dir, "gm_path.shp"), True, True)
     Assert.Equal(4.19, Math.Round(CDbl(shp.RecuperaPolyLineZ()(0).Item2(1)), 2))
 
+    ' shapefile dei triangoli (tabella dBase): sul triangolo dell'urto velocita' massima quella d'arrivo in m/s
+    ' e altezza massima quella del primo passo di 0.01 s, (500 - g 0.01² / 2 + 20) cm, in m
+    Dim b As Byte() = File.ReadAllBytes(Path.Combine(m_dir, "gm_profile.dbf"))
+    Dim lt As Integer = BitConverter.ToInt16(b, 8), lr As Integer = BitConverter.ToInt16(b, 10), pos As Integer = 1
+    Dim campi As New Dictionary(Of String, Integer())
+    For c As Integer = 32 To lt - 33 Step 32
+      campi(Text.Encoding.ASCII.GetString(b, c, 11).TrimEnd(ChrW(0))) = {pos, b(c + 16)} : pos += b(c + 16)
+    Next
+    Dim urto As GeoCadutaMassi3D.DatiEvento = da.DatiTraiettorie.Traiettoria(0).Evento(1)
+    Dim campo As Func(Of String, Double) = Function(n) Double.Parse(Text.Encoding.ASCII.GetString(b, lt + urto.IndiceA * lr + campi(n)(0), campi(n)(1)), CultureInfo.InvariantCulture)
+    Assert.Equal(urto.Velocita0.Modulo / 100, campo("Vmax[m/s]"), 5)
+    Assert.Equal(9.9029, campo("Vmax[m/s]"), 4)
+    Assert.Equal((500 - 980.665 * 0.0001 / 2 + 20) / 100, campo("Hmax[m]"), 5)
+
     ' Berezantzev (Csi 1, Gamma 20 kN/m³): penetrazione sqrt(m v² / (Csi Gamma 1000 pi 0.2²)) = sqrt(8377.6 / 2513.3) m
     Dim rel As New RelRelazione
     Dim ber As New GeoImpattiMassi.DatiBerezanTerreno(1.0, 20.0) With {.Attivo = True}
@@ -277,6 +292,49 @@ Public Class LavoroTests
     Dim testo As String = File.ReadAllText(nrel)
     Assert.Contains(String.Format("{0}, diametro {1}.", 9.9029.ToString("G5"), 0.4.ToString("G5")), testo)
     Assert.Contains(Math.Sqrt(2 * 4188.8 / (20000.0 * Math.PI * 0.04)).ToString("G5"), testo)
+  End Sub
+
+  ''' <summary>
+  ''' Barriera di 3 montanti (2 moduli) sul versante piano: l'etichetta riunisce gli urti dei
+  ''' due moduli, la relazione da' le componenti y e z della velocita' degli eventi.
+  ''' </summary>
+  <Fact>
+  Public Sub Analisi_BarrieraDiDueModuli_EtichettaERelazione()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    db.zd2_di_nro(0) = 20
+    db.ba3_aggiungi_barriera() : db.ba2_npt(0) = 0
+    ' il primo modulo attraverso il versante a y = 150 m, il secondo scende in diagonale fino a y = 30 m
+    db.ba3_aggiungi_punto(0, 1000, 15000) : db.ba3_aggiungi_punto(0, 5500, 15000) : db.ba3_aggiungi_punto(0, 10000, 3000)
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
+    ' urti contro la barriera: l'ultimo evento delle traiettorie fermate da essa, su entrambi i moduli
+    Dim urti As List(Of GeoCadutaMassi3D.DatiEvento) = Enumerable.Range(0, da.DatiTraiettorie.NumeroTraiettorie).Select(Function(i) da.DatiTraiettorie.Traiettoria(i)) _
+      .Where(Function(tr) tr.Arresto = GeoCadutaMassi3D.TipoArresto.Barriera).Select(Function(tr) tr.Evento(tr.NumeroEventi - 1)).ToList()
+    Assert.Equal(2, urti.Select(Function(u) u.IndiceA).Distinct().Count())
+    Dim e As List(Of Double) = urti.Select(Function(u) u.EnergiaTr0).OrderBy(Function(v) v).ToList()
+    Dim r As Double = 0.95 * (e.Count - 1), k As Integer = CInt(Math.Floor(r))
+    Dim e95 As Double = e(k) + (r - k) * (e(Math.Min(k + 1, e.Count - 1)) - e(k))
+    Dim testo As String = CStr(GetType(Disegni).GetMethod("d3D_testo_barriera_", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {db, Module1.g_ri, 0}))
+    Assert.Contains(String.Format("Emax={0:N1} [kJ]", e.Last() / 1000), testo)
+    Assert.Contains(String.Format("E0.95={0:N1} [kJ]", e95 / 1000), testo)
+
+    ' tabella degli eventi della traiettoria piu' lunga in pianta: componenti x, y, z della velocita' dopo
+    ' ciascun evento, nell'unita' della relazione (k volte quella del calcolo)
+    Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
+    MideVan.Rel.GeneraRtf(Relazione.rel_crea(), nrel, False)
+    Dim itd, ied As Integer, dmax As Double
+    da.TraiettoriaDmax(itd, ied, dmax, Nothing, Nothing, Nothing)
+    Dim righe As Text.RegularExpressions.MatchCollection = Text.RegularExpressions.Regex.Matches(File.ReadAllText(nrel), "x: (\S+)\\line y: (\S+)\\line z: (\S+)\\cell")
+    Assert.Equal(da.DatiTraiettorie.Traiettoria(itd).NumeroEventi, righe.Count)
+    For j As Integer = 0 To righe.Count - 1
+      Dim v As G3dVettore = da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1
+      If Math.Abs(v.u) < 10 Then Continue For
+      Dim f As Double = Double.Parse(righe(j).Groups(1).Value) / v.u
+      Assert.InRange(Double.Parse(righe(j).Groups(2).Value) - f * v.v, -0.01 * Math.Abs(f * v.v) - 0.05, 0.01 * Math.Abs(f * v.v) + 0.05)
+      Assert.InRange(Double.Parse(righe(j).Groups(3).Value) - f * v.w, -0.01 * Math.Abs(f * v.w) - 0.05, 0.01 * Math.Abs(f * v.w) + 0.05)
+    Next
   End Sub
 
 End Class

@@ -38,6 +38,9 @@ Partial Public Class LavoroTests
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
     Assert.Equal(GeoCadutaMassi3D.TipoArresto.FuoriVersante, Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(0).Arresto)
     Assert.True(Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(0).Disattiva)
+    ' e non entra in alcuna statistica: nessun triangolo del suo percorso la conta
+    Assert.True(Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(0).NumeroEventi > 1)
+    Assert.Equal(0.0, Module1.g_ri.cm2_da.DatiTriangoli.ProMaxNumTr)
     ' lasciato fermo rotola nella buca, avanti e indietro: si ferma quando gli ultimi eventi
     ' (4, poi 10) stanno entro 20 cm e ciascuno entro 0.1 s dal precedente
     db.zd2_di_vely(0) = 0 : db.zd2_di_velx_sdev(0) = 0

@@ -177,8 +177,8 @@ Partial Public Class GeoCadutaMassi3D
             Next
         Next
 
-        ' zonazione: percentuali di massi transitati e fermati per triangolo
-        Dim nm As Integer = Math.Max(1, da.DatiTraiettorie.NumeroTraiettorie)
+        ' zonazione: percentuali dei massi (delle traiettorie attive) transitati e fermati per triangolo
+        Dim nm As Integer = Math.Max(1, da.DatiTraiettorie.Lista.Where(Function(x) Not x.Disattiva).Count())
         For Each t As DatiTriangolo In da.DatiTriangoli.Tri
             t.ZlPcR = 100.0 * t.NumTr / nm
             t.ZlPcD = 100.0 * t.NumFe / nm
@@ -232,6 +232,7 @@ Partial Public Class GeoCadutaMassi3D
         If Double.IsNaN(zt) Then
             tr.Eventi.Add(Evento(TipoEvento.Inizio, 0.0, p, v, v, TipoMoto.Nessuno, TipoMoto.Nessuno, -1, massa, 0.0))
             tr.Arresto = TipoArresto.FuoriVersante
+            tr.Disattiva = Opzioni.DisattivaFuoriVersante
             Return tr
         End If
         Dim moto As TipoMoto = TipoMoto.Volo
@@ -244,7 +245,7 @@ Partial Public Class GeoCadutaMassi3D
 
         Dim pasTri As New Dictionary(Of Integer, Passo)
         Dim pasGru As New Dictionary(Of Integer, Passo)
-        Dim sezFatte As New HashSet(Of Integer)
+        Dim pasSez As New Dictionary(Of Integer, Passo)
         Dim t As Double = 0.0
         Dim h As Double = Opzioni.PassoTempo
         Dim tUltimo As Double = 0.0
@@ -323,15 +324,14 @@ Partial Public Class GeoCadutaMassi3D
             Next
             ' sezioni
             For isz As Integer = 0 To m_sez.Count - 1
-                If sezFatte.Contains(isz) Then Continue For
+                If pasSez.ContainsKey(isz) Then Continue For
                 Dim s As Double = IntersecaPianta(p, p1, m_sez(isz).Punto0, m_sez(isz).Punto1)
                 If s >= 0.0 AndAlso s <= sb Then
                     Dim ps As MideVan.G3dPunto = p + (s * hp * v + 0.5 * (s * hp) ^ 2 * a)
                     Dim vs As MideVan.G3dVettore = v + s * hp * a
                     Dim its As Integer
                     Dim zs As Double = Quota(ps.x, ps.y, its)
-                    da.DatiSezioni.Lista(isz).Registra(ke * vs.Modulo2(), vs.Modulo, If(Double.IsNaN(zs), 0.0, ps.z - zs) + r)
-                    sezFatte.Add(isz)
+                    pasSez.Add(isz, New Passo With {.E = ke * vs.Modulo2(), .V = vs.Modulo, .H = If(Double.IsNaN(zs), 0.0, ps.z - zs) + r})
                 End If
             Next
             If ib >= 0 Then
@@ -347,7 +347,7 @@ Partial Public Class GeoCadutaMassi3D
                 tr.Eventi.Add(ev)
                 da.DatiBarriere.Lista(ib).Registra(ke * vb.Modulo2(), vb.Modulo, hb)
                 tr.Arresto = TipoArresto.Barriera
-                Chiudi(pasTri, pasGru, da)
+                Chiudi(pasTri, pasGru, pasSez, da)
                 Return tr
             End If
 
@@ -448,6 +448,8 @@ Partial Public Class GeoCadutaMassi3D
                         End If
                         ev = Evento(TipoEvento.Triangolo, t, p1, v1, vr2, m0, moto, it1b, massa, r)
                         ev.ParamRn = rn2 : ev.ParamRt = rt2 : ev.ParamDelta1 = ter2.Delta : ev.ParamSr = ter2.Sr
+                        ' come l'urto in volo, il nuovo triangolo registra la maggiore fra l'energia entrante e l'uscente
+                        Registra(pasTri, pasGru, it1b, ke * Math.Max(v1.Modulo2(), vr2.Modulo2()), Math.Max(v1.Modulo, vr2.Modulo), r)
                         v1 = vr2
                     Else
                         v1 = v1 - vn2 * n2
@@ -467,7 +469,9 @@ Partial Public Class GeoCadutaMassi3D
             p = p1 : v = v1 : it = it1b : zt = z1b
             Registra(pasTri, pasGru, it, ke * v.Modulo2(), v.Modulo, p.z - zt + r)
         End While
-        Chiudi(pasTri, pasGru, da)
+        ' una traiettoria disattivata non entra nelle statistiche di triangoli, terreni e sezioni
+        tr.Disattiva = Opzioni.DisattivaFuoriVersante AndAlso tr.Arresto = TipoArresto.FuoriVersante
+        If Not tr.Disattiva Then Chiudi(pasTri, pasGru, pasSez, da)
         If tr.Arresto = TipoArresto.VelocitaNulla AndAlso it >= 0 Then
             da.DatiTriangoli.Tri(it).NumFe += 1
             Dim ig As Integer = Profilo.Terreno(it)
@@ -524,12 +528,15 @@ Partial Public Class GeoCadutaMassi3D
         Next
     End Sub
 
-    Private Sub Chiudi(ByVal pt As Dictionary(Of Integer, Passo), ByVal pg As Dictionary(Of Integer, Passo), ByVal da As DatiAnalisi)
+    Private Sub Chiudi(ByVal pt As Dictionary(Of Integer, Passo), ByVal pg As Dictionary(Of Integer, Passo), ByVal ps As Dictionary(Of Integer, Passo), ByVal da As DatiAnalisi)
         For Each kv In pt
             da.DatiTriangoli.Tri(kv.Key).Registra(kv.Value.E, kv.Value.V, kv.Value.H)
         Next
         For Each kv In pg
             If kv.Key >= 0 AndAlso kv.Key < da.DatiTriangoli.Gruppi.Count Then da.DatiTriangoli.Gruppi(kv.Key).Registra(kv.Value.E, kv.Value.V, kv.Value.H)
+        Next
+        For Each kv In ps
+            da.DatiSezioni.Lista(kv.Key).Registra(kv.Value.E, kv.Value.V, kv.Value.H)
         Next
     End Sub
 

@@ -616,7 +616,7 @@ Partial Public Class GeoCadutaMassi3D
 
         Private Shared ReadOnly FEne As Func(Of DatiTraiettoria, DatiEvento, Double) = Function(tr, e) Math.Max(e.EnergiaTr0, e.EnergiaTr1)
         Private Shared ReadOnly FVel As Func(Of DatiTraiettoria, DatiEvento, Double) = Function(tr, e) Math.Max(e.Velocita0.Modulo, e.Velocita1.Modulo)
-        Private Shared ReadOnly FDis As Func(Of DatiTraiettoria, DatiEvento, Double) = Function(tr, e) New MideVan.G3dVettore(tr.Evento(0).Punto, e.Punto).Modulo
+        Private Shared ReadOnly FDis As Func(Of DatiTraiettoria, DatiEvento, Double) = Function(tr, e) Math.Sqrt((e.Punto.x - tr.Evento(0).Punto.x) ^ 2 + (e.Punto.y - tr.Evento(0).Punto.y) ^ 2)
         Private Shared ReadOnly FTem As Func(Of DatiTraiettoria, DatiEvento, Double) = Function(tr, e) e.Tempo - tr.Evento(0).Tempo
 
         Public Function TraiettoriaEmax(ByVal itr As Integer) As Double
@@ -625,7 +625,7 @@ Partial Public Class GeoCadutaMassi3D
         Public Function TraiettoriaVmax(ByVal itr As Integer) As Double
             Return Massimo(itr, FVel, 0)
         End Function
-        ''' <summary>Distanza massima dall'origine.</summary>
+        ''' <summary>Distanza massima in pianta dall'origine.</summary>
         Public Function TraiettoriaDmax(ByVal itr As Integer) As Double
             Return Massimo(itr, FDis, 0)
         End Function

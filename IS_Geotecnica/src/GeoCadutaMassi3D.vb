@@ -307,6 +307,8 @@ Partial Public Class GeoCadutaMassi3D
         Public EventiBuca As Integer = 0
         Public DistanzaBuca As Double
         Public TempoBuca As Double
+        ''' <summary>Le traiettorie uscite dal versante sono disattivate e non entrano in alcuna statistica.</summary>
+        Public DisattivaFuoriVersante As Boolean
         ''' <summary>Velocità sotto la quale il masso a contatto si considera fermo.</summary>
         Public VelocitaArresto As Double = 0.01
         ''' <summary>Seme dei numeri casuali (stessi dati e seme, stessi risultati).</summary>

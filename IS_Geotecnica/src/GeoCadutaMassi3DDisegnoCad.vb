@@ -214,7 +214,7 @@ Public NotInheritable Class GeoCadutaMassi3DDisegnoCad
             Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(i)
             If tr.NumeroEventi = 0 Then Continue For
             pd.Add(Pt(tr.Evento(0).Punto))
-            If tr.Arresto <> GeoCadutaMassi3D.TipoArresto.NoArresto Then pa.Add(Pt(tr.Evento(tr.NumeroEventi - 1).Punto))
+            If tr.Arresto = GeoCadutaMassi3D.TipoArresto.VelocitaNulla OrElse tr.Arresto = GeoCadutaMassi3D.TipoArresto.Barriera Then pa.Add(Pt(tr.Evento(tr.NumeroEventi - 1).Punto))
         Next
         Dim r As Double = 0.0
         If pd.Count + pa.Count > 0 Then

@@ -6,8 +6,8 @@ Public Class CadutaMassiTests
     Private Const Teta As Double = 10.0 * Math.PI / 180.0
     Private Const V0 As Double = 5.0
 
-    ' Versante piano che scende verso +x con pendenza Teta, triangolato a celle di 5 m
-    Private Shared Function Versante() As GeoCadutaMassi3D
+    ' Versante piano che scende verso +x con pendenza Teta (o di quota z(x)), triangolato a celle di 5 m
+    Private Shared Function Versante(Optional ByVal z As Func(Of Double, Double) = Nothing) As GeoCadutaMassi3D
         Dim cm As New GeoCadutaMassi3D
         cm.AggiungiTerreno()
         With cm.Terreno(0)
@@ -17,7 +17,7 @@ Public Class CadutaMassiTests
         For j As Integer = 0 To ny
             For i As Integer = 0 To nx
                 Dim x As Double = -10.0 + 5.0 * i, y As Double = -10.0 + 5.0 * j
-                cm.Profilo.AggiungiVertice(New G3dPunto(x, y, -Math.Tan(Teta) * x))
+                cm.Profilo.AggiungiVertice(New G3dPunto(x, y, If(z Is Nothing, -Math.Tan(Teta) * x, z(x))))
             Next
         Next
         For j As Integer = 0 To ny - 1
@@ -86,6 +86,70 @@ Public Class CadutaMassiTests
         Assert.Equal(atteso.u, ev.Velocita1.u, 6)
         Assert.Equal(atteso.w, ev.Velocita1.w, 6)
         Assert.Equal(GeoCadutaMassi3D.TipoMoto.Volo, ev.Moto1)
+    End Sub
+
+    ' Due massi: il primo si ferma sul piano, il secondo (lanciato a 8 m/s da x = 31 m) ne esce a x = 40 m
+    ' attraversando la sezione a x = 35 m
+    Private Shared Function DueMassi(ByVal disattiva As Boolean) As GeoCadutaMassi3D.DatiAnalisi
+        Dim cm As GeoCadutaMassi3D = Versante()
+        cm.AggiungiPuntoDisgaggio()
+        With cm.PuntoDisgaggio(1)
+            .Punto0 = New G3dPunto(31.0, 1.0, -Math.Tan(Teta) * 31.0)
+            .Masso = cm.PuntoDisgaggio(0).Masso.Clone()
+            .Masso.Velocita = New G3dVettore(8.0 * Math.Cos(Teta), 0.0, -8.0 * Math.Sin(Teta))
+            .NumeroMassi = 1
+        End With
+        cm.AggiungiSezione("S1", New G3dPunto(35.0, -10.0, 0.0), New G3dPunto(35.0, 10.0, 0.0))
+        cm.Opzioni.DisattivaFuoriVersante = disattiva
+        Return cm.Calcola(Nothing)
+    End Function
+
+    <Fact>
+    Public Sub DistanzaInPiantaEPuntoMedioDArrestoDeiSoliMassiFermi()
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = DueMassi(False)
+        Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(0)
+        Assert.Equal(GeoCadutaMassi3D.TipoArresto.VelocitaNulla, tr.Arresto)
+        Assert.Equal(GeoCadutaMassi3D.TipoArresto.FuoriVersante, da.DatiTraiettorie.Traiettoria(1).Arresto)
+        ' distanza massima in pianta dal punto di partenza, fra gli eventi
+        Dim p0 As G3dPunto = tr.Evento(0).Punto
+        Dim dp As Double = Enumerable.Range(0, tr.NumeroEventi).Max(Function(k) Math.Sqrt((tr.Evento(k).Punto.x - p0.x) ^ 2 + (tr.Evento(k).Punto.y - p0.y) ^ 2))
+        Assert.Equal(dp, da.TraiettoriaDmax(0), 9)
+        ' mappa delle zone d'arresto: il punto medio d'arresto e' quello del solo masso fermo
+        Dim cd As New CadDisegno
+        GeoCadutaMassi3DDisegnoCad.DisegnaMappaZonazione(da, cd, New GeoCadutaMassi3DDisegnoCad.OpzioniZonazione)
+        Dim pm As G2dPunto = cd.Elementi.Where(Function(e) e.Chiave = "arresto medio").Cast(Of CadCerchio)().Single().Centro
+        Assert.Equal(tr.Evento(tr.NumeroEventi - 1).Punto.x, pm.x, 9)
+        Assert.Equal(tr.Evento(tr.NumeroEventi - 1).Punto.y, pm.y, 9)
+    End Sub
+
+    <Fact>
+    Public Sub TraiettoriaDisattivataFuoriDaOgniStatistica()
+        ' senza disattivazione la sezione e il triangolo di partenza del secondo masso lo contano
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = DueMassi(False)
+        Dim it As Integer = da.DatiTraiettorie.Traiettoria(1).Evento(0).IndiceA
+        Assert.Equal(1, da.DatiSezioni.Sezione(0).NumTr)
+        Assert.Equal(1, da.DatiTriangoli.TriangoloProfilo(it).NumTr)
+        da = DueMassi(True)
+        Assert.False(da.DatiTraiettorie.Traiettoria(0).Disattiva)
+        Assert.True(da.DatiTraiettorie.Traiettoria(1).Disattiva)
+        Assert.Equal(0, da.DatiSezioni.Sezione(0).NumTr)
+        Assert.Equal(0, da.DatiTriangoli.TriangoloProfilo(it).NumTr)
+        Assert.Equal(1, da.DatiTriangoli.GruppoTerreno(0).NumTr)
+    End Sub
+
+    <Fact>
+    Public Sub SpigoloConcavoRegistraLEnergiaEntrante()
+        ' pendio a 35° fino a x = 5 m, poi piano: il masso vi rotola da fermo e urta lo spigolo concavo
+        Dim cm As GeoCadutaMassi3D = Versante(Function(x) Math.Max(0.0, 5.0 - x) * Math.Tan(35.0 * Math.PI / 180.0))
+        cm.PuntoDisgaggio(0).Punto0 = New G3dPunto(0.0, 0.0, 5.0 * Math.Tan(35.0 * Math.PI / 180.0))
+        cm.PuntoDisgaggio(0).Masso.Velocita = New G3dVettore(0.0, 0.0, 0.0)
+        Dim da As GeoCadutaMassi3D.DatiAnalisi = cm.Calcola(Nothing)
+        Dim tr As GeoCadutaMassi3D.DatiTraiettoria = da.DatiTraiettorie.Traiettoria(0)
+        Dim ev As GeoCadutaMassi3D.DatiEvento = Enumerable.Range(0, tr.NumeroEventi).Select(Function(k) tr.Evento(k)) _
+            .Single(Function(e) e.Tipo = GeoCadutaMassi3D.TipoEvento.Triangolo AndAlso e.Moto0 <> GeoCadutaMassi3D.TipoMoto.Volo AndAlso e.ParamRn > 0.0)
+        Assert.True(ev.EnergiaTr0 > ev.EnergiaTr1)
+        Assert.Equal(ev.EnergiaTr0, da.DatiTriangoli.TriangoloProfilo(ev.IndiceA).MaxEcin, 9)
+        Assert.Equal(da.TraiettoriaEmax(0), da.DatiTriangoli.ProMaxEcin, 9)
     End Sub
 
     <Fact>
