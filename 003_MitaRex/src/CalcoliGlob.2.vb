@@ -7,7 +7,8 @@ Partial Module CalcoliGlob
     ''' motore riceve terreni, foreste, versante, zone di distacco, opzioni, i moduli delle barriere
     ''' (uno per ogni tratto tra due montanti, nell'ordine di ba3_indice_modulo_; quelli delle
     ''' barriere disattivate senza triangoli) e le sezioni di controllo. Le lunghezze sono in cm,
-    ''' quindi la gravita' e' gn in cm/s². Le opzioni di calcolo (durata e numero di eventi massimi
+    ''' quindi la gravita' e' gn in cm/s² e l'unita' di lunghezza 0.01 m (energie in J).
+    ''' Le opzioni di calcolo (durata e numero di eventi massimi
     ''' di una traiettoria, buche, traiettorie uscite dal versante disattivate) vengono dalla
     ''' categoria MitaRex_Calcolo. Se manca l'adiacenza della mesh (ve2_adi diverso da 0) la
     ''' calcola qui: per ogni lato di ogni triangolo, il triangolo oltre il lato e il suo lato.
@@ -39,11 +40,13 @@ Partial Module CalcoliGlob
         ImpostaPuntiDisgaggio(db, cm3d, gn)
         ImpostaOpzioniDistacchi(db, cm3d.Opzioni)
         cm3d.Opzioni.Gravita = gn
+        cm3d.Opzioni.UnitaLunghezza = 0.01
         cm3d.Opzioni.TempoMassimo = opc.ParDouble(1)
         cm3d.Opzioni.EventiMassimi = opc.ParInteger(1)
         cm3d.Opzioni.EventiBuca = opc.ParInteger(2)
         cm3d.Opzioni.DistanzaBuca = opc.ParDouble(2)
         cm3d.Opzioni.TempoBuca = opc.ParDouble(3)
+        cm3d.Opzioni.DisattivaFuoriVersante = opc.ParBoolean(3)
 
         cm3d.SvuotaBarriere()
         For ib As Integer = 0 To db.ba2_nro - 1
@@ -65,9 +68,6 @@ Partial Module CalcoliGlob
         Next
 
         ri.cm2_da = cm3d.Calcola(ies)
-        For itr As Integer = 0 To ri.cm2_da.DatiTraiettorie.NumeroTraiettorie - 1
-            ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Disattiva = opc.ParBoolean(3) AndAlso ri.cm2_da.DatiTraiettorie.Traiettoria(itr).Arresto = MideVan.GeoCadutaMassi3D.TipoArresto.FuoriVersante
-        Next
     End Sub
 
 End Module
