@@ -508,8 +508,10 @@ Public Class GeoStabilitaPendioStrisce
             Dim yw As Double = QuotaFalda(xm)
             Dim sp As DatiStrisciaPoligoni = Nothing
             If sud IsNot Nothing Then sp = New DatiStrisciaPoligoni : sud.Strisce.Add(sp)
-            ' parametri del terreno alla base: lo strato che contiene il punto medio appena sopra la base
+            ' parametri del terreno alla base: lo strato che contiene il punto medio appena sopra la base;
+            ' una base fuori da ogni strato esce dal modello e la superficie non si conta
             Dim pb As New G2dPunto(xm, ybm + 0.000001)
+            If Not m_str.Exists(Function(st) st.PoligonoStrato.Contiene(pb)) Then Return Nothing
             For Each st As DatiStrato In m_str
                 If st.PoligonoStrato.Contiene(pb) Then
                     s.Coe = st.Coe

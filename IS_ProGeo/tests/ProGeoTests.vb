@@ -50,6 +50,26 @@ Public Class PendioTests
     End Sub
 
     <Fact>
+    Public Sub CerchioCheEsceDalTerreno_NonSiConta()
+        ' Lo scavo di sopra con il terreno solo fino a y = -8 e i raggi 5 e 10 dal ciglio: il cerchio
+        ' di raggio 10 scende a -10, con basi fuori da ogni strato, e non si conta. Resta il quarto
+        ' di cerchio di raggio 5, Fs = 3 pi c / (2 gamma R) = 0,9425.
+        Dim pnd As New GeoStabilitaPendioStrisce
+        pnd.AggiungiStrato(New GeoStabilitaPendioStrisce.DatiStrato With {.Coe = 20, .Fi = 0, .Gd = 20, .Gt = 20,
+                           .PoligonoStrato = Poligono(-20, -8, 20, -8, 20, -5, 0, -5, 0, 0, -20, 0)})
+        pnd.SuperficiScivolamento.MagliaCentri.AggiungiCentro(New G2dPunto(0, 0))
+        pnd.SuperficiScivolamento.MagliaCentri.RaggioIniziale = 5
+        pnd.SuperficiScivolamento.MagliaCentri.IncrementoRaggi = 5
+        pnd.SuperficiScivolamento.MagliaCentri.NumeroPassi = 2
+        pnd.LarghezzaMaxStriscia = 0.05
+        Dim an As GeoStabilitaPendioStrisce.DatiAnalisi = pnd.CalcolaFattoriSicurezza(MCalPendioEquLimite.Fellenius)
+        Dim i0, i1 As Integer, f0, f1 As Double
+        Assert.True(an.FsMinMax(MCalPendioEquLimite.Fellenius, i0, f0, i1, f1))
+        Assert.Equal(3 * Math.PI * 20 / (2 * 20 * 5), f0, 2)
+        Assert.Equal(1, an.NumeroSuperfici)
+    End Sub
+
+    <Fact>
     Public Sub PendioAsciuttoIncoerente_TendeAlPendioIndefinito()
         ' Pendio 1:2 (tan beta = 0,5) in sabbia asciutta fi = 30: per superfici superficiali
         ' Fs -> tan fi / tan beta = 1,155 e non scende sotto. Centri lontani sulla normale al pendio.
