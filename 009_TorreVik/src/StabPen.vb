@@ -637,15 +637,16 @@ Module StabPen
                                 End If
                             End If
                             '
+                            Dim nuova As Boolean = RIS_Sp_Ic(ic) < 0 OrElse RIS_Sp_FsCen(ic, RIS_Sp_Ic(ic)) > fsc
                             If RIS_Sp_FsCen(ic, ict) < 0 OrElse RIS_Sp_FsCen(ic, ict) > fsc Then
                                 RIS_Sp_FsCen(ic, ict) = fsc
                             End If
                             ' The critical centre, method and surface are replaced only when
                             ' nothing is stored yet or the stored minimum of the current critical
                             ' centre is strictly greater. On a tie the earlier surface stays. This
-                            ' test reads FsCen after the per-centre update just above, so the two
-                            ' blocks must keep their order.
-                            If RIS_Sp_Ic(ic) < 0 OrElse RIS_Sp_FsCen(ic, RIS_Sp_Ic(ic)) > fsc Then
+                            ' test (nuova) is made before the per-centre update just above, after
+                            ' which a critical current centre would already hold fsc.
+                            If nuova Then
                                 RIS_Sp_Ic(ic) = ict
                                 RIS_Sp_Mc(ic) = mtv(ims1)
                                 ' A surface of n strips has n + 1 boundary points, capped at 500

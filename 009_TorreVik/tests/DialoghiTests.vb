@@ -11,17 +11,17 @@ Imports Xunit
 Public Class DialoghiTests
 
     ''' <summary>
-    ''' Il metodo scelto (1 Fellenius, 2 Bishop) nel dialogo della stabilita' globale; con maglia, prima
-    ''' crea una maglia di 3 x 3 centri con i raggi proposti.
+    ''' Il metodo scelto (0 entrambi, 1 Fellenius, 2 Bishop) nel dialogo della stabilita' globale; con
+    ''' maglia, prima crea una maglia di n x n centri con i raggi proposti.
     ''' </summary>
-    Private Shared Sub ImpostaStabilita(ByVal metodo As Integer, ByVal maglia As Boolean)
+    Private Shared Sub ImpostaStabilita(ByVal metodo As Integer, ByVal maglia As Boolean, Optional ByVal n As String = "3")
         Using p As New Principale, f As New StabPendio
             f.FormPrincipale = p
             f.Show()
             If maglia Then
                 f.rb_num.Checked = True
-                f.c_gen_numX.Text = "3"
-                f.c_gen_numZ.Text = "3"
+                f.c_gen_numX.Text = n
+                f.c_gen_numZ.Text = n
                 f.bt_crea.PerformClick()
                 f.bt_proponi.PerformClick()
             End If
@@ -64,6 +64,24 @@ Public Class DialoghiTests
         Assert.Equal(MCalPendioEquLimite.Bishop, RIS_Sp_Mc(0))
         Assert.Equal(FsMinimo(0, MCalPendioEquLimite.Bishop), RIS_Sp_FsCen(0, RIS_Sp_Ic(0)), 9)
         Assert.NotEqual(fel, RIS_Sp_FsCen(0, RIS_Sp_Ic(0)))
+        ' lavoro nuovo con la maglia proposta (5 x 5 centri, 4 raggi da 579.78), i due metodi e i casi
+        ' automatici di Avvio analisi: nel riassunto il caso GEO (tan fi / 1.25, fattore / 1.1) vale
+        ' 1.20 / 1.1 = 1.09, Fellenius a mano del cerchio di centro (-200; 150) e raggio 579.78 nel
+        ' terreno del modello (i cerchi che ne escono sotto non contano); quel cerchio e' il critico
+        Avvio()
+        ImpostaStabilita(0, True, "5")
+        ImpostaCasiDefault()
+        Calcola()
+        Dim ig As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLU_GEO)
+        Dim fs As Double
+        RisultatiPerCaso(TipoVerificaMuro.GeoStabilitaGlobale, ig, -1, fs)
+        Assert.Equal(1.09, fs, 0.02)
+        Assert.Equal(-200.0, STB1_Ctr_x(RIS_Sp_Ic(ig)))
+        Assert.Equal(150.0, STB1_Ctr_z(RIS_Sp_Ic(ig)))
+        Assert.Equal(MCalPendioEquLimite.Fellenius, RIS_Sp_Mc(ig))
+        For Each k As Integer In {0, RIS_Sp_spnpt(ig) - 1}
+            Assert.Equal(579.78, Math.Sqrt((RIS_Sp_spcx(ig, k) + 200) ^ 2 + (RIS_Sp_spcz(ig, k) - 150) ^ 2), 2)
+        Next
     End Sub
 
     ''' <summary>
