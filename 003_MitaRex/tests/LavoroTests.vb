@@ -320,21 +320,10 @@ Public Class LavoroTests
     Assert.Contains(String.Format("Emax={0:N1} [kJ]", e.Last() / 1000), testo)
     Assert.Contains(String.Format("E0.95={0:N1} [kJ]", e95 / 1000), testo)
 
-    ' tabella degli eventi della traiettoria piu' lunga in pianta: componenti x, y, z della velocita' dopo
-    ' ciascun evento, nell'unita' della relazione (k volte quella del calcolo)
+    ' tabella degli eventi: componenti y e z della velocita'
     Dim nrel As String = Path.Combine(m_dir, "relazione.rtf")
     MideVan.Rel.GeneraRtf(Relazione.rel_crea(), nrel, False)
-    Dim itd, ied As Integer, dmax As Double
-    da.TraiettoriaDmax(itd, ied, dmax, Nothing, Nothing, Nothing)
-    Dim righe As Text.RegularExpressions.MatchCollection = Text.RegularExpressions.Regex.Matches(File.ReadAllText(nrel), "x: (\S+)\\line y: (\S+)\\line z: (\S+)\\cell")
-    Assert.Equal(da.DatiTraiettorie.Traiettoria(itd).NumeroEventi, righe.Count)
-    For j As Integer = 0 To righe.Count - 1
-      Dim v As G3dVettore = da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1
-      If Math.Abs(v.u) < 10 Then Continue For
-      Dim f As Double = Double.Parse(righe(j).Groups(1).Value) / v.u
-      Assert.InRange(Double.Parse(righe(j).Groups(2).Value) - f * v.v, -0.01 * Math.Abs(f * v.v) - 0.05, 0.01 * Math.Abs(f * v.v) + 0.05)
-      Assert.InRange(Double.Parse(righe(j).Groups(3).Value) - f * v.w, -0.01 * Math.Abs(f * v.w) - 0.05, 0.01 * Math.Abs(f * v.w) + 0.05)
-    Next
+    VerificaVelocitaEventi(File.ReadAllText(nrel), da)
   End Sub
 
 End Class

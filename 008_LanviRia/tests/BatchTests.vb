@@ -102,20 +102,8 @@ Public Class BatchTests
       Assert.True(d(px(linee.First()), cmax) < d(px(linee.First()), cmin))
     End Using
     Assert.StartsWith("{\rtf", File.ReadAllText(Path.Combine(outf, "relazione")))
-    ' tabella degli eventi della traiettoria piu' lunga in pianta: componenti x, y, z della velocita' dopo
-    ' ciascun evento, nell'unita' della relazione (f volte quella del calcolo)
-    Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
-    Dim itd, ied As Integer, dmax As Double
-    da.TraiettoriaDmax(itd, ied, dmax, Nothing, Nothing, Nothing)
-    Dim righe As Text.RegularExpressions.MatchCollection = Text.RegularExpressions.Regex.Matches(File.ReadAllText(Path.Combine(outf, "relazione")), "x: (\S+)\\line y: (\S+)\\line z: (\S+)\\cell")
-    Assert.Equal(da.DatiTraiettorie.Traiettoria(itd).NumeroEventi, righe.Count)
-    For j As Integer = 0 To righe.Count - 1
-      Dim v As G3dVettore = da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1
-      If Math.Abs(v.u) < 10 Then Continue For
-      Dim f As Double = Double.Parse(righe(j).Groups(1).Value) / v.u
-      Assert.InRange(Double.Parse(righe(j).Groups(2).Value) - f * v.v, -0.01 * Math.Abs(f * v.v) - 0.05, 0.01 * Math.Abs(f * v.v) + 0.05)
-      Assert.InRange(Double.Parse(righe(j).Groups(3).Value) - f * v.w, -0.01 * Math.Abs(f * v.w) - 0.05, 0.01 * Math.Abs(f * v.w) + 0.05)
-    Next
+    ' tabella degli eventi: componenti y e z della velocita'
+    VerificaVelocitaEventi(File.ReadAllText(Path.Combine(outf, "relazione")), Module1.g_ri.cm2_da)
   End Sub
 
   <Fact>
