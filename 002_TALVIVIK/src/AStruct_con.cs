@@ -602,12 +602,13 @@ namespace TALVIVIK
 				for(i=0;i<3;i++) dir[i] = this.perzloc[i];
 			else
 			{
-				for(i=0;i<3;i++) dir[i] = this.perzloc[i]-sysloc[0][i];
+				for(i=0;i<2;i++) dir[i] = this.perzloc[i]-sysloc[0][i];
 				MyGeomUtil.Normalizza(ref dir);
 			}
-			// When the shell normal points against perzloc, local y and z are both negated, which
-			// keeps the frame right-handed and leaves local x unchanged.
-			if(MyGeomUtil.ProdScal(sysloc[3],perzloc) < 0)//puntano a sud
+			// When the shell normal points against dir (in centre mode the plan direction toward the
+			// centroid), local y and z are both negated, which keeps the frame right-handed and leaves
+			// local x unchanged.
+			if(MyGeomUtil.ProdScal(sysloc[3],dir) < 0)//puntano a sud
 			{
 				for(i=0;i<3;i++) 
 				{
