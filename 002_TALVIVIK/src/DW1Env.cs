@@ -112,17 +112,20 @@ namespace TALVIVIK
                 // default.
                 for (int i = 0; i < 2; i++) // 2 palette di colori!
                 {
-                    // ReadLine returns null at end of file, so a short file throws here instead of
-                    // returning false.
-                    st = tr.ReadLine().Trim();
-                    if (!st.Contains("PALETTE"))
+                    // ReadLine returns null at end of file, so a short file returns false.
+                    st = tr.ReadLine()?.Trim();
+                    if (st == null || !st.Contains("PALETTE"))
                     {
                         return false;
                     }
 
                     for (int j = 0; j < 19; j++)
                     {
-                        st = tr.ReadLine().Trim();
+                        st = tr.ReadLine()?.Trim();
+                        if (st == null)
+                        {
+                            return false;
+                        }
                         C3Palette[i][j] = MyUtil.GetColorFromOldString(st);
                     }
                 }
