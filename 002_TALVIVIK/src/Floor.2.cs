@@ -246,9 +246,8 @@ namespace TALVIVIK
        double prod;
 
        prod = MyGeomUtil.ProdScal(versa, dirtravet);
-       // A beam along dirtravet is rejected; only the +1 side is tested, so a beam pointing the
-       // opposite way passes.
-       if(Math.Abs(prod-1.0) < 0.01)
+       // A beam along dirtravet is rejected, whichever way its end nodes are ordered.
+       if(Math.Abs(Math.Abs(prod)-1.0) < 0.01)
            return false;
 
 
