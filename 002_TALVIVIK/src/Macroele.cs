@@ -113,7 +113,7 @@ namespace TALVIVIK
                     {
                         do
                         {
-                            linea = file.ReadLine().Trim();
+                            linea = (file.ReadLine() ?? "").Trim();
                             if (linea.Contains("[ID_Elemento")&& !linea.Contains("Non_Presente"))   //attenzione in genere la prima riga è Non_Presente
                             {
                                 MyStringUtil.DecodeInts(linea, ref idreal);
@@ -137,7 +137,7 @@ namespace TALVIVIK
                                 // A release tag without a closing bracket makes IndexOf return -1,
                                 // and Substring then throws.
                                 string quiquo = estratto.Substring(0, estratto.IndexOf(']'));
-                                double relea = double.Parse(quiquo);
+                                double relea = double.Parse(quiquo, System.Globalization.CultureInfo.InvariantCulture);
                                 // Below release 17 the file stays unlinked: 16.5 stops reading,
                                 // 18.2 goes on, since continue jumps to the end-of-stream test.
                                 if (relea < 17.0) //devo uscire da do

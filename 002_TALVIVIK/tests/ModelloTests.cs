@@ -69,4 +69,30 @@ public class ModelloTests
 		}
 		finally { Directory.Delete(dir, true); }
 	}
+
+	[Fact]
+	public void FileEsecutiviCollegatiDaRelease17()
+	{
+		// An empty beam file is passed over; a pillar file of release 16.5 stays unlinked under a
+		// comma-decimal culture, one of release 18 is linked.
+		System.Globalization.CultureInfo cultura = System.Threading.Thread.CurrentThread.CurrentCulture;
+		string dir = Path.Combine(Path.GetTempPath(), "talvivik_ese_" + Guid.NewGuid().ToString("N"));
+		Directory.CreateDirectory(dir);
+		try
+		{
+			System.Threading.Thread.CurrentThread.CurrentCulture = new System.Globalization.CultureInfo("it-IT");
+			File.WriteAllText(Path.Combine(dir, "t1.trc"), "");
+			File.WriteAllText(Path.Combine(dir, "p1.pls"), "DOLMENWIN [ReleaseDolmen=16.5] [ReleaseQuestoFile=0]\n[ID_Elemento=1]\n");
+			File.WriteAllText(Path.Combine(dir, "p2.pls"), "DOLMENWIN [ReleaseDolmen=18] [ReleaseQuestoFile=0]\n[ID_Elemento=2]\n");
+			Elecont1D[] pilastri = { new Elecont1D(tipelco.pilastro, 1, "P1", new int[0]), new Elecont1D(tipelco.pilastro, 2, "P2", new int[0]) };
+			Macroele.BrowseForEsec(pilastri, new Macrogusci[0], dir);
+			Assert.Null(pilastri[0].FileEse);
+			Assert.Equal(Path.Combine(dir, "p2.pls"), pilastri[1].FileEse);
+		}
+		finally
+		{
+			System.Threading.Thread.CurrentThread.CurrentCulture = cultura;
+			Directory.Delete(dir, true);
+		}
+	}
 }
