@@ -52,6 +52,7 @@ namespace TALVIVIK
 
 					line = myReader.ReadLine();
 					ns = Int16.Parse(line);
+					nschede = ns;
 					for( ii = 0; ii < ns; ii++ ) {
 						line = myReader.ReadLine();
 					MyStringUtil.DecodeDoubles(line, ref ang);
