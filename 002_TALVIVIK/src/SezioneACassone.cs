@@ -63,7 +63,7 @@ namespace TALVIVIK
             yyy[10] = yyy[0];
             inerzi(11, xxx, yyy, ref area[0], ref xg, ref yg, ref inerzia[2], ref inerzia[1]);
 
-            area[0] = Altezza * (spe2 + spe4);
+            area[1] = Altezza * (spe2 + spe4);
             area[2] = Base * (spe1 + spe3);
             // Full-width top and bottom walls plus the two side walls between them. With Base 30,
             // Altezza 50 and every wall 2, that is 30*4 + 46*4 = 304, the same as 1500 - 26*46.
