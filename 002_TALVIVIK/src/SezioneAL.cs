@@ -46,8 +46,8 @@ namespace TALVIVIK
             // The point sequence goes outer rectangle, then the rectangle to the right of the
             // vertical leg above the bottom leg, then back to the start; inerzi receives this as
             // the polygon for the inertia values.
-            vx[4] = vx[1];
-            vy[4] = vy[1];
+            vx[4] = vx[0];
+            vy[4] = vy[0];
             vx[5] = sofsx;
             vy[5] = sofinf - Altezza;
             vx[6] = Base;
@@ -56,8 +56,8 @@ namespace TALVIVIK
             vy[7] = 0;
             vx[8] = sofsx;
             vy[8] = 0;
-            vx[9] = vx[6];
-            vy[9] = vy[6];
+            vx[9] = vx[5];
+            vy[9] = vy[5];
             vx[10] = vx[0];
             vy[10] = vy[0];
 

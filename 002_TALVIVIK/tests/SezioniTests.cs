@@ -1,0 +1,19 @@
+using System;
+using MyUtils;
+using TALVIVIK;
+using Xunit;
+
+public class SezioniTests
+{
+	[Fact]
+	public void InerzieAngolare()
+	{
+		// L 10 x 20: bottom leg 10 x 1, vertical leg 2 x 19 above it; centroid and inertias by
+		// the parallel-axis rule.
+		SezioneAL l = new SezioneAL(0, 10, 20, 1, 2);
+		double yg = (10 * 0.5 + 38 * 10.5) / 48.0, xg = (10 * 5 + 38 * 1) / 48.0;
+		Assert.Equal(48.0, l.area[0], 6);
+		Assert.Equal(10 / 12.0 + 10 * Math.Pow(0.5 - yg, 2) + 2 * Math.Pow(19, 3) / 12.0 + 38 * Math.Pow(10.5 - yg, 2), l.inerzia[2], 6);
+		Assert.Equal(1000 / 12.0 + 10 * Math.Pow(5 - xg, 2) + 19 * 8 / 12.0 + 38 * Math.Pow(1 - xg, 2), l.inerzia[1], 6);
+	}
+}
