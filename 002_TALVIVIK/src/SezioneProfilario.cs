@@ -322,8 +322,8 @@ namespace TALVIVIK
                     }
                     B = Base / 2.0;
                     // Half-side of the inner square. For example, Base = 100 and spe1 = 5 give B =
-                    // 50 and inc1 = 40.
-                    inc1 = B - 2.0 * spe1;
+                    // 50 and inc1 = 45.
+                    inc1 = B - spe1;
 
                     ContornoLocale[0][0][0][1] = B;
                     ContornoLocale[0][0][0][0] = -B;
