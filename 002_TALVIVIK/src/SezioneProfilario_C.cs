@@ -42,7 +42,7 @@ namespace TALVIVIK
             }
 
             hh = Altezza / 2.0;
-            bb = Base  / 2.0;
+            bb = Base;
             hh1 = spe1;
             bb1 = spe2;
             bb2 = spe3;

@@ -16,4 +16,15 @@ public class SezioniTests
 		Assert.Equal(10 / 12.0 + 10 * Math.Pow(0.5 - yg, 2) + 2 * Math.Pow(19, 3) / 12.0 + 38 * Math.Pow(10.5 - yg, 2), l.inerzia[2], 6);
 		Assert.Equal(1000 / 12.0 + 10 * Math.Pow(5 - xg, 2) + 19 * 8 / 12.0 + 38 * Math.Pow(1 - xg, 2), l.inerzia[1], 6);
 	}
+
+	[Fact]
+	public void ContornoCanale()
+	{
+		// Channel 10 high with flanges 5 wide: the outline spans the whole flange width.
+		SezioneProfilario_C u = new SezioneProfilario_C("PFUPN 100", 0, 5, 10, 0.85, 1.55, 0.6, 0.85, 0, 0, 0, 0, 0, 0);
+		double[][][][] c;
+		Assert.True(u.CreaContorno(out c));
+		double[][] est = MyUtil.Estremi(c[0][0]);
+		Assert.Equal(5.0, est[0][1] - est[0][0], 6);
+	}
 }
