@@ -57,7 +57,7 @@ namespace TALVIVIK
             ContornoLocale[0][0][9][0] = 0.0;
 
             ContornoLocale[0][0][8][1] = hh;
-            ContornoLocale[0][0][8][0] = rr;
+            ContornoLocale[0][0][8][0] = tt - rr;
 
             ContornoLocale[0][0][7][1] = hh - rr;
             ContornoLocale[0][0][7][0] = tt;
@@ -155,7 +155,7 @@ namespace TALVIVIK
             ContornoLocale[0][0][9][0] = 0.0;
 
             ContornoLocale[0][0][8][1] = hh;
-            ContornoLocale[0][0][8][0] = ss1;
+            ContornoLocale[0][0][8][0] = tt - ss1;
 
             ContornoLocale[0][0][7][1] = hh - ss1;
             ContornoLocale[0][0][7][0] = tt;
