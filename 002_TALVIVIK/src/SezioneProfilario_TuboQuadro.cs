@@ -35,9 +35,9 @@ namespace TALVIVIK
             }
 
             bb = Base / 2.0;
-            // bb is a half-width, yet two thicknesses are subtracted: Base 100 with spe1 5 gives
-            // an inner half-width of 40, i.e. an inner side of 80.
-            bb1 = bb - 2.0 * spe1;
+            // bb is a half-width, so one thickness is subtracted: Base 100 with spe1 5 gives
+            // an inner half-width of 45, i.e. an inner side of 90.
+            bb1 = bb - spe1;
 
             ContornoLocale[0][0][0][1] = bb;
             ContornoLocale[0][0][0][0] = -bb;

@@ -18,6 +18,16 @@ public class SezioniTests
 	}
 
 	[Fact]
+	public void ContornoTuboQuadro()
+	{
+		// Square tube 10 x 10, wall 0.5: the hole is 9 x 9.
+		SezioneProfilario_TuboQuadro q = new SezioneProfilario_TuboQuadro("PFQ 100x5", 0, 10, 10, 0.5, 0, 0, 0, 0, 0, 0, 0, 0, 0);
+		double[][][][] c;
+		Assert.True(q.CreaContorno(out c));
+		Assert.Equal(81.0, Math.Abs(MyGeomUtil.Area(c[0][1])), 6);
+	}
+
+	[Fact]
 	public void ContornoCanale()
 	{
 		// Channel 10 high with flanges 5 wide: the outline spans the whole flange width.
