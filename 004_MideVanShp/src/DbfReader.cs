@@ -131,7 +131,7 @@ namespace MideVan.Shp
 
                     case DBaseFieldType.Double:
                         DbfDouble dbl = h.Fields[k] as DbfDouble;
-                        record[k] = ReadDoubleRecord(dbl.Width, dbl.Decimals) ?? 0d;
+                        record[k] = ReadDoubleRecord(Convert.ToByte(h.Fields[k].ByteLength), dbl.Decimals) ?? 0d;
                         break;
 
                     case DBaseFieldType.Logical:
