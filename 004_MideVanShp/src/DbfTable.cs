@@ -47,9 +47,9 @@ namespace MideVan.Shp
      val = new object[po.Value.Length];
      for (int i = 0; i < po.Value.Length; i++)
      {
-      val[i] = null;
-      // Only string, int and double values are copied; any other type, including bool, becomes
-      // null in the copy.
+      val[i] = po.Value[i];
+      // String, int and double values are converted; any other value, including bool, is
+      // copied as is.
       if (po.Value[i] is string)
       {
        val[i] = Convert.ToString(po.Value[i]);
