@@ -938,6 +938,10 @@ namespace MideVan.Shp
                         {
                             r[i] = System.Convert.ToDouble(de.Value[i]);
                         }
+                        else
+                        {
+                            r[i] = de.Value[i];
+                        }
                     }
                 }
                 Records.Add(de.Key, r);
@@ -969,7 +973,7 @@ namespace MideVan.Shp
         internal object ReadAttribute(int iShape, int iField)
         {
             object[] r = null;
-            if (!Records.TryGetValue(iShape, out r))
+            if (!Records.TryGetValue(iShape, out r) || Object.ReferenceEquals(r, null))
             {
                 return null;
             }
