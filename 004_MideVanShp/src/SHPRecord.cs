@@ -1046,13 +1046,13 @@ namespace MideVan.Shp
             }
         }
         /// <summary>
-        /// Adds 4, 36 and 4, then 16 per XY pair, 16 for the M range, then 8 per measure. Two
-        /// points give 4 + 36 + 4 + 32 + 16 + 16 = 108. A null Points leaves 60.
+        /// Adds 4, 32 and 4, then 16 per XY pair, 16 for the M range, then 8 per measure. Two
+        /// points give 4 + 32 + 4 + 32 + 16 + 16 = 104. A null Points leaves 56.
         /// </summary>
         internal override int GetLengthInBytes()
         {
             int returnValue = ByteLength;
-            returnValue += 36;
+            returnValue += SHPBoundingBox.ByteLength;
             returnValue += 4;
             if (!ReferenceEquals(this.Points, null))
             {
@@ -1421,13 +1421,13 @@ namespace MideVan.Shp
             }
         }
         /// <summary>
-        /// Adds 4, 36 and 4, then 16 per XY pair, then a 16-byte range plus 8 per value, twice, for
-        /// Z and M. Two points give 4 + 36 + 4 + 32 + 16 + 16 + 16 + 16 = 140.
+        /// Adds 4, 32 and 4, then 16 per XY pair, then a 16-byte range plus 8 per value, twice, for
+        /// Z and M. Two points give 4 + 32 + 4 + 32 + 16 + 16 + 16 + 16 = 136.
         /// </summary>
         internal override int GetLengthInBytes()
         {
             int returnValue = ByteLength;
-            returnValue += 36;
+            returnValue += SHPBoundingBox.ByteLength;
             returnValue += 4;
             if (!ReferenceEquals(this.Points, null))
             {
