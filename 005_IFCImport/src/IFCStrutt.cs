@@ -770,7 +770,7 @@ namespace IFCImport
 			string nomenew = DW1Data.pathlav + @"\sezio_ut" ;
 			if (File.Exists(nomeold)) File.Delete(nomeold);
 			// The existing library is moved to the .tmp file and copied back line by line. If
-			// sezio_ut does not exist beforehand, the reader at 715 has no file to open.
+			// sezio_ut does not exist beforehand, the reader at 715 reads an empty stream.
 			if (File.Exists(nomenew)) { File.Copy(nomenew, nomeold) ; File.Delete(nomenew); }
 			string prova;
 			StreamWriter nuov = File.CreateText(nomenew);
@@ -779,7 +779,7 @@ namespace IFCImport
 				// The header holds the new total section count, which replaces the old count line
 				// read and dropped at 718.
 				nuov.WriteLine(DW1Data.SezUtenteLoc.Count.ToString());
-				StreamReader origin = new StreamReader(nomeold);
+				StreamReader origin = File.Exists(nomeold) ? new StreamReader(nomeold) : new StreamReader(Stream.Null);
 				try 
 				{
 					prova = origin.ReadLine();

@@ -49,7 +49,7 @@ ENDSEC;
 END-ISO-10303-21;
 ";
 
-	static string Traduci(Action<ImportForm> scelta, string modello = Modello)
+	static string Traduci(Action<ImportForm> scelta, string modello = Modello, bool sezioUt = true)
 	{
 		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
 		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
@@ -59,7 +59,7 @@ END-ISO-10303-21;
 			string ifc = Path.Combine(dir, "prova.ifc");
 			File.WriteAllText(ifc, modello);
 			// The job folder's user-section library, empty; named as the program names it.
-			File.WriteAllText(dir + "\\sezio_ut", "0\n");
+			if (sezioUt) File.WriteAllText(dir + "\\sezio_ut", "0\n");
 			using (ImportForm f = new ImportForm())
 			{
 				Assert.True(f.LeggiIfc(ifc));
@@ -140,5 +140,15 @@ END-ISO-10303-21;
 		Assert.Equal(new[] { "0   0   300", "400   0   300" }, new[] { r[2], r[3] });
 		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
 		Assert.Equal("1", r[il].Split(' ')[0]);
+	}
+
+	[Fact]
+	public void CartellaSenzaSezioUt()
+	{
+		// A job folder without the user-section library: it is made with the two new sections.
+		string[] r = Traduci(f => { }, Modello, false).Replace("\r", "").Split('\n');
+		Assert.Equal(new[] { "0   0   0", "0   0   300", "400   0   300" }, new[] { r[2], r[3], r[4] });
+		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+		Assert.Equal("2", r[il].Split(' ')[0]);
 	}
 }
