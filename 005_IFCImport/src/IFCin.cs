@@ -2,6 +2,7 @@ using System;
 using System.Collections;
 using System.Windows.Forms;
 using System.IO;
+using System.Globalization;
 using MyUtils;
 using TALVIVIK;
 
@@ -147,7 +148,7 @@ namespace IFCImport
             while (!Line.EndsWith(");"))
             {
                 nolinea = sr.ReadLine();
-                nolinea.Trim();
+                nolinea = nolinea.Trim();
                 Line = Line + nolinea;
             }
             linOID = LineOID(Line);
@@ -204,7 +205,7 @@ namespace IFCImport
                                 }
                                 else if (campitem[ifcvalues.Count] == campo.vettvalore)
                                 {
-                                    double val = double.Parse(valoritmp[j]);
+                                    double val = double.Parse(valoritmp[j], CultureInfo.InvariantCulture);
                                     tmpvettval.Add(val);
                                 }
                             }
@@ -248,7 +249,7 @@ namespace IFCImport
                     {
                         sotto = MyStringUtil.CloseLeft(",", parole[i]);
                         sopra = MyStringUtil.ShiftAfter(",", parole[i]);
-                        double val = double.Parse(sotto);
+                        double val = double.Parse(sotto, CultureInfo.InvariantCulture);
                         ifcvalues.Add(val);
                     }
                     else
@@ -340,6 +341,9 @@ namespace IFCImport
         void Clear()
         {
             IfcStructElements.Clear();
+            IfcMeasUnits.Clear();
+            IfcDimExps.Clear();
+            IfcConvBaseUnits.Clear();
             IfcMaterials.Clear();
             IfcPnts.Clear();
             IfcPolylines.Clear();
@@ -2032,6 +2036,8 @@ namespace IFCImport
                                             if (shapy.TipoSolido() == tiposolido.MappedRepresentation)
                                             {
                                                 MappedSolid SSS = ExpandMappedSolid(elestruct, shapy.DescriShape(spar), lenmolt, anglemolt);
+                                                if (SSS == null)
+                                                    continue;
                                                 if (SSS.solido is SweptSolid)
                                                 {
                                                     if (construct.SweptSolidToDolbeam((SweptSolid)SSS.solido, TrasfRule, SSS.rifloc, SSS.cartrasf, ref asteno))
