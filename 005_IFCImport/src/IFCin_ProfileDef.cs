@@ -463,8 +463,8 @@ namespace IFCImport
         public override Sezione StandardDolmenSez(double moltl, double moltan, int pmat)
         {
             Sezione mysez = null;
-            // Only the two radii are tested. flangethickness is passed for both flanges.
-            if (filletradius * moltl < tollraggio && edgeradius * moltl < tollraggio)
+            // The two radii and the flange slope are tested. flangethickness is passed for both flanges.
+            if (filletradius * moltl < tollraggio && edgeradius * moltl < tollraggio && Math.Abs(flangeslope * moltan) < tollslope)
                 mysez = new SezioneAC (pmat, Base(moltl), Altezza(moltl), moltl * flangethickness,
                     moltl * flangethickness, moltl * webthickness);
             return mysez;
@@ -491,15 +491,15 @@ namespace IFCImport
             }
             else {
                 p2 = new double[3] { bf - e, depth2, e }; puntiprof.Add(p2);
-                p3 = new double[3] { bf, depth2 - e, e };  puntiprof.Add(p3);
+                p3 = new double[3] { bf, depth2 - e, 0 };  puntiprof.Add(p3);
                 double[] c1 = new double[3]; double[] c2 = new double[3];
                 // If the fillet cannot be built, the whole outline is abandoned.
                 if (!MyGeomUtil.Raccorda(e, bf, depth2 - e, bf,
                     depth2 - tf + bf * Math.Tan(slope), 0, depth2 - tf, ref c1, ref c2)) 
                     return false;
-                // Tags c2 as the start of the edge arc. c1 is not used.
-                c2[2] = e;
-                puntiprof.Add(c2);
+                // Tags c1 as the start of the edge arc, which ends at c2.
+                c1[2] = e;
+                puntiprof.Add(c1); puntiprof.Add(c2);
             }
             
             //p4 flange all'estradosso del flangia:
@@ -522,13 +522,13 @@ namespace IFCImport
                 conto[0][i] = (double[]) puntiprof[i];
             }
             // Mirrors the first half across the x axis in reverse order, so the loop keeps its
-            // direction. Radius tags are copied unchanged. For example, with 4 vertices in the
+            // direction. Each radius tag moves to the vertex where the mirrored arc starts. For example, with 4 vertices in the
             // first half, vertex 4 mirrors vertex 3 and vertex 7 mirrors vertex 0.
             for (j = 0; j < numvertprimaparte; j++) { //parte speculare a quella precedente 
                 conto[0][numvertprimaparte + j] = new double[3];
                 conto[0][numvertprimaparte + j][0] = conto[0][numvertprimaparte - j - 1][0];
                 conto[0][numvertprimaparte + j][1] = - conto[0][numvertprimaparte - j - 1][1];
-                conto[0][numvertprimaparte + j][2] = conto[0][numvertprimaparte - j - 1][2];
+                conto[0][numvertprimaparte + j][2] = (j < numvertprimaparte - 1) ? conto[0][numvertprimaparte - j - 2][2] : 0;
             }
             return true;
         }
@@ -663,13 +663,13 @@ namespace IFCImport
             for (i = 0; i < numvertprimaparte; i++) {
                 conto[0][i] = (double[]) puntiprof[i];
             }
-            // Mirrors the first half across the y axis in reverse order, copying radius tags
-            // unchanged.
+            // Mirrors the first half across the y axis in reverse order, moving each radius tag
+            // to the vertex where the mirrored arc starts.
             for (j = 0; j < numvertprimaparte; j++) { //parte speculare a quella precedente 
                 conto[0][numvertprimaparte + j] = new double[3];
                 conto[0][numvertprimaparte + j][0] = -conto[0][numvertprimaparte - j - 1][0];
                 conto[0][numvertprimaparte + j][1] = conto[0][numvertprimaparte - j - 1][1];
-                conto[0][numvertprimaparte + j][2] = conto[0][numvertprimaparte - j - 1][2];
+                conto[0][numvertprimaparte + j][2] = (j < numvertprimaparte - 1) ? conto[0][numvertprimaparte - j - 2][2] : 0;
             }
             return true;
         }
