@@ -1,5 +1,6 @@
 using System;
 using System.Collections;
+using System.Globalization;
 using System.Linq;
 
 using System.IO;
@@ -183,9 +184,9 @@ namespace IFCImport
                
       
             string convert = MyStringUtil.CloseLeft("),", contenuto);
-            // double.Parse reads with the thread's current culture, so the decimal separator in
-            // the file must match it. Text it cannot read throws FormatException.
-            double pics = double.Parse(convert);
+            // double.Parse reads with the invariant culture, so the decimal separator in
+            // the file is a dot. Text it cannot read throws FormatException.
+            double pics = double.Parse(convert, CultureInfo.InvariantCulture);
             /// #33 = IFCMEASUREWITHUNIT(IFCLENGTHMEASURE(25.4E-003), #14);
             //#14 - #34 = IFCCONVERSIONBASEDUNIT(#32, .LENGTHUNIT.
             string nexpos = MyStringUtil.ShiftAfter("),#",contenuto);
@@ -1799,7 +1800,7 @@ namespace IFCImport
 
 
             convert = MyStringUtil.CloseLeft(")),", nuovaprossima);
-            double parint = double.Parse(convert);
+            double parint = double.Parse(convert, CultureInfo.InvariantCulture);
 
 
             // nuovaprossima starts after the first value, so this search finds the second one. A
@@ -1815,7 +1816,7 @@ namespace IFCImport
 
       
             convert = MyStringUtil.CloseLeft(")),", prossimastringa);
-            double parfin = double.Parse(convert);
+            double parfin = double.Parse(convert, CultureInfo.InvariantCulture);
 
 
             bool vers = false;
