@@ -43,9 +43,9 @@ namespace IFCImport
 				
 			string valstr = MyStringUtil.CloseLeft("),", restoline);
 			
-			// Double.Parse follows the current culture's decimal separator and throws on text it
+			// Double.Parse uses the invariant culture's dot decimal separator and throws on text it
 			// cannot read.
-			double valu = System.Double.Parse(valstr);
+			double valu = System.Double.Parse(valstr, System.Globalization.CultureInfo.InvariantCulture);
 			
 			string restolinea = MyStringUtil.ShiftAfter("),", restoline);
 			string restolinea1 = MyStringUtil.ShiftAfter("#",restolinea);
