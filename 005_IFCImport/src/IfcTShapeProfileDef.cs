@@ -70,8 +70,8 @@ namespace IFCImport
 			double thweb=moltan*webslope;
 			double thflange=moltan*flangeslope;
 			double r1=flangeedgeradius;
-			double r2=webedgeradius;
-			double r3=filletradius;
+			double r2=filletradius;
+			double r3=webedgeradius;
 			double[] p1,p2,p3,p4,p5,p6,p7,p8,p9,p10,p11, p12,p13;
 			p1=new double[3]{h,b,0};
 			pout.Add(p1);
