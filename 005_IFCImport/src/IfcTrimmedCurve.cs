@@ -2,6 +2,7 @@ using System;
 using System.IO;
 using MyUtils;
 using System.Collections;
+using System.Globalization;
 
 namespace IFCImport
 {
@@ -55,11 +56,11 @@ namespace IFCImport
                 iris = MyStringUtil.CloseLeft(")),", dalladx);
                 // The first value is cut at the first ")),". The second is searched only in the
                 // text after it, so ta is always the first value in the line.
-                double ta = double.Parse(iris);
+                double ta = double.Parse(iris, CultureInfo.InvariantCulture);
                 if (!dalladx.Contains("IFCPARAMETERVALUE")) return null;
                 string dalladx2 = MyStringUtil.ShiftAfter("IFCPARAMETERVALUE(", dalladx);
                 iris = MyStringUtil.CloseLeft(")),", dalladx2);
-                double tb = double.Parse(iris);
+                double tb = double.Parse(iris, CultureInfo.InvariantCulture);
                 myR = new IfcTrimmedCurve (myOID, rifOID, ta, tb, cclock);
             }
             else if (inpline.Contains("CARTESIAN")) {
