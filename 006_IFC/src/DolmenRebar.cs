@@ -1161,9 +1161,14 @@ namespace IFC
 					{
 						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
 
+						if (StaStart)
+						{
+							staffe = new BeamStirrupAssembly(iasta, d0, d1, d2, d4, d3); 
+							campistaffe.Add(staffe);
+						}
 						i = 0;
-						// StaStart marks an open stirrup block, so the first unmatched line that
-						// follows stores the last field.
+						// StaStart marks an open stirrup block: its last field is stored by the
+						// next block header, the stirrup type count or the first unmatched line.
 						StaStart = true;
 						iasta = Int16.Parse(tokens[2]);
 					}
@@ -1200,6 +1205,12 @@ namespace IFC
 						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
 						// d4 is reset here. Within the stirrup keys it is reused as the type
 						// index.
+						if (StaStart)
+						{
+							StaStart = false;
+							staffe = new BeamStirrupAssembly(iasta, d0, d1, d2, d4, d3); 
+							campistaffe.Add(staffe);
+						}
 						pezsez = new double[(int)Int16.Parse(tokens[0])][][][];
 						d4 = 0;
 					}

@@ -11,6 +11,46 @@ using Xunit;
 
 public class EsportaTests
 {
+	// A continuous beam of two 4 m spans read from its reinforcement file: the stirrup blocks of
+	// the spans follow each other, and the stirrup types follow the last field. Each span keeps
+	// its field of type 0.
+	[Fact]
+	public void StaffeDiOgniCampataLetteDalFileTrave()
+	{
+		InCartella(dir =>
+		{
+			Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+			Strutt3d strutt = new Strutt3d(dir);
+			strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 }, new double[] { 800, 0, 300 } };
+			strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0), new Nodo(2, 0, 0, 3, 0) };
+			int sez = strutt.tipsez.Create(new SezioneRettangolare(strutt.tipmat.Create(new Materiale("C25/30", "calcestruzzo", 314000, 0.2, 130000, 1.0e-5, 0.0025)), 30, 50));
+			strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, sez, 0), new Aste(1, 2, 0, 2, sez, 0) };
+			strutt.HookMyWorld();
+			Elecont1D[] trave = { new Elecont1D(tipelco.trave, 1, "T1", new int[] { 1, 2 }) };
+			string trc = Path.Combine(dir, "T1.trc");
+			string[] staffa = { "0 0", "24 0", "24 44", "0 44", "0 0" };
+			File.WriteAllLines(trc, new[] { "2 0 [NumeroAste]", "1 0 0 [nodo3dIni_ast]", "2 0 1 [nodo3dIni_ast]",
+				"400 0 0 [LunghAstaTeo_ast]", "400 0 1 [LunghAstaTeo_ast]", "1 [NroFer]", "16 0 0 [Diametro_fer]",
+				"2 0 0 [NroBar_fer]", "2 0 0 [NroVer_fer]", "0 0 0 0 [Z_fer_ver]", "5 0 0 0 [Y_fer_ver]",
+				"800 0 0 1 [Z_fer_ver]", "5 0 0 1 [Y_fer_ver]" }
+				.Concat(Enumerable.Range(0, 2).SelectMany(a => new[] { "1 0 " + a + " [NroCamStaffe_ast]",
+					(10 + 400 * a) + " 0 " + a + " 0 [ProIniCamStaffe_ast_cst]", (390 + 400 * a) + " 0 " + a + " 0 [ProFinCamStaffe_ast_cst]",
+					"20 0 " + a + " 0 [PassoStaffe_ast_cst]", "8 0 " + a + " 0 [DiametroCamStaffe_ast_cst]", "0 0 " + a + " 0 [PuntTipoStaffa_ast_cst]" }))
+				.Concat(new[] { "2 [NroStaffeTipo]" })
+				.Concat(Enumerable.Range(0, 2).SelectMany(t => new[] { "1 0 " + t + " [NroPezzi_sti]", "5 0 " + t + " 0 [NroVer_sti_pez]" }
+					.Concat(Enumerable.Range(0, 5).SelectMany(v => new[] { staffa[v].Split(' ')[0] + " 0 " + t + " 0 " + v + " [Z_sti_pez_ver]",
+						staffa[v].Split(' ')[1] + " 0 " + t + " 0 " + v + " [Y_sti_pez_ver]" }))))
+				.Concat(new[] { "[Fine]" }));
+			Assert.True(Macroele.AddEse(1, trc, tipelco.trave, trave));
+			TrcGeometry geometria;
+			TrcLongRebar[] ferri;
+			System.Collections.ArrayList campi;
+			Assert.True(DolmenRebar.ReadBeamRebars(trave[0], strutt.aste, strutt.nodi, out geometria, out ferri, out campi));
+			Assert.Equal(new[] { "0 10 390 0", "1 410 790 0" },
+				campi.Cast<BeamStirrupAssembly>().Select(c => c.Indasta + " " + c.ProIni + " " + c.ProFin + " " + c.Puntip).ToArray());
+		});
+	}
+
 	// One 4 m beam of 30 x 50 at height 3 m, written to prova.ifc in a new folder.
 	static string Scrivi(string dir)
 	{
