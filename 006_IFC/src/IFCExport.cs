@@ -184,7 +184,7 @@ namespace IFC
 		}
 		public double LorCambioArroto(double lunasta,double dia,ref double lor)
 		{
-			lor = Math.Max(lorsomm_cm,(double)(lorsomm_phi*dia));
+			lor = Math.Max(lorcambio_cm,(double)(lorcambio_phi*dia));
 			// The full bar is rounded first, and lor then takes up the extra rounding. For
 			// example, with lunasta=300, lor=50 and cover 3.5: Arroto(346.5)=350, so lor becomes
 			// 53.5.
@@ -452,8 +452,8 @@ namespace IFC
 			for (int i=0;i<lbracci.Count;i++) // determina altezze dei bracci
 			{
 				var vv = (double[])lbracci[i];
-				// Orders each leg so that ysup is the larger y, whatever direction the side was
-				// drawn in.
+				// Orders each leg so that ysup is its upper end, whatever direction the side was
+				// drawn in: y runs down from the top of the section, so that is the smaller y.
 				if (vv[2] > vv[1])
 					bracci[i]=new braccio(vv[0],vv[1],vv[2]);
 				else
