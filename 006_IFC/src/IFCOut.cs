@@ -439,9 +439,14 @@ namespace IFC
         {
             if (StoreyList.Count == 0)
                 return;
-            // This takes the storey last added to the list as the top one. The list is not sorted
+            // This takes the storey with the highest base as the top one. The list is not sorted
             // by height.
             ifcStorey lastst = (ifcStorey)StoreyList[StoreyList.Count - 1];
+            foreach (ifcStorey myst in StoreyList)
+            {
+                if (myst.zinf > lastst.zinf)
+                    lastst = myst;
+            }
             double zmaxst = lastst.zinf;
             int ivar;
             int naste = asta.Length;
@@ -605,6 +610,7 @@ namespace IFC
                 // sections are always accepted.
                 if (Math.Abs(al.SpeInf - al.SpeSx) < Sezione.toll)
                     return true;
+                return false;
             }
             if (sez is SezioneAT)
                 return true;
@@ -614,12 +620,14 @@ namespace IFC
                 if (Math.Abs(adt.SpeAlaSup - adt.SpeAlaInf) < Sezione.toll
                     && Math.Abs(adt.BaseInf - adt.BaseSup) < Sezione.toll)
                     return true;
+                return false;
             }
             if (sez is SezioneACassone)
             {
                 SezioneACassone a = (SezioneACassone)sez;
                 if (a.SpessoriUguali())
                     return true;
+                return false;
             }
             if (sez is SezioneProfilario)
             {
@@ -712,8 +720,8 @@ namespace IFC
                     double speala = 10.0 * a.SpeAlaSup;
                     double spesanima = 10.0 * a.SpeAnima;
                     beamsezOID = OID.WriteLine(sr, "IFCISHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                                + ", " + altezza1.ToString("F1")
-                                + "," + base1.ToString("F1")
+                                + ", " + base1.ToString("F1")
+                                + "," + altezza1.ToString("F1")
                                 + "," + spesanima.ToString("F1")
                                 + "," + speala.ToString("F1") + ", $);");
                 }
@@ -828,7 +836,7 @@ namespace IFC
 
         /// <summary>
         /// Writes the extruded solid of one beam along its local axis. Returns null when the local
-        /// system cannot be built, and callers then pass that null on as a reference.
+        /// system cannot be built.
         /// </summary>
         public OID WriteBeamSwept(System.IO.StreamWriter sr, Aste asta, OID sezOID, bool transparent)
         {
@@ -880,6 +888,8 @@ namespace IFC
             if (beamsezOID != null)
             {
                 OID sweptsol = WriteBeamSwept(sr, asta, beamsezOID, false);
+                if (sweptsol == null)
+                    return null;
                 myshapeOID = OID.WriteLine(sr, "IFCSHAPEREPRESENTATION(#"
                         + GeomContext.ToString() + ", 'Body', 'SweptSolid', (#"
                         + sweptsol.ToString() + "));");
@@ -1127,6 +1137,8 @@ namespace IFC
             // Armatura longitudinale
             for (int ivarm = 0; ivarm < BarOIDs.Length; ivarm++)
             {
+                if (BarOIDs[ivarm] == null)
+                    continue;
                 int indasta = mynuovapil.indasta3D[ivarm];
                 for (int ivark = 0; ivark < BarOIDs[ivarm].Length; ivark++)
                 {
@@ -2288,20 +2300,20 @@ namespace IFC
                         pnt1 = (double[])alp[ivarp];
                         pnt2 = (double[])alp[(ivarp + 1) % alp.Count];
                         bool aggiungi = false;
-                        for (int kvar = 0; kvar < nrip && aggiungi != false; kvar++)
+                        for (int kvar = 0; kvar < nrip && aggiungi == false; kvar++)
                         {
                             if (kvar == ivar)
                                 continue;
-                            for (int kvarj = 0; kvarj < ContoIn[kvar].Length && aggiungi != false; kvarj++)
+                            for (int kvarj = 0; kvarj < ContoIn[kvar].Length && aggiungi == false; kvarj++)
                             {
                                 npunti1 = ContoIn[kvar][kvarj].Length;
-                                for (int ivarq = 0; ivarq < npunti1 && aggiungi != false; ivarq++)
+                                for (int ivarq = 0; ivarq < npunti1 && aggiungi == false; ivarq++)
                                 {
                                     pnt3 = (double[])ContoIn[kvar][kvarj][ivarq].Clone();
-                                    if (MyGeomUtil.PuntoInSegmento(pnt3, pnt1, pnt2, tolldist) == MyUtils.punto_segmento.insegmento)
+                                    if (MyGeomUtil.PuntoInSegmento(pnt1, pnt2, pnt3, tolldist) == MyUtils.punto_segmento.insegmento)
                                     {
                                         alp.Insert(ivarp + 1, pnt3);
-                                        aggiungi = false;
+                                        aggiungi = true;
                                         ivarp--;
                                     }
                                 }
@@ -2352,8 +2364,8 @@ namespace IFC
                 ofshell[ivar] = new double[norg][][][];
                 for (int jvar = 0; jvar < norg; jvar++)
                 {
-                    ofshell[ivar][jvar] = new double[contorno.Length][][];
-                    for (int ivarg = 0; ivarg < contorno.Length; ivarg++)
+                    ofshell[ivar][jvar] = new double[organizzati[jvar].Length][][];
+                    for (int ivarg = 0; ivarg < organizzati[jvar].Length; ivarg++)
                         MyGeomUtil.PiaGloPntVett(organizzati[jvar][ivarg], riferi[ivar], ref ofshell[ivar][jvar][ivarg]);
                 }
             }

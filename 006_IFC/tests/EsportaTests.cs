@@ -178,4 +178,51 @@ public class EsportaTests
 			}
 		});
 	}
+
+	// A 4 m beam of a symmetric double T, 20 wide and 40 deep: the I profile gives width, then depth.
+	[Fact]
+	public void ProfiloADoppioTLarghezzaPoiAltezza()
+	{
+		InCartella(dir =>
+		{
+			Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+			Strutt3d strutt = new Strutt3d(dir);
+			strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
+			strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
+			int mat = strutt.tipmat.Create(new Materiale("S275", "acciaio", 2100000, 0.3, 807000, 1.2e-5, 0.00785));
+			strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneADoppioT(mat, 20, 40, 20, 1.5, 1, 1.5)), 0) };
+			strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
+			strutt.HookMyWorld();
+			IFCOut uscita = new IFCOut(dir, dir, strutt);
+			uscita.SetIfcEnvVars(false, false, false);
+			Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
+			string profilo = File.ReadAllLines(Path.Combine(dir, "prova.ifc")).Single(l => l.Contains("=IFCISHAPEPROFILEDEF"));
+			Assert.EndsWith(",200.0,400.0,10.0,15.0,$);", profilo.Replace(" ", ""));
+		});
+	}
+
+	// A continuous beam of one 4 m member with an unequal-leg L, 10 x 15, legs 1 and 1.2 thick: no
+	// parametric profile fits it, so the element is written as a faceted solid.
+	[Fact]
+	public void TraveContinuaConLDisugualeScrittaComeSolidoAFacce()
+	{
+		InCartella(dir =>
+		{
+			Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+			Strutt3d strutt = new Strutt3d(dir);
+			strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
+			strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
+			int mat = strutt.tipmat.Create(new Materiale("S275", "acciaio", 2100000, 0.3, 807000, 1.2e-5, 0.00785));
+			strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneAL(mat, 10, 15, 1, 1.2)), 0) };
+			strutt.elecont = new Elecont1D[] { new Elecont1D(tipelco.trave, 1, "T1", new int[] { 1 }) };
+			strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
+			strutt.HookMyWorld();
+			IFCOut uscita = new IFCOut(dir, dir, strutt);
+			uscita.SetIfcEnvVars(false, false, false);
+			Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
+			string[] r = File.ReadAllLines(Path.Combine(dir, "prova.ifc"));
+			Assert.Contains("'T1'", r.Single(l => l.Contains("=IFCBEAM")));
+			Assert.Contains(r, l => l.Contains("=IFCSHAPEREPRESENTATION(") && l.Contains("'Brep'"));
+		});
+	}
 }
