@@ -1,4 +1,5 @@
 using System.Collections;
+using System.Globalization;
 using System.IO;
 using System.Windows.Forms;
 using MyUtils;
@@ -68,7 +69,7 @@ namespace IFC
             // Coordinates are multiplied by 10 on output, so a model value of 1.5 is written as
             // 15.0000000.
             sr.WriteLine("#" + oid.ToString() + "=IFCCARTESIANPOINT (("
-                + (10 * pnt[0]).ToString("F7") + ", " + (10 * pnt[1]).ToString("F7") + ", " + (10 * pnt[2]).ToString("F7") + "));");
+                + (10 * pnt[0]).ToString("F7", CultureInfo.InvariantCulture) + ", " + (10 * pnt[1]).ToString("F7", CultureInfo.InvariantCulture) + ", " + (10 * pnt[2]).ToString("F7", CultureInfo.InvariantCulture) + "));");
 
             return oid;
 
@@ -79,7 +80,7 @@ namespace IFC
             OID oid = new OID();
             
             sr.WriteLine("#" + oid.ToString() + "=IFCCARTESIANPOINT (("
-                + (10 * pnt[0]).ToString("F7") +", " +(10 * pnt[1]).ToString("F7") +"));");
+                + (10 * pnt[0]).ToString("F7", CultureInfo.InvariantCulture) +", " +(10 * pnt[1]).ToString("F7", CultureInfo.InvariantCulture) +"));");
 
             return oid;
 
@@ -116,7 +117,7 @@ namespace IFC
             OID oid = new OID();
 
             sr.WriteLine("#" + oid.ToString() + "=IFCCARTESIANPOINT (("
-                + (10 * pnt[0]).ToString("F6") + ", " + (10 * pnt[1]).ToString("F6") + "));");
+                + (10 * pnt[0]).ToString("F6", CultureInfo.InvariantCulture) + ", " + (10 * pnt[1]).ToString("F6", CultureInfo.InvariantCulture) + "));");
 
             Mem2DPt Pm = new Mem2DPt(oid, pnt);
 
@@ -206,15 +207,15 @@ namespace IFC
 
         public static OID WriteDirection(StreamWriter sr, double[] vers)
         {
-            return WriteLine(sr, "IFCDIRECTION ((" + vers[0].ToString("F7")
-            + ", " + vers[1].ToString("F7") + ", " + vers[2].ToString("F7") + "));");
+            return WriteLine(sr, "IFCDIRECTION ((" + vers[0].ToString("F7", CultureInfo.InvariantCulture)
+            + ", " + vers[1].ToString("F7", CultureInfo.InvariantCulture) + ", " + vers[2].ToString("F7", CultureInfo.InvariantCulture) + "));");
         }
 
         public static OID WriteClosedProfile(StreamWriter sr, string descrisez, double[][] pnt2D)
         {
             OID oidpolyline = Write2DPolyline(sr, pnt2D);
 
-            return WriteLine(sr, "IFCARBITRARYCLOSEDPROFILEDEF(.AREA., '" + descrisez + "', #"
+            return WriteLine(sr, "IFCARBITRARYCLOSEDPROFILEDEF(.AREA., '" + descrisez.Replace("'", "''") + "', #"
             + oidpolyline.ToString() + ");");
         }
 
@@ -242,7 +243,7 @@ namespace IFC
                 oidPolyln[j] = Write2DPolyline(sr, pnt2D[j]);
             }
 
-            oidProfVoids = IniLine(sr, "IFCARBITRARYPROFILEDEFWITHVOIDS(.AREA., '" + descrisez
+            oidProfVoids = IniLine(sr, "IFCARBITRARYPROFILEDEFWITHVOIDS(.AREA., '" + descrisez.Replace("'", "''")
                         + "', #" + oidPolyln[0].ToString() + ", ( #" + oidPolyln[1].ToString());
 
             for (int i = 2; i < pnt2D.Length; i++)
@@ -315,9 +316,9 @@ namespace IFC
 
 
         /// <summary>
-        /// rifloc[0] is the origin, rifloc[3] is written as the X reference direction, and
-        /// rifloc[1] is written as the Z axis. The axis argument comes before the reference
-        /// direction in the emitted order.
+        /// rifloc is a frame: origin, then the x, y and z axes. rifloc[3] (held in oidX) is
+        /// written as the Z axis and rifloc[1] (held in oidZ) as the X reference direction, so
+        /// local coordinates map to global as in MyGeomUtil.Locglo.
         /// </summary>
         public static OID RifLoc(StreamWriter sr, double[][] rifloc)
         {
@@ -347,9 +348,9 @@ namespace IFC
             for (int i = 0; i < numRGB; i++)
             {
                 RGBOID = WriteLine(sr, "IFCCOLOURRGB($,"
-                            + RGBval[i][0].ToString("F6") + " , "
-                            + RGBval[i][1].ToString("F6") + " , "
-                            + RGBval[i][2].ToString("F6") + ");");
+                            + RGBval[i][0].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + RGBval[i][1].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + RGBval[i][2].ToString("F6", CultureInfo.InvariantCulture) + ");");
 
                 SRrendOID = WriteLine(sr, "IFCSURFACESTYLERENDERING(#"
                     + RGBOID.ToString() + ",$,IFCNORMALISEDRATIOMEASURE(0.97),$,$,$,IFCNORMALISEDRATIOMEASURE(1.),$,.NOTDEFINED.);");
@@ -364,9 +365,9 @@ namespace IFC
             for (int i = 0; i < numRGB; i++)
             {
                 RGBOID = WriteLine(sr, "IFCCOLOURRGB($,"
-                            + RGBval[i][0].ToString("F6") + " , "
-                            + RGBval[i][1].ToString("F6") + " , "
-                            + RGBval[i][2].ToString("F6") + ");");
+                            + RGBval[i][0].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + RGBval[i][1].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + RGBval[i][2].ToString("F6", CultureInfo.InvariantCulture) + ");");
 
                 // The second field, 0.6, is the transparency value of the rendering, which makes
                 // this the transparent variant.
@@ -383,9 +384,9 @@ namespace IFC
             double[] steelcol = {0.3765,0.5059,0.6745};
 
             RGBOID = WriteLine(sr, "IFCCOLOURRGB($,"
-                            + steelcol[0].ToString("F6") + " , "
-                            + steelcol[1].ToString("F6") + " , "
-                            + steelcol[2].ToString("F6") + ");");
+                            + steelcol[0].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + steelcol[1].ToString("F6", CultureInfo.InvariantCulture) + " , "
+                            + steelcol[2].ToString("F6", CultureInfo.InvariantCulture) + ");");
 
             SRrendOID = WriteLine(sr, "IFCSURFACESTYLERENDERING(#"
                     + RGBOID.ToString() + ",$,$,$,$,$,$,$,.NOTDEFINED.);");
@@ -408,7 +409,7 @@ namespace IFC
 
             for (int i = 0; i < dolmat.NSchede; i++)
             {
-                MatOID[i] = WriteLine(sr, "IFCMATERIAL('" + dolmat.schedetipi[i].descri + "');");
+                MatOID[i] = WriteLine(sr, "IFCMATERIAL('" + dolmat.schedetipi[i].descri.Replace("'", "''") + "');");
             }
          
             ReinfMatOID = WriteLine(sr, "IFCMATERIAL('C.A.');");

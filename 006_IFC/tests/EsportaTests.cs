@@ -108,6 +108,36 @@ public class EsportaTests
 		});
 	}
 
+	// The beam of Scrivi written in Italian culture: the numbers of the file keep the decimal point.
+	[Fact]
+	public void NumeriConPuntoInCulturaItaliana()
+	{
+		InCartella(dir =>
+		{
+			CultureInfo prima = Thread.CurrentThread.CurrentCulture;
+			string[] r;
+			try
+			{
+				Thread.CurrentThread.CurrentCulture = new CultureInfo("it-IT");
+				Strutt3d strutt = new Strutt3d(dir);
+				strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
+				strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
+				int mat = strutt.tipmat.Create(new Materiale("C25/30", "calcestruzzo", 314000, 0.2, 130000, 1.0e-5, 0.0025));
+				strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneRettangolare(mat, 30, 50)), 0) };
+				strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
+				strutt.HookMyWorld();
+				IFCOut uscita = new IFCOut(dir, dir, strutt);
+				uscita.SetIfcEnvVars(false, false, false);
+				Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
+				r = File.ReadAllLines(Path.Combine(dir, "prova.ifc"));
+			}
+			finally { Thread.CurrentThread.CurrentCulture = prima; }
+			Assert.Contains(r, l => l.EndsWith("=IFCCARTESIANPOINT ((4000.0000000, 0.0000000, 3000.0000000));"));
+			Assert.Contains(r, l => l.EndsWith("=IFCDIRECTION ((1.0000000, 0.0000000, 0.0000000));"));
+			Assert.Contains(r, l => l.EndsWith("=IFCCOLOURRGB($,0.600000 , 0.600000 , 0.600000);"));
+		});
+	}
+
 	// A frame: columns of 40 x 40, 30 x 30 and D 50 in C25/30, 3 m high and 5 m apart, the first
 	// two joined at their tops by a beam of 30 x 60 in C30/37.
 	static string ScriviTelaio(string dir)
