@@ -117,7 +117,6 @@ namespace IFC {
       double[][] tem = MyUtil.IniMat(2, 3);
       double[][] temglob = MyUtil.IniMat(2, 3);
       double[][] temeleco = MyUtil.IniMat(2, 3);
-      double y = 0;
       double dummy = 0;
       double toll = mindeltaz;
       // Positions within 1.2 spacings of one already stored are dropped, so two legs close
@@ -146,9 +145,9 @@ namespace IFC {
                 MyGeomUtil.Locglo(tem[ipunto], ref temglob[ipunto], rifasta);
                 MyGeomUtil.Gloloc(temglob[ipunto], ref temeleco[ipunto], rifeleco);
               }
-              // Only y says whether the leg reaches this level; the slot stored is z from span
-              // coordinates.
-              if (MyGeomUtil.IntersYliv(livfer[iliv], temeleco[0][2], temeleco[0][1], temeleco[1][2], temeleco[1][1], ref y, ref dummy))
+              // Only y says whether the leg reaches this level; the slot stored is the element-frame
+              // z where the leg crosses it.
+              if (MyGeomUtil.IntersYliv(livfer[iliv], temeleco[0][2], temeleco[0][1], temeleco[1][2], temeleco[1][1], ref z, ref dummy))
                 MyUtil.InsertDoubleVal(z, ZTemp[iliv], tollg);
             }
           }
