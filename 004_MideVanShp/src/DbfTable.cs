@@ -92,12 +92,13 @@ namespace MideVan.Shp
   }
 
   /// <summary>
-  /// Returns null for an unknown shape or a field index out of range, rather than throwing.
+  /// Returns null for an unknown shape, a shape stored with no row or a field index out of range,
+  /// rather than throwing.
   /// </summary>
   internal object ReadAttribute(int iShape, int iField)
   {
    object[] rec = null;
-   if (!Records.TryGetValue(iShape, out rec))
+   if (!Records.TryGetValue(iShape, out rec) || ReferenceEquals(rec, null))
    {
     return null;
    }

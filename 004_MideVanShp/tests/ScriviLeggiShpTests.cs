@@ -83,5 +83,23 @@ namespace MideVanShp.Tests
             Assert.Equal("p1", pts[0].Item2[0]);
             Assert.Empty(lr.RecuperaPolygonZ());
         }
+
+        [Fact]
+        public void PuntoSenzaAttributiSiSalvaConCampiVuoti()
+        {
+            ScriviShp sw = new ScriviShp();
+            sw.AggiungiCampoString("id", 10);
+            // A single null binds as a null attribute array: the row is stored as null.
+            sw.AggiungiPointZ(new G3dPunto(1, 2, 3), null);
+            string fn = Path.Combine(m_dir, "vuoto");
+            sw.Salva(fn);
+
+            LeggiShp lr = new LeggiShp();
+            lr.Leggi(fn, true, true);
+            var pts = lr.RecuperaPointZ();
+            Assert.Single(pts);
+            Assert.Equal(new G3dPunto(1, 2, 3), pts[0].Item1);
+            Assert.Equal(new object[] { "" }, pts[0].Item2);
+        }
     }
 }
