@@ -127,7 +127,7 @@ namespace TALVIVIK
                     ContornoLocale[0][0][i] = new double[2];
                 }
                 H = Altezza / 2.0;
-                B = Base / 2.0;
+                B = Base;
                 t = spe1;
                 tf = spe2;
                 tw = spe3;
