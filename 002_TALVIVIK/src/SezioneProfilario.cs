@@ -215,7 +215,7 @@ namespace TALVIVIK
                     ContornoLocale[0][0][9][1] = H;
                     ContornoLocale[0][0][9][0] = 0.0;
                     ContornoLocale[0][0][8][1] = H;
-                    ContornoLocale[0][0][8][0] = r;
+                    ContornoLocale[0][0][8][0] = t - r;
                     ContornoLocale[0][0][7][1] = H - r;
                     ContornoLocale[0][0][7][0] = t;
                     ContornoLocale[0][0][6][1] = t + tw;
@@ -249,7 +249,7 @@ namespace TALVIVIK
                     ContornoLocale[0][0][9][1] = H;
                     ContornoLocale[0][0][9][0] = 0.0;
                     ContornoLocale[0][0][8][1] = H;
-                    ContornoLocale[0][0][8][0] = r;
+                    ContornoLocale[0][0][8][0] = t - r;
                     ContornoLocale[0][0][7][1] = H - r;
                     ContornoLocale[0][0][7][0] = t;
                     ContornoLocale[0][0][6][1] = t + tw;
