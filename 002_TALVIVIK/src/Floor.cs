@@ -206,8 +206,8 @@ namespace TALVIVIK
 			double[] vers = new double[3];
 			MyGeomUtil.Versore( cod2d[0], cod2d[1], ref vers );
 			double seni = MyGeomUtil.ProdScal( vers, dirtravet );
-			// Only the same-sense alignment (dot near +1) is rejected; a dot near -1 passes.
-			if ( Math.Abs(seni - 1.0) < 0.01 ) { return false; }
+			// A beam along dirtravet is rejected, whichever way its end nodes are ordered.
+			if ( Math.Abs(Math.Abs(seni) - 1.0) < 0.01 ) { return false; }
 			matricetrasf = MatTrasfTo2D(punpiano);
 			for ( ci = 0; ci < 2; ci++ ) {
 				cot2d[ci] = MyGeomUtil.ToRifPia( matricetrasf, punpiano[0], cod2d[ci]);

@@ -46,6 +46,22 @@ public class ModelloTests
 	}
 
 	[Fact]
+	public void SolaioCaricaLeAstePerpendicolariAlleTravetti()
+	{
+		double[][] macoor = {
+			new double[] { 0, 0, 0 }, new double[] { 400, 0, 0 }, new double[] { 400, 400, 0 }, new double[] { 0, 400, 0 },
+			new double[] { 100, 200, 0 }, new double[] { 300, 200, 0 }, new double[] { 200, 100, 0 }, new double[] { 200, 300, 0 } };
+		Strutt3d s = new Strutt3d(Path.GetTempPath());
+		s.macoor = macoor;
+		s.HookMyWorld();
+		Floor solaio = new Floor(1, "S1", new double[] { 1, 0, 0 });
+		Assert.True(solaio.SetContoCoords(0, 3, new int[] { 0, 1, 2, 3 }));
+		Assert.True(solaio.CaricAsta(new Aste(6, 7, 0, 1, 0, 0), macoor));   // across the joists
+		Assert.False(solaio.CaricAsta(new Aste(4, 5, 0, 2, 0, 0), macoor));  // along them
+		Assert.False(solaio.CaricAsta(new Aste(5, 4, 0, 3, 0, 0), macoor));  // along them, nodes reversed
+	}
+
+	[Fact]
 	public void LibreriaMaterialiScrittaERiletta()
 	{
 		System.Threading.Thread.CurrentThread.CurrentCulture = System.Globalization.CultureInfo.InvariantCulture;
