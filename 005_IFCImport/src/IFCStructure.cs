@@ -118,9 +118,9 @@ namespace IFCImport
             while (!Line.EndsWith(");"))
             {
                 nextline = sr.ReadLine();
-                // Trim returns a new string and its result is not kept, so nextline is appended as
-                // read.
-                nextline.Trim();
+                // Leading and trailing blanks are cut, so a last line ending in blanks still ends
+                // the record.
+                nextline = nextline.Trim();
                 Line += nextline;
             }
             linOID = LineOID(Line);
