@@ -1095,7 +1095,7 @@ namespace IFCImport
                 do
                 {
                     line = fileic.ReadLine();
-                    line.Trim();
+                    line = line.Trim();
                     if (line.StartsWith("#"))
                     {
                         // Type records share a name prefix with the element records, so they are
@@ -1224,7 +1224,7 @@ namespace IFCImport
                 do
                 {
                     line = fileic.ReadLine();
-                    line.Trim();
+                    line = line.Trim();
                     if (line.StartsWith("#"))
                     {
                         // Only a length unit in metres is kept; its prefix is expected to give

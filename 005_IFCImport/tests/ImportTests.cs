@@ -94,6 +94,18 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
+	public void RigheConSpaziInCoda()
+	{
+		// Every statement ends with blanks, and the beam's solid is split over two lines.
+		string modello = Modello.Replace(");\n", "); \n").Replace("#35=IFCEXTRUDEDAREASOLID(#34,", "#35=IFCEXTRUDEDAREASOLID(#34,\n");
+		string[] r = Traduci(f => { }, modello).Replace("\r", "").Split('\n');
+		Assert.Equal("3              [coordinate]", r[1]);
+		Assert.Equal(new[] { "0   0   0", "0   0   300", "400   0   300" }, new[] { r[2], r[3], r[4] });
+		int il = Array.FindIndex(r, x => x.EndsWith("[linee]"));
+		Assert.Equal("2", r[il].Split(' ')[0]);
+	}
+
+	[Fact]
 	public void PilastroAFacceConIfcFaceBound()
 	{
 		// The 300 x 300 column of the model as a faceted solid whose six faces have plain bounds.
