@@ -34,9 +34,8 @@ namespace IFCImport
         public double Val;
         public IfcValArg(string aline, int urpos) : base(urpos)
         {
-            // double.Parse uses the current culture, so a decimal point is read correctly only
-            // where the culture uses '.' as separator.
-            Val = double.Parse(aline);
+            // The file's numbers have a decimal point, read with the invariant culture.
+            Val = double.Parse(aline, System.Globalization.CultureInfo.InvariantCulture);
         }
     }
     class IfcOIDArg : IfcArg
@@ -183,7 +182,7 @@ namespace IFCImport
                                 }
                                 if (campitem[ifcvalues.Count] == campo.vettvalore)
                                 {
-                                    Double tempd = double.Parse(temp[k]);
+                                    Double tempd = double.Parse(temp[k], System.Globalization.CultureInfo.InvariantCulture);
                                     vett.Add(tempd);
                                     continue;
                                 }
@@ -235,7 +234,7 @@ namespace IFCImport
                     {
                         string line2 = Lui.CloseLeft(",", parole[i]);
                         resto = Lui.ShiftAfter(",", parole[i]);
-                        Double tempd = double.Parse(line2);
+                        Double tempd = double.Parse(line2, System.Globalization.CultureInfo.InvariantCulture);
                         ifcvalues.Add(tempd);
                     }
                     else return false;
