@@ -111,11 +111,14 @@ namespace IFCImport
         
         #region lettura design
         /// <summary>
-        /// Unit lists, the length and angle factors and IFCFile are not reset here.
+        /// The length and angle factors and IFCFile are not reset here.
         /// </summary>
         private void Clear()
         {
             IfcStructElements.Clear();
+            IfcMeasUnits.Clear();
+            IfcDimExps.Clear();
+            IfcConvBaseUnits.Clear();
             IfcMaterials.Clear();
             IfcPnts.Clear();
             IfcPolylines.Clear();

@@ -145,6 +145,38 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
+	public void SecondoFileInAltraUnita()
+	{
+		// The model in feet, then again in inches: the same unit numbers, another factor.
+		string piedi = Modello.Replace("#1=IFCSIUNIT(*,.LENGTHUNIT.,.MILLI.,.METRE.);", "#1=IFCSIUNIT(*,.LENGTHUNIT.,$,.METRE.);\n"
+			+ "#7=IFCDIMENSIONALEXPONENTS(1,0,0,0,0,0,0);\n#8=IFCMEASUREWITHUNIT(IFCLENGTHMEASURE(0.3048),#1);\n"
+			+ "#9=IFCCONVERSIONBASEDUNIT(#7,.LENGTHUNIT.,'FOOT',#8);").Replace("IFCUNITASSIGNMENT((#1,#2))", "IFCUNITASSIGNMENT((#9,#2))");
+		string pollici = piedi.Replace("0.3048", "0.0254").Replace("'FOOT'", "'INCH'");
+		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
+		Directory.CreateDirectory(dir);
+		try
+		{
+			File.WriteAllText(Path.Combine(dir, "piedi.ifc"), piedi);
+			File.WriteAllText(Path.Combine(dir, "pollici.ifc"), pollici);
+			File.WriteAllText(dir + "\\sezio_ut", "0\n");
+			using (ImportForm f = new ImportForm())
+				foreach (string m in new[] { "piedi", "pollici" })
+				{
+					Assert.True(f.LeggiIfc(Path.Combine(dir, m + ".ifc")));
+					Assert.True(f.Traduci(Path.Combine(dir, m + ".str")));
+				}
+			string[] r = File.ReadAllLines(Path.Combine(dir, "pollici.str"));
+			Assert.Equal(new[] { "0   0   0", "0   0   7620", "10160   0   7620" }, new[] { r[2], r[3], r[4] });
+		}
+		finally
+		{
+			foreach (string f in new string[] { dir + "\\sezio_ut", dir + "\\sezio_ut.tmp" })
+				if (File.Exists(f)) File.Delete(f);
+			Directory.Delete(dir, true);
+		}
+	}
+
+	[Fact]
 	public void TipoNonSceltoNonScritto()
 	{
 		string[] r = Traduci(f => f.SelectType(ifcObj.ifcColumn, false)).Replace("\r", "").Split('\n');
