@@ -1770,8 +1770,8 @@ namespace IFCImport
                                     if (rep.TipoSolido() == tiposolido.MappedRepresentation)
                                     {
                                         MappedSolid content = ExpandMappedSolid(ele1, rep.DescriShape(), lenmolt, anglemolt);
-                                        // ExpandMappedSolid can return null, in which case
-                                        // content.solido throws here.
+                                        // A mapped item that cannot be expanded is skipped.
+                                        if (content == null) continue;
                                         if (content.solido is SweptSolid)
                                         {
                                             // A swept solid is first tried as a beam; only when
