@@ -143,13 +143,13 @@ namespace IFCImport
 				conto[0][i]=(double[])pout[i];
 				}
 			// Mirrors in reverse order with x negated, so the left half continues the loop back to
-			// the start.
+			// the start; each radius tag moves to the vertex where the mirrored arc starts.
 			for (int i=0;i<n;i++)
 				{
 				conto[0][n+i] = new double[3] ;
 				conto[0][n+i][0] = -conto[0][n-i-1][0];
 				conto[0][n+i][1] = conto[0][n-i-1][1];
-				conto[0][n+i][2] = conto[0][n-i-1][2];
+				conto[0][n+i][2] = (i<n-1) ? conto[0][n-i-2][2] : 0;
 				}
 
 			return true;

@@ -177,6 +177,19 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
+	public void PilastroAT()
+	{
+		// A 300 x 300 tee, web and flange 30 thick, fillet radius 20 at the web-flange junction, web edge radius 10.
+		string modello = Modello.Replace("#22=IFCRECTANGLEPROFILEDEF(.AREA.,'300x300',#21,300.,300.);",
+			"#22=IFCTSHAPEPROFILEDEF(.AREA.,'T300',#21,300.,300.,30.,30.,20.,0.,10.,0.,0.);");
+		string[] r = Traduci(f => f.SelectType(ifcObj.ifcBeam, false), modello).Replace("\r", "").Split('\n');
+		int s = Array.FindIndex(r, x => x.StartsWith("U   1   "));
+		Assert.Equal("30   30", r[s + 1]);
+		// 171 cm2 of rectangles, two fillets of 4 cm2 (1 - pi/4) added and two web edges of 1 cm2 (1 - pi/4) cut.
+		Assert.Equal(171 + 6 * (1 - Math.PI / 4), double.Parse(r[s + 2].Split(' ')[0]), 6);
+	}
+
+	[Fact]
 	public void TipoNonSceltoNonScritto()
 	{
 		string[] r = Traduci(f => f.SelectType(ifcObj.ifcColumn, false)).Replace("\r", "").Split('\n');
