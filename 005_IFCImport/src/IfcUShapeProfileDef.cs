@@ -46,7 +46,7 @@ namespace IFCImport
 		public override Sezione StandardDolmenSez(double moltl,double moltan,int pmat)
 			{
 			Sezione ss = null;
-			if (filletradius*moltl<tollraggio&&edgeradius*moltl<tollraggio)
+			if (filletradius*moltl<tollraggio&&edgeradius*moltl<tollraggio&&Math.Abs(flangeslope*moltan)<tollslope)
 				{
 				 ss=new SezioneAC(pmat,this.Base(moltl),this.Altezza(moltl),moltl*flangethickness,moltl*flangethickness,moltl*webthickness);
 				}
