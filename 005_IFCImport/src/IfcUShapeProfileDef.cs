@@ -83,17 +83,17 @@ namespace IFCImport
 				{
 				p4=new double[3]{h-r2,b,r2};
 				pout.Add(p4);
-				p5=new double[3]{h,b-r2,r2};
+				p5=new double[3]{h,b-r2,0};
 				pout.Add(p5);
 
 				p8=new double[3];
 				p9=new double[3];
-				// Rounds the flange tip. Only p9 is kept, and it is tagged with r2, since p5
-				// already opens the arc.
+				// Rounds the flange tip's inner edge with an arc from p8 to p9.
 				if (!MyGeomUtil.Raccorda(r2,h,b-r2,h,b-tt+h*Math.Tan(pend),0,b-tt,ref p8,ref p9))
 					return false;
 				// Positive radius: the edge rounding is convex.
-				p9[2]=r2;
+				p8[2]=r2;
+				pout.Add(p8);
 				pout.Add(p9);
 				}
 			p10=new double[3]{-h+ss,b-tt-(h-ss)*Math.Tan(pend),0};
