@@ -121,13 +121,14 @@ namespace IFCImport
 				conto[0][i]=(double[])pout[i];
 				}
 			// Mirrors the points in reverse order with y negated, which closes the lower half
-			// without breaking the direction of travel.
+			// without breaking the direction of travel; each radius tag moves to the vertex where
+			// the mirrored arc starts.
 			for (int i=0;i<n;i++)
 				{
 				conto[0][n+i] = new double[3] ;
 				conto[0][n+i][0] = conto[0][n-i-1][0];
 				conto[0][n+i][1] =-conto[0][n-i-1][1];
-				conto[0][n+i][2] = conto[0][n-i-1][2];
+				conto[0][n+i][2] = (i<n-1) ? conto[0][n-i-2][2] : 0;
 				}
 		return true;
 		}
