@@ -632,27 +632,27 @@ namespace IFCImport
                 ref p7[0], ref p7[1]))
                 return false;
 
-            if (moltl * we < tollraggio) {
+            if (moltl * r < tollraggio) {
                 puntiprof.Add(p7);
             }
             else {
                 double[] c1 = new double[3]; double[] c2 = new double[3];
-                if (!MyGeomUtil.Raccorda(we, p4[0], p4[1], p7[0], p7[1], p5[0], p5[1], ref c1, ref c2)) 
+                if (!MyGeomUtil.Raccorda(r, p4[0], p4[1], p7[0], p7[1], p5[0], p5[1], ref c1, ref c2)) 
                     return false;
-                // The flange-to-web arc turns the opposite way, hence -we.
-                c1[2] = -we;
+                // The flange-to-web arc turns the opposite way, hence -r.
+                c1[2] = -r;
                 puntiprof.Add(c1); puntiprof.Add(c2);
             }
 
             // p9 is the web face at the bottom, y = -depth2.
             double[] p9 = new double[3] { 0.5 * tw - depth2 * Math.Tan(pendanima), -depth2, 0 };
-            if (moltl * r < tollraggio)
+            if (moltl * we < tollraggio)
                 puntiprof.Add(p9);
             else {
                 double[] c1 = new double[3]; double[] c2 = new double[3];
-                if (!MyGeomUtil.Raccorda(r, p5[0], p5[1], p9[0], p9[1], 0, -depth2, ref c1, ref c2))
+                if (!MyGeomUtil.Raccorda(we, p5[0], p5[1], p9[0], p9[1], 0, -depth2, ref c1, ref c2))
                     return false;
-                c1[2] = r;
+                c1[2] = we;
                 puntiprof.Add(c1); puntiprof.Add(c2);
             }
 
