@@ -977,6 +977,8 @@ namespace IFC
                     if (beamsezOID == null)
                         return null;
                     beamshapeOID = WriteBeamSwept(sr, asta, beamsezOID, addWithTransparency);
+                    if (beamshapeOID == null)
+                        return null;
                     beamshapes[ivar] = beamshapeOID;
                     beamsliceOID = OID.Write3DPolyline(sr, asta.CoordEstre());
                     beamslices[ivar] = beamsliceOID;
