@@ -2,6 +2,7 @@ using System;
 using System.Collections;
 using System.IO;
 using System.Collections.Specialized;
+using System.Globalization;
 using System.Windows.Forms;
 using TALVIVIK;
 using MyUtils;
@@ -669,13 +670,13 @@ namespace IFC
             double altezza1 = 10.0 * beamsez.Altezza;
             if (beamsez is SezioneRettangolare)
                 beamsezOID = OID.WriteLine(sr, "IFCRECTANGLEPROFILEDEF(.AREA.,'"+ beamsez.LabelTipo() +"',#" + mytrasfOID.ToString()
-                            + ", " + base1.ToString("F1") + "," + altezza1.ToString("F1") + ");");
+                            + ", " + base1.ToString("F1", CultureInfo.InvariantCulture) + "," + altezza1.ToString("F1", CultureInfo.InvariantCulture) + ");");
             else if (beamsez is SezioneCircolare)
             {
                 SezioneCircolare sc = (SezioneCircolare)beamsez;
                 double raggio = 10.0 * sc.Raggio;
                 beamsezOID = OID.WriteLine(sr, "IFCCIRCLEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + raggio.ToString("F1") + ");");
+                            + ", " + raggio.ToString("F1", CultureInfo.InvariantCulture) + ");");
             }
             else if (beamsez is SezioneTuboCircolare)
             {
@@ -685,7 +686,7 @@ namespace IFC
                 double raggioint = 10.0 * sc.Spessore;
                 double raggioest = 10.0 * sc.RaggioEsterno;
                 beamsezOID = OID.WriteLine(sr, "IFCCIRCLEHOLLOWPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + raggioest.ToString("F1") + "," + raggioint.ToString("F1") + ");");
+                            + ", " + raggioest.ToString("F1", CultureInfo.InvariantCulture) + "," + raggioint.ToString("F1", CultureInfo.InvariantCulture) + ");");
             }
             else if (beamsez is SezioneAL)
             {
@@ -695,8 +696,8 @@ namespace IFC
                 {
                     double spess = 10.0 * a.SpeInf;
                     beamsezOID = OID.WriteLine(sr, "IFCLSHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                                + ", " + altezza1.ToString("F1")
-                                + "," + base1.ToString("F1") + "," + spess.ToString("F1")
+                                + ", " + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                                + "," + base1.ToString("F1", CultureInfo.InvariantCulture) + "," + spess.ToString("F1", CultureInfo.InvariantCulture)
                                 + ", $, $, $, $, $);");
                 }
             }
@@ -706,10 +707,10 @@ namespace IFC
                 double speala = 10.0 * a.SpessAla;
                 double spesanima = 10.0 * a.SpessAnima;
                 beamsezOID = OID.WriteLine(sr, "IFCTSHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + altezza1.ToString("F1")
-                            + "," + base1.ToString("F1")
-                            + "," + spesanima.ToString("F1")
-                            + "," + speala.ToString("F1") + ", $, $, $, $, $, $);");
+                            + ", " + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + spesanima.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + speala.ToString("F1", CultureInfo.InvariantCulture) + ", $, $, $, $, $, $);");
             }
             else if (beamsez is SezioneADoppioT)
             {
@@ -720,10 +721,10 @@ namespace IFC
                     double speala = 10.0 * a.SpeAlaSup;
                     double spesanima = 10.0 * a.SpeAnima;
                     beamsezOID = OID.WriteLine(sr, "IFCISHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                                + ", " + base1.ToString("F1")
-                                + "," + altezza1.ToString("F1")
-                                + "," + spesanima.ToString("F1")
-                                + "," + speala.ToString("F1") + ", $);");
+                                + ", " + base1.ToString("F1", CultureInfo.InvariantCulture)
+                                + "," + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                                + "," + spesanima.ToString("F1", CultureInfo.InvariantCulture)
+                                + "," + speala.ToString("F1", CultureInfo.InvariantCulture) + ", $);");
                 }
             }
             else if (beamsez is SezioneACassone)
@@ -733,9 +734,9 @@ namespace IFC
                 {
                     double spess = 10.0 * a.SpeSup;
                     beamsezOID = OID.WriteLine(sr, "IFCRECTANGLEHOLLOWPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                                + ", " + base1.ToString("F1")
-                                + "," + altezza1.ToString("F1") + ","
-                                + spess.ToString("F1") + ",$,$);");
+                                + ", " + base1.ToString("F1", CultureInfo.InvariantCulture)
+                                + "," + altezza1.ToString("F1", CultureInfo.InvariantCulture) + ","
+                                + spess.ToString("F1", CultureInfo.InvariantCulture) + ",$,$);");
                 }
             }
             else if (beamsez is SezioneProfilario_I)
@@ -745,11 +746,11 @@ namespace IFC
                 double spesanima = 10.0 * a.SpeAnima;
                 double raggiorac = 10.0 * a.Raggio;
                 beamsezOID = OID.WriteLine(sr, "IFCISHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + base1.ToString("F1")
-                            + "," + altezza1.ToString("F1")
-                            + "," + spesanima.ToString("F1")
-                            + "," + speala.ToString("F1") + ", "
-                            + raggiorac.ToString("F1") + ");");
+                            + ", " + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + spesanima.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + speala.ToString("F1", CultureInfo.InvariantCulture) + ", "
+                            + raggiorac.ToString("F1", CultureInfo.InvariantCulture) + ");");
             }
             else if (beamsez is SezioneProfilario_C)
             {
@@ -759,12 +760,12 @@ namespace IFC
                 double coradius = 10.0 * a.RaggioConcavo;
                 double aliradius = 10.0 * a.RaggioAli;
                 beamsezOID = OID.WriteLine(sr, "IFCUSHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + altezza1.ToString("F1")
-                            + "," + base1.ToString("F1")
-                            + "," + spesanima.ToString("F1")
-                            + "," + speala.ToString("F1") + ", "
-                            + coradius.ToString("F1") + ", "
-                            + aliradius.ToString("F1") + ", $, $);");
+                            + ", " + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + spesanima.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + speala.ToString("F1", CultureInfo.InvariantCulture) + ", "
+                            + coradius.ToString("F1", CultureInfo.InvariantCulture) + ", "
+                            + aliradius.ToString("F1", CultureInfo.InvariantCulture) + ", $, $);");
             }
             else if (beamsez is SezioneProfilario_LUgua)
             {
@@ -773,11 +774,11 @@ namespace IFC
                 double raggio = 10.0 * a.Raggio;
                 double rspigolo = 10.0 * a.RaggioSpigoli;
                 beamsezOID = OID.WriteLine(sr, "IFCLSHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + altezza1.ToString("F1")
-                            + "," + base1.ToString("F1")
-                            + "," + spess.ToString("F1")
-                            + "," + raggio.ToString("F1") + ","
-                            + rspigolo.ToString("F1") + ", $, $, $);");
+                            + ", " + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + spess.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + raggio.ToString("F1", CultureInfo.InvariantCulture) + ","
+                            + rspigolo.ToString("F1", CultureInfo.InvariantCulture) + ", $, $, $);");
             }
             else if (beamsez is SezioneProfilario_LDisugua)
             {
@@ -786,11 +787,11 @@ namespace IFC
                 double raggio = 10.0 * a.Raggio;
                 double rspigolo = 10.0 * a.RaggioSpigoli;
                 beamsezOID = OID.WriteLine(sr, "IFCLSHAPEPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + altezza1.ToString("F1")
-                            + "," + base1.ToString("F1")
-                            + "," + spess.ToString("F1")
-                            + "," + raggio.ToString("F1") + ","
-                            + rspigolo.ToString("F1") + ", $, $, $);");
+                            + ", " + altezza1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + spess.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + raggio.ToString("F1", CultureInfo.InvariantCulture) + ","
+                            + rspigolo.ToString("F1", CultureInfo.InvariantCulture) + ", $, $, $);");
             }
             else if (beamsez is SezioneProfilario_TuboTondo)
             {
@@ -798,8 +799,8 @@ namespace IFC
                 double spess = 10.0 * a.Spess;
                 double raggio = 10.0 * a.RaggioEst;
                 beamsezOID = OID.WriteLine(sr, "IFCCIRCLEHOLLOWPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + raggio.ToString("F1") + ","
-                            + spess.ToString("F1") + ");");
+                            + ", " + raggio.ToString("F1", CultureInfo.InvariantCulture) + ","
+                            + spess.ToString("F1", CultureInfo.InvariantCulture) + ");");
             }
             else if (beamsez is SezioneProfilario_TuboQuadro)
             {
@@ -807,9 +808,9 @@ namespace IFC
                 double spess = 10.0 * a.Spess;
                 // Square tubes use the section width for both sides.
                 beamsezOID = OID.WriteLine(sr, "IFCRECTANGLEHOLLOWPROFILEDEF(.AREA.,'" + beamsez.LabelTipo() + "',#" + mytrasfOID.ToString()
-                            + ", " + base1.ToString("F1")
-                            + "," + base1.ToString("F1") + ","
-                            + spess.ToString("F1") + ",$,$);");
+                            + ", " + base1.ToString("F1", CultureInfo.InvariantCulture)
+                            + "," + base1.ToString("F1", CultureInfo.InvariantCulture) + ","
+                            + spess.ToString("F1", CultureInfo.InvariantCulture) + ",$,$);");
             }
             else
             {
@@ -865,7 +866,7 @@ namespace IFC
             OID sweptSolidOID = OID.WriteLine(sr, "IFCEXTRUDEDAREASOLID(#" + sezOID.ToString()
                     + ",#" + placement3DOID.ToString() + ",#"
                     + multOID + ","
-                    + (10.0*asta.LunghezzaEffettiva()).ToString("F1") + ");");
+                    + (10.0*asta.LunghezzaEffettiva()).ToString("F1", CultureInfo.InvariantCulture) + ");");
             OID.AddColorToSolid(sr, asta.Colore(), sweptSolidOID, transparent);
             return sweptSolidOID;
         }
@@ -1126,7 +1127,7 @@ namespace IFC
                         }
                         OID poly = OID.Write3DPolyline(sr, lines[isag]);
                         OID pathOID = OID.WriteLine(sr, "IFCSWEPTDISKSOLID(#" + poly.ToString()
-                            + "," + (5.0 * ass.Dia).ToString("F1") + ",$,0.,1.);");
+                            + "," + (5.0 * ass.Dia).ToString("F1", CultureInfo.InvariantCulture) + ",$,0.,1.);");
                         pathOIDs.Add(pathOID);
                         OID.AddSteelColor(sr, pathOID);
                     }
@@ -1290,7 +1291,7 @@ namespace IFC
                         }
                         OID poly = OID.Write3DPolyline(sr, lines[isag]);
                         OID pathOID = OID.WriteLine(sr, "IFCSWEPTDISKSOLID(#" + poly.ToString()
-                            + "," + (5.0 * ass.Dia).ToString("F1") + ",$,0.,1.);");
+                            + "," + (5.0 * ass.Dia).ToString("F1", CultureInfo.InvariantCulture) + ",$,0.,1.);");
                         pathOIDs.Add(pathOID);
                         OID.AddSteelColor(sr, pathOID);
                     }
@@ -1375,7 +1376,7 @@ namespace IFC
                     }
                     OID poly = OID.Write3DPolyline(sr, polybar[ivmp]);
                     OID pathOID = OID.WriteLine(sr, "IFCSWEPTDISKSOLID(#" + poly.ToString()
-                        + "," + (5.0 * BarOIDs[ivarm].Dia).ToString("F1") + ",$,0.,1.);");
+                        + "," + (5.0 * BarOIDs[ivarm].Dia).ToString("F1", CultureInfo.InvariantCulture) + ",$,0.,1.);");
                     SweptOIDs.Add(pathOID);
                     OID.AddSteelColor(sr, pathOID);
                 }
@@ -1417,8 +1418,8 @@ namespace IFC
                                 + IfcGuid.NewGUIDString() + "', #" + Owner.ToString()
                                 + ", '" + descri + "',$, $, #" + drivenLocation.ToString()
                                 + ", #" + pshapeOID.ToString() + ", $, 'B450C',"
-                                + (10 * Dia).ToString("F1")
-                                + ", " + area.ToString()
+                                + (10 * Dia).ToString("F1", CultureInfo.InvariantCulture)
+                                + ", " + area.ToString(CultureInfo.InvariantCulture)
                                 + ", $, .NOTDEFINED., $);");
 
             // Each bar set is aggregated under its host and also gets its own member type entry
@@ -1445,7 +1446,7 @@ namespace IFC
             {
                 pointsOID = OID.Write3DPolyline(sr, ferro[ivar]);
                 pathOID = OID.WriteLine(sr, "IFCSWEPTDISKSOLID(#" + pointsOID.ToString()
-                    + "," + (5.0 * Dia).ToString("F1") + ",$,0.,1.);");
+                    + "," + (5.0 * Dia).ToString("F1", CultureInfo.InvariantCulture) + ",$,0.,1.);");
                 OID.AddSteelColor(sr, pathOID);
                 pathOIDs.Add(pathOID);
             }
@@ -1694,7 +1695,7 @@ namespace IFC
                             }
                             OID polyOID = OID.Write3DPolyline(sr, trasponodi);
                             OID pathOID = OID.WriteLine(sr, "IFCSWEPTDISKSOLID(#" + polyOID.ToString()
-                                + "," + (5.0 * travatalist[ivc].Dia).ToString("F1") + ",$,0.,1.);");
+                                + "," + (5.0 * travatalist[ivc].Dia).ToString("F1", CultureInfo.InvariantCulture) + ",$,0.,1.);");
                             ferrilinea.Add(pathOID);
                             OID.AddSteelColor(sr, pathOID);
                         }
@@ -2546,7 +2547,7 @@ namespace IFC
                         OID solidOID = OID.WriteLine(sr, "IFCEXTRUDEDAREASOLID (#"
                             + profOID + ", #" + MondoAxis.ToString()
                             + ", #" + directionOID.ToString() + ", "
-                            + (10.0 * spessore).ToString("F2") + ");");
+                            + (10.0 * spessore).ToString("F2", CultureInfo.InvariantCulture) + ");");
                         // Colore
                         OID.AddColorToSolid(sr, guscio.Colore(), solidOID, transparent);
                         AllCont.Add(solidOID);

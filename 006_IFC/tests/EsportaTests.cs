@@ -135,6 +135,8 @@ public class EsportaTests
 			Assert.Contains(r, l => l.EndsWith("=IFCCARTESIANPOINT ((4000.0000000, 0.0000000, 3000.0000000));"));
 			Assert.Contains(r, l => l.EndsWith("=IFCDIRECTION ((1.0000000, 0.0000000, 0.0000000));"));
 			Assert.Contains(r, l => l.EndsWith("=IFCCOLOURRGB($,0.600000 , 0.600000 , 0.600000);"));
+			Assert.Contains("300.0,500.0);", r.Single(l => l.Contains("=IFCRECTANGLEPROFILEDEF")).Replace(" ", ""));
+			Assert.EndsWith(",4000.0);", r.Single(l => l.Contains("=IFCEXTRUDEDAREASOLID")));
 		});
 	}
 
