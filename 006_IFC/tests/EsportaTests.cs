@@ -51,16 +51,18 @@ public class EsportaTests
 		});
 	}
 
-	// One 4 m beam of 30 x 50 at height 3 m, written to prova.ifc in a new folder.
-	static string Scrivi(string dir)
+	// One 4 m beam of 30 x 50 at height 3 m (or of the section given, of C25/30, as continuous
+	// beam T1 if asked), written to prova.ifc in a new folder in the culture given.
+	static string Scrivi(string dir, Func<int, Sezione> sezione = null, bool trave = false, CultureInfo cultura = null)
 	{
-		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
+		Thread.CurrentThread.CurrentCulture = cultura ?? CultureInfo.InvariantCulture;
 		Strutt3d strutt = new Strutt3d(dir);
 		strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
 		strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
 		int mat = strutt.tipmat.Create(new Materiale("C25/30", "calcestruzzo", 314000, 0.2, 130000, 1.0e-5, 0.0025));
-		int sez = strutt.tipsez.Create(new SezioneRettangolare(mat, 30, 50));
+		int sez = strutt.tipsez.Create(sezione == null ? new SezioneRettangolare(mat, 30, 50) : sezione(mat));
 		strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, sez, 0) };
+		if (trave) strutt.elecont = new Elecont1D[] { new Elecont1D(tipelco.trave, 1, "T1", new int[] { 1 }) };
 		strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
 		strutt.HookMyWorld();
 		IFCOut uscita = new IFCOut(dir, dir, strutt);
@@ -116,21 +118,7 @@ public class EsportaTests
 		{
 			CultureInfo prima = Thread.CurrentThread.CurrentCulture;
 			string[] r;
-			try
-			{
-				Thread.CurrentThread.CurrentCulture = new CultureInfo("it-IT");
-				Strutt3d strutt = new Strutt3d(dir);
-				strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
-				strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
-				int mat = strutt.tipmat.Create(new Materiale("C25/30", "calcestruzzo", 314000, 0.2, 130000, 1.0e-5, 0.0025));
-				strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneRettangolare(mat, 30, 50)), 0) };
-				strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
-				strutt.HookMyWorld();
-				IFCOut uscita = new IFCOut(dir, dir, strutt);
-				uscita.SetIfcEnvVars(false, false, false);
-				Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
-				r = File.ReadAllLines(Path.Combine(dir, "prova.ifc"));
-			}
+			try { r = File.ReadAllLines(Scrivi(dir, cultura: new CultureInfo("it-IT"))); }
 			finally { Thread.CurrentThread.CurrentCulture = prima; }
 			Assert.Contains(r, l => l.EndsWith("=IFCCARTESIANPOINT ((4000.0000000, 0.0000000, 3000.0000000));"));
 			Assert.Contains(r, l => l.EndsWith("=IFCDIRECTION ((1.0000000, 0.0000000, 0.0000000));"));
@@ -217,18 +205,8 @@ public class EsportaTests
 	{
 		InCartella(dir =>
 		{
-			Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
-			Strutt3d strutt = new Strutt3d(dir);
-			strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
-			strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
-			int mat = strutt.tipmat.Create(new Materiale("S275", "acciaio", 2100000, 0.3, 807000, 1.2e-5, 0.00785));
-			strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneADoppioT(mat, 20, 40, 20, 1.5, 1, 1.5)), 0) };
-			strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
-			strutt.HookMyWorld();
-			IFCOut uscita = new IFCOut(dir, dir, strutt);
-			uscita.SetIfcEnvVars(false, false, false);
-			Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
-			string profilo = File.ReadAllLines(Path.Combine(dir, "prova.ifc")).Single(l => l.Contains("=IFCISHAPEPROFILEDEF"));
+			string profilo = File.ReadAllLines(Scrivi(dir, mat => new SezioneADoppioT(mat, 20, 40, 20, 1.5, 1, 1.5)))
+				.Single(l => l.Contains("=IFCISHAPEPROFILEDEF"));
 			Assert.EndsWith(",200.0,400.0,10.0,15.0,$);", profilo.Replace(" ", ""));
 		});
 	}
@@ -240,19 +218,7 @@ public class EsportaTests
 	{
 		InCartella(dir =>
 		{
-			Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
-			Strutt3d strutt = new Strutt3d(dir);
-			strutt.macoor = new double[][] { new double[] { 0, 0, 300 }, new double[] { 400, 0, 300 } };
-			strutt.nodi = new Nodo[] { new Nodo(0, 0, 0, 1, 0), new Nodo(1, 0, 0, 2, 0) };
-			int mat = strutt.tipmat.Create(new Materiale("S275", "acciaio", 2100000, 0.3, 807000, 1.2e-5, 0.00785));
-			strutt.aste = new Aste[] { new Aste(0, 1, 0, 1, strutt.tipsez.Create(new SezioneAL(mat, 10, 15, 1, 1.2)), 0) };
-			strutt.elecont = new Elecont1D[] { new Elecont1D(tipelco.trave, 1, "T1", new int[] { 1 }) };
-			strutt.Colore = new double[][] { new double[] { 0.6, 0.6, 0.6 } };
-			strutt.HookMyWorld();
-			IFCOut uscita = new IFCOut(dir, dir, strutt);
-			uscita.SetIfcEnvVars(false, false, false);
-			Assert.True(uscita.WriteToFile(Path.Combine(dir, "prova.ifc"), 18));
-			string[] r = File.ReadAllLines(Path.Combine(dir, "prova.ifc"));
+			string[] r = File.ReadAllLines(Scrivi(dir, mat => new SezioneAL(mat, 10, 15, 1, 1.2), true));
 			Assert.Contains("'T1'", r.Single(l => l.Contains("=IFCBEAM")));
 			Assert.Contains(r, l => l.Contains("=IFCSHAPEREPRESENTATION(") && l.Contains("'Brep'"));
 		});
