@@ -428,7 +428,7 @@ namespace IFCImport
 							versor1[k] = faccesezcop[i][0][0][k] - faccesezcop[j][0][0][k] ;
 						// scala is the gap between two parallel faces, measured along their
 						// normal. For a 5 m beam 0.3 m wide, the end faces give 5 and the side
-						// faces 0.3, so the loop at 408 picks the end faces.
+						// faces 0.3, so the largest gap, taken below, picks the end faces.
 						coseni = Math.Abs(MyGeomUtil.ProdScal(veput[i], versor1));
 						scala[i] = scala[j] = coseni;
 						faccesezcop2[i] = faccesezcop[j];
@@ -770,14 +770,14 @@ namespace IFCImport
 			string nomenew = DW1Data.pathlav + @"\sezio_ut" ;
 			if (File.Exists(nomeold)) File.Delete(nomeold);
 			// The existing library is moved to the .tmp file and copied back line by line. If
-			// sezio_ut does not exist beforehand, the reader at 715 reads an empty stream.
+			// sezio_ut does not exist beforehand, the reader of the .tmp file reads an empty stream.
 			if (File.Exists(nomenew)) { File.Copy(nomenew, nomeold) ; File.Delete(nomenew); }
 			string prova;
 			StreamWriter nuov = File.CreateText(nomenew);
 			try 
 			{
 				// The header holds the new total section count, which replaces the old count line
-				// read and dropped at 718.
+				// read and dropped below.
 				nuov.WriteLine(DW1Data.SezUtenteLoc.Count.ToString());
 				StreamReader origin = File.Exists(nomeold) ? new StreamReader(nomeold) : new StreamReader(Stream.Null);
 				try 
