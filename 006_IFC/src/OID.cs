@@ -316,20 +316,20 @@ namespace IFC
 
 
         /// <summary>
-        /// rifloc is a frame: origin, then the x, y and z axes. rifloc[3] (held in oidX) is
-        /// written as the Z axis and rifloc[1] (held in oidZ) as the X reference direction, so
+        /// rifloc is a frame: origin, then the x, y and z axes. rifloc[3] is written as the
+        /// Z axis and rifloc[1] as the X reference direction, so
         /// local coordinates map to global as in MyGeomUtil.Locglo.
         /// </summary>
         public static OID RifLoc(StreamWriter sr, double[][] rifloc)
         {
             OID oidorig = Write3DPoint(sr, rifloc[0]);
-            OID oidX = WriteDirection(sr, rifloc[3]);
-            OID oidZ = WriteDirection(sr, rifloc[1]);
+            OID oidZ = WriteDirection(sr, rifloc[3]);
+            OID oidX = WriteDirection(sr, rifloc[1]);
 
             return WriteLine(sr, "IFCAXIS2PLACEMENT3D ( #"
                         + oidorig.ToString() + ", #"
-                        + oidX.ToString() + ", #"
-                        + oidZ.ToString() + ");");
+                        + oidZ.ToString() + ", #"
+                        + oidX.ToString() + ");");
 
         }
 
