@@ -49,12 +49,24 @@ ENDSEC;
 END-ISO-10303-21;
 ";
 
+	// Runs prova in a new job folder, then removes the folder.
+	static T InCartella<T>(Func<string, T> prova)
+	{
+		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
+		Directory.CreateDirectory(dir);
+		try { return prova(dir); }
+		finally
+		{
+			foreach (string f in new string[] { dir + "\\sezio_ut", dir + "\\sezio_ut.tmp" })
+				if (File.Exists(f)) File.Delete(f);
+			Directory.Delete(dir, true);
+		}
+	}
+
 	static string Traduci(Action<ImportForm> scelta, string modello = Modello, bool sezioUt = true)
 	{
 		Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture;
-		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
-		Directory.CreateDirectory(dir);
-		try
+		return InCartella(dir =>
 		{
 			string ifc = Path.Combine(dir, "prova.ifc");
 			File.WriteAllText(ifc, modello);
@@ -68,13 +80,7 @@ END-ISO-10303-21;
 			}
 			// The structure file, then the section library written beside it.
 			return File.ReadAllText(Path.Combine(dir, "struttur.str")) + File.ReadAllText(Path.Combine(dir, "sezioni"));
-		}
-		finally
-		{
-			foreach (string f in new string[] { dir + "\\sezio_ut", dir + "\\sezio_ut.tmp" })
-				if (File.Exists(f)) File.Delete(f);
-			Directory.Delete(dir, true);
-		}
+		});
 	}
 
 	[Fact]
@@ -152,9 +158,7 @@ END-ISO-10303-21;
 			+ "#7=IFCDIMENSIONALEXPONENTS(1,0,0,0,0,0,0);\n#8=IFCMEASUREWITHUNIT(IFCLENGTHMEASURE(0.3048),#1);\n"
 			+ "#9=IFCCONVERSIONBASEDUNIT(#7,.LENGTHUNIT.,'FOOT',#8);").Replace("IFCUNITASSIGNMENT((#1,#2))", "IFCUNITASSIGNMENT((#9,#2))");
 		string pollici = piedi.Replace("0.3048", "0.0254").Replace("'FOOT'", "'INCH'");
-		string dir = Path.Combine(Path.GetTempPath(), "ifcin_" + Guid.NewGuid().ToString("N"));
-		Directory.CreateDirectory(dir);
-		try
+		string[] r = InCartella(dir =>
 		{
 			File.WriteAllText(Path.Combine(dir, "piedi.ifc"), piedi);
 			File.WriteAllText(Path.Combine(dir, "pollici.ifc"), pollici);
@@ -165,15 +169,9 @@ END-ISO-10303-21;
 					Assert.True(f.LeggiIfc(Path.Combine(dir, m + ".ifc")));
 					Assert.True(f.Traduci(Path.Combine(dir, m + ".str")));
 				}
-			string[] r = File.ReadAllLines(Path.Combine(dir, "pollici.str"));
-			Assert.Equal(new[] { "0   0   0", "0   0   7620", "10160   0   7620" }, new[] { r[2], r[3], r[4] });
-		}
-		finally
-		{
-			foreach (string f in new string[] { dir + "\\sezio_ut", dir + "\\sezio_ut.tmp" })
-				if (File.Exists(f)) File.Delete(f);
-			Directory.Delete(dir, true);
-		}
+			return File.ReadAllLines(Path.Combine(dir, "pollici.str"));
+		});
+		Assert.Equal(new[] { "0   0   0", "0   0   7620", "10160   0   7620" }, new[] { r[2], r[3], r[4] });
 	}
 
 	[Fact]
