@@ -195,9 +195,9 @@ Partial Module NA1_02_Module1
                 NA1_34_ver_flangia_leff_emm2 = (NA1_50_coord_bul_Z_(1) - NA1_31_nerv_spe / 2)
             Else
 
-                ' With more than one stiffener, m2 is measured to the stiffener at
+                ' With more than one stiffener, m2 is measured to the near face of the stiffener at
                 ' NA1_50_faz_Z_(). That value is unscaled, like the bolt coordinates.
-                NA1_34_ver_flangia_leff_emm2 = (NA1_50_coord_bul_Z_(1) - (NA1_50_faz_Z_() - NA1_31_nerv_spe / 2))
+                NA1_34_ver_flangia_leff_emm2 = (NA1_50_coord_bul_Z_(1) - (NA1_50_faz_Z_() + NA1_31_nerv_spe / 2))
 
             End If
 
@@ -495,7 +495,7 @@ Partial Module NA1_02_Module1
 
         Else
 
-            Ro = (lambda_p - 0.2) * lambda_p ^ 2
+            Ro = (lambda_p - 0.2) / lambda_p ^ 2
 
         End If
 
@@ -634,7 +634,7 @@ Partial Module NA1_02_Module1
 
     Public Function NA1_50_ver_ani_1ne_fs_(ByVal punses As Integer, ByVal punnod As Integer) As Double
 
-        Dim fyae As Double
+        Dim fyae As Double = Math.Min(NA1_31_nerv_spe, NA1_32_trv.a)
 
         NA1_50_ver_ani_1ne_fs_ = NA1_50_fs_(MA1_modulo.MA4_acc_fyk_eff_(fyae, -1, 0) / MA1_modulo.MA4_gammaM0_(), NA1_50_ver_ani_1ne_sigid_(punses, punnod))
 
