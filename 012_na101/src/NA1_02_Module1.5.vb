@@ -57,8 +57,8 @@ Partial Module NA1_02_Module1
         'area totale saldatura
         bb = 4 * aa
         'correttivo sezioni semplificate arcareccio 
-        ff = NA1_32_arc.b * UML / 2 - NA1_31_faz_rientr + pp_spess / 2
-        ' faz_spe is scaled by UML here. faz_rientr is used as stored.
+        ff = NA1_32_arc.b * UML / 2 - NA1_31_faz_rientr * UML + pp_spess / 2
+        ' faz_rientr and faz_spe are scaled by UML here.
         gg = ff - pp_spess - NA1_31_faz_spe * UML
 
 
@@ -82,9 +82,9 @@ Partial Module NA1_02_Module1
         pp2 = lunghezzasaldatura * Math.pow(pp_spess, 3) / 12
 
 
-        ' Two beads at lever arm ff and two at gg. Each adds its own term pp2 plus bb times the
-        ' arm squared.
-        pp_Jyy = 2 * (pp2 + bb * Math.pow(ff, 2)) + 2 * (pp2 + bb * Math.pow(gg, 2))
+        ' Two beads at lever arm ff and two at gg. Each adds its own term pp2 plus its area aa
+        ' times the arm squared.
+        pp_Jyy = 2 * (pp2 + aa * Math.pow(ff, 2)) + 2 * (pp2 + aa * Math.pow(gg, 2))
         ' Polar inertia for torsion is pp1 plus Jyy.
         pp_Jxx = (pp1 + pp_Jyy)
 
@@ -525,7 +525,7 @@ Partial Module NA1_02_Module1
     ''' da_dove_fsmin reports the lowest factor: 0 combined, 1 tension, 2 bearing, 3 punching. A tie
     ''' keeps the earlier check. Codes 1 to 4 go to messaggio and NA1_34_ver_msg_attivo.
     ''' </summary>
-    Public Function NA1_50_ver_bul_controllo_(ByVal punsol As Integer, ByVal punbul As Integer, Optional ByVal fsmin As Double = 1, Optional ByRef da_dove_fsmin As Integer = 0, Optional ByRef messaggio As String = "") As String
+    Public Function NA1_50_ver_bul_controllo_(ByVal punsol As Integer, ByVal punbul As Integer, Optional ByRef fsmin As Double = 1, Optional ByRef da_dove_fsmin As Integer = 0, Optional ByRef messaggio As String = "") As String
         Dim temp As Double
         'ok sta bene= SI    sballato= NO
         NA1_50_ver_bul_controllo_ = "SI"
