@@ -146,9 +146,9 @@ Friend Class SR20_struttura
     Public Sub SR32_forzeR1(ByVal forR0() As Double, ByVal momR0() As Double, ByVal forR1() As Double, ByVal momR1() As Double)
         SR32_coordR1(forR0, forR1, 0)
         SR32_coordR1(momR0, momR1, 0)
-        momR0(0) = momR0(0) - forR0(1) * SR32_X1o_(2) + forR0(2) * SR32_X1o_(1)
-        momR0(1) = momR0(1) + forR0(0) * SR32_X1o_(2) - forR0(2) * SR32_X1o_(0)
-        momR0(2) = momR0(2) + forR0(1) * SR32_X1o_(0) - forR0(0) * SR32_X1o_(1)
+        momR1(0) = momR1(0) - forR1(1) * SR32_X1o_(2) + forR1(2) * SR32_X1o_(1)
+        momR1(1) = momR1(1) + forR1(0) * SR32_X1o_(2) - forR1(2) * SR32_X1o_(0)
+        momR1(2) = momR1(2) + forR1(1) * SR32_X1o_(0) - forR1(0) * SR32_X1o_(1)
     End Sub
 
     ''' <summary>
