@@ -876,8 +876,9 @@ Partial Module NA1_02_Module1
                     rx1.RX5_ins_titolo2(stm, 2)
                 End If
 
-                ' The upper welds use the thinner of the gusset and NA1_32_arc.b.
-                spes_sal = Math.Min(NA1_32_arc.b, NA1_31_faz_spe)
+                ' The upper welds join gusset and purlin flange, so they use the thinner of the
+                ' gusset and NA1_32_arc.e.
+                spes_sal = Math.Min(NA1_32_arc.e, NA1_31_faz_spe)
 
             End If
 
@@ -1316,6 +1317,7 @@ Partial Module NA1_02_Module1
         ' Any other count writes no web check at all.
         If NA1_31_nerv_num = 0 Then
 
+            fs_peggiore = 999999
 
             ' The compression check runs only when FcwEd is zero or negative, so compression
             ' carries a negative sign. FcwcRd is held negative as well, which is why it is flipped
@@ -1487,9 +1489,9 @@ Partial Module NA1_02_Module1
 
 
                 ' min1 keeps whatever fs_peggiore held before this block. That is the compression
-                ' factor when that block ran, otherwise the worst gusset factor. The form label
-                ' then takes the lower of min1 and the tension factor, while the row text shows
-                ' the tension factor alone.
+                ' factor when that block ran, otherwise the 999999 start value. The form label
+                ' and the icon then take the lower of min1 and the tension factor, while the row
+                ' text shows the tension factor alone.
                 min1 = fs_peggiore
                 fs_peggiore = NA1_50_fs_(NA1_34_ver_anima_FtwcRd, NA1_34_ver_anima_FtwEd)
                 stm = "Fs        = " & Math.Round(fs_peggiore, 2)
@@ -1499,7 +1501,7 @@ Partial Module NA1_02_Module1
                     NA1_00_verifiche.PB_ver_anima.Image = NA1_00_verifiche.ImageList1.Images.Item("non_verificato")
                 Else
                     stm = stm & "  VERIFICATO"
-                    NA1_00_verifiche.PB_ver_anima.Image = NA1_00_verifiche.ImageList1.Images.Item("verificato")
+                    If min1 >= 0.9999999 Then NA1_00_verifiche.PB_ver_anima.Image = NA1_00_verifiche.ImageList1.Images.Item("verificato")
                 End If
 
                 If fs_peggiore > min1 Then fs_peggiore = min1
