@@ -25,12 +25,12 @@ Partial Module NA1_02_Module1
         bug = bug & frm.formatta.formatta2_(NA1_34_bul_valmin(0), "(FD_04)(DV_01)(SC_|)", 1)
         'massimo e1
         If MA1_modulo.MA4_viti_esposiz_tipo(1) = 0 Then
-            ' Exposure type 0: a 10 mm plate gives 4 * 10 + 40 = 80.
-            NA1_34_bul_valmax(0) = 4 * NA1_31_pia_spe + 40
+            ' Exposure type 0: e, the thinner of plate and beam flange, 10 mm gives 4 * 10 + 40 = 80.
+            NA1_34_bul_valmax(0) = 4 * e + 40
             bug = bug & frm.formatta.formatta2_(NA1_34_bul_valmax(0), "(FD_04)(DV_01)(SC_|)", 1)
         ElseIf MA1_modulo.MA4_viti_esposiz_tipo(1) = 2 Then
-            ' Exposure type 2: a 10 mm plate gives Max(80, 125) = 125.
-            NA1_34_bul_valmax(0) = Max(8 * NA1_31_pia_spe, 125)
+            ' Exposure type 2: e of 10 mm gives Max(80, 125) = 125.
+            NA1_34_bul_valmax(0) = Max(8 * e, 125)
             bug = bug & frm.formatta.formatta2_(NA1_34_bul_valmax(0), "(FD_04)(DV_01)(SC_|)", 1)
         Else
             ' 999999 stands for no upper limit and shows as "--". The e2 row reuses this value, so
