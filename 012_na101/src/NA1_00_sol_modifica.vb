@@ -56,9 +56,6 @@ Public Class NA1_00_sol_modifica
     Private Sub OK_c_Click(sender As System.Object, e As System.EventArgs) Handles OK_c.Click
         ' FACCIO UNA PRIMA VERIFICA SU COSA ANDARE A MODIFICARE
 
-        ' Primo controllo: aumento il contatore dei sestetti se sono ad ultimo record
-        If NA1_34_solMod_punses >= NA1_32_sol(1).Numero Then NA1_32_sol(1).Numero = NA1_32_sol(1).Numero + 1
-
         ' faccio un primo test 
         On Error GoTo err_iscr
         Dim a As Double
@@ -73,6 +70,9 @@ Public Class NA1_00_sol_modifica
         a = CDbl(TB_Mz_c.Text)
 
         On Error GoTo 0
+
+        ' aumento il contatore dei sestetti se sono ad ultimo record
+        If NA1_34_solMod_punses >= NA1_32_sol(1).Numero Then NA1_32_sol(1).Numero = NA1_32_sol(1).Numero + 1
 
         ' scrivo
         NA1_32_sol(1).Nr(NA1_34_solMod_punses) = CDbl(TB_nr_c.Text)
