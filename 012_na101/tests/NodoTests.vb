@@ -10,7 +10,7 @@ Imports na101
 Public Class NodoTests
 
     ''' <summary>What Form1_Load does after the key-ID check, on a copy of the host's root folder.</summary>
-    Private Shared Function AvviaDopoChiave(Optional ByVal lavoro As String = "esempio") As NA1_00_principale
+    Friend Shared Function AvviaDopoChiave(Optional ByVal lavoro As String = "esempio") As NA1_00_principale
         Dim radice As String = Path.Combine(Path.GetTempPath(), "na101_" & Guid.NewGuid.ToString("N"))
         Dim ritorno As Integer
         Dim DatiCnd As String = "|diroot=" & radice & "|dachi=dol3d|"
