@@ -224,9 +224,9 @@ L0:
         Dim i1 As Integer
         Dim ittrov As Integer = 4
 
-        ' Scans indices 1..16 of m85_rck_ and returns the last index whose entry rck has reached.
-        ' The starting value 4 is always overwritten, because the loop runs at least once.
-        For i1 = 1 To 16
+        ' Scans the ascending indices 1..14 of m85_rck_ and returns the last index whose entry rck
+        ' has reached. The starting value 4 is always overwritten, because the loop runs at least once.
+        For i1 = 1 To 14
             ittrov = i1
             ' The tolerance lets an rck a hair below a table entry still count as reaching it.
             ' Example: rck = 320 passes 150, 200, 250 and 300, then stops at entry 5 (370) and
