@@ -495,7 +495,7 @@ Public Class RD1_00_fondazioni
             stringa_tutti = Trim(v9(index).ToString)
             stringa_cc += RD1_10_centraStringhe_(stringa_tutti, 8)
             stringa_cc += "|"
-            stringa_tutti = Trim(v8(index).ToString)
+            stringa_tutti = Trim(v10(index).ToString)
             stringa_cc += RD1_10_centraStringhe_(stringa_tutti, 8)
             stringa_cc += "|"
             RL1.RL5_ins_tabella(stringa_cc, 1, 0, -1)
