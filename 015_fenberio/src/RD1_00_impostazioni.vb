@@ -178,6 +178,7 @@ Public Class RD1_00_impostazioni
                 fs.Close()
                 fs.Dispose()
                 fs = Nothing
+                Call RD1_02_Module1.RL1.RL5_impostazioni_iniziali(7, RD1_02_Module1.RD1_31_intest_testo, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, "default", -1, -1, RD1_02_Module1.RD1_31_piede_testo, "default", -1, -1, 19)
                 ' Footer index 1 (page number) opens the writer with mode 2 and a string of
                 ' blanks. Every other footer choice uses mode 1 and an empty string.
                 If RD1_02_Module1.RD1_31_piede_punt = 1 Then
@@ -202,9 +203,8 @@ Public Class RD1_00_impostazioni
         Else
             If RD1_02_Module1.RD1_34_disattivaclick = 1 Then Exit Sub
 
-            ' On the first preview (no preview file yet) the writer is initialised with the
-            ' current header text, font and footer text. The branch above, for an existing preview
-            ' file, skips this step.
+            ' As in the branch above, the writer is initialised with the current header text, font
+            ' and footer text.
             Call RD1_02_Module1.RL1.RL5_impostazioni_iniziali(7, RD1_02_Module1.RD1_31_intest_testo, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, -1, -1, RD1_02_Module1.RD1_31_font, -1, -1, "default", -1, -1, RD1_02_Module1.RD1_31_piede_testo, "default", -1, -1, 19)
 
             If RD1_02_Module1.RD1_31_piede_punt = 1 Then
