@@ -67,9 +67,7 @@ Partial Public Class RD1_00_tabulati
             End If
         Next
 
-        ' The first RD1_34_PsLetti slots of RD1_34_Tab_nomPiaSet are kept for the plate and wall
-        ' files found above. "_FESS" files are appended after them.
-        j = RD1_34_PsLetti
+        ' "_FESS" files follow the plate and wall files found above, with no gap.
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(ge2_dir.dirlav, FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
             ' A "*.txt" pattern also returns longer extensions that start with ".txt", so the last
             ' four characters are checked again.
@@ -454,8 +452,10 @@ Partial Public Class RD1_00_tabulati
             ' The copy needs at least 301 values in RD1_34_Tr_quotanNd3Dini. All 301 slots are
             ' sorted, including the unused ones past RD1_34_TrLette.
             Array.Copy(RD1_34_Tr_quotanNd3Dini, vet, 301)
+            ' The paths go back to read order, which the elevations follow, before either sort.
             For k = 0 To RD1_34_TrLette - 1
                 RD1_34_Tab_TraviOrd(k) = k
+                RD1_34_Tab_pathTravi(k) = ge2_dir.dirlav & "\" & RD1_34_Tab_nomTravi(k)
             Next
             ' Slots past the last beam are marked -1 so they can be dropped after the keyed sort.
             For q = RD1_34_TrLette To RD1_34_Tab_TraviOrd.Length - 1
@@ -499,8 +499,7 @@ Partial Public Class RD1_00_tabulati
                 Next
             ElseIf modoTravi = 0 Then
                 ' In name mode, RD1_34_Tab_TraviOrd stays the identity order, and
-                ' RD1_34_Tab_pathTravi itself is reordered. RD1_10_FilRelazionePresenti rebuilds
-                ' that array in read order from RD1_34_Tab_nomTravi.
+                ' RD1_34_Tab_pathTravi itself is reordered.
                 Array.Sort(Of String)(RD1_34_Tab_pathTravi, AddressOf RD1_10_ConfrontaStringhe)
             End If
         End If
