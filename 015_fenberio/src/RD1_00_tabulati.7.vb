@@ -81,7 +81,7 @@ Partial Public Class RD1_00_tabulati
         Dim j As Integer
         For i = 0 To RD1_34_Bloc_nroblocchi - 1
             If RD1_34_Bloc_nrorighe(i) = RD1_34_Bloc_nrorighe(RD1_34_Bloc_nroblocchi) Then
-                For j = 0 To RD1_34_Bloc_nrorighe(i)
+                For j = 0 To RD1_34_Bloc_nrorighe(i) - 1
                     If RD1_34_Bloc_testo(i, j) <> RD1_34_Bloc_testo(RD1_34_Bloc_nroblocchi, j) Then GoTo xxx
                 Next
                 Return i
