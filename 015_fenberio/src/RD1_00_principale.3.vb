@@ -189,7 +189,7 @@ Partial Public Class RD1_00_principale
         Next
         cls1 = RD1_34_ClsFck(RD1_34_TrIndiceElev)
         'Rilevo se vi sono travi allocate in elevazione con CLS diverso in confronto a quello della trave scelta
-        For i = 1 To RD1_34_TrLette - 1
+        For i = 0 To RD1_34_TrLette - 1
             ' Unlike the selection above, this check does not look at RD1_34_TrFlag, so
             ' out-of-date beams also trigger the message. Beams with fck = 0 are left out. It
             ' stops at the first mismatch.
