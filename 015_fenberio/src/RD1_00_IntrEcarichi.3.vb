@@ -385,10 +385,11 @@ Partial Class RD1_00_IntrEcarichi
         RL1.RL5_ins_testo("I casi di carico riportati nei tabulati relativi alla verifica di ciascun elemento sono di seguito riassunti.", 2, 2)
         RL1.RL5_ins_fileTxt(gest.Gestionale.ge2_dir.dirlav + "\casi.txt", ritorno, 0, System.Text.Encoding.UTF8, 0, -1, -1, -1) ' inserisce il file di testo
         ' When casi.txt cannot be inserted, the user is told to run "Calcola casi" and a bold
-        ' notice takes the place of the table in the report; writing then continues.
+        ' notice takes the place of the table in the report; writing then continues and succeeds.
         If ritorno = 0 Then ' non ha trovato il file dei casi di carico
             MsgBox("Eseguire un nuovo calcola casi per generare il file.", MsgBoxStyle.Exclamation, gest.Gestionale.ge2_TITOLOPROG)
             RL1.RL5_ins_testo_personalizzato("{|txt=FILE CASI.TXT ASSENTE, eseguire un 'Calcola casi'|bold=1|}", 1, 1)
+            ritorno = 1
         End If
 
         RL1.RL5_ins_cambioparagrafo(1)
