@@ -912,8 +912,7 @@ Module RD1_02_Module1
         Next
     End Sub
     ''' <summary>
-    ''' Works like RD1_10_leggiSezioniAste but for shells, except that a shell whose name is 0 or
-    ''' less keeps its previous value instead of getting -1.
+    ''' Works like RD1_10_leggiSezioniAste but for shells: a shell whose name is 0 or less gets -1.
     ''' </summary>
     Sub RD1_10_leggiSpessoriGusci()
         'Associazione spessore guscio - mediante posizione guscio
@@ -922,6 +921,8 @@ Module RD1_02_Module1
         For j = 0 To RD1_32_str3d.m3d_nrogus - 1
             If RD1_32_str3d.m3d_nomgus(j) > 0 Then
                 RD1_34_punSpeGus(j) = RD1_32_str3d.m3d_punspe(RD1_32_str3d.punGuscioDaNome_(RD1_32_str3d.m3d_nomgus(j)))
+            Else
+                RD1_34_punSpeGus(j) = -1
             End If
         Next
     End Sub
