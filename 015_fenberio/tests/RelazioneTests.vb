@@ -266,7 +266,7 @@ Public Class RelazioneTests
         Assert.Equal(1, AvviaDopoControlloChiave())
         Assert.Single(messaggi, Function(m) m.StartsWith("RELAZIONE INTERATTIVA: Errore in lettura del file") AndAlso m.Contains("parametrilavoro"))
 
-        ' without the load cases the introduction tells to run them again and is not saved
+        ' without the load cases the introduction tells to run them again and is saved with a notice for the table
         messaggi.Clear()
         File.WriteAllText(Path.Combine(radice, "lavori", "esempio", "parametrilavoro"), "")
         File.Delete(Path.Combine(radice, "lavori", "esempio", "casi.txt"))
@@ -276,9 +276,9 @@ Public Class RelazioneTests
         Dim ritorno As Integer = -1
         frm.RD1_10_SalvataggioRelIntr(RD1_34_PathRel & "RD_rel_illustrativa.rtf", ritorno)
         frm.Close()
-        Assert.Equal(0, ritorno)
+        Assert.Equal(1, ritorno)
         Assert.Contains(messaggi, Function(m) m.EndsWith("Eseguire un nuovo calcola casi per generare il file."))
-        Assert.False(File.Exists(Path.Combine(Gestionale.ge2_dir.dirlav, "Relazione", "RD_rel_illustrativa.rtf")))
+        Assert.Contains("FILE CASI.TXT ASSENTE", File.ReadAllText(Path.Combine(Gestionale.ge2_dir.dirlav, "Relazione", "RD_rel_illustrativa.rtf"), Text.Encoding.Default))
     End Sub
 
 End Class
