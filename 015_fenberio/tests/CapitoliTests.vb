@@ -13,8 +13,9 @@ Partial Public Class RelazioneTests
         Dim frm = Global.fenberio.My.MyProject.Forms.RD1_00_fondazioni
         frm.Show()
         frm.Ck_nodi.Checked = True
-        Dim rtf = Capitolo(frm, "RD_fondazioni.rtf", Sub(d) frm.RD1_10_SalvataggioRelFond(d, 0))
-        Assert.Contains(" 1 |plinto              |     3      |     0     |   120  |   100  |  60   |   10   |   0    |   5    |", rtf)
+        frm.Bt_SalvaChiu_fond.PerformClick()
+        Assert.Contains(" 1 |plinto              |     3      |     0     |   120  |   100  |  60   |   10   |   0    |   5    |",
+                        File.ReadAllText(RD1_34_PathRel & "RD_fondazioni.rtf", Text.Encoding.Default))
         Assert.Empty(messaggi)
     End Sub
 
