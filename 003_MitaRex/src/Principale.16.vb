@@ -584,9 +584,8 @@ Partial Public Class Principale
 
         If m_DisattivaEvento = True Then Exit Sub
         If c_bar_tipo_2.Checked = True Then
-            ' This option stores the same elastic type as option 1. It differs only in taking all
-            ' six values from the input fields instead of fixed numbers.
-            g_db.ba2_tipo = TipoBarriera.Elastica
+            ' This option takes all six values from the input fields instead of fixed numbers.
+            g_db.ba2_tipo = TipoBarriera.Personalizzata
             g_db.ba2_rn = c_bar_Rn.NumValore
             g_db.ba2_rt = c_bar_Rt.NumValore
             g_db.ba2_de = c_bar_De.NumValore
