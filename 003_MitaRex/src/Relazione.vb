@@ -1767,10 +1767,10 @@ Module Relazione
         cl = New RelTabCella(rg) : cl.Inserisci((j + 1).ToString)
         cl = New RelTabCella(rg) : cl.Inserisci("x= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.x, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero) : cl.ACapo()
         cl.Inserisci("y= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.y, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero) : cl.ACapo()
-        cl.Inserisci("z= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.y, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero) : cl.ACapo()
+        cl.Inserisci("z= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.z, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero) : cl.ACapo()
         ' The first event has no previous event, so its fall height is shown as a dash.
         If j > 0 Then
-          cl.Inserisci("dz= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j - 1).Punto.y - ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.y, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero)
+          cl.Inserisci("dz= ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j - 1).Punto.z - ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Punto.z, UMisGrandezza.Lunghezza, umsis, ofr.OpzioniNumero)
         Else
           cl.Inserisci("dz= - ")
         End If
@@ -1792,8 +1792,9 @@ Module Relazione
               If Not String.IsNullOrWhiteSpace(db.te2_desc(it)) Then sup_string = db.te2_desc(it)
             End If
           Case GeoCadutaMassi3D.TipoEvento.Barriera
-            ' For barrier events, IndiceA is used directly as the barrier index.
-            Dim ib As Integer = ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).IndiceA
+            ' For barrier events, IndiceA is the barrier module: ba3_modulo_da_indice gives its barrier ib (and module im).
+            Dim ib, im As Integer
+            db.ba3_modulo_da_indice(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).IndiceA, ib, im)
             If ib >= 0 Then
               If Not String.IsNullOrWhiteSpace(db.ba2_desc(ib)) Then sup_string = db.ba2_desc(ib)
             End If
@@ -1817,9 +1818,8 @@ Module Relazione
           cl.Inserisci(" - ")
         End If
         cl = New RelTabCella(rg)
-        Dim vu As New G2dVettore(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.u, ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.v)
-        ' The modulus of the (u, v) pair, so u = 3 and v = 4 give 5.
-        cl.Inserisci(vu.Modulo, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
+        ' The modulus of the velocity, so u = 3, v = 4 and w = -12 give 13.
+        cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.Modulo, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
         cl.Inserisci("x: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.u, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
         cl.Inserisci("y: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.v, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero) : cl.ACapo()
         cl.Inserisci("z: ") : cl.Inserisci(ri.cm2_da.DatiTraiettorie.Traiettoria(itd).Evento(j).Velocita1.w, UMisGrandezza.Velocita, umsis, ofr.OpzioniNumero)
