@@ -300,6 +300,7 @@ Module ApriSalvaGlob
         SalvaValore("rp2_dkt_e", db.rp2_dkt_e)
         SalvaValore("rp2_dkt_es", db.rp2_dkt_es)
         SalvaValore("rp2_dkc_mcat", db.rp2_dkc_mcat)
+        SalvaValore("rp2_dkc_n", db.rp2_dkc_n)
         SalvaValore("rp2_dkc_y", db.rp2_dkc_y)
         SalvaValore("rp2_dkc_e", db.rp2_dkc_e)
         SalvaValore("rp2_dkc_es", db.rp2_dkc_es)
@@ -875,6 +876,7 @@ Module ApriSalvaGlob
                 Case "rp2_rtts" : db.rp2_rtts(datolet.Indice(0)) = datolet.ValoreInteger
                 Case "rp2_rtt0" : db.rp2_rtt0(datolet.Indice(0)) = datolet.ValoreInteger
                 Case "rp2_rtt1" : db.rp2_rtt1(datolet.Indice(0)) = datolet.ValoreInteger
+                Case "rp2_rda" : db.rp2_rda(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_rht" : db.rp2_rht(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_rls" : db.rp2_rls(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_ri0" : db.rp2_ri0(datolet.Indice(0)) = datolet.ValoreDouble
@@ -882,6 +884,7 @@ Module ApriSalvaGlob
                 Case "rp2_fttb" : db.rp2_fttb(datolet.Indice(0)) = datolet.ValoreInteger
                 Case "rp2_ftt0" : db.rp2_ftt0(datolet.Indice(0)) = datolet.ValoreInteger
                 Case "rp2_ftt1" : db.rp2_ftt1(datolet.Indice(0)) = datolet.ValoreInteger
+                Case "rp2_fda" : db.rp2_fda(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_fht" : db.rp2_fht(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_flb" : db.rp2_flb(datolet.Indice(0)) = datolet.ValoreDouble
                 Case "rp2_fi0" : db.rp2_fi0(datolet.Indice(0)) = datolet.ValoreDouble
