@@ -589,9 +589,9 @@ Partial Public Class Principale
                         ' example, triangle 4 uses entries 12, 13 and 14.
                         tx.AppendFormat(lin_txt_("Vertici {0}-{1}-{2}", "Vertices {0}-{1}-{2}", g_dp.CodiceLingua), g_db.ve2_ind(3 * e1) + 1, g_db.ve2_ind(3 * e1 + 1) + 1, g_db.ve2_ind(3 * e1 + 2) + 1)
                         tx.AppendLine()
-                        tx.AppendFormat(lin_txt_("Adiacenza, triangoli: {0}-{1}-{2}", "Adjacency, triangles: {0}-{1}-{2}", g_dp.CodiceLingua), g_db.ve2_adi0t(e1) + 1, g_db.ve2_adi1t(e1) + 1, g_db.ve2_adi1t(e1) + 1)
+                        tx.AppendFormat(lin_txt_("Adiacenza, triangoli: {0}-{1}-{2}", "Adjacency, triangles: {0}-{1}-{2}", g_dp.CodiceLingua), g_db.ve2_adi0t(e1) + 1, g_db.ve2_adi1t(e1) + 1, g_db.ve2_adi2t(e1) + 1)
                         tx.AppendLine()
-                        tx.AppendFormat(lin_txt_("Adiacenza, lati: {0}-{1}-{2}", "Adjacency, edges: {0}-{1}-{2}", g_dp.CodiceLingua), g_db.ve2_adi0l(e1) + 1, g_db.ve2_adi1l(e1) + 1, g_db.ve2_adi1l(e1) + 1)
+                        tx.AppendFormat(lin_txt_("Adiacenza, lati: {0}-{1}-{2}", "Adjacency, edges: {0}-{1}-{2}", g_dp.CodiceLingua), g_db.ve2_adi0l(e1) + 1, g_db.ve2_adi1l(e1) + 1, g_db.ve2_adi2l(e1) + 1)
                         tx.AppendLine()
                         tx.AppendFormat(lin_txt_("Tipo terreno: {0}", "Terrain type: {0}", g_dp.CodiceLingua), g_db.te2_desc(g_db.ve2_iter(e1)))
                         ' The clicked triangle's terrain type becomes the current one, so
