@@ -97,7 +97,7 @@ Module CalcoliGlob
         For ib As Integer = 0 To db.ba2_nro - 1
             Dim num_mont As Integer = db.ba2_npt(ib)
             For im As Integer = 0 To num_mont - 1
-                If (db.zd2_di_pv(ib) < 0.0) Then _
+                If (db.ba2_hi(ib, im) < 0.0) Then _
                     sb.AppendLine(String.Format(lin_txt_("Errore: barriera {0}, montante {1}, h negativo.",
                                                          "Error: barrier {0}, post {1}, negative h.", lc), db.ba3_nome_barriera_(ib), im + 1))
             Next
