@@ -217,8 +217,7 @@ Partial Public Class Principale
         odis3d.SezioniTrasparenti = c_odis_seztrasp.Checked
         odis3d.SezioniTesto = c_odis_seztes.Checked
         odis3d.SezioniGrafico = GeoCadutaMassi3D.DatiMoto.Assente
-        ' The section graph is set from the same combo box as the barrier graph, c_odis_bargra.
-        Select Case (c_odis_bargra.SelectedIndex)
+        Select Case (c_odis_sezgra.SelectedIndex)
             Case 1 : odis3d.SezioniGrafico = GeoCadutaMassi3D.DatiMoto.Energia
             Case 2 : odis3d.SezioniGrafico = GeoCadutaMassi3D.DatiMoto.Velocita
             Case 3 : odis3d.SezioniGrafico = GeoCadutaMassi3D.DatiMoto.Both
