@@ -190,6 +190,12 @@ Module Calcoli
                          g_dbms.tl2_02_outfol)
 
 
+      ' The project's active flags are kept before the combined run activates every zone.
+      Dim izatt(0 To g_db.zd2_nro - 1) As Boolean
+      For iz01 As Integer = 0 To g_db.zd2_nro - 1
+         izatt(iz01) = g_db.zd2_att(iz01)
+      Next
+
       If g_dbms.tl2_02_sacom Then
          'calcolo tutti insieme
 
@@ -226,11 +232,6 @@ Module Calcoli
 
       If g_dbms.tl2_02_sazdi Then
          'calcolo singolarmente divise per zona
-
-         Dim izatt(0 To g_db.zd2_nro - 1) As Boolean
-         For iz01 As Integer = 0 To g_db.zd2_nro - 1
-            izatt(iz01) = g_db.zd2_att(iz01)
-         Next
 
          For iz01 As Integer = 0 To g_db.zd2_nro - 1
             Dim ris As Boolean = True
@@ -453,7 +454,7 @@ Module Calcoli
 
          Dim pfn As String = System.IO.Path.Combine(fon, imsnf)
          ' The format comes from the extension, defaulting to Jpeg when there is none or none
-         ' matches. The match is case-sensitive: String.Contains ignores Option Compare Text.
+         ' matches. The match ignores case, so "img.PNG" writes PNG data.
          Dim ext As String = System.IO.Path.GetExtension(pfn)
          Dim bsfn As String = pfn
          Dim frm As System.Drawing.Imaging.ImageFormat = System.Drawing.Imaging.ImageFormat.Jpeg
@@ -461,13 +462,13 @@ Module Calcoli
             ' The base name drops the extension so suffixes go before it, e.g. "out\gm_img.jpg"
             ' gives "out\gm_img_trmaxD.jpg" and "out\gm_img_e.jpg".
             bsfn = pfn.Substring(0, pfn.Length - ext.Length)
-            If ext.Contains("png") Then
+            If ext.ToLowerInvariant().Contains("png") Then
                frm = System.Drawing.Imaging.ImageFormat.Png
-            ElseIf ext.Contains("gif") Then
+            ElseIf ext.ToLowerInvariant().Contains("gif") Then
                frm = System.Drawing.Imaging.ImageFormat.Gif
-            ElseIf ext.Contains("bmp") Then
+            ElseIf ext.ToLowerInvariant().Contains("bmp") Then
                frm = System.Drawing.Imaging.ImageFormat.Bmp
-            ElseIf ext.Contains("tiff") Then
+            ElseIf ext.ToLowerInvariant().Contains("tiff") Then
                frm = System.Drawing.Imaging.ImageFormat.Tiff
             End If
          End If
