@@ -256,6 +256,15 @@ Partial Friend Class DBGeoMassi
       ve2_adi1l(indtri_2) = 2
       ve2_adi2t(indtri_2) = indtri_1
       ve2_adi2l(indtri_2) = 1
+      ' The old neighbours across sides 1 and 2 now border side 0 of the new triangles.
+      If it1 >= 0 AndAlso il1 >= 0 Then
+        Call ve3_adi_tri(it1, il1, indtri_1)
+        Call ve3_adi_lat(it1, il1, 0)
+      End If
+      If it2 >= 0 AndAlso il2 >= 0 Then
+        Call ve3_adi_tri(it2, il2, indtri_2)
+        Call ve3_adi_lat(it2, il2, 0)
+      End If
     End If
 
     Return 0
@@ -707,7 +716,7 @@ Partial Friend Class DBGeoMassi
       If intleft = False Then
         Return 0
       End If
-      ba2_ti(ibar, ind) = ind
+      ba2_ti(ibar, ind) = itleft
 
       Dim hi0 As Double
       Dim inti0 As Boolean
