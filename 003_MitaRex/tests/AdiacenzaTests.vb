@@ -15,15 +15,7 @@ Partial Public Class LavoroTests
     ' senza rilevato i massi scendono oltre y = 140 m, sempre sul piano (quota y / 2)
     Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(Fine(i).y < 14000 AndAlso SulRilevato(i) = 0))
     Assert.Equal(0, db.ve2_adi)
-    ' ogni lato ha il triangolo oltre di esso (e quel lato rimanda indietro) o -1 sul bordo
-    For it As Integer = 0 To db.ve2_nind \ 3 - 1
-      For il As Integer = 0 To 2
-        Dim ia As Integer = db.ve3_adi_tri_(it, il)
-        If ia < 0 Then Continue For
-        Assert.Equal(it, db.ve3_adi_tri_(ia, db.ve3_adi_lat_(it, il)))
-        Assert.Equal(db.ve2_ind(3 * it + il), db.ve2_ind(3 * ia + (db.ve3_adi_lat_(it, il) + 1) Mod 3))
-      Next
-    Next
+    AdiacenzaCoerente(db)
     Assert.Equal(2 * 11 + 2 * 19, Enumerable.Range(0, db.ve2_nind).Count(Function(k) db.ve3_adi_tri_(k \ 3, k Mod 3) < 0))
 
     ' rilevato alto 4 m attraverso il versante a y = 152 m (quota 76 m), poi "Eleva" come c_rpa_rver_Click
@@ -40,6 +32,41 @@ Partial Public Class LavoroTests
     ' e l'analisi seguente ne tiene conto: i massi urtano il rilevato e vi si fermano o ne sono deviati
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
     Assert.All(Enumerable.Range(0, 5), Sub(i) Assert.True(SulRilevato(i) > 0))
+  End Sub
+
+  ''' <summary>
+  ''' Dividere un triangolo interno e poi il lato che il suo vicino (oltre il lato 1) ha in comune
+  ''' con esso lascia una mesh coerente che copre ancora il versante di 110 x 190 m, senza
+  ''' sovrapposizioni.
+  ''' </summary>
+  <Fact>
+  Public Sub Mesh_DividiTriangoloPoiLatoDelVicino()
+    Dim db As DBGeoMassi = Module1.g_db
+    ZonaInAlto(db)
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ' l'analisi calcola l'adiacenza della mesh
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Dim it As Integer = Enumerable.Range(0, db.ve2_nind \ 3).First(Function(t) db.ve2_adi0t(t) >= 0 AndAlso db.ve2_adi1t(t) >= 0 AndAlso db.ve2_adi2t(t) >= 0)
+    Dim iv As Integer = db.ve2_adi1t(it), lv As Integer = db.ve2_adi1l(it)
+    Assert.Equal(0, db.db3_dividi_triangolo(it))
+    Dim t1, t2, t3 As Integer
+    Assert.Equal(0, db.db3_dividi_lato(iv, lv, t1, t2, t3))
+    AdiacenzaCoerente(db)
+    Dim area As Func(Of Integer, Double) = Function(t) Math.Abs((db.ve2_x(db.ve2_ind(3 * t + 1)) - db.ve2_x(db.ve2_ind(3 * t))) * (db.ve2_y(db.ve2_ind(3 * t + 2)) - db.ve2_y(db.ve2_ind(3 * t))) -
+                                                                (db.ve2_x(db.ve2_ind(3 * t + 2)) - db.ve2_x(db.ve2_ind(3 * t))) * (db.ve2_y(db.ve2_ind(3 * t + 1)) - db.ve2_y(db.ve2_ind(3 * t)))) / 2
+    Assert.Equal(11000.0 * 19000.0, Enumerable.Range(0, db.ve2_nind \ 3).Sum(area), 3)
+  End Sub
+
+  ' ogni lato ha il triangolo oltre di esso (e quel lato rimanda indietro) o -1 sul bordo
+  Private Sub AdiacenzaCoerente(ByVal db As DBGeoMassi)
+    For it As Integer = 0 To db.ve2_nind \ 3 - 1
+      For il As Integer = 0 To 2
+        Dim ia As Integer = db.ve3_adi_tri_(it, il)
+        If ia < 0 Then Continue For
+        Assert.Equal(it, db.ve3_adi_tri_(ia, db.ve3_adi_lat_(it, il)))
+        Assert.Equal(db.ve2_ind(3 * it + il), db.ve2_ind(3 * ia + (db.ve3_adi_lat_(it, il) + 1) Mod 3))
+      Next
+    Next
   End Sub
 
   Private Function Fine(ByVal itr As Integer) As G3dPunto

@@ -58,6 +58,19 @@ Public Class LavoroTests
     db.zd2_di_nro(0) = 5
   End Sub
 
+  ''' <summary>Piano di 10 x 10 m a quota 0 e un masso fermo a 500 cm sopra il punto (520, 530) cm.</summary>
+  Private Function MassoSulPiano() As DBGeoMassi
+    Dim db As DBGeoMassi = Module1.g_db
+    Dim righe As New List(Of String) From {"ncols 11", "nrows 11", "xllcorner 0", "yllcorner 0", "cellsize 1"}
+    righe.AddRange(Enumerable.Repeat(String.Join(" ", Enumerable.Repeat("0", 11)), 11))
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, Scrivi("piano.asc", righe)))
+    ZonaInAlto(db)
+    db.zd2_tipo(0) = Module1Glob.TipoDistacco.Punto
+    db.zd2_x0(0) = 520 : db.zd2_y0(0) = 530 : db.zd2_z0(0) = 500 : db.zd2_di_nro(0) = 1
+    db.zd2_di_vely(0) = 0 : db.zd2_di_velx_sdev(0) = 0
+    Return db
+  End Function
+
   <Fact>
   Public Sub ImportaTerreno_AscXyzStl()
     Dim db As DBGeoMassi = Module1.g_db
@@ -95,6 +108,8 @@ Public Class LavoroTests
     db.se2_l2d_nve(0) = 0
     db.se3_l2d_aggiungi_vertice(0, 1000, 500)
     db.ba2_fsb_dp(0) = 1.3
+    ' rilevato a 50 cm e vallo a 100 cm dall'asse tracciato; blocco di calcestruzzo di Kar con N 1.2
+    db.rp3_aggiungi_rilevato() : db.rp2_rda(0) = 50 : db.rp2_fda(0) = 100 : db.rp2_dkc_n = 1.2
     Dim nf As String = Path.Combine(m_dir, "prova.gms")
     ApriSalvaGlob.file_salva(nf)
 
@@ -107,6 +122,7 @@ Public Class LavoroTests
     Assert.Equal(1, db.se2_l2d_nve(0))
     Assert.Equal(500.0, db.se2_l2d_yver(0, 0))
     Assert.Equal(1.3, db.ba2_fsb_dp(0))
+    Assert.Equal(50.0, db.rp2_rda(0)) : Assert.Equal(100.0, db.rp2_fda(0)) : Assert.Equal(1.2, db.rp2_dkc_n)
   End Sub
 
   <Fact>
@@ -251,14 +267,7 @@ Public Class LavoroTests
   ''' </summary>
   <Fact>
   Public Sub Analisi_CadutaLibera_EnergiaInJouleVerificaImpattoInMetri()
-    Dim db As DBGeoMassi = Module1.g_db
-    Dim righe As New List(Of String) From {"ncols 11", "nrows 11", "xllcorner 0", "yllcorner 0", "cellsize 1"}
-    righe.AddRange(Enumerable.Repeat(String.Join(" ", Enumerable.Repeat("0", 11)), 11))
-    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, Scrivi("piano.asc", righe)))
-    ZonaInAlto(db)
-    db.zd2_tipo(0) = Module1Glob.TipoDistacco.Punto
-    db.zd2_x0(0) = 520 : db.zd2_y0(0) = 530 : db.zd2_z0(0) = 500 : db.zd2_di_nro(0) = 1
-    db.zd2_di_vely(0) = 0 : db.zd2_di_velx_sdev(0) = 0
+    Dim db As DBGeoMassi = MassoSulPiano()
     CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
     Dim da As GeoCadutaMassi3D.DatiAnalisi = Module1.g_ri.cm2_da
     Assert.InRange(da.DatiTraiettorie.Traiettoria(0).Evento(1).EnergiaTr0, 4188.8 * 0.999, 4188.8 * 1.001)
