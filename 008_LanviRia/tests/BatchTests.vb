@@ -106,6 +106,30 @@ Public Class BatchTests
     VerificaVelocitaEventi(File.ReadAllText(Path.Combine(outf, "relazione")), Module1.g_ri.cm2_da)
   End Sub
 
+  ''' <summary>
+  ''' Zone Z1 attiva, Z2 e Z3 no; calcolo di tutte le zone insieme e poi una per volta, solo le
+  ''' attive: la seconda parte calcola la sola Z1.
+  ''' </summary>
+  <Fact>
+  Public Sub ElaborazioneInSerie_UnaZonaPerVolta_SoloLeAttive()
+    Dim nf As String = ScriviProgetto()
+    Dim db As DBGeoMassi = Module1.g_db
+    db.zd3_copia_zona(0, 1) : db.zd3_copia_zona(0, 2) : db.zd2_nro = 3
+    db.zd2_att(1) = False : db.zd2_att(2) = False
+    ApriSalvaGlob.file_salva(nf, db, False)
+    With Module1.g_dbms
+      .tl2_02_nfori = nf
+      .tl2_02_outfol = m_dir
+      .tl2_02_sacom = True : .tl2_02_sazdi = True : .tl2_02_sazdo = 1
+      .tl2_02_sfsav = False : .tl2_02_resav = False : .tl2_02_imsav = False
+    End With
+    Dim reg As New Registro
+    Calcoli.esegui_calcolo_tl2(reg)
+    Assert.Empty(reg.Errori)
+    Assert.Equal({"Calcolo zona: 1 di 3"}, reg.Messaggi.Where(Function(m) m.StartsWith("Calcolo zona:")))
+    Assert.Equal({"Tralascio zona: 2 di 3", "Tralascio zona: 3 di 3"}, reg.Messaggi.Where(Function(m) m.StartsWith("Tralascio zona:")))
+  End Sub
+
   <Fact>
   Public Sub ElaborazioneInSerie_SenzaFileOrigine_SiFermaConMessaggio()
     Module1.g_dbms.tl2_02_nfori = Path.Combine(m_dir, "manca.gms")
