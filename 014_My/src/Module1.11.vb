@@ -287,9 +287,9 @@ Partial Module Module1
         punsez = pi2_punsez(punast)
         ll(0) = lungInstAsta_(punast, 0)
         ll(1) = lungInstAsta_(punast, 1)
-        ' daltedor is reused here as the k1 factor sqrt(fck_/10)/20, printed under "k1". For example
-        ' fck_ 250 gives 5 / 20 = 0.25.
-        daltedor = Math.Sqrt(mt1.m82_fck_(-1) / 10) / 20
+        ' daltedor is reused here as the k1 factor sqrt(fck/20), fck in MPa (fck_ / 10), printed
+        ' under "k1". For example fck_ 250 gives sqrt(1.25) = 1.118.
+        daltedor = Math.Sqrt(mt1.m82_fck_(-1) / 10 / 20)
         ' EJcls holds the concrete inertia only. Ecm divided by k2 = 1.2 is applied inside the
         ' loop.
         EJcls(0) = pi3(punsez).seS_jygcls
