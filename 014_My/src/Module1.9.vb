@@ -488,7 +488,7 @@ Partial Module Module1
             SigSmax = po1_fes_St_max(punsol, puncam)
             messaggio = messaggio & formatta2_(SigSmax, "(FD_06)(DV_01)(SC_|)", 1)
 
-            If po1_fes_St_max(punast, puncam) > po1_fes_St_amm(punast, esercizioPunver_(tver)) Then
+            If SigSmax > po1_fes_St_amm(punast, esercizioPunver_(tver)) Then
                 stamm = 0
                 rl2_attivamessaggio(resto, 15)
             End If
