@@ -1391,7 +1391,7 @@ ErrNum1:
         ' A name is replaced only as a whole word. The characters on both sides must not be ASCII
         ' letters or digits (see sf3_SeparVarCarCompatibile_). So "_" and "." separate names, and
         ' "a" is not replaced inside "ab".
-        Do While (ie > 0 And ie < testo.Length)
+        Do While (ie > 0 And ie <= testo.Length)
             i1 = ie + nomvar.Length - 1
             If Mid(testo, ie, nomvar.Length) = nomvar Then       'potrebbe essere?
                 If ie = 1 OrElse sf3_SeparVarCarCompatibile_(Mid(testo, ie - 1, 1)) = 1 Then         'controlla quello prima
@@ -1404,7 +1404,7 @@ ErrNum1:
                     End If
                 End If
             End If                                                         'ricerca le prossime occorrenze
-            ie = InStr(ie + Len(valvar), testo, nomvar)
+            ie = InStr(ie + 1, testo, nomvar)
         Loop
     End Sub
     '----------------------------------------------------------------------------------------------------------------------
