@@ -81,7 +81,7 @@ Partial Module Module1
                         'acciaio longitudinale e trasversale
                     ElseIf recordfiledatAssegna_(dato, pi2_nroast, "nroast") = 1 Then
                     ElseIf recordfiledatAssegna_(dato, pi2_lunast, "lunast_ast") = 1 Then
-                    ElseIf recordfiledatAssegna_(dato, pi2_lp_man, "lp_man_ast") = 1 Then
+                    ElseIf recordfiledatAssegna_(dato, pi2_lp_man, "lp_ger_man") = 1 Then
                     ElseIf recordfiledatAssegna_(dato, pi2_lp_ger, "lp_ger_ast") = 1 Then
                     ElseIf recordfiledatAssegna_(dato, pi2_luncri, "luncri_ast") = 1 Then
                     ElseIf recordfiledatAssegna_(dato, pi2_punsez, "punsez_ast") = 1 Then
@@ -138,13 +138,13 @@ Partial Module Module1
                     ElseIf recordfiledati(dato, "sponod3d_X_punses_ast_pos", parametro, indici) = 1 Then
                         po1_sponod3d_X_punses(indici(0), indici(1)) = CInt(parametro)
                     ElseIf recordfiledati(dato, "sponod3d_X_valore_ast_pos", parametro, indici) = 1 Then
-                        po1_sponod3d_X_valore(indici(0), indici(1)) = CInt(parametro)
+                        po1_sponod3d_X_valore(indici(0), indici(1)) = CDbl(parametro)
                     ElseIf recordfiledati(dato, "sponod3d_Y_puncas_ast_pos", parametro, indici) = 1 Then
                         po1_sponod3d_Y_puncas(indici(0), indici(1)) = CInt(parametro)
                     ElseIf recordfiledati(dato, "sponod3d_Y_punses_ast_pos", parametro, indici) = 1 Then
                         po1_sponod3d_Y_punses(indici(0), indici(1)) = CInt(parametro)
                     ElseIf recordfiledati(dato, "sponod3d_Y_valore_ast_pos", parametro, indici) = 1 Then
-                        po1_sponod3d_Y_valore(indici(0), indici(1)) = CInt(parametro)
+                        po1_sponod3d_Y_valore(indici(0), indici(1)) = CDbl(parametro)
                         'anchor del pilastro, pilastro
                     ElseIf recordfiledatAssegna_(dato, pi2_punanc, "punanc") = 1 Then
                     ElseIf recordfiledatAssegna_(dato, pi2_DZanc, "DZanc_stt") = 1 Then
