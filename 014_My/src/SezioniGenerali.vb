@@ -531,7 +531,7 @@ Module SezioniGenerali
 
             intera = 1
 
-            For i = 0 To fse(punast).nroFer
+            For i = 0 To fse(punast).nroFer - 1
                 errore = fse(punast).Zfer(i) - pi3(puns).seS_zbar
 
                 If Math.Abs(errore) < NULLOLOC_geometria Then
@@ -545,7 +545,7 @@ Module SezioniGenerali
                     ' simmetrico .Verifica la presenza di questo punto simmetrico
                     trovatoEguale = 0
 
-                    For j = 0 To fse(punast).nroFer
+                    For j = 0 To fse(punast).nroFer - 1
                         If i <> j Then
                             ' A bar off the vertical axis needs a partner mirrored in z, at the
                             ' same y and of the same diameter, all within NULLOLOC_geometria. For
@@ -584,7 +584,7 @@ Module SezioniGenerali
 
             ' sta ancora ricercando la possibile simmetria orizzontale: restituisce simGlobO=0 se non la trova
             riscontrato = 1
-            For i = 0 To fse(punast).nroFer
+            For i = 0 To fse(punast).nroFer - 1
 
                 errore = fse(punast).Yfer(i) - pi3(puns).seS_ybar
 
@@ -599,7 +599,7 @@ Module SezioniGenerali
 
                     trovatoEguale = 0
 
-                    For j = 0 To fse(punast).nroFer
+                    For j = 0 To fse(punast).nroFer - 1
                         If i <> j Then
                             ' This is the same test about the horizontal axis: mirrored in y, with
                             ' the same z and the same diameter.
