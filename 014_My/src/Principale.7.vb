@@ -401,7 +401,7 @@ Partial Class Principale
 
                 Else
 
-                    epsilonmin = mt1.m82_SammAccRara_() / mt1.m82_ecm_()
+                    epsilonmin = mt1.m82_SammAccRara_() / mt1.m82_esacc_()
 
                 End If
 
