@@ -68,10 +68,11 @@ Partial Friend Class Principale
 
             ''divisione ferro in parti
         ElseIf funattOperativaPr = 2 And operazOperativaPr = 0 Then
-            ' This only checks the input: at least 2 parts and a positive field 1, which here is
-            ' not divided by 10. Nothing is stored at this step; the next step is the first click.
-            npa = Val(leggiInptast_(2, 0))
-            diam = Val(leggiInptast_(1, 0))
+            ' This only checks the input, read as the click step reads it: at least 2 bars in
+            ' field 1 and a positive diameter (mm) in field 2. Nothing is stored at this step; the
+            ' next step is the first click.
+            npa = Val(leggiInptast_(1, 0))
+            diam = Val(leggiInptast_(2, 0)) / 10
             If npa < 2 Or diam < 0.0000001 Then
                 MsgBox("Valori non corretti.", MsgBoxStyle.Information, gest.Gestionale.ge2_TITOLOPROG)
                 Exit Sub
