@@ -201,8 +201,8 @@ Partial Module Module1
         Dim stri As String
         stri = CStr(idpil)
         ' Pads the ID to three digits, e.g. 7 gives "ID007" and "PI_<descr>_ID007.pls". IDs of
-        ' four or more digits make the StrDup count negative.
-        stri = "ID" + StrDup(3 - Len(stri), "0") + stri 'formato ad 3 cifre
+        ' four or more digits are not padded, e.g. 1000 gives "ID1000".
+        stri = "ID" + StrDup(Math.Max(3 - Len(stri), 0), "0") + stri 'formato ad 3 cifre
         nomePilDaID_ = "PI_" + descrPil + "_" + stri + ".pls"
     End Function
 
