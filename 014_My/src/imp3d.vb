@@ -147,9 +147,9 @@ ritornoo:
                 If ritorno = 0 Then Exit Sub
                 For jj = 0 To pi2_nroast - 1
                     For kk = 0 To 1
-                        ' Nodes are the two ends of the stretch's base element, taken in
-                        ' bottom-to-top order.
-                        punSez3D = pil_imp3d.nomndo(kk, pil_imp3d.punatabassa_(jj))
+                        ' Nodes are the stretch's two ends, taken in bottom-to-top order: the
+                        ' lower node of its base element and the upper node of its top element.
+                        punSez3D = pil_imp3d.nomndo(kk, If(kk = 0, pil_imp3d.punatabassa_(jj), pil_imp3d.punataalta_(jj)))
                         ispo3d = lspe3d.punPosSol_(punSez3D, 0, ritorno)
                         If ritorno = 0 Then Exit Sub
                         For ll = 0 To pcs_nroses(ii) - 1
