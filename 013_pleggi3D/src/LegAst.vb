@@ -15,9 +15,9 @@ Public Class LegAst
 
     ''' <summary>
     ''' Returns the index of the first record matching member, sextet and progressive. With no match
-    ''' it also returns 0, so 0 alone does not tell a miss from the first record.
+    ''' it also returns 0, so a miss is told by ritorno = 0, which reaches the caller.
     ''' </summary>
-    Public Function punPosSol_(ByVal nomeasta As Integer, ByVal puntsestetto As Integer, ByVal puntprogre As Integer, Optional ByVal ritorno As Integer = 0) As Integer
+    Public Function punPosSol_(ByVal nomeasta As Integer, ByVal puntsestetto As Integer, ByVal puntprogre As Integer, Optional ByRef ritorno As Integer = 0) As Integer
         Dim i As Integer
         ritorno = 1
         For i = 0 To nroele - 1
