@@ -177,7 +177,7 @@ Public Class LegSpo
     ''' Linear scan over the first nroele entries. The first entry that matches both the node name
     ''' and the position in its group wins.
     ''' </summary>
-    Public Function punPosSol_(ByVal nomenodo As Integer, ByVal puntsestetto As Integer, Optional ByVal ritorno As Integer = 0) As Integer
+    Public Function punPosSol_(ByVal nomenodo As Integer, ByVal puntsestetto As Integer, Optional ByRef ritorno As Integer = 0) As Integer
         Dim i As Integer
         ritorno = 1
         For i = 0 To nroele - 1
