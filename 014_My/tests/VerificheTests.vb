@@ -1,0 +1,118 @@
+Imports System.IO
+Imports System.Text
+Imports p_gest.gest
+Imports Xunit
+
+''' <summary>
+''' Verifiche, schemi, salvataggio e simmetria sul pilastro di prova di PilastroTests (stessa
+''' classe, per avviarlo una volta sola e non in parallelo).
+''' </summary>
+Partial Public Class PilastroTests
+
+    ''' <summary>Ogni asta con 4 ferri d 12 agli spigoli (z, y = +-12), poi la verifica col metodo d'instabilita' dato.</summary>
+    Private Shared Sub ArmaEVerifica(ByVal N As Double, ByVal metodo As Integer)
+        Dim ritorno As Integer = 1
+        PilastroDiProva(N)
+        nr1_metInstabilita = metodo
+        For punast As Integer = 0 To pi2_nroast - 1
+            fse(punast).nroFer = 0
+            fer_aggiungiFerro(punast, -1, -12, -12, 1.2)
+            fer_aggiungiFerro(punast, -1, 12, -12, 1.2)
+            fer_aggiungiFerro(punast, -1, 12, 12, 1.2)
+            fer_aggiungiFerro(punast, -1, -12, 12, 1.2)
+        Next
+        Pr.verificaTutto(ritorno)
+        Assert.Equal(1, ritorno)
+    End Sub
+
+    <Fact>
+    Public Sub RigidezzaNominaleConK1DaFckInMPa()
+        ' C25/30: k1 = sqrt(25 / 20) = 1.118. Caso slu N 60000 su 30x30, l0 250, fi eff 3:
+        ' nu = 60000 / (900 * 141.67) = 0.4706, lambda = 28.87, k2 = 0.0799, kc = 0.02234,
+        ' EI = kc * 314758 / 1.2 * 67500 + 2100000 * 651.4 = 1.7635E9,
+        ' NB = pi^2 * EI / 250^2 = 278477, moltiplicatore 1 / (1 - 60000 / 278477) = 1.2746
+        ArmaEVerifica(-60000, 1)
+        Dim righe() As String = File.ReadAllLines(nomeFileInst_().Replace("\", "/"))
+        Dim k As Integer = Array.FindIndex(righe, Function(r) r.StartsWith("l0 Y |"))
+        Assert.Equal("1.118", righe(k + 1).Split("|"c)(4).Trim)
+        Assert.Equal(1.2746, sn2_moltMom(0, 0), 4)
+        Assert.Equal(1.2746, sn2_moltMom(1, 0), 4)
+    End Sub
+
+    <Fact>
+    Public Sub FessurazioneGiudicaLaTensioneStampata()
+        ' asta 1, campo 0, caso rara (riga 2): sigma_s di fessurazione 30 contro 25 ammessi;
+        ' la riga 0 (caso slu della stessa asta) ne ha 0
+        ArmaEVerifica(-15000, 0)
+        Dim vute111 As Integer = pr1.VuteI(111)
+        po1_fes_St_max(0, 0) = 0
+        po1_fes_St_max(2, 0) = 30
+        po1_fes_St_amm(0, 0) = 25
+        pr1.VuteI(111) = 1
+        Using ms As New MemoryStream, sw As New StreamWriter(ms)
+            relazEsercizioCampo(sw, 0, 0, "rara")
+            sw.Flush()
+            pr1.VuteI(111) = vute111
+            Assert.Contains("|  30. |NO|", Encoding.UTF8.GetString(ms.ToArray))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SchemaSostituisceUnNomeDentroUnAltro()
+        ' d = 12.5 e dz = 10, con d sostituito per primo
+        sf2_var_numero = 2
+        sf2_var_nome(0) = "d" : sf2_var_valore(0) = 12.5
+        sf2_var_nome(1) = "dz" : sf2_var_valore(1) = 10
+        Dim testo As String = "dz+d*2"
+        Dim ritorno As Integer
+        sf3_SostituzioneVariabiliUtente(testo, ritorno)
+        Assert.Equal("10+12.5*2", testo)
+        ' un nome di una lettera in fondo
+        testo = "dz+2*d"
+        sf3_SostituzioneVariabiliUtente(testo, ritorno)
+        Assert.Equal("10+2*12.5", testo)
+        sf2_var_numero = 0
+    End Sub
+
+    <Fact>
+    Public Sub SalvaERiapreGerarchiaESpostamenti()
+        PilastroDiProva(-15000)
+        Dim nomfil As String = Gestionale.ge2_dir.dirlav.Replace("\", "/") & "/gerarchia.pls"
+        ' lunghezza per la gerarchia immessa a mano: 200 sull'asta alta 250
+        pi2_lp_man(0) = 1
+        pi2_lp_ger(0) = 200
+        po1_sponod3d_X_valore(0, 1) = 1.2
+        po1_sponod3d_Y_valore(0, 1) = 0.4
+        Using Sceglie(nomfil)
+            Pr.m_filSalvConNome.PerformClick()
+        End Using
+        ' un lavoro nuovo non li azzera
+        Pr.fm1_nuovolavoro(1)
+        Array.Clear(pi2_lp_man, 0, pi2_lp_man.Length)
+        Array.Clear(po1_sponod3d_X_valore, 0, po1_sponod3d_X_valore.Length)
+        Array.Clear(po1_sponod3d_Y_valore, 0, po1_sponod3d_Y_valore.Length)
+        Using Sceglie(nomfil)
+            Pr.m_filApri.PerformClick()
+        End Using
+
+        Assert.Equal(1, pi2_lp_man(0))
+        Assert.Equal(200.0, cr2_lunGerarchiaAsta_(0))
+        Assert.Equal(1.2, po1_sponod3d_X_valore(0, 1))
+        Assert.Equal(0.4, po1_sponod3d_Y_valore(0, 1))
+    End Sub
+
+    <Fact>
+    Public Sub TreFerriNonSonoSimmetrici()
+        PilastroDiProva(-15000)
+        fse(0).nroFer = 0
+        fer_aggiungiFerro(0, -1, -12, -12, 1.6)
+        fer_aggiungiFerro(0, -1, 12, -12, 1.6)
+        fer_aggiungiFerro(0, -1, 12, 12, 1.6)
+        fer_aggiungiFerro(0, -1, -12, 12, 1.6)
+        Assert.Equal(2, sg7_sezioneSimmetrica_(0))
+        ' tolto il quarto, restano tre spigoli: nessuna simmetria
+        fer_eliminaFerro(0, 3)
+        Assert.Equal(-1, sg7_sezioneSimmetrica_(0))
+    End Sub
+
+End Class
