@@ -495,8 +495,8 @@ Partial Module Module1
 
     ''' <summary>
     ''' This numbering is not the list index used by ConvertiIndiceClsDaNTC. C28_35 and C32_40 sit
-    ''' at 15 and 16 instead of between C25_30 and C35_45, so the two indices must not be
-    ''' interchanged.
+    ''' at 16 and 17 (p_calsez's 15 and 16 once the callers take 1 off) instead of between C25_30
+    ''' and C35_45, so the two indices must not be interchanged.
     ''' </summary>
     Public Function ConvertiIndiceClsPerPCalsez(ByVal indCls As ClasseCLS) As Integer
         Select Case indCls
@@ -513,11 +513,11 @@ Partial Module Module1
             Case ClasseCLS.C25_30
                 ConvertiIndiceClsPerPCalsez = 5
             Case ClasseCLS.C28_35
-                ConvertiIndiceClsPerPCalsez = 15
+                ConvertiIndiceClsPerPCalsez = 16
             Case ClasseCLS.C30_37
                 ConvertiIndiceClsPerPCalsez = 6
             Case ClasseCLS.C32_40
-                ConvertiIndiceClsPerPCalsez = 16
+                ConvertiIndiceClsPerPCalsez = 17
             Case ClasseCLS.C35_45
                 ConvertiIndiceClsPerPCalsez = 7
             Case ClasseCLS.C40_50
