@@ -509,7 +509,7 @@ Module ModuloCalcolo
                 phi_d = 0 : cd = 0 : su_ter = TRF1_ter_su(TRF1_str_punter(itf))
                 csm_ter = True
                 'calcola la coes simulata........
-                phi = Atan(Tan(phi_d * PI / 180)) / phiK * 180 / PI
+                phi = Atan(Tan(phi_d * PI / 180) / phiK) * 180 / PI
                 cd = cd / gammaP
                 su_ter = su_ter / det_cls
                 ' delta_d = (g_s - g_d)·cM_fldC + g_d·cM_terC. This undrained branch always uses
@@ -523,7 +523,7 @@ Module ModuloCalcolo
                 su_ter = 0
                 csm_ter = False
                 'calcola la coes simulata........
-                phi = Atan(Tan(phi_d * PI / 180)) / phiK * 180 / PI
+                phi = Atan(Tan(phi_d * PI / 180) / phiK) * 180 / PI
                 cd = cd / gammaP
                 su_ter = su_ter / det_cls
 
@@ -546,7 +546,7 @@ Module ModuloCalcolo
             csm_ter = False
 
             'calcola la coes simulata........
-            phi = Atan(Tan(phi_d * PI / 180)) / phiK * 180 / PI
+            phi = Atan(Tan(phi_d * PI / 180) / phiK) * 180 / PI
             cd = cd / gammaP
             su_ter = su_ter / det_cls
 
@@ -565,7 +565,7 @@ Module ModuloCalcolo
                 csm_ter = False
 
                 'calcola la coes simulata........
-                phi = Atan(Tan(phi_d * PI / 180)) / phiK * 180 / PI
+                phi = Atan(Tan(phi_d * PI / 180) / phiK) * 180 / PI
                 ' For rock with qu given, qu is taken as cohesion with zero friction, and it is
                 ' divided by det_cls_p rather than by gammaP.
                 cd = cd / det_cls_p
@@ -583,7 +583,7 @@ Module ModuloCalcolo
                 su_ter = 0
                 csm_ter = False
                 'calcola la coes simulata........
-                phi = Atan(Tan(phi_d * PI / 180)) / phiK * 180 / PI
+                phi = Atan(Tan(phi_d * PI / 180) / phiK) * 180 / PI
                 cd = cd / gammaP
                 su_ter = su_ter / det_cls
 
