@@ -238,22 +238,18 @@ Partial Module Module1_mur
                             ' Micropiles copy the trivellato factor, so this line must follow the
                             ' trivellato assignment.
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = NOR_EC_R1_pain_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = NOR_EC_R1_patr_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = NOR_EC_R1_paec_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso) = NOR_EC_R1_pain_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato) = NOR_EC_R1_patr_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = NOR_EC_R1_paec_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso) = NOR_EC_R1_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato) = NOR_EC_R1_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = NOR_EC_R1_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso)
                             pp.Dati.CasUsaFsPro(0) = True
 
                         ElseIf CAS1_tipo(icas) = Module1_mur.tipo_cas.SLU_GEO Then
@@ -284,22 +280,18 @@ Partial Module Module1_mur
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato) = NOR_EC_R4_patr_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = NOR_EC_R4_paec_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = NOR_EC_R4_pain_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = NOR_EC_R4_patr_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = NOR_EC_R4_paec_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso) = NOR_EC_R4_pain_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato) = NOR_EC_R4_patr_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = NOR_EC_R4_paec_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso) = NOR_EC_R4_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato) = NOR_EC_R4_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = NOR_EC_R4_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso)
                             pp.Dati.CasUsaFsPro(0) = True
                         End If
                     ' Approach 2 sets factors only for SLU, using the A1, M1 and R2 sets. An
@@ -334,22 +326,18 @@ Partial Module Module1_mur
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato) = NOR_EC_R2_patr_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = NOR_EC_R2_paec_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = NOR_EC_R2_pain_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = NOR_EC_R2_patr_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = NOR_EC_R2_paec_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso) = NOR_EC_R2_pain_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato) = NOR_EC_R2_patr_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = NOR_EC_R2_paec_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso) = NOR_EC_R2_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato) = NOR_EC_R2_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = NOR_EC_R2_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso)
                             pp.Dati.CasUsaFsPro(0) = True
                         End If
                     Case Module1_mur.ApprocciEC.approccio3
@@ -384,22 +372,18 @@ Partial Module Module1_mur
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato) = NOR_EC_R3_patr_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = NOR_EC_R3_paec_b
                             pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = NOR_EC_R3_pain_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = NOR_EC_R3_patr_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = NOR_EC_R3_paec_sc
                             pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso) = NOR_EC_R3_pain_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato) = NOR_EC_R3_patr_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = NOR_EC_R3_paec_st
                             pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso)
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso) = NOR_EC_R3_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato) = NOR_EC_R3_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = NOR_EC_R3_pa_tr
                             pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato)
-                            pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso)
                             pp.Dati.CasUsaFsPro(0) = True
                         End If
                 End Select
@@ -432,38 +416,32 @@ Partial Module Module1_mur
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato) = 2.3
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = 2.3
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                    pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                 Else
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso) = NOR_NTC_R3_pain_b
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato) = NOR_NTC_R3_patr_b
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = NOR_NTC_R3_paec_b
                     pp.Dati.CasFsPalGammaB(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.trivellato)
-                    pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaB(0, ModEsecPalo.infisso)
                 End If
                 If g_dp.ParGlo(0).ParIndiceStringa(3) = 1 Then
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = 2.3
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = 2.3
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = 2.3
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                    pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                 Else
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso) = NOR_NTC_R3_pain_sc
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato) = NOR_NTC_R3_patr_sc
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = NOR_NTC_R3_paec_sc
                     pp.Dati.CasFsPalGammaS(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.trivellato)
-                    pp.Dati.CasFsPalGammaS(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaS(0, ModEsecPalo.infisso)
                 End If
                 ' St and Tr factors come from R3 whatever ParIndiceStringa(3) holds.
                 pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso) = NOR_NTC_R3_pain_st
                 pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato) = NOR_NTC_R3_patr_st
                 pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = NOR_NTC_R3_paec_st
                 pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.trivellato)
-                pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaSt(0, ModEsecPalo.infisso)
                 pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso) = NOR_NTC_R3_pa_tr
                 pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato) = NOR_NTC_R3_pa_tr
                 pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = NOR_NTC_R3_pa_tr
                 pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.micropalo) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.trivellato)
-                pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.elica_continua) = pp.Dati.CasFsPalGammaTr(0, ModEsecPalo.infisso)
             Else
                 ' Every other case type takes the serviceability setup.
                 pp.Dati.CasImpostaNTC18Sle(0, False)
