@@ -88,20 +88,19 @@ Module StabPen
         ' factors, unlike the soil layers.
         cms1.Coe = 100.0
         cms1.Fi = 30.0
-        ' Both code branches pick the same unit weight, so only the wall type decides it. Dry and
-        ' saturated weights are equal.
+        ' Each code takes the unit weight of its own material. Dry and saturated weights are equal.
         If ESG1_tipo = Tipo_Muro.a_muratura OrElse ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
             If NOR_nor = NormativaUsata.EC Then
                 cms1.Gd = MAT1_EC_pie_gamma
                 cms1.Gt = MAT1_EC_pie_gamma
             Else
-                cms1.Gd = MAT1_EC_pie_gamma
-                cms1.Gt = MAT1_EC_pie_gamma
+                cms1.Gd = MAT1_NTC_pie_gamma
+                cms1.Gt = MAT1_NTC_pie_gamma
             End If
         Else
             If NOR_nor = NormativaUsata.EC Then
-                cms1.Gd = MAT1_NTC_cls_gamma
-                cms1.Gt = MAT1_NTC_cls_gamma
+                cms1.Gd = MAT1_EC_cls_gamma
+                cms1.Gt = MAT1_EC_cls_gamma
             Else
                 cms1.Gd = MAT1_NTC_cls_gamma
                 cms1.Gt = MAT1_NTC_cls_gamma
