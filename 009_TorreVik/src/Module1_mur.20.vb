@@ -7,8 +7,8 @@ Partial Module Module1_mur
     ''' Fills row iy, column icas of every RIS_sol_Ali_ array for each stored height in RIS_quo_elv.
     ''' The arrays must already be sized to at least RIS_num_elv by the number of combinations,
     ''' since nothing here allocates them. Factors use three markers: -1 means not computed,
-    ''' +Infinity means no load or a shape that is not handled, and 100 means a check that does not
-    ''' apply to this combination type.
+    ''' +Infinity means no load, no crack or a shape that is not handled, and 100 means a check that
+    ''' does not apply to this combination type.
     ''' </summary>
     Public Sub VerificaAliCAP(ByVal icas As Integer)
         ' A single solver instance is shared by every height and every shape. Each branch calls
@@ -180,17 +180,11 @@ Partial Module Module1_mur
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = ModuloCalcolo.limite_tens_cls(icas, DatiMateriali.m82_fck_(-1)) / RIS_sol_Ali_TensClsMax(iy, icas)
                             Dim lim_wk_QP As Double = ModuloCalcolo.limite_apertura_fessure(icas, 0)
-                            ' An uncracked section leaves the crack factor at the -1 set by the
-                            ' reset. The limit is still read before this test.
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_QP / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case tipo_cas.Frequente
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = 100
                             Dim lim_wk_Freq As Double = ModuloCalcolo.limite_apertura_fessure(icas, 0)
-                            ' As for quasi-permanent, the crack factor stays at -1 when the
-                            ' section is not cracked.
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_Freq / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case Else
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
@@ -278,13 +272,11 @@ Partial Module Module1_mur
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = ModuloCalcolo.limite_tens_cls(icas, DatiMateriali.m82_fck_(-1)) / RIS_sol_Ali_TensClsMax(iy, icas)
                             Dim lim_wk_QP As Double = ModuloCalcolo.limite_apertura_fessure(icas, 0)
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_QP / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case tipo_cas.Frequente
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = 100
                             Dim lim_wk_Freq As Double = ModuloCalcolo.limite_apertura_fessure(icas, 0)
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_Freq / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case Else
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
@@ -451,13 +443,11 @@ Partial Module Module1_mur
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = ModuloCalcolo.limite_tens_cls(icas, DatiMateriali.m82_fck_(-1)) / RIS_sol_Ali_TensClsMax(iy, icas)
                             Dim lim_wk_QP As Double = ModuloCalcolo.limite_apertura_fessure(icas, tipoImax)
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_QP / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case tipo_cas.Frequente
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
                             RIS_sol_Ali_TensCls_fs(iy, icas) = 100
                             Dim lim_wk_Freq As Double = ModuloCalcolo.limite_apertura_fessure(icas, tipoImax)
-                            If cracked_section = False Then Continue For
                             RIS_sol_Ali_Tens_AF_fs(iy, icas) = lim_wk_Freq / RIS_sol_Ali_Tens_AF_val(iy, icas)
                         Case Else
                             RIS_sol_Ali_TensAcc_fs(iy, icas) = 100
