@@ -492,9 +492,7 @@ Partial Module FemLocale
                   Tv = CAR1_Spun_N(inp) * CAS1_C_str_pun(ic, inp)
                   Tr = CAR1_Spun_M(inp) * CAS1_C_str_pun(ic, inp)
                   TsV = CAR1_Spun_N(inp) * CAS1_C_str_pun_sism(ic, inp)
-                  ' Unlike the top-load blocks, this test uses the scaled vertical load Tv, not
-                  ' the seismic share TsV.
-                  If Tv > 0 AndAlso FEM_temp_sism_aic Then
+                  If TsV > 0 AndAlso FEM_temp_sism_aic Then
                      Th = Th + TsV * Skh
                      If CAS1_Ssm_SI_sg(ic) = 0 Then
                         Tv = Tv - TsV * Skv
