@@ -38,7 +38,7 @@ Partial Module Module1
             'Calcolo e memorizza le coordinate globali dei vertici delle sezioni estreme in riferimento generale
             'Le coordinate locali sono nel riferimento sezione
             For i_con3 = 0 To se2_ncon(ESG1_elev_punSez_sup(i_c3)) - 1
-                For i_ver = 0 To se2_nver(ESG1_elev_punSez_sup(i_c3), 0) - 1
+                For i_ver = 0 To se2_nver(ESG1_elev_punSez_sup(i_c3), i_con3) - 1
                     ' The section's local y is mirrored onto global x and shifted by the segment's
                     ' offset for that end.
                     cp1_cx(i_c3, 0, i_con3, i_ver) = -se2_yver(ESG1_elev_punSez_sup(i_c3), i_con3, i_ver) + co3_delta_x_(i_c3, 0)
@@ -48,7 +48,7 @@ Partial Module Module1
                     cp1_cz(i_c3, 0, i_con3, i_ver) = quo_max
                 Next
                 'Sezione inferiore
-                For i_ver = 0 To se2_nver(ESG1_elev_punSez_inf(i_c3), 0) - 1
+                For i_ver = 0 To se2_nver(ESG1_elev_punSez_inf(i_c3), i_con3) - 1
                     cp1_cx(i_c3, 1, i_con3, i_ver) = -se2_yver(ESG1_elev_punSez_inf(i_c3), i_con3, i_ver) + co3_delta_x_(i_c3, 1)
                     cp1_cy(i_c3, 1, i_con3, i_ver) = se2_zver(ESG1_elev_punSez_inf(i_c3), i_con3, i_ver)
                     cp1_cz(i_c3, 1, i_con3, i_ver) = quo_min
@@ -220,12 +220,12 @@ Partial Module Module1
         ' segment at index ESG1_elev_conc_num. The cp1 arrays must therefore hold
         ' ESG1_elev_conc_num + 1 segments.
         For i_con3 = 0 To se2_ncon(ESG1_elev_punSez_sup(ESG1_elev_conc_num - 1)) - 1
-            poldb_prf = New MideVan.G3dPolilinea(se2_nver(ESG1_elev_punSez_sup(ESG1_elev_conc_num - 1), 0))
+            poldb_prf = New MideVan.G3dPolilinea(se2_nver(ESG1_elev_punSez_sup(ESG1_elev_conc_num - 1), i_con3))
             For i_ver = 0 To poldb_prf.NumVertici - 1
                 poldb_prf.Vertice(i_ver) = New MideVan.G3dPunto(cp1_cx(ESG1_elev_conc_num - 1, 0, i_con3, i_ver), cp1_cy(ESG1_elev_conc_num - 1, 0, i_con3, i_ver), cp1_cz(ESG1_elev_conc_num - 1, 0, i_con3, i_ver))
             Next
 
-            poldb_prfi = New MideVan.G3dPolilinea(se2_nver(ESG1_elev_punSez_inf(ESG1_elev_conc_num - 1), 0))
+            poldb_prfi = New MideVan.G3dPolilinea(se2_nver(ESG1_elev_punSez_inf(ESG1_elev_conc_num - 1), i_con3))
             For i_ver = 0 To poldb_prfi.NumVertici - 1
                 poldb_prfi.Vertice(i_ver) = New MideVan.G3dPunto(cp1_cx(ESG1_elev_conc_num - 1, 1, i_con3, i_ver), cp1_cy(ESG1_elev_conc_num - 1, 1, i_con3, i_ver), cp1_cz(ESG1_elev_conc_num - 1, 1, i_con3, i_ver))
             Next
