@@ -532,14 +532,14 @@ Partial Public Class FormSezioni
         ' left where they are on closing.
         If g_dp.ParGlo(0).ParBoolean(2) = True Then
             For i1 As Integer = 0 To se2_nro - 1
-                Dim sep As Double = se3_estradosso_inf_(m_psez, True)
+                Dim sep As Double = se3_estradosso_inf_(i1, True)
                 ' Midpoint of the two bounds for index i1. For example, zmiG -0.3 and zmaG 0.5
                 ' give 0.1.
                 Dim sem As Double = 0.5 * (se2_zmiG(i1) + se2_zmaG(i1))
-                se3_trasla_sezione(m_psez, -sem, -sep)
+                se3_trasla_sezione(i1, -sem, -sep)
                 ' The limits are recomputed after each shift, so later reads see the moved
                 ' geometry.
-                se3_sezione_limiti(m_psez)
+                se3_sezione_limiti(i1)
             Next i1
         End If
         c_cad.Focus()
