@@ -1,0 +1,112 @@
+Imports MideVan
+Imports MideVan.Geo
+Imports MideVan.ProGeo
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' Le regole del calcolo (Calcolo > Avvio analisi) sul muro di un lavoro nuovo: classe del cls,
+''' riduzione di fi, fattori dei pali, peso del muro nella stabilita' globale, esiti delle verifiche.
+''' </summary>
+Public Class RegoleCalcoloTests
+
+    ''' <summary>
+    ''' Un cls C28/35 o C32/40 (NTC) entra nella sezione del fusto che il calcolo verifica con il suo
+    ''' fck: 280 e 320 daN/cm2.
+    ''' </summary>
+    <Fact>
+    Public Sub ClasseCls_C28eC32_DannoIlLoroFckAllaSezioneDelFusto()
+        Avvio()
+        Calcola()
+        For Each c In {(NorNTC17gen18.ClasseCLS.C28_35, 280.0), (NorNTC17gen18.ClasseCLS.C32_40, 320.0)}
+            CalcolaValoriCls(ConvertiIndiceClsDaNTC(c.Item1))
+            Dim pmat As New p_calsez.materialiCA08_funzioniedati.materiali08_dati
+            ModuloCalcolo.prepara_pfd_fusto(RIS_quo_elv(1), 0, False, New p_calsez.pfd_classePrincipale.PfdEc2(50, 200, 20, 4, 10), pmat)
+            Assert.Equal(c.Item2, pmat.m82_fck_())
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Nel caso A2 (M2, gamma fi 1.25) la spinta passiva sul dente prende fi' = atan(tan 35 / 1.25) =
+    ''' 29.26 gradi: il momento sul dente sta a quello con gamma fi 1 come Kp(29.26) / Kp(35) = 0.78904.
+    ''' </summary>
+    <Fact>
+    Public Sub DenteNelCasoM2_FiRidottoSullaTangente()
+        Avvio()
+        ESG1_dent_si = True : ESG1_dent_alt = 40 : ESG1_dent_bas = 30
+        TRF1_ter_phi(0) = 35
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        CAS1_num += 1
+        ImpostaCasoSluA2(CAS1_num - 1, "GEO", "SLU A2+M2+R2", NormativaUsata.NTC)
+        Calcola()
+        Dim m2, m1 As Double
+        ModuloCalcolo.MomNorm_Dente(CAS1_num - 1, m2, 0)
+        NOR_NTC_M2_phi = 1
+        ModuloCalcolo.MomNorm_Dente(CAS1_num - 1, m1, 0)
+        Assert.Equal(0.78904, m2 / m1, 5)
+    End Sub
+
+    ''' <summary>Un palo ad elica continua nel caso SLU (NTC, R3) ha il suo fattore di base 1.30, non quello del palo infisso (1.15).</summary>
+    <Fact>
+    Public Sub PaloElicaContinua_FattoreDiBaseR3()
+        Avvio()
+        ESG1_pali_tipo(0) = Tipo_Palo.elica_continua
+        Dim pp As New ModPortaPal
+        Assert.True(ImpostaPortaPalo(pp, 0, 0, 0.0))
+        Assert.Equal(1.3, pp.Dati.CasFsPalGammaB(0, ModEsecPalo.elica_continua))
+    End Sub
+
+    ''' <summary>
+    ''' Il corpo del muro nella stabilita' globale pesa quanto il materiale della norma usata: muratura
+    ''' NTC di 0.0020 (0.0025 quella EC), cls EC di 0.0024 (0.0025 quello NTC) daN/cm3.
+    ''' </summary>
+    <Fact>
+    Public Sub StabilitaGlobale_PesoDelMuroDallaSuaNorma()
+        Avvio()
+        ESG1_tipo = Tipo_Muro.a_muratura
+        MAT1_NTC_pie_gamma = 0.002 : MAT1_EC_pie_gamma = 0.0025
+        Assert.Equal(0.002, StabPen.ImpostaDatiPendio(0, False).Strato(0).Gd)
+        NOR_nor = NormativaUsata.EC
+        ESG1_tipo = Tipo_Muro.a_ca
+        MAT1_EC_cls_gamma = 0.0024
+        Assert.Equal(0.0024, StabPen.ImpostaDatiPendio(0, False).Strato(0).Gd)
+    End Sub
+
+    ''' <summary>
+    ''' Portanza non drenata nel caso SLU con carico applicato nullo e carico limite positivo
+    ''' (fattore infinito, riportato come 100): verifica superata, non "non applicabile".
+    ''' </summary>
+    <Fact>
+    Public Sub PortanzaNonDrenata_SenzaCaricoApplicato_Superata()
+        Avvio()
+        Calcola()
+        RIS_Cp_QappND(0) = 0 : RIS_Cp_QlimND(0) = 1.5 : RIS_Cp_Fs_nd(0) = Double.PositiveInfinity
+        Dim fsmin, fsmax As Double
+        Assert.Equal(RisultatoVerificaMuro.Superata, RisultatiPerCaso(TipoVerificaMuro.GeoCapacitaPortanteNonDrenata, 0, -1, fsmin, fsmax))
+        Assert.Equal(100, fsmin)
+    End Sub
+
+    ''' <summary>
+    ''' Fusto a T con la verifica delle ali e delle fessure: senza barre nelle ali (nessun tratto) la
+    ''' sezione dell'ala non e' fessurata e, come per il fusto, la verifica a fessurazione e' superata
+    ''' nelle combinazioni frequente e quasi permanente (fattore infinito, riportato come 100).
+    ''' </summary>
+    <Fact>
+    Public Sub AliCAPNonFessurate_VerificaFessureSuperata()
+        Avvio()
+        se3_imposta_sezione_predefinita(0, FormaSezione.T_Simmetrica)
+        se3_sezione_limiti(0, String.Empty, "", 0)
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        fe_armT_si = True : fe_armT_numTratti = 0
+        FEM_temp_verfes_ap = True
+        Calcola()
+        For Each tipo In {tipo_cas.Frequente, tipo_cas.Quasi_Perm}
+            Dim fsmin, fsmax As Double
+            Assert.Equal(RisultatoVerificaMuro.Superata, RisultatiPerCaso(TipoVerificaMuro.AliCAPFessure, Array.IndexOf(CAS1_tipo, tipo), -1, fsmin, fsmax))
+            Assert.Equal(100, fsmin)
+        Next
+    End Sub
+
+End Class
