@@ -206,13 +206,14 @@ Partial Public Class Principale
         If ind < 0 Or ind = TRF1_str_num - 1 Then
             TRF1_str_num = TRF1_str_num - 1
         Else
-            ' Shifts the later layers down over the removed one. Height, both im/iv values and the
-            ' description must move together to keep each layer's fields aligned.
+            ' Shifts the later layers down over the removed one. Height, both im/iv values, the
+            ' description and the soil must move together to keep each layer's fields aligned.
             For i = ind To TRF1_str_num - 1
                 TRF1_str_h(i) = TRF1_str_h(i + 1)
                 TRF1_str_im(i) = TRF1_str_im(i + 1)
                 TRF1_str_iv(i) = TRF1_str_iv(i + 1)
                 TRF1_str_des(i) = TRF1_str_des(i + 1)
+                TRF1_str_punter(i) = TRF1_str_punter(i + 1)
 
             Next
             TRF1_str_num = TRF1_str_num - 1
