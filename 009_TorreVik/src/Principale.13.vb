@@ -117,6 +117,7 @@ Partial Public Class Principale
                 CAR1_Tpun_Z(i) = CAR1_Tpun_Z(i + 1)
                 CAR1_Tpun_N(i) = CAR1_Tpun_N(i + 1)
                 CAR1_Tpun_desc(i) = CAR1_Tpun_desc(i + 1)
+                CAR1_Tpun_tipo(i) = CAR1_Tpun_tipo(i + 1)
             Next
             ' The count drops only after the shift, so the loop bound still covers the last old
             ' entry.
@@ -146,6 +147,8 @@ Partial Public Class Principale
                 CAR1_Tnas_int0(i) = CAR1_Tnas_int0(i + 1)
                 CAR1_Tnas_int1(i) = CAR1_Tnas_int1(i + 1)
                 CAR1_Tnas_desc(i) = CAR1_Tnas_desc(i + 1)
+                CAR1_Tnas_tipo(i) = CAR1_Tnas_tipo(i + 1)
+                CAR1_Tnas_modo(i) = CAR1_Tnas_modo(i + 1)
             Next
             CAR1_Tnas_num = CAR1_Tnas_num - 1
         End If
