@@ -437,7 +437,7 @@ Partial Public Class Principale
     End Sub
 
     Private Sub bt_TcarN_agg_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles bt_TcarN_agg.Click
-        If CAR1_Tpun_num = 20 Then Exit Sub
+        If CAR1_Tnas_num = 20 Then Exit Sub
         AggiungiCarico_T_N()
         Aggiorna_carichi_TcarN(CAR1_Tnas_num - 1)
         BottoneCalcolaVisibile(True)
