@@ -525,18 +525,21 @@ Partial Public Class Principale
     Private Sub bt_bulb_elim_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_bulb_elim.Click
         ' At least one bulb always remains, so anchors can fall back to bulb 0.
         If ESG1_bulb_nrosva = 1 Then Exit Sub
-        EliminaBulbo(cmb_tir_bulbo.SelectedIndex)
+        ' The deleted index is kept before AggiornaBulbo moves the selection to the last bulb.
+        Dim ib As Integer = cmb_tir_bulbo.SelectedIndex
+        EliminaBulbo(ib)
         AggiornaBulbo(ESG1_bulb_nrosva - 1)
-        ' Only the anchor selected in cmb_tir_listafile is re-pointed. If its bulb index equals
-        ' cmb_tir_bulbo.SelectedIndex, it falls back to bulb 0. If it is higher, it shifts down by
-        ' one: with bulbs 0 to 3, deleting bulb 1 turns index 3 into 2.
-        If ESG1_tirt_indB(cmb_tir_listafile.SelectedIndex) = cmb_tir_bulbo.SelectedIndex Then
-            ESG1_tirt_indB(cmb_tir_listafile.SelectedIndex) = 0
-            AggiornaTiranti(cmb_tir_listafile.SelectedIndex)
-        ElseIf ESG1_tirt_indB(cmb_tir_listafile.SelectedIndex) > cmb_tir_bulbo.SelectedIndex Then
-            ESG1_tirt_indB(cmb_tir_listafile.SelectedIndex) -= 1
-            AggiornaTiranti(cmb_tir_listafile.SelectedIndex)
-        End If
+        ' EliminaBulbo shifts the bulbs of every anchor, so every anchor is re-pointed. One on the
+        ' deleted bulb falls back to bulb 0; one above it shifts down by one: with bulbs 0 to 3,
+        ' deleting bulb 1 turns index 3 into 2.
+        For i As Integer = 0 To ESG1_tirt_num - 1
+            If ESG1_tirt_indB(i) = ib Then
+                ESG1_tirt_indB(i) = 0
+            ElseIf ESG1_tirt_indB(i) > ib Then
+                ESG1_tirt_indB(i) -= 1
+            End If
+        Next
+        AggiornaTiranti(cmb_tir_listafile.SelectedIndex)
         RidisegnaTutto()
         BottoneCalcolaVisibile(True)
     End Sub
