@@ -3191,18 +3191,18 @@ Fine_fondazione:
                     qt_dir_stri = ""
                     qt_dir_val = ""
 
-                    ' A node counts as a stem node when its info text contains the keyword in the
-                    ' report language. The match works only if that text was written in the
-                    ' language chosen by lc. The stem test comes first, so a text containing both
+                    ' A node counts as a stem node when its info text contains the key "concio" and
+                    ' as a footing node when it contains "fondaz", the keys the model writes in any
+                    ' report language. The stem test comes first, so a text containing both
                     ' keywords is treated as stem.
-                    If MideVan03.FunzioniBanali.EstraiStringaDaTesto(f2d.fem_InfoNod(nd_cz), lin_txt_("concio", "slice", "partie", lc), "", "=") Then
+                    If MideVan03.FunzioniBanali.EstraiStringaDaTesto(f2d.fem_InfoNod(nd_cz), "concio", "", "=") Then
                         ' Stem nodes show their column-1 coordinate as Z, and footing nodes show
                         ' their column-0 coordinate as X.
                         qt_val = f2d.fem_nod(nd_cz, 1)
                         qt_dir_stri = " Z = "
                         qt_dir_val = lin_txt_(" (fusto)", " (stem)", " (voile)", lc)
                     Else
-                        If MideVan03.FunzioniBanali.EstraiStringaDaTesto(f2d.fem_InfoNod(nd_cz), lin_txt_("fondaz", "footing", "semelle", lc), "", "=") Then
+                        If MideVan03.FunzioniBanali.EstraiStringaDaTesto(f2d.fem_InfoNod(nd_cz), "fondaz", "", "=") Then
                             qt_val = f2d.fem_nod(nd_cz, 0)
                             qt_dir_stri = " X = "
                             qt_dir_val = lin_txt_(" (fondaz)", " (footing)", " (semelle)", lc)
