@@ -155,10 +155,8 @@ Partial Module Relazione
         For i As Integer = 1 To RIS_num_elv - 2
             rt = New MideVan.RelTabRiga(tb)
             rc = New MideVan.RelTabCella(rt)
-            rc.Inserisci(Math.Round(RIS_quo_elv(i), 1).ToString, sm_tab_txt)
             rc.Inserisci(RIS_quo_elv(i), MideVan.UMisConvenzioni.Tipologia.Quota, con, opt_u.OpzioniNumero, sm_tab_txt)
             rc = New MideVan.RelTabCella(rt)
-            rc.Inserisci(Math.Round(RIS_AreaRic(i), 1).ToString, sm_tab_txt)
             rc.Inserisci(RIS_AreaRic(i), MideVan.UMisConvenzioni.Tipologia.AreaFerro, con, opt_u.OpzioniNumero, sm_tab_txt)
             rc = New MideVan.RelTabCella(rt)
             rc.Inserisci("-", sm_tab_txt)
@@ -567,9 +565,9 @@ Partial Module Relazione
         Dim gr As New MideVan.CadDisegno
         FemLocale.CalcolaBetamBetas()
         FemLocale.CalcolaKhKv()
-        ' The thrust uses load case RIS_CasSel, and its seismic flag is passed as 1 when set and 0
+        ' The thrust uses load case ic, and its seismic flag is passed as 1 when set and 0
         ' otherwise.
-        Dim sp As MideVan.GeoMuroSpintaCuneo = SpinTer.ImpostaDatiSpinte(RIS_CasSel, If(CAS1_Ssm_SI(RIS_CasSel), 1, 0))
+        Dim sp As MideVan.GeoMuroSpintaCuneo = SpinTer.ImpostaDatiSpinte(ic, If(CAS1_Ssm_SI(ic), 1, 0))
         ' If either setup or the active thrust yields Nothing, the function returns False without
         ' writing a file.
         If sp Is Nothing Then Return False
