@@ -892,16 +892,16 @@ Partial Module Relazione
             Else
                 par = New RelEParagrafo(rl)
                 par.Inserisci(vbTab & lin_txt_("L'analisi è stata eseguita in condizioni sismiche; parametri scelti : ", "The seismic analysis was performed with the following parameters : ", "L'analyse sismique a été effectuée avec les données suivantes.", lc))
-                ' SSm1_k_manI equal to 3 is the case the report describes as kv and kh entered
+                ' SSm1_k_manI_ec equal to 3 is the case the report describes as kv and kh entered
                 ' manually. Any other value lists the site data first.
-                If SSm1_k_manI <> 3 Then
+                If SSm1_k_manI_ec <> 3 Then
                     par = New RelEParagrafo(rl)
                     par.Inserisci(" ", StTesto)
 
 
-                    ' The location line is written only when SSM1_desloc is neither Nothing nor
+                    ' The location line is written only when SSM1_desloc_ec is neither Nothing nor
                     ' empty.
-                    If Not String.IsNullOrEmpty(SSM1_desloc) Then
+                    If Not String.IsNullOrEmpty(SSM1_desloc_ec) Then
                         par = New RelEParagrafo(rl)
                         par.Inserisci(vbTab & lin_txt_("- località = ", "- seismic zone = ", "- zone de sismicité = ", lc) & SSM1_desloc_ec, StTesto)
                     End If
