@@ -124,11 +124,14 @@ Partial Public Class Principale
     rel_cb_15 = True
     rel_cb_16 = True
     rel_cb_17 = True
+    rel_cb_17_1 = True
     rel_cb_18 = True
     rel_cb_19 = True
     rel_cb_20 = True
     rel_cb_21 = True
     rel_cb_22 = True
+    rel_cb_22_1 = True
+    rel_cb_22_2 = True
     rel_cb_22_d = True
     rel_cb_23 = True
     rel_cb_24 = True
