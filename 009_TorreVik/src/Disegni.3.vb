@@ -93,12 +93,11 @@ Partial Module Disegni
 
                 ' Case-insensitive match on "en"; any other language code gives the Italian text.
                 If (String.Compare(lc, "en", True) = 0) Then
-                    ' Here the distance is |cx(3)| + cx(2) - B. While cp2_cx(3,0) is zero or
-                    ' negative, this equals the key's left edge minus point 3's x. For example,
-                    ' cx(3) = -50, cx(2) = 200 and B = 40 give 210 cm.
-                    descr = "- Key -" + vbCrLf + "  dist.= " + (Math.Abs(cp2_cx(3, 0)) + cp2_cx(2, 0) - ESG1_dent_bas).ToString + " cm" + vbCrLf + "  H= " + ESG1_dent_alt.ToString + " cm; B= " + ESG1_dent_bas.ToString + " cm"
+                    ' Here the distance is cx(2) - B - cx(3), the key's left edge minus point 3's
+                    ' x. For example, cx(3) = -50, cx(2) = 200 and B = 40 give 210 cm.
+                    descr = "- Key -" + vbCrLf + "  dist.= " + (cp2_cx(2, 0) - ESG1_dent_bas - cp2_cx(3, 0)).ToString + " cm" + vbCrLf + "  H= " + ESG1_dent_alt.ToString + " cm; B= " + ESG1_dent_bas.ToString + " cm"
                 Else
-                    descr = "- Dente -" + vbCrLf + "  dist.= " + (Math.Abs(cp2_cx(3, 0)) + cp2_cx(2, 0) - ESG1_dent_bas).ToString + " cm" + vbCrLf + "  H= " + ESG1_dent_alt.ToString + " cm; B= " + ESG1_dent_bas.ToString + " cm"
+                    descr = "- Dente -" + vbCrLf + "  dist.= " + (cp2_cx(2, 0) - ESG1_dent_bas - cp2_cx(3, 0)).ToString + " cm" + vbCrLf + "  H= " + ESG1_dent_alt.ToString + " cm; B= " + ESG1_dent_bas.ToString + " cm"
                 End If
 
 
