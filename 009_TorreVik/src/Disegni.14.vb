@@ -174,7 +174,7 @@ Partial Module Disegni
             ' With no check result, labels are grey and reinforced-concrete walls show "( - )"
             ' where the safety factor would go.
             If ret = RisultatoVerificaMuro.Nessuno Then
-                st = g_dp.UnitaMisura.TestoNumero(RIS_sol_elv_TensClsMax(p, ccas), UMisConvenzioni.Tipologia.Lunghezza, UMis.OpzTesto.Predefinito.OpzioniNumero)
+                st = g_dp.UnitaMisura.TestoNumero(RIS_sol_elv_TensClsMax(p, ccas), UMisConvenzioni.Tipologia.Tensione, UMis.OpzTesto.Predefinito.OpzioniNumero)
                 If ESG1_tipo = Tipo_Muro.a_ca Then
                     st += " ( - )"
                 End If
@@ -186,7 +186,7 @@ Partial Module Disegni
                     dis.AggiungiTesto(rv2.Traslato(-5, 0), st, 0, New MideVan.G2d.Allineamento(MideVan.G2d.AllinOriz.Destra, MideVan.G2d.AllinVert.Centrale), "", Color.Black, stiletestonessuno.Indice)
                 End If
             Else
-                st = g_dp.UnitaMisura.TestoNumero(RIS_sol_elv_TensClsMax(p, ccas), UMisConvenzioni.Tipologia.Lunghezza, UMis.OpzTesto.Predefinito.OpzioniNumero)
+                st = g_dp.UnitaMisura.TestoNumero(RIS_sol_elv_TensClsMax(p, ccas), UMisConvenzioni.Tipologia.Tensione, UMis.OpzTesto.Predefinito.OpzioniNumero)
                 If ESG1_tipo = Tipo_Muro.a_ca Then
                     st += " (" & System.Math.Round(RIS_sol_elv_TensCls_fs(p, ccas), 1).ToString & ")"
                 End If
@@ -223,7 +223,7 @@ Partial Module Disegni
                                               "- Stress -" & vbCrLf & " Conc ", _
                                               "- Contrainte -" & vbCrLf & " Beton ", _
                                               lc) & _
-                                              g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Lunghezza, UMis.OpzTesto.Predefinito.OpzioniSimbolo) & "(fs)", _
+                                              g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Tensione, UMis.OpzTesto.Predefinito.OpzioniSimbolo) & "(fs)", _
                                      0, New MideVan.G2d.Allineamento(MideVan.G2d.AllinOriz.Centrale, MideVan.G2d.AllinVert.Centrale), _
                                      MideVan.Cad.MCAdattamento.AllineaAlTesto, MideVan.G2d.MarginiRett.Uguali(2), "", Color.Black, stiletestoliv.Indice)
 
@@ -233,7 +233,7 @@ Partial Module Disegni
                                               "- Max Stress -" & vbCrLf & " Masonry ", _
                                               "- Contrainte Max -" & vbCrLf & " Maçonnerie ", _
                                               lc) & _
-                                              g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Lunghezza, UMis.OpzTesto.Predefinito.OpzioniSimbolo), _
+                                              g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Tensione, UMis.OpzTesto.Predefinito.OpzioniSimbolo), _
                                      0, New MideVan.G2d.Allineamento(MideVan.G2d.AllinOriz.Centrale, MideVan.G2d.AllinVert.Centrale), _
                                      MideVan.Cad.MCAdattamento.AllineaAlTesto, MideVan.G2d.MarginiRett.Uguali(2), "", Color.Black, stiletestoliv.Indice)
         End If
