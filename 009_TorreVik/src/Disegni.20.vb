@@ -140,10 +140,10 @@ Partial Module Disegni
 
       ' Zero falls into the else branch and is labelled like a negative force.
       If RIS_sol_pal_Nor(ipal, ip, ccas) > CDbl(0.0) Then
-        Dim stmp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Nor(ipal, ip, ccas), UMisConvenzioni.Tipologia.ForzaLineare, UMis.OpzTesto.Predefinito.OpzioniNumero)
+        Dim stmp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Nor(ipal, ip, ccas), UMisConvenzioni.Tipologia.Forza, UMis.OpzTesto.Predefinito.OpzioniNumero)
         dis.AggiungiTesto(p2.Traslato(-5, 0), stmp, 0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, 0), "", Color.Black, ST.Indice)
       Else
-        Dim stmp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Nor(ipal, ip, ccas), UMisConvenzioni.Tipologia.ForzaLineare, UMis.OpzTesto.Predefinito.OpzioniNumero)
+        Dim stmp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Nor(ipal, ip, ccas), UMisConvenzioni.Tipologia.Forza, UMis.OpzTesto.Predefinito.OpzioniNumero)
         dis.AggiungiTesto(p2.Traslato(5, 0), stmp, 0, New G2d.Allineamento(G2d.AllinOriz.Destra, 0), "", Color.Black, ST.Indice)
       End If
 
@@ -157,8 +157,8 @@ Partial Module Disegni
     posizione = p_VB.Traslato(0, -(dz_pal + 50))
 
     ' The box is as wide as the background rectangle. Its first line is the title in the language
-    ' chosen by lc, and its second line is the unit symbol for linear force.
-    dis.AggiungiCasellaTesto(posizione, p_AD.x - p_VB.x, 30, lin_txt_("- Normale -", "- Axial F. -", "- Effort Normal -", lc) & vbCrLf & g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.ForzaLineare, UMis.OpzTesto.Predefinito.OpzioniSimbolo), 0, New G2d.Allineamento(0, 0), Cad.MCAdattamento.Libero, G2d.MarginiRett.Uguali(2), "", Color.Black, ST_ult.Indice)
+    ' chosen by lc, and its second line is the unit symbol for force.
+    dis.AggiungiCasellaTesto(posizione, p_AD.x - p_VB.x, 30, lin_txt_("- Normale -", "- Axial F. -", "- Effort Normal -", lc) & vbCrLf & g_dp.UnitaMisura.TestoSimbolo(UMisConvenzioni.Tipologia.Forza, UMis.OpzTesto.Predefinito.OpzioniSimbolo), 0, New G2d.Allineamento(0, 0), Cad.MCAdattamento.Libero, G2d.MarginiRett.Uguali(2), "", Color.Black, ST_ult.Indice)
 
 
   End Sub
