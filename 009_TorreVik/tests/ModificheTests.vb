@@ -1,0 +1,129 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports MideVan
+Imports TorreVik
+Imports Xunit
+
+''' <summary>
+''' Le modifiche dei dati nella finestra principale di un lavoro nuovo (terreno, carichi, tiranti)
+''' e il salvataggio e la riapertura del lavoro.
+''' </summary>
+Public Class ModificheTests
+
+    ''' <summary>La finestra principale aperta (senza il benvenuto) sul lavoro nuovo; fatto, la chiude.</summary>
+    Private Shared Sub Finestra(ByVal fatto As Action(Of Principale))
+        Avvio()
+        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
+        Using p As New Principale
+            p.Show()
+            fatto(p)
+            p.Timer1.Stop()
+            p.Timer2.Stop()
+        End Using
+    End Sub
+
+    ''' <summary>Clicca il bottone come l'utente, sulla scheda che lo mostra.</summary>
+    Private Shared Sub Clic(ByVal b As Button)
+        Dim c As Control = b
+        While c IsNot Nothing
+            If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+            c = c.Parent
+        End While
+        b.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Strati A/B/C sui terreni 1/2/3: eliminato il 2, il nuovo strato 2 e' il C col terreno 3.
+    ''' Carichi puntuali e nastriformi di tre tipi: eliminato il 2, il nuovo 2 ha tipo (e modo) del 3.
+    ''' </summary>
+    <Fact>
+    Public Sub EliminaStratoECarico_ISuccessiviTengonoTerrenoETipo()
+        Finestra(Sub(p)
+                     p.AggiungiTerreno() : p.AggiungiTerreno()
+                     p.AggiungiStrato() : p.AggiungiStrato()
+                     TRF1_str_punter(0) = 0 : TRF1_str_punter(1) = 1 : TRF1_str_punter(2) = 2
+                     p.EliminaStrato(1)
+                     p.AggiungiCarico_T_P() : p.AggiungiCarico_T_P()
+                     p.AggiungiCarico_T_N() : p.AggiungiCarico_T_N()
+                     For i As Integer = 0 To 2
+                         CAR1_Tpun_tipo(i) = Tipo_CarT.permanente_strutturale + i
+                         CAR1_Tnas_tipo(i) = Tipo_CarT.permanente_strutturale + i
+                         CAR1_Tnas_modo(i) = i
+                     Next
+                     p.EliminaCarico_T_P(1)
+                     p.EliminaCarico_T_N(1)
+                 End Sub)
+        Assert.Equal(2, TRF1_str_num)
+        Assert.Equal("strato 3", TRF1_str_des(1))
+        Assert.Equal(2, TRF1_str_punter(1))
+        Assert.Equal(2, CAR1_Tpun_num)
+        Assert.Equal(Tipo_CarT.variabile, CAR1_Tpun_tipo(1))
+        Assert.Equal(2, CAR1_Tnas_num)
+        Assert.Equal(Tipo_CarT.variabile, CAR1_Tnas_tipo(1))
+        Assert.Equal(2, CAR1_Tnas_modo(1))
+    End Sub
+
+    ''' <summary>
+    ''' Con 20 carichi puntuali il bottone aggiunge ancora un carico nastriforme; con 20 nastriformi
+    ''' non ne aggiunge altri.
+    ''' </summary>
+    <Fact>
+    Public Sub AggiungiNastriforme_ContaINastriformi()
+        Dim aggiunti As Integer
+        Finestra(Sub(p)
+                     While CAR1_Tpun_num < 20 : p.AggiungiCarico_T_P() : End While
+                     Clic(p.bt_TcarN_agg)
+                     aggiunti = CAR1_Tnas_num
+                     While CAR1_Tnas_num < 20 : p.AggiungiCarico_T_N() : End While
+                     Clic(p.bt_TcarN_agg)
+                 End Sub)
+        Assert.Equal(2, aggiunti)
+        Assert.Equal(20, CAR1_Tnas_num)
+    End Sub
+
+    ''' <summary>
+    ''' Bulbi 0-3, tiranti sui bulbi 1, 3, 2; eliminato il bulbo 1 (scelto), il primo torna al bulbo 0
+    ''' e gli altri scendono di uno: 0, 2, 1.
+    ''' </summary>
+    <Fact>
+    Public Sub EliminaBulbo_RipuntaOgniTirante()
+        Finestra(Sub(p)
+                     p.AggiungiBulbo() : p.AggiungiBulbo() : p.AggiungiBulbo()
+                     p.AggiungiTirante() : p.AggiungiTirante()
+                     ESG1_tirt_indB(0) = 1 : ESG1_tirt_indB(1) = 3 : ESG1_tirt_indB(2) = 2
+                     p.AggiornaTiranti(0)
+                     p.AggiornaBulbo(1)
+                     p.cb_tir_att.Checked = True
+                     Clic(p.bt_bulb_elim)
+                 End Sub)
+        Dim indB As Integer() = ESG1_tirt_indB.Take(3).ToArray()
+        ' il lavoro nuovo (ResetDatabase) non riporta i tiranti al bulbo 0: le prove seguenti, col solo
+        ' bulbo 0, li troverebbero fuori elenco
+        Array.Clear(ESG1_tirt_indB, 0, 3)
+        Assert.Equal(3, ESG1_bulb_nrosva)
+        Assert.Equal({0, 2, 1}, indB)
+    End Sub
+
+    ''' <summary>
+    ''' Salvato e riaperto, il lavoro ha i suoi coefficienti EC R4 dei pali (trivellati, base 1.6) e
+    ''' la mensola di monte della fondazione (lg 80, g 50, h 40).
+    ''' </summary>
+    <Fact>
+    Public Sub SalvaApri_CoefficientiR4EMensolaDiMonte()
+        Avvio()
+        NOR_EC_R3_patr_b = 1.0 : NOR_EC_R3_patr_sc = 1.0 : NOR_EC_R3_patr_st = 1.0
+        NOR_EC_R3_paec_b = 1.0 : NOR_EC_R3_paec_sc = 1.0 : NOR_EC_R3_paec_st = 1.0 : NOR_EC_R3_pa_tr = 1.0
+        NOR_EC_R4_patr_b = 1.6 : NOR_EC_R4_patr_sc = 1.3 : NOR_EC_R4_patr_st = 1.5
+        NOR_EC_R4_paec_b = 1.45 : NOR_EC_R4_paec_sc = 1.35 : NOR_EC_R4_paec_st = 1.4 : NOR_EC_R4_pa_tr = 1.2
+        ESG1_mensF_0_ls = 170 : ESG1_mensF_0_g = 50 : ESG1_mensF_0_h = 40
+        Dim f As String = Path.Combine(m_dir, "modifiche.mur")
+        SalvaApri.FileSalva(f)
+        ESG1_mensF_0_h = 0
+        SalvaApri.FileApri(f)
+        Assert.Equal({1.6, 1.3, 1.5, 1.45, 1.35, 1.4, 1.2},
+                     {NOR_EC_R4_patr_b, NOR_EC_R4_patr_sc, NOR_EC_R4_patr_st, NOR_EC_R4_paec_b, NOR_EC_R4_paec_sc, NOR_EC_R4_paec_st, NOR_EC_R4_pa_tr})
+        Assert.Equal(40.0, ESG1_mensF_0_h)
+        Assert.Equal(50.0, ESG1_mensF_0_g)
+    End Sub
+
+End Class
