@@ -51,13 +51,15 @@ Public Class NodoTests
         Return frm
     End Function
 
-    ''' <summary>One load case (daN, daN cm) on the joint.</summary>
-    Private Shared Sub Sollecitazione(ByVal N As Double, ByVal Ty As Double, ByVal Tz As Double)
+    ''' <summary>Load sets of (N, Ty, Tz, Mt, My, Mz) on the joint, in daN and daN cm.</summary>
+    Friend Shared Sub Sollecitazione(ParamArray ByVal sestetti()() As Double)
         With NA1_02_Module1.NA1_32_sol(0)
-            .Numero = 1
-            .Nr(0) = N : .Ty(0) = Ty : .Tz(0) = Tz
-            .MomT(0) = 0 : .MomY(0) = 0 : .MomZ(0) = 0
-            .descr(0) = "prova"
+            .Numero = sestetti.Length
+            For i As Integer = 0 To sestetti.Length - 1
+                .Nr(i) = sestetti(i)(0) : .Ty(i) = sestetti(i)(1) : .Tz(i) = sestetti(i)(2)
+                .MomT(i) = sestetti(i)(3) : .MomY(i) = sestetti(i)(4) : .MomZ(i) = sestetti(i)(5)
+                .descr(i) = "prova"
+            Next
         End With
         NA1_02_Module1.NA1_50_sol_punmax(0)
     End Sub
@@ -69,7 +71,7 @@ Public Class NodoTests
 
         ' the new joint: IPE360 beam, IPE240 purlin, 10 mm plate in S275, M12 bolts class 8.8,
         ' e2 = 20 mm, holes of 13 mm
-        Sollecitazione(-500, 200, 100)
+        Sollecitazione({-500, 200, 100, 0, 0, 0})
         NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
         Assert.Equal(1, ritorno)
         ' Fv,Rd = 0.6 ftb Ares / gammaM2; Fb,Rd = alfa k1 ftk d t / gammaM2 with alfa = e2 / 3 d0,
@@ -81,7 +83,7 @@ Public Class NodoTests
         Next
 
         ' pulling the purlin off: the bolts fail in tension
-        Sollecitazione(50000, 0, 0)
+        Sollecitazione({50000, 0, 0, 0, 0, 0})
         NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
         Assert.Equal(1, ritorno)
         Assert.NotEqual(0, NA1_02_Module1.NA1_34_ver_msg_attivo(2))
@@ -100,7 +102,7 @@ Public Class NodoTests
         NA1_02_Module1.NA1_32_bul_dati.tipo = 6
         MA1_modulo.MA4_acc_tipo(0) = 2
         MA1_modulo.MA4_viti_classe_tipo(0) = 4
-        Sollecitazione(-1200, 340.5, 0)
+        Sollecitazione({-1200, 340.5, 0, 0, 0, 0})
         Using Sceglie(nomfil)
             frm.fm1_filsalvConNome()
         End Using
@@ -126,7 +128,7 @@ Public Class NodoTests
         Dim ritorno As Integer
         Dim frm As NA1_00_principale = AvviaDopoChiave()
 
-        Sollecitazione(-500, 200, 100)
+        Sollecitazione({-500, 200, 100, 0, 0, 0})
         For Each rtf As Integer In {1, 0}
             Dim nomout As String = Gestionale.ge2_dir.dirlav & "\relazione" & rtf & If(rtf = 1, ".rtf", ".txt")
             NA1_02_Module1.NA1_34_rel_rtf = rtf

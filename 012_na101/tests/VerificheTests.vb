@@ -4,19 +4,6 @@ Imports na101
 ''' <summary>The checks of "Esegui calcolo" on the new joint (IPE360 beam, IPE240 purlin, S275, M12 8.8).</summary>
 Public Class VerificheTests
 
-    ''' <summary>Load sets of (N, Ty, Tz, Mt, My, Mz) in daN and daN cm.</summary>
-    Private Shared Sub Carichi(ParamArray ByVal sestetti()() As Double)
-        With NA1_02_Module1.NA1_32_sol(0)
-            .Numero = sestetti.Length
-            For i As Integer = 0 To sestetti.Length - 1
-                .Nr(i) = sestetti(i)(0) : .Ty(i) = sestetti(i)(1) : .Tz(i) = sestetti(i)(2)
-                .MomT(i) = sestetti(i)(3) : .MomY(i) = sestetti(i)(4) : .MomZ(i) = sestetti(i)(5)
-                .descr(i) = "prova"
-            Next
-        End With
-        NA1_02_Module1.NA1_50_sol_punmax(0)
-    End Sub
-
     <Fact>
     Public Sub PurlinTirataSenzaNervature()
         Dim ritorno As Integer
@@ -24,7 +11,7 @@ Public Class VerificheTests
         Dim ver As NA1_00_verifiche = Global.na101.My.MyProject.Forms.NA1_00_verifiche
 
         NA1_02_Module1.NA1_31_nerv_num = 0
-        Carichi({20000, 0, 0, 0, 0, 0})
+        NodoTests.Sollecitazione({20000, 0, 0, 0, 0, 0})
         NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
         Assert.Equal(1, ritorno)
 
@@ -51,7 +38,7 @@ Public Class VerificheTests
 
         ' gussets set in by 20 mm from the purlin's flange tips; welds of leg 7 mm
         NA1_02_Module1.NA1_31_faz_rientr = 20
-        Carichi({0, 1000, 0, 0, 0, 0}, {0, 0, 0, 0, 10000, 0})
+        NodoTests.Sollecitazione({0, 1000, 0, 0, 0, 0}, {0, 0, 0, 0, 10000, 0})
         NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
         Assert.Equal(1, ritorno)
         Dim a As Double = 0.7 / Math.Sqrt(2)
@@ -79,7 +66,7 @@ Public Class VerificheTests
         NodoTests.AvviaDopoChiave()
 
         NA1_02_Module1.NA1_31_nerv_num = 2
-        Carichi({20000, 0, 0, 0, 0, 0})
+        NodoTests.Sollecitazione({20000, 0, 0, 0, 0, 0})
         NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
         Assert.Equal(1, ritorno)
         ' bolts at 100 - 20 = 80 mm, stiffeners of 10 mm at 60 - 5 = 55 mm: m2 = 80 - 55 - 5
