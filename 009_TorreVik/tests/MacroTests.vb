@@ -1,4 +1,3 @@
-Imports System.IO
 Imports System.Windows.Forms
 Imports MideVan
 Imports TorreVik
@@ -17,10 +16,7 @@ Public Class MacroTests
     ''' dialogo di tipo T si apre, lo compila e lo conferma con compila.
     ''' </summary>
     Private Shared Sub DaMenu(Of T As Form)(ByVal voce As Func(Of Principale, ToolStripMenuItem), ByVal compila As Action(Of T))
-        Avvio()
-        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
-        Using p As New Principale
-            p.Show()
+        Using p As Principale = FinestraPrincipale()
             Dim fatto As Boolean = False
             Using tm As New Timer With {.Interval = 50}
                 AddHandler tm.Tick, Sub()

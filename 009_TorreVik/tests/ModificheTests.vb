@@ -12,10 +12,7 @@ Public Class ModificheTests
 
     ''' <summary>La finestra principale aperta (senza il benvenuto) sul lavoro nuovo; fatto, la chiude.</summary>
     Private Shared Sub Finestra(ByVal fatto As Action(Of Principale))
-        Avvio()
-        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
-        Using p As New Principale
-            p.Show()
+        Using p As Principale = FinestraPrincipale()
             fatto(p)
             p.Timer1.Stop()
             p.Timer2.Stop()

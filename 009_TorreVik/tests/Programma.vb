@@ -28,6 +28,15 @@ Friend Module Programma
         AggiornaTerrenoProfili()
     End Sub
 
+    ''' <summary>La finestra principale del lavoro nuovo, aperta senza il benvenuto.</summary>
+    Friend Function FinestraPrincipale() As Principale
+        Avvio()
+        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
+        Dim p As New Principale
+        p.Show()
+        Return p
+    End Function
+
     ''' <summary>Il calcolo (Calcolo > Avvio analisi) del muro, con la spinta attiva.</summary>
     Friend Sub Calcola()
         FEM_temp_AttrMT = 0

@@ -17,10 +17,7 @@ Public Class RisultatiTests
     ''' prima dell'analisi, se data, un'azione sui dati del lavoro.
     ''' </summary>
     Private Shared Function Analizzata(Optional ByVal prima As Action = Nothing) As Principale
-        Avvio()
-        File.WriteAllText(Path.Combine(g_dp.DirCustom, "st_MC.txt"), "")
-        Dim prc As New Principale
-        prc.Show()
+        Dim prc As Principale = FinestraPrincipale()
         Using sch As New SchemiInseriscii
             sch.FormPrincipale = prc
             sch.Show()
