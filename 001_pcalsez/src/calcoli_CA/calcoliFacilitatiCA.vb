@@ -547,14 +547,14 @@ fine_seconda_ricerca:
 
     ''' <summary>
     ''' Tolerance for the searched force. It is the concrete stress at the ultimate strain of
-    ''' material 0, times the concrete area, times 1e-5. Moments also get a lever of one sixth of
+    ''' material 0, times the concrete area, times MaxErrNor. Moments also get a lever of one sixth of
     ''' the section size. The result is rounded up to a multiple of 5.
     ''' </summary>
     Private Function CA7_tolleranzaSecca_(ByVal pfd As PfdEc2, ByVal solrot As Integer, ByVal MaxErrNor As Double) As Double
         Dim tollsol As Double
         Dim div As Double
         tollsol = pfd.Utl_SigmaMateriale_(pfd.minmat_ec2(0), 0) * pfd.arcls_ec2
-        tollsol = Math.Abs(tollsol * CA1_MaxErrNor_SUL)
+        tollsol = Math.Abs(tollsol * MaxErrNor)
         'divisore
         If solrot = 1 Or solrot = 2 Then
             div = pfd.utl_altezzaSezione_ / 6.0
