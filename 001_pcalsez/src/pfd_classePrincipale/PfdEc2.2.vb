@@ -22,10 +22,10 @@ Partial Public Class PfdEc2
         Dim EsistonoDefImpAree As Integer
 
         If annulladef = 1 Then Ec2_annulladeformazioni()
-        ' Keeps the starting strains so step 2 can restart from the same point after step 1 fails.
-        matrBan.MatrBanali.copiaVettore(defoeq_ec2, defoeq_ec2_Prec, 0, -1)
 
-7:      errore_ec2 = 0
+        ' Keeps the starting strains so step 2 can restart from the same point after step 1 fails.
+7:      matrBan.MatrBanali.copiaVettore(defoeq_ec2, defoeq_ec2_Prec, 0, -1)
+        errore_ec2 = 0
         If tolsol_ec2(1) < EC2_NulloGenerico Or tolsol_ec2(2) < _
                                 EC2_NulloGenerico Or tolsol_ec2(3) < EC2_NulloGenerico Then
             MsgBox("Errore grave sulle tolleranze in Ec2_calcolodeformazioni!", vbCritical)
@@ -149,8 +149,8 @@ Partial Public Class PfdEc2
                 If solinteraz > -1 Then Exit Do
             End If
 
-            If defoeq_ec2(1) > 99999999.0# Or defoeq_ec2(2) > _
-                    99999999.0# Or defoeq_ec2(3) > 99999999.0# Then
+            If Math.Abs(defoeq_ec2(1)) > 99999999.0# Or Math.Abs(defoeq_ec2(2)) > _
+                    99999999.0# Or Math.Abs(defoeq_ec2(3)) > 99999999.0# Then
                 errore_ec2 = 3
                 Exit Sub
             End If
@@ -177,7 +177,7 @@ Partial Public Class PfdEc2
         Loop
 
         ' Running out of iterations leaves iteraz at 100 and sets errore_ec2 = 1.
-        If iteraz >= EC2_MAXITERAZIONI - 1 Then
+        If iteraz > EC2_MAXITERAZIONI - 1 Then
             errore_ec2 = 1
             Exit Sub
         End If
