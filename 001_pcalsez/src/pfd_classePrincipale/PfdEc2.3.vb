@@ -987,6 +987,7 @@ Partial Public Class PfdEc2
 
         Dim scrivi As IO.StreamWriter
         scrivi = My.Computer.FileSystem.OpenTextFileWriter(nomfil$, False)
+        Try
         scrivi.WriteLine("Elenco materiali -" & Date.Now)
         scrivi.WriteLine("")
         scrivi.WriteLine("Equazione       : S = a*eps^2 + b*eps + c")
@@ -1070,7 +1071,9 @@ Partial Public Class PfdEc2
                 End If          'If npumat_ec2%(puncon%)<1 then
             Next puncon
         End If                  'If punti=1 And nrodiv>5 then
-        scrivi.Close()
+        Finally
+            scrivi.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1643,7 +1646,7 @@ Partial Public Class PfdEc2
         Dim sigaus As Double
 
 
-        utl_sigmaMaxFerModulo_ = utl_sigmaFerro_(0)
+        utl_sigmaMaxFerModulo_ = Math.Abs(utl_sigmaFerro_(0))
         fermax = 0
         For perfer = 1 To nrofer_ec2 - 1
             sigaus = Math.Abs(Me.utl_sigmaFerro_(perfer))
