@@ -25,8 +25,8 @@ Partial Public Class PfdEc2
     '
     '
     '   A)  EC2001%=50         ! numero massimo di vertici delle sezioni cls
-    '   B)  EC2002%=50         ! numero massimo di vertici delle sezioni cls 
-    '                          ! (dimensione dei vettori ausiliari, posto uguale ad A)
+    '   B)  EC2002%=100        ! numero massimo di vertici delle sezioni cls 
+    '                          ! (dimensione dei vettori ausiliari, posto uguale a 2*A)
     '   C)  EC2003%=100        ! numero massimo di ferri 
     '   D)  EC2004%=2          ! numero massimo di contorni della sezione cls
     '   E)  EC2005%=4          ! numero massimo di materiali
@@ -148,7 +148,7 @@ Partial Public Class PfdEc2
     Const EC2_NulloEpsilon As Double = 0.000000001
     Public EC2001%              'numero massimo di vertici delle sezioni cls
     Public EC2002% ' A2         'numero massimo di vertici delle sezioni cls 
-    '                           '(dimensione dei vettori ausiliari, posto uguale ad A)
+    '                           '(dimensione dei vettori ausiliari, posto uguale a 2*A)
     Public EC2003% ' C          'numero massimo di ferri 
     Public EC2004% ' D          'numero massimo di contorni della sezione cls
     Public EC2005% ' E          'numero massimo di materiali
@@ -264,8 +264,9 @@ Partial Public Class PfdEc2
                    Optional MaxMateriali% = 4, Optional MaxVertMater% = 10)
         EC2001 = MaxVertici
         ' The sub-zone vertex buffers in Ec2_calcoloreazioni are sized from this value. A clipped
-        ' sub-zone plus its closing copy must fit in EC2002+1 slots.
-        EC2002 = MaxVertici
+        ' sub-zone takes at most two vertices per contour edge and, with its closing copy, must
+        ' fit in EC2002+1 slots.
+        EC2002 = 2 * MaxVertici
         EC2003 = MaxFerri
         EC2004 = MaxContorni
         EC2005 = MaxMateriali
