@@ -199,6 +199,7 @@ Module ApriSalva
         MideVan.AppSalvaFile.SalvaValore("rp2_dkt_e", g_db.rp2_dkt_e)
         MideVan.AppSalvaFile.SalvaValore("rp2_dkt_es", g_db.rp2_dkt_es)
         MideVan.AppSalvaFile.SalvaValore("rp2_dkc_mcat", g_db.rp2_dkc_mcat)
+        MideVan.AppSalvaFile.SalvaValore("rp2_dkc_n", g_db.rp2_dkc_n)
         MideVan.AppSalvaFile.SalvaValore("rp2_dkc_y", g_db.rp2_dkc_y)
         MideVan.AppSalvaFile.SalvaValore("rp2_dkc_e", g_db.rp2_dkc_e)
         MideVan.AppSalvaFile.SalvaValore("rp2_dkc_es", g_db.rp2_dkc_es)
@@ -672,6 +673,8 @@ Module ApriSalva
                     g_db.rp2_rtt0(infoletto.Indice(0)) = infoletto.ValoreInteger
                 Case "rp2_rtt1"
                     g_db.rp2_rtt1(infoletto.Indice(0)) = infoletto.ValoreInteger
+                Case "rp2_rda"
+                    g_db.rp2_rda(infoletto.Indice(0)) = infoletto.ValoreDouble
                 Case "rp2_rht"
                     g_db.rp2_rht(infoletto.Indice(0)) = infoletto.ValoreDouble
                 Case "rp2_rls"
@@ -686,6 +689,8 @@ Module ApriSalva
                     g_db.rp2_ftt0(infoletto.Indice(0)) = infoletto.ValoreInteger
                 Case "rp2_ftt1"
                     g_db.rp2_ftt1(infoletto.Indice(0)) = infoletto.ValoreInteger
+                Case "rp2_fda"
+                    g_db.rp2_fda(infoletto.Indice(0)) = infoletto.ValoreDouble
                 Case "rp2_fht"
                     g_db.rp2_fht(infoletto.Indice(0)) = infoletto.ValoreDouble
                 Case "rp2_flb"
