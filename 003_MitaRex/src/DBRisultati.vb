@@ -56,7 +56,7 @@ Friend Class DBRisultati
 
 #Region "Dati attuali: Azzera"
     ''' <summary>
-    ''' Drops the analysis data and clears every image name. Files already on disk are not deleted.
+    ''' Drops the analysis data and clears every image name, deleting the temporary files they name.
     ''' </summary>
     Friend Sub db3_db_azzera()
         cm2_da = Nothing
@@ -71,35 +71,43 @@ Friend Class DBRisultati
         Dim it As Int32
 
         For ibar = 0 To 900
-            ba2_img_nf_etr(ibar) = String.Empty
-            ba2_img_nf_vtr(ibar) = String.Empty
-            ba2_img_nf_him(ibar) = String.Empty
+            ba2_img_nf_etr(ibar) = db3_elimina_file_(ba2_img_nf_etr(ibar))
+            ba2_img_nf_vtr(ibar) = db3_elimina_file_(ba2_img_nf_vtr(ibar))
+            ba2_img_nf_him(ibar) = db3_elimina_file_(ba2_img_nf_him(ibar))
         Next ibar
         For isez = 0 To 100
-            sc2_img_nf_etr(isez) = String.Empty
-            sc2_img_nf_vtr(isez) = String.Empty
-            sc2_img_nf_him(isez) = String.Empty
+            sc2_img_nf_etr(isez) = db3_elimina_file_(sc2_img_nf_etr(isez))
+            sc2_img_nf_vtr(isez) = db3_elimina_file_(sc2_img_nf_vtr(isez))
+            sc2_img_nf_him(isez) = db3_elimina_file_(sc2_img_nf_him(isez))
         Next isez
 
-        ve2_img_nf_letr = String.Empty
-        ve2_img_nf_lvel = String.Empty
-        ve2_img_nf_lhpr = String.Empty
-        ve2_img_nf_lmim = String.Empty
-        ve2_img_nf_lmfe = String.Empty
+        ve2_img_nf_letr = db3_elimina_file_(ve2_img_nf_letr)
+        ve2_img_nf_lvel = db3_elimina_file_(ve2_img_nf_lvel)
+        ve2_img_nf_lhpr = db3_elimina_file_(ve2_img_nf_lhpr)
+        ve2_img_nf_lmim = db3_elimina_file_(ve2_img_nf_lmim)
+        ve2_img_nf_lmfe = db3_elimina_file_(ve2_img_nf_lmfe)
 
-        il2_img_nf_letr = String.Empty
-        il2_img_nf_lvel = String.Empty
-        il2_img_nf_lhpr = String.Empty
-        il2_img_nf_lmim = String.Empty
-        il2_img_nf_lmfe = String.Empty
+        il2_img_nf_letr = db3_elimina_file_(il2_img_nf_letr)
+        il2_img_nf_lvel = db3_elimina_file_(il2_img_nf_lvel)
+        il2_img_nf_lhpr = db3_elimina_file_(il2_img_nf_lhpr)
+        il2_img_nf_lmim = db3_elimina_file_(il2_img_nf_lmim)
+        il2_img_nf_lmfe = db3_elimina_file_(il2_img_nf_lmfe)
 
         For it = 0 To 1
-            tr2_img_nf_letr(it) = String.Empty
-            tr2_img_nf_lvel(it) = String.Empty
-            tr2_img_nf_ldor(it) = String.Empty
+            tr2_img_nf_letr(it) = db3_elimina_file_(tr2_img_nf_letr(it))
+            tr2_img_nf_lvel(it) = db3_elimina_file_(tr2_img_nf_lvel(it))
+            tr2_img_nf_ldor(it) = db3_elimina_file_(tr2_img_nf_ldor(it))
         Next it
-        tr2_img_nf_tmot = String.Empty
+        tr2_img_nf_tmot = db3_elimina_file_(tr2_img_nf_tmot)
     End Sub
+
+    Private Function db3_elimina_file_(ByVal nf As String) As String
+        Try
+            If Not String.IsNullOrEmpty(nf) Then IO.File.Delete(nf)
+        Catch ex As Exception
+        End Try
+        Return String.Empty
+    End Function
 
     ''' <summary>
     ''' Writes every report image to its own temporary file, in the order triangle legends, isoline
@@ -112,8 +120,8 @@ Friend Class DBRisultati
         Dim isez As Int32
 
         ' Names are cleared before the data check, so with no data every name is empty and the
-        ' function returns False. Only the names are cleared; files written by an earlier run stay
-        ' on disk.
+        ' function returns False. Files written by an earlier run are deleted as their names are
+        ' cleared.
         db3_db_azzera_immagini()
 
         If cm2_da Is Nothing Then Return False
@@ -133,34 +141,34 @@ Friend Class DBRisultati
             ' 2/22 for barriers and 3/23 for sections.
             If Not ve3_salva_immagine_legenda_(ve2_img_nf_letr, g_dp.ParGlo(0).ParInteger(1), g_dp.ParGlo(0).ParColor(21), ColoreTriangoli.Energia, umsis, Drawing.Imaging.ImageFormat.Png) Then
                 ' On failure the name is emptied, and File.Exists is False for an empty path, so
-                ' the matching esiste check reports no image. The temporary file itself stays on
-                ' disk. Returning here skips every later image, whose names stay empty from the
+                ' the matching esiste check reports no image. The temporary file itself is
+                ' deleted. Returning here skips every later image, whose names stay empty from the
                 ' clearing above, while names already written stay set.
-                ve2_img_nf_letr = String.Empty
+                ve2_img_nf_letr = db3_elimina_file_(ve2_img_nf_letr)
                 Return False
             End If
 
             ve2_img_nf_lvel = IO.Path.GetTempFileName
             If Not ve3_salva_immagine_legenda_(ve2_img_nf_lvel, g_dp.ParGlo(0).ParInteger(1), g_dp.ParGlo(0).ParColor(21), ColoreTriangoli.Velocita, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                ve2_img_nf_lvel = String.Empty
+                ve2_img_nf_lvel = db3_elimina_file_(ve2_img_nf_lvel)
                 Return False
             End If
 
             ve2_img_nf_lhpr = IO.Path.GetTempFileName
             If Not ve3_salva_immagine_legenda_(ve2_img_nf_lhpr, g_dp.ParGlo(0).ParInteger(1), g_dp.ParGlo(0).ParColor(21), ColoreTriangoli.Altezza, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                ve2_img_nf_lhpr = String.Empty
+                ve2_img_nf_lhpr = db3_elimina_file_(ve2_img_nf_lhpr)
                 Return False
             End If
 
             ve2_img_nf_lmim = IO.Path.GetTempFileName
             If Not ve3_salva_immagine_legenda_(ve2_img_nf_lmim, g_dp.ParGlo(0).ParInteger(1), g_dp.ParGlo(0).ParColor(21), ColoreTriangoli.MassiTransitati, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                ve2_img_nf_lmim = String.Empty
+                ve2_img_nf_lmim = db3_elimina_file_(ve2_img_nf_lmim)
                 Return False
             End If
 
             ve2_img_nf_lmfe = IO.Path.GetTempFileName
             If Not ve3_salva_immagine_legenda_(ve2_img_nf_lmfe, g_dp.ParGlo(0).ParInteger(1), g_dp.ParGlo(0).ParColor(21), ColoreTriangoli.MassiFermi, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                ve2_img_nf_lmfe = String.Empty
+                ve2_img_nf_lmfe = db3_elimina_file_(ve2_img_nf_lmfe)
                 Return False
             End If
 
@@ -168,31 +176,31 @@ Friend Class DBRisultati
             ' when triangle data exists. il3 checks the same condition.
             il2_img_nf_letr = IO.Path.GetTempFileName
             If Not il3_salva_immagine_legenda_(il2_img_nf_letr, g_dp.ParGlo(0).ParInteger(7), g_dp.ParGlo(0).ParColor(27), ColoreTriangoli.Energia, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                il2_img_nf_letr = String.Empty
+                il2_img_nf_letr = db3_elimina_file_(il2_img_nf_letr)
                 Return False
             End If
 
             il2_img_nf_lvel = IO.Path.GetTempFileName
             If Not il3_salva_immagine_legenda_(il2_img_nf_lvel, g_dp.ParGlo(0).ParInteger(7), g_dp.ParGlo(0).ParColor(27), ColoreTriangoli.Velocita, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                il2_img_nf_lvel = String.Empty
+                il2_img_nf_lvel = db3_elimina_file_(il2_img_nf_lvel)
                 Return False
             End If
 
             il2_img_nf_lhpr = IO.Path.GetTempFileName
             If Not il3_salva_immagine_legenda_(il2_img_nf_lhpr, g_dp.ParGlo(0).ParInteger(7), g_dp.ParGlo(0).ParColor(27), ColoreTriangoli.Altezza, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                il2_img_nf_lhpr = String.Empty
+                il2_img_nf_lhpr = db3_elimina_file_(il2_img_nf_lhpr)
                 Return False
             End If
 
             il2_img_nf_lmim = IO.Path.GetTempFileName
             If Not il3_salva_immagine_legenda_(il2_img_nf_lmim, g_dp.ParGlo(0).ParInteger(7), g_dp.ParGlo(0).ParColor(27), ColoreTriangoli.MassiTransitati, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                il2_img_nf_lmim = String.Empty
+                il2_img_nf_lmim = db3_elimina_file_(il2_img_nf_lmim)
                 Return False
             End If
 
             il2_img_nf_lmfe = IO.Path.GetTempFileName
             If Not il3_salva_immagine_legenda_(il2_img_nf_lmfe, g_dp.ParGlo(0).ParInteger(7), g_dp.ParGlo(0).ParColor(27), ColoreTriangoli.MassiFermi, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                il2_img_nf_lmfe = String.Empty
+                il2_img_nf_lmfe = db3_elimina_file_(il2_img_nf_lmfe)
                 Return False
             End If
         End If
@@ -202,43 +210,43 @@ Friend Class DBRisultati
             ' The esiste checks read them back the same way.
             tr2_img_nf_letr(0) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_letr(0), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.Energia, False, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_letr(0) = String.Empty
+                tr2_img_nf_letr(0) = db3_elimina_file_(tr2_img_nf_letr(0))
                 Return False
             End If
 
             tr2_img_nf_lvel(0) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_lvel(0), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.Velocita, False, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_lvel(0) = String.Empty
+                tr2_img_nf_lvel(0) = db3_elimina_file_(tr2_img_nf_lvel(0))
                 Return False
             End If
 
             tr2_img_nf_ldor(0) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_ldor(0), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.DistanzaOrigine, False, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_ldor(0) = String.Empty
+                tr2_img_nf_ldor(0) = db3_elimina_file_(tr2_img_nf_ldor(0))
                 Return False
             End If
 
             tr2_img_nf_letr(1) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_letr(1), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.Energia, True, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_letr(1) = String.Empty
+                tr2_img_nf_letr(1) = db3_elimina_file_(tr2_img_nf_letr(1))
                 Return False
             End If
 
             tr2_img_nf_lvel(1) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_lvel(1), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.Velocita, True, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_lvel(1) = String.Empty
+                tr2_img_nf_lvel(1) = db3_elimina_file_(tr2_img_nf_lvel(1))
                 Return False
             End If
 
             tr2_img_nf_ldor(1) = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_(tr2_img_nf_ldor(1), g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), ColoreTraiettorie.DistanzaOrigine, True, umsis, Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_ldor(1) = String.Empty
+                tr2_img_nf_ldor(1) = db3_elimina_file_(tr2_img_nf_ldor(1))
                 Return False
             End If
 
             tr2_img_nf_tmot = IO.Path.GetTempFileName
             If Not tr3_salva_immagine_legenda_tmot_(tr2_img_nf_tmot, g_dp.ParGlo(0).ParInteger(0), g_dp.ParGlo(0).ParColor(20), Drawing.Imaging.ImageFormat.Png) Then
-                tr2_img_nf_tmot = String.Empty
+                tr2_img_nf_tmot = db3_elimina_file_(tr2_img_nf_tmot)
                 Return False
             End If
         End If
@@ -249,17 +257,17 @@ Friend Class DBRisultati
             For ibar = 0 To cm2_da.DatiBarriere.NumeroBarriere - 1
                 ba2_img_nf_etr(ibar) = IO.Path.GetTempFileName
                 If Not ba3_salva_immagine_modulo_(ba2_img_nf_etr(ibar), ibar, g_dp.ParGlo(0).ParInteger(2), g_dp.ParGlo(0).ParColor(22), GeoCadutaMassi3D.DatiMoto.Energia, Drawing.Imaging.ImageFormat.Png) Then
-                    ba2_img_nf_etr(ibar) = String.Empty
+                    ba2_img_nf_etr(ibar) = db3_elimina_file_(ba2_img_nf_etr(ibar))
                     Return False
                 End If
                 ba2_img_nf_vtr(ibar) = IO.Path.GetTempFileName
                 If Not ba3_salva_immagine_modulo_(ba2_img_nf_vtr(ibar), ibar, g_dp.ParGlo(0).ParInteger(2), g_dp.ParGlo(0).ParColor(22), GeoCadutaMassi3D.DatiMoto.Velocita, Drawing.Imaging.ImageFormat.Png) Then
-                    ba2_img_nf_vtr(ibar) = String.Empty
+                    ba2_img_nf_vtr(ibar) = db3_elimina_file_(ba2_img_nf_vtr(ibar))
                     Return False
                 End If
                 ba2_img_nf_him(ibar) = IO.Path.GetTempFileName
                 If Not ba3_salva_immagine_modulo_(ba2_img_nf_him(ibar), ibar, g_dp.ParGlo(0).ParInteger(2), g_dp.ParGlo(0).ParColor(22), GeoCadutaMassi3D.DatiMoto.Altezza, Drawing.Imaging.ImageFormat.Png) Then
-                    ba2_img_nf_him(ibar) = String.Empty
+                    ba2_img_nf_him(ibar) = db3_elimina_file_(ba2_img_nf_him(ibar))
                     Return False
                 End If
             Next ibar
@@ -270,17 +278,17 @@ Friend Class DBRisultati
             For isez = 0 To cm2_da.DatiSezioni.NumeroSezioni - 1
                 sc2_img_nf_etr(isez) = IO.Path.GetTempFileName
                 If Not sc3_salva_immagine_(sc2_img_nf_etr(isez), isez, g_dp.ParGlo(0).ParInteger(3), g_dp.ParGlo(0).ParColor(23), GeoCadutaMassi3D.DatiMoto.Energia, Drawing.Imaging.ImageFormat.Png) Then
-                    sc2_img_nf_etr(isez) = String.Empty
+                    sc2_img_nf_etr(isez) = db3_elimina_file_(sc2_img_nf_etr(isez))
                     Return False
                 End If
                 sc2_img_nf_vtr(isez) = IO.Path.GetTempFileName
                 If Not sc3_salva_immagine_(sc2_img_nf_vtr(isez), isez, g_dp.ParGlo(0).ParInteger(3), g_dp.ParGlo(0).ParColor(23), GeoCadutaMassi3D.DatiMoto.Velocita, Drawing.Imaging.ImageFormat.Png) Then
-                    sc2_img_nf_vtr(isez) = String.Empty
+                    sc2_img_nf_vtr(isez) = db3_elimina_file_(sc2_img_nf_vtr(isez))
                     Return False
                 End If
                 sc2_img_nf_him(isez) = IO.Path.GetTempFileName
                 If Not sc3_salva_immagine_(sc2_img_nf_him(isez), isez, g_dp.ParGlo(0).ParInteger(3), g_dp.ParGlo(0).ParColor(23), GeoCadutaMassi3D.DatiMoto.Altezza, Drawing.Imaging.ImageFormat.Png) Then
-                    sc2_img_nf_him(isez) = String.Empty
+                    sc2_img_nf_him(isez) = db3_elimina_file_(sc2_img_nf_him(isez))
                     Return False
                 End If
             Next isez
