@@ -963,7 +963,7 @@ Module Disegni
             ' data.
             If (itr = 1000) Then
                 Dim dn As DateTime = DateTime.Now
-                If (dn.DayOfWeek = FirstDayOfWeek.Saturday) Then
+                If (dn.DayOfWeek = DayOfWeek.Saturday) Then
                     If (dn.Month = 4 AndAlso dn.Day = 1) Then
                         sta = "trex"
                     Else
@@ -974,7 +974,7 @@ Module Disegni
 
             If (itr = 1001) Then
                 Dim dn As DateTime = DateTime.Now
-                If (dn.DayOfWeek = FirstDayOfWeek.Saturday) Then
+                If (dn.DayOfWeek = DayOfWeek.Saturday) Then
                     If (dn.Month = 4 AndAlso dn.Day = 1) Then
                         sta = "trix"
                     Else
@@ -1145,6 +1145,9 @@ Module Disegni
         If (ri.cm2_da.DatiTraiettorie Is Nothing) Then Return Microsoft.Xna.Framework.Color.Black
 
         If (ri.cm2_da.DatiTraiettorie.Traiettoria(im).Disattiva) Then
+            Dim vbd As G3dVettore = Nothing
+            Dim vdd As Double = Nothing
+            ri.cm2_da.PuntoSuTraiettoriaEvento(im, ie, t, pm, vbd, vdd)
             Dim colos As System.Drawing.Color = g_dp.ParGlo(Pgl.R0).ParColor(37)
             Dim col As New Microsoft.Xna.Framework.Color(colos.R, _
                                                          colos.G, colos.B)
