@@ -312,6 +312,10 @@ Public Class DlgEsportaShp
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
+    Private Sub DlgEsportaShp_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any close that is not OK (title-bar button, Escape) also restores the settings from before the dialog opened.
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then BackupRipristina()
+    End Sub
 #End Region
 
 End Class
