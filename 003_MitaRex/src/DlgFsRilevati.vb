@@ -225,4 +225,8 @@ Public Class DlgFsRilevati
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
+    Private Sub DlgFsRilevati_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any close other than OK, including the title-bar button, leaves g_db as it was on opening.
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then BackupRipristina()
+    End Sub
 End Class
