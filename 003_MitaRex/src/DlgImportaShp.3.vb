@@ -218,7 +218,6 @@ Partial Public Class DlgImportaShp
                     End If
                 Next
             End If
-            c_pol.GriValoreStringa(IP + I, 2) = String.Empty
         Next
         IP = IP + Me.m_c3d.Count
 
