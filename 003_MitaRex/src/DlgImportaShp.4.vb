@@ -86,13 +86,13 @@ Partial Class DlgImportaShp
         End If
         For i As Integer = 0 To m_c2d.Count - 1
             Dim ptmp As MideVan.G2dPunto = m_c2d(i).Item1
-            c_cad.CadAggiungiSegmento(ptmp.Traslato(-10, -10), ptmp.Traslato(10, 10), String.Empty, Color.Black, i_sti_ply)
-            c_cad.CadAggiungiSegmento(ptmp.Traslato(-10, 10), ptmp.Traslato(10, -10), String.Empty, Color.Black, i_sti_ply)
+            dis.AggiungiSegmento(ptmp.Traslato(-10, -10), ptmp.Traslato(10, 10), String.Empty, Color.Black, i_sti_ply)
+            dis.AggiungiSegmento(ptmp.Traslato(-10, 10), ptmp.Traslato(10, -10), String.Empty, Color.Black, i_sti_ply)
         Next i
         For i As Integer = 0 To m_c3d.Count - 1
             Dim ptmp As New MideVan.G2dPunto(m_c3d(i).Item1.x, m_c3d(i).Item1.y)
-            c_cad.CadAggiungiSegmento(ptmp.Traslato(-10, -10), ptmp.Traslato(10, 10), String.Empty, Color.Black, i_sti_ply)
-            c_cad.CadAggiungiSegmento(ptmp.Traslato(-10, 10), ptmp.Traslato(10, -10), String.Empty, Color.Black, i_sti_ply)
+            dis.AggiungiSegmento(ptmp.Traslato(-10, -10), ptmp.Traslato(10, 10), String.Empty, Color.Black, i_sti_ply)
+            dis.AggiungiSegmento(ptmp.Traslato(-10, 10), ptmp.Traslato(10, -10), String.Empty, Color.Black, i_sti_ply)
         Next i
         For i As Integer = 0 To m_p2d.Count - 1
             Dim ply As New MideVan.G2dPolilinea(m_p2d(i).Item1.NumVertici)
