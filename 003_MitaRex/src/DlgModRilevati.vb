@@ -91,7 +91,7 @@ Public Class DlgModRilevati
         c_im_app_txt.Text = "Numero di infittimenti"
         c_im_app_ril.Text = "Modella mesh rilevato"
         c_im_app_fos.Text = "Modella mesh fossato"
-        c_ter_app.Text = "Number of mesh refinement steps"
+        c_ter_app.Text = "Applica i tipi di terreno"
         c_bt_canc.Text = "    Annulla"
         c_bt_ok.Text = "OK"
         Me.Text = "Modella rilevati"
