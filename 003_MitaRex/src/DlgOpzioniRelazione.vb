@@ -62,7 +62,8 @@ Public Class DlgOpzioniRelazione
         '
         c_s0.BeginUpdate()
         c_s0.Items.Clear()
-        With New System.Drawing.Text.InstalledFontCollection
+        Using ifc As New System.Drawing.Text.InstalledFontCollection
+        With ifc
             Dim coll As System.Drawing.FontFamily() = .Families
             For Each f As System.Drawing.FontFamily In coll
                 c_s0.Items.Add(f.Name)
@@ -76,6 +77,7 @@ Public Class DlgOpzioniRelazione
                 c_s0.SelectedIndex = i
             End If
         End With
+        End Using
         c_s0.EndUpdate()
         
         c_b0.Checked = Relazione.rel_par_b0_()
@@ -193,10 +195,8 @@ Public Class DlgOpzioniRelazione
         ' Reset is mapped to -1, so the defaults are read with a type value that none of the three
         ' radios uses.
         If ori = 0 Then ori = -1
-        ' The current type is kept aside. The Relazione getters below are called while
-        ' ParInteger(0) holds the requested source type, and the current type is put back at the
-        ' end.
-        Dim i As Integer = g_dp.ParGlo(1).ParInteger(0)
+        ' The Relazione getters below are called while ParInteger(0) holds the requested source
+        ' type.
         g_dp.ParGlo(1).ParInteger(0) = ori
         ' Font name (ParString(0)) and language (ParIndiceStringa(0)) are not copied. They keep
         ' their current values after a reset or copy.
@@ -239,9 +239,9 @@ Public Class DlgOpzioniRelazione
         g_dp.ParGlo(1).ParBoolean(30) = Relazione.rel_par_b30_()
         g_dp.ParGlo(1).ParBoolean(31) = Relazione.rel_par_b31_()
         g_dp.ParGlo(1).ParBoolean(32) = Relazione.rel_par_b32_()
-        ' This restores the type that was active before the copy, so ParLeggi shows the copied
-        ' values under the radio the user had chosen.
-        g_dp.ParGlo(1).ParInteger(0) = i
+        ' The type is set to custom after the copy, so ParLeggi shows and keeps the copied
+        ' values.
+        g_dp.ParGlo(1).ParInteger(0) = 0
     End Sub
     ''' <summary>
     ''' Aggiorna i testi dei controlli secondo la lingua corrente.
