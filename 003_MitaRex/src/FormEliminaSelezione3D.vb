@@ -104,7 +104,13 @@ Public Class FormEliminaSelezione3D
     ''' handler updates one option's label from c_tsel_interni.
     ''' </summary>
     Private Sub c_tsel_interni_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c_tsel_interni.CheckedChanged
-        If c_tsel_interni.Checked Then
+        If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
+            If c_tsel_interni.Checked Then
+                c_tass_tutti.Text = "Remove if all the triangle's vertices are inside"
+            Else
+                c_tass_tutti.Text = "Remove if all the triangle's vertices are outside"
+            End If
+        ElseIf c_tsel_interni.Checked Then
             c_tass_tutti.Text = "Elimina se tutti i vertici sono interni"
         Else
             c_tass_tutti.Text = "Elimina se tutti i vertici sono esterni"
@@ -112,7 +118,13 @@ Public Class FormEliminaSelezione3D
     End Sub
 
     Private Sub c_tsel_esterni_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c_tsel_esterni.CheckedChanged
-        If c_tsel_interni.Checked Then
+        If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
+            If c_tsel_interni.Checked Then
+                c_tass_baric.Text = "Remove if the triangle's center is inside"
+            Else
+                c_tass_baric.Text = "Remove if the triangle's center is outside"
+            End If
+        ElseIf c_tsel_interni.Checked Then
             c_tass_baric.Text = "Elimina se il baricentro è interno"
         Else
             c_tass_baric.Text = "Elimina se il baricentro è esterno"
