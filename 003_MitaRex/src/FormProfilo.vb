@@ -228,6 +228,8 @@ Public Class FormProfilo
             ' segnala
             MessageBox.Show("Impossibile salvare il file " & nfis & "." & Environment.NewLine & ex.Message,
                             g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' stop
+            Exit Sub
         End Try
 
         ' apre georocce passando il file temporaneo Gm (senza percorso)
