@@ -68,6 +68,7 @@ Module Immagini
                                            g_dp.ParGlo(0).ParInteger(1), _
                                            g_dp.ParGlo(0).ParColor(21), Module1Glob.ColoreTriangoli.Energia, _
                                            ums, lc, System.Drawing.Imaging.ImageFormat.Png) Then
+                System.IO.File.Delete(ri.ve2_img_nf_letr)
                 ri.ve2_img_nf_letr = String.Empty
                 Exit Function
             End If
