@@ -374,7 +374,7 @@ Partial Module ImportaEsportaGlob
 
         im = ImportaShpTrovaCampo(db.im2_shp_ba_mel, ncam)
         If im >= 0 AndAlso im < cam.Length AndAlso cam(im) IsNot Nothing Then
-            db.ba2_Sel(iba) = Convert.ToDouble(cam(im)) * 1000
+            db.ba2_Mel(iba) = Convert.ToDouble(cam(im)) * 1000
         End If
 
     End Sub
