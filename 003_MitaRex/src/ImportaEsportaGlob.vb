@@ -582,10 +582,12 @@ Partial Module ImportaEsportaGlob
         End If
         ' Sdev Velocità orizzontale 
         gvel = New G3dVettore(db.zd2_di_velx_sdev(izd), db.zd2_di_vely_sdev(izd), 0.0) ' Solo la componente XY nel piano
-        ' The standard deviation components go through the same computation, so with a direction
-        ' this value can also be negative.
+        ' With a direction, the standard deviation components are combined as independent
+        ' dispersions along the profile, so the value is never negative.
         If vpp.HasValue Then
-            disg.VelHSdev = gvel * vpp.Value
+            Dim vdx As Double = vpp.Value * New G3dVettore(1.0, 0.0, 0.0)
+            Dim vdy As Double = vpp.Value * New G3dVettore(0.0, 1.0, 0.0)
+            disg.VelHSdev = Math.Sqrt((db.zd2_di_velx_sdev(izd) * vdx) ^ 2 + (db.zd2_di_vely_sdev(izd) * vdy) ^ 2)
         Else
             disg.VelHSdev = gvel.Modulo
         End If
