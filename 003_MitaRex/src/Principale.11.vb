@@ -52,7 +52,7 @@ Partial Public Class Principale
         End If
 
         Dim dtn As DateTime = DateTime.Now
-        If dtn.DayOfWeek = 7 Then
+        If dtn.DayOfWeek = DayOfWeek.Saturday Then
 
             ' se la data è l'1 aprile
 
