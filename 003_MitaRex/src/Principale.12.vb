@@ -368,7 +368,7 @@ Partial Public Class Principale
         If (m_DisattivaEvento) Then Return False
         OFChiudiTutti()
         g_dp.DatiModificati = True
-        Return g_dp.ProgEsciFile(c_salvafile, AddressOf file_apri, True, True)
+        Return g_dp.ProgEsciFile(c_salvafile, AddressOf file_salva, True, True)
     End Function
 
     Friend Sub ProgVista3d()
@@ -448,12 +448,20 @@ Partial Public Class Principale
         Dim fjpg As String = System.IO.Path.GetTempFileName()
         Try
             c_dirx_3d.XnaSalvaScreenshotJpg(fjpg)
-            Dim img As System.Drawing.Image = System.Drawing.Image.FromFile(fjpg)
-            Dim dob As New System.Windows.Forms.DataObject
-            dob.SetData(img.GetType, img)
-            System.Windows.Forms.Clipboard.SetDataObject(dob, True)
+            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(fjpg)
+                ' A copy goes to the clipboard, so the image read from the file can be released.
+                Dim bmp As New System.Drawing.Bitmap(img)
+                Dim dob As New System.Windows.Forms.DataObject
+                dob.SetData(bmp.GetType, bmp)
+                System.Windows.Forms.Clipboard.SetDataObject(dob, True)
+            End Using
         Catch ex As Exception
 
+        Finally
+            Try
+                System.IO.File.Delete(fjpg)
+            Catch
+            End Try
         End Try
     End Sub
 
@@ -607,8 +615,9 @@ Partial Public Class Principale
                     System.Environment.NewLine & ex.Message,
                     g_dp.TitoloProg, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
             End If
+            Return
         End Try
-        ' The module is started after the save attempt, including when saving raised an error.
+        ' The module is started only after the section file has been saved.
         g_dp.AvviaModuloProtetto("IS_GeoRocce.exe", Chiave.IndiceModulo.IS_GeoRocce, "is_georocce_gm.tmp")
     End Sub
 
