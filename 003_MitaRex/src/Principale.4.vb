@@ -45,7 +45,7 @@ Partial Public Class Principale
         c_pancol_dis.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
         c_pancol_sel.Width = (c_tablat_sel.ClientSize.Width - 6)
         c_pancol_sel.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
-        c_pancol_sez.Width = (c_pancol_sez.ClientSize.Width - 6)
+        c_pancol_sez.Width = (c_pancol_sez.Parent.ClientSize.Width - 6)
         c_pancol_sez.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
         ' Places the toolbar directly under the menu bar.
         c_tool.Location = New Point(c_menu.Location.X, c_menu.Location.Y + c_menu.Height)
