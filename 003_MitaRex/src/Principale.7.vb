@@ -92,7 +92,7 @@ Partial Class Principale
         c_tip.SetToolTip(c_ma_Vx, "Velocità iniziale (lungo X)")
         Label16.Text = "±"
         Label15.Text = "±"
-        c_tip.SetToolTip(c_ma_p1, "Scegli il punto iniziale con il mouse sul versante")
+        c_tip.SetToolTip(c_ma_p1, "Scegli il punto finale con il mouse sul versante")
         Label24.Text = "Zf ="
         c_ma_z1.NumToolTip = "Coordinata del punto"
         c_tip.SetToolTip(c_ma_z1, "Coordinata del punto")
@@ -131,7 +131,7 @@ Partial Class Principale
         c_ten0_bar.PanTitolo = "Barriere"
         Label50.Text = "Inclinazione rispetto alla verticale ="
         c_bar_att.Text = "Attivo"
-        c_bar_ib.NumToolTip = "Larghezza delle strutture di sostegno della barriera"
+        c_bar_ib.NumToolTip = "Inclinazione della barriera rispetto al piano verticale"
         c_tip.SetToolTip(c_bar_ib, "Inclinazione della barriera rispetto al piano verticale")
         Label49.Text = "Tipo di verifica ="
         Label68.Text = "Colori ="
