@@ -101,7 +101,7 @@ Partial Public Class Principale
         c_tip.SetToolTip(c_ma_Vx, "Initial velocity (X axis)")
         Label16.Text = "±"
         Label15.Text = "±"
-        c_tip.SetToolTip(c_ma_p1, "Set the initial coordinate with the mouse on the slope")
+        c_tip.SetToolTip(c_ma_p1, "Set the final coordinate with the mouse on the slope")
         Label24.Text = "Zf ="
         c_ma_z1.NumToolTip = "Vertex coordinate"
         c_tip.SetToolTip(c_ma_z1, "Vertex coordinate")
@@ -148,7 +148,7 @@ Partial Public Class Principale
         c_ten0_bar.PanTitolo = "Barriers"
         Label50.Text = "Inclination from vertical ="
         c_bar_att.Text = "Enabled"
-        c_bar_ib.NumToolTip = "Width of barrier's post"
+        c_bar_ib.NumToolTip = "Inclination of barrier's net, from vertical axis"
         c_tip.SetToolTip(c_bar_ib, "Inclination of barrier's net, from vertical axis")
         Label49.Text = "Type of check ="
         Label68.Text = "Colors ="
@@ -275,7 +275,7 @@ Partial Public Class Principale
         'Vertici dell'elemento
         c_ten1_ril.PanTitolo = "Vertices of the selected element"
         c_tip.SetToolTip(c_rpa_pti, "Set the coordinates of the currently selected point" & vbCrLf & "with the mouse on the slope")
-        c_tip.SetToolTip(c_rpa_ptm, "Ridefinisci tutti i punti del rilevato" & vbCrLf & "with the mouse on the slope")
+        c_tip.SetToolTip(c_rpa_ptm, "Redefine all the embankment's points" & vbCrLf & "with the mouse on the slope")
 
 
         'pannello analisi e risultati
