@@ -114,6 +114,7 @@ Partial Public Class Principale
             c_ma_Vz_sdv.NumValore = 0.0
         Else
             c_ma_desc.Text = g_db.zd2_desc(izdi)
+            c_ma_att.Enabled = True
             c_ma_att.Checked = g_db.zd2_att(izdi)
             ' Only TipoDistacco.Punto ticks the point box. Every other type leaves it unticked.
             If g_db.zd2_tipo(izdi) = TipoDistacco.Punto Then
