@@ -37,7 +37,7 @@ Public Class DlgZonazioneLong
         Me.c_zd_zls_pc1.NumGrandezza = UMisGrandezza.Nessuna
         Me.c_zd_zls_pc1.NumOpzioni.Arrotondamento = UMis.OpzTestoNumero.MetodoArrotondamento.Nessuno
         Me.c_zd_zls_pc2.NumGrandezza = UMisGrandezza.Nessuna
-        Me.c_zd_zls_pc3.NumOpzioni.Arrotondamento = UMis.OpzTestoNumero.MetodoArrotondamento.Nessuno
+        Me.c_zd_zls_pc2.NumOpzioni.Arrotondamento = UMis.OpzTestoNumero.MetodoArrotondamento.Nessuno
         Me.c_zd_zls_pc3.NumGrandezza = UMisGrandezza.Nessuna
         Me.c_zd_zls_pc3.NumOpzioni.Arrotondamento = UMis.OpzTestoNumero.MetodoArrotondamento.Nessuno
         Me.c_zd_zls_pc4.NumGrandezza = UMisGrandezza.Nessuna
@@ -246,6 +246,11 @@ Public Class DlgZonazioneLong
         BackupRipristina()
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
+    End Sub
+
+    Private Sub DlgZonazioneLong_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any close other than OK, including the title-bar button, leaves g_db as it was on opening.
+        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then BackupRipristina()
     End Sub
 
 #End Region
