@@ -142,8 +142,8 @@ Module Calcoli
          Exit Sub
       End If
 
-      ' Images must be larger than 1 px here.
-      If g_dbms.tl2_02_imsav AndAlso g_dbms.tl2_02_imnpx <= 1 Then
+      ' Images must be larger than 2 px here, matching the drawing threshold.
+      If g_dbms.tl2_02_imsav AndAlso g_dbms.tl2_02_imnpx <= 2 Then
          If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
             ies.MsgAscoltatore.Messaggio("The size for the images is not defined", Msg.TipoMessaggio.Errore)
          Else
