@@ -401,7 +401,12 @@ Partial Friend Class DBGeoMassi
                 res = db3_dividi_lato(listaTri(itr), ivMax, pmx, pmy, pmz, jtr, ktr, ltr)
                 If res = 0 Then
                     ' Removing jtr from the list means it is not split again in this pass.
-                    If listaTri.Remove(jtr) Then ntr -= 1
+                    Dim posJ As Integer = listaTri.IndexOf(jtr)
+                    If posJ >= 0 Then
+                        listaTri.RemoveAt(posJ)
+                        ntr -= 1
+                        If posJ <= itr Then itr -= 1
+                    End If
                 Else
                     Return res
                 End If
