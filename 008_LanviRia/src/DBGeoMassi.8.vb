@@ -68,7 +68,7 @@ Partial Class DBGeoMassi
     End Sub
 
     Friend Sub se3_a2d_copia(ByVal punori As Integer, ByVal pundest As Integer)
-        For iver As Integer = 0 To se2_a2d_nve(punori)
+        For iver As Integer = 0 To se2_a2d_nve(punori) - 1
             se2_a2d_xver(pundest, iver) = se2_a2d_xver(punori, iver)
             se2_a2d_yver(pundest, iver) = se2_a2d_yver(punori, iver)
         Next
