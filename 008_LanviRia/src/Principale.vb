@@ -284,6 +284,8 @@ Public Class Principale
             dlg.BringToFront()
             dlg.ShowDialog(Me)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
         ' The run may have changed g_dbms, so every control is reloaded from it. The flag stops
