@@ -44,6 +44,11 @@ Module Relazione
                 ' A new paragraph after the image means later content does not go into the
                 ' paragraph that holds the image.
                 rip = New RelEParagrafo(rel)
+            Else
+                Try
+                    IO.File.Delete(nftmp)
+                Catch
+                End Try
             End If
         End If
 
@@ -61,6 +66,11 @@ Module Relazione
                     rim.DidInserisci("Altezza sul profilo lungo il versante - isolinee 2D.")
                 End If
                 rip = New RelEParagrafo(rel)
+            Else
+                Try
+                    IO.File.Delete(nftmp)
+                Catch
+                End Try
             End If
         End If
 
@@ -78,6 +88,11 @@ Module Relazione
                     rim.DidInserisci("Numero di punti di arresto delle traiettorie sul versante - isolinee 2D.")
                 End If
                 rip = New RelEParagrafo(rel)
+            Else
+                Try
+                    IO.File.Delete(nftmp)
+                Catch
+                End Try
             End If
         End If
 
