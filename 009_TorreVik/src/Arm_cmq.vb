@@ -70,7 +70,7 @@ Public Class Arm_cmq
                         'sottrazione del copriferro (D v.9) se di elemento di bordo.....
                         quo_sez = quo_sez - cp1_Cprf
                         '  As_rich = MO (kNm) / (ZETA * Dmi (m)) / fyd (kN/cmq) [cmq]
-                        As_rich = RIS_sol_elv_Mom(i, ncas) / (0.9 * quo_sez) / ni0
+                        As_rich = Math.Abs(RIS_sol_elv_Mom(i, ncas)) / (0.9 * quo_sez) / ni0
                         ' Keeps the largest area over all SLU cases; e.g. 100 kNm, depth 0.50 m
                         ' and fyd 39.13 kN/cmq give 100/0.45/39.13 ≈ 5.68 cmq.
                         RIS_AreaRic(i) = Math.Max(RIS_AreaRic(i), As_rich)
