@@ -662,6 +662,8 @@ Public Class ArmaturaTrasversale
     Private Sub bt_auto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_auto.Click
         Dim frmArm As Arm_cmq
         frmArm = New Arm_cmq
-        If frmArm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        Using frmArm
+            If frmArm.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
+        End Using
     End Sub
 End Class
