@@ -324,7 +324,7 @@ Public Class Armatura_di_Fissaggio
         ' Counts, bar and stirrup diameters, spacings, bw and d all refuse zero and negatives,
         ' while alfa and beta accept zero. While the flag is raised this check is skipped, so
         ' values loaded from the globals are shown as stored, even zero or negative ones.
-        If e.ValoreNuovo <= 0 Then
+        If e.ValoreNuovo <= 0 OrElse Math.Round(e.ValoreNuovo) <= 0 Then
             ' non consentito
             e.ConsentiModifica = False
         Else
@@ -338,7 +338,7 @@ Public Class Armatura_di_Fissaggio
 
         ' CInt rounds to the nearest integer, with halves going to the even one: 2.5 is stored as
         ' 2 and 3.5 as 4. The count field has no rounding set, so fractional entries arrive here.
-        ' A value of 0.4 passes the > 0 check yet is stored as 0. The other three count fields
+        ' A value of 0.4 is refused, since it would be stored as 0. The other three count fields
         ' behave the same way.
         fe_armF_anccos_arm_a_nb0 = CInt(c_anccos_arm_a_nb0.NumValore)
     End Sub
@@ -347,7 +347,7 @@ Public Class Armatura_di_Fissaggio
         If m_DisattivaEvento Then
             Exit Sub
         End If
-        If e.ValoreNuovo <= 0 Then
+        If e.ValoreNuovo <= 0 OrElse Math.Round(e.ValoreNuovo) <= 0 Then
             ' non consentito
             e.ConsentiModifica = False
         Else
@@ -479,7 +479,7 @@ Public Class Armatura_di_Fissaggio
         If m_DisattivaEvento Then
             Exit Sub
         End If
-        If e.ValoreNuovo <= 0 Then
+        If e.ValoreNuovo <= 0 OrElse Math.Round(e.ValoreNuovo) <= 0 Then
             ' non consentito
             e.ConsentiModifica = False
         Else
@@ -498,7 +498,7 @@ Public Class Armatura_di_Fissaggio
         If m_DisattivaEvento Then
             Exit Sub
         End If
-        If e.ValoreNuovo <= 0 Then
+        If e.ValoreNuovo <= 0 OrElse Math.Round(e.ValoreNuovo) <= 0 Then
             ' non consentito
             e.ConsentiModifica = False
         Else
