@@ -973,10 +973,11 @@ Public Class CasiCarico
         If m_eventoff Then Exit Sub
         Select Case e.ICol
             Case 0  'nome caso
-                CAS1_nome(e.IRig) = e.ValoreStringaNuovo
-                If e.ValoreStringaNuovo <> "" Then
+                If e.ValoreStringaNuovo = "" Then
                     e.ConsentiModifica = False
+                    Exit Sub
                 End If
+                CAS1_nome(e.IRig) = e.ValoreStringaNuovo
                 e.ConsentiModifica = True
                 lb_caso.Text = CAS1_nome(e.IRig) & " - " & CAS1_desc(e.IRig)
             Case 1  'tipo caso
