@@ -875,8 +875,8 @@ Public Class CoefficientiPali
     End Sub
 
     ''' <summary>
-    ''' Handles a whole-grid paste. Pasted text goes straight to the globals, not through the 0 to
-    ''' 10 check used for typed cells. The grid is then reloaded from the globals.
+    ''' Handles a whole-grid paste. A paste whose stored values fall outside the range allowed for
+    ''' typed cells (above 0, at most 10) is ignored whole. The grid is then reloaded from the globals.
     ''' </summary>
     Private Sub c_gamma_RV_pm_ISGriPaste(ByVal sender As Object, ByVal e As MideVan.CtrGriStringhe.ISGriClipboardEventArgs) Handles c_gamma_RV.ISGriPaste
 
@@ -884,6 +884,15 @@ Public Class CoefficientiPali
         ' Any other shape is ignored here.
         If e.NumRig <> c_gamma_RV.GriNumRig Then Exit Sub
         If e.NumCol <> c_gamma_RV.GriNumCol Then Exit Sub
+
+        ' Same range as typed cells. Under NTC only the stored R3 columns (2, 5, 8) are checked.
+        Dim valore As Double
+        For iCol As Integer = 0 To e.NumCol - 1
+            If NOR_nor <> NormativaUsata.EC AndAlso iCol Mod 3 <> 2 Then Continue For
+            For iRig As Integer = 0 To e.NumRig - 1
+                If Double.TryParse(CStr(e.Matrice.GetValue(iRig, iCol)), valore) AndAlso (valore <= 0 OrElse valore > 10) Then Exit Sub
+            Next
+        Next
 
 
         If NOR_nor = NormativaUsata.EC Then
@@ -1049,13 +1058,21 @@ Public Class CoefficientiPali
     End Sub
 
     ''' <summary>
-    ''' The paste must be exactly 1 row by 4 (EC) or 3 (NTC) columns. Parse failures are handled as
-    ''' in the vertical grid: earlier cells stay stored, and the error is swallowed.
+    ''' The paste must be exactly 1 row by 4 (EC) or 3 (NTC) columns. As in the vertical grid, a
+    ''' paste with a stored value outside the typed range is ignored whole, and parse failures
+    ''' leave earlier cells stored, and the error is swallowed.
     ''' </summary>
     Private Sub c_gamma_RH_pm_ISGriPaste(ByVal sender As Object, ByVal e As MideVan.CtrGriStringhe.ISGriClipboardEventArgs) Handles c_gamma_RH.ISGriPaste
 
         If e.NumRig <> c_gamma_RH.GriNumRig Then Exit Sub
         If e.NumCol <> c_gamma_RH.GriNumCol Then Exit Sub
+
+        ' Same range as typed cells. Under NTC only the stored R3 column (2) is checked.
+        Dim valore As Double
+        For iCol As Integer = 0 To e.NumCol - 1
+            If NOR_nor <> NormativaUsata.EC AndAlso iCol <> 2 Then Continue For
+            If Double.TryParse(CStr(e.Matrice.GetValue(0, iCol)), valore) AndAlso (valore <= 0 OrElse valore > 10) Then Exit Sub
+        Next
 
 
         If NOR_nor = NormativaUsata.EC Then
@@ -1102,10 +1119,10 @@ Public Class CoefficientiPali
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handler is wired only to c_csi3. It accepts zero and refuses
+    ''' This handler is wired to both c_csi3 and c_csi4. It accepts zero and refuses
     ''' negatives, so -0.1 is refused.
     ''' </summary>
-    Private Sub c_csi_ISNumTextChanging(ByVal sender As Object, ByVal e As MideVan.CtrNumero.ISNumTextChangingEventArgs) Handles c_csi3.ISNumTextChanging
+    Private Sub c_csi_ISNumTextChanging(ByVal sender As Object, ByVal e As MideVan.CtrNumero.ISNumTextChangingEventArgs) Handles c_csi3.ISNumTextChanging, c_csi4.ISNumTextChanging
 
         e.ConsentiModifica = True
 
