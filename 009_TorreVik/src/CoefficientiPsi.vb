@@ -549,16 +549,30 @@ Public Class CoefficientiPsi
         If e.NumRig <> c_psi.GriNumRig Then Exit Sub
         If e.NumCol <> c_psi.GriNumCol Then Exit Sub
 
+        ' Every pasted cell must parse and lie in [0, 1], the range of the code tables (some
+        ' factors are 0); otherwise the whole block is refused and no NOR_ field is changed.
+        For iRig As Integer = 0 To e.NumRig - 1
+            For iCol As Integer = 0 To e.NumCol - 1
+                Dim valore As Double
+                If Not Double.TryParse(CStr(e.Matrice(iRig, iCol)), valore) OrElse valore < 0 OrElse valore > 1 Then
+                    If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
+                        MsgBox("Invalid pasted values: each factor must be a number from 0 to 1.", MsgBoxStyle.Exclamation, Me.Text)
+                    ElseIf String.Compare(g_dp.CodiceLingua, "fr", True) = 0 Then
+                        MsgBox("Valeurs collées non valides : chaque coefficient doit être un nombre compris entre 0 et 1.", MsgBoxStyle.Exclamation, Me.Text)
+                    Else
+                        MsgBox("Valori incollati non validi: ogni coefficiente deve essere un numero compreso tra 0 e 1.", MsgBoxStyle.Exclamation, Me.Text)
+                    End If
+                    Exit Sub
+                End If
+            Next
+        Next
+
         If NOR_nor = NormativaUsata.EC Then
             With e.Matrice
                 Try
                     ' Cells are parsed column by column: Psi0 rows 0-14 first, then Psi1, then
-                    ' Psi2. Double.Parse uses the current culture's number format. The first cell
-                    ' that fails to parse ends the block and the exception is discarded. Fields
-                    ' assigned before that cell keep the pasted values, and the rest keep their
-                    ' old ones. For example, if cell (3, 1) fails, all fifteen Psi0 values and
-                    ' Psi1 rows 0-2 are replaced, while everything from Psi1 row 3 onward is left
-                    ' as it was.
+                    ' Psi2. Double.Parse uses the current culture's number format, as the check
+                    ' above, so every cell parses.
                     NOR_EC_Psi0_Categoria_A = Double.Parse(e.Matrice(0, 0))
                     NOR_EC_Psi0_Categoria_B = Double.Parse(e.Matrice(1, 0))
                     NOR_EC_Psi0_Categoria_C = Double.Parse(e.Matrice(2, 0))
@@ -613,8 +627,7 @@ Public Class CoefficientiPsi
         Else
             With e.Matrice
                 Try
-                    ' Same column-by-column order and same stop-at-first-failure rule as the EC
-                    ' branch, applied to the NTC fields.
+                    ' Same column-by-column order as the EC branch, applied to the NTC fields.
                     NOR_NTC_Psi0_Categoria_A = Double.Parse(e.Matrice(0, 0))
                     NOR_NTC_Psi0_Categoria_B = Double.Parse(e.Matrice(1, 0))
                     NOR_NTC_Psi0_Categoria_C = Double.Parse(e.Matrice(2, 0))
@@ -667,10 +680,9 @@ Public Class CoefficientiPsi
             End With
         End If
 
-        ' The grid is refilled from the NOR_ fields so it shows what was actually stored,
-        ' including old values left in place after a failed parse. Events are suppressed
-        ' meanwhile, so the refill neither goes through the range check nor writes each cell back
-        ' to the fields.
+        ' The grid is refilled from the NOR_ fields so it shows what was actually stored. Events
+        ' are suppressed meanwhile, so the refill neither goes through the range check nor writes
+        ' each cell back to the fields.
         m_DisattivaEvento = True
         CtrAggiorna()
         m_DisattivaEvento = False
