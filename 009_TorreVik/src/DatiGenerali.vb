@@ -62,7 +62,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaImpresa(ByVal tes As String)
         err_prov.SetError(txt_datiGen_impr, "")
         If txt_datiGen_impr.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_impr, "")
             DG1_impresa = txt_datiGen_impr.Text
         Else
             err_prov.SetError(txt_datiGen_impr, "Testo corto")
@@ -73,7 +73,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaCommit(ByVal tes As String)
         err_prov.SetError(txt_datiGen_commit, "")
         If txt_datiGen_commit.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_commit, "")
             DG1_commit = txt_datiGen_commit.Text
         Else
             err_prov.SetError(txt_datiGen_commit, "Testo corto")
@@ -84,7 +84,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaDescProgetto(ByVal tes As String)
         err_prov.SetError(txt_datiGen_descProg, "")
         If txt_datiGen_descProg.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_descProg, "")
             DG1_descprg = txt_datiGen_descProg.Text
         Else
             err_prov.SetError(txt_datiGen_descProg, "Testo corto")
@@ -95,7 +95,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaProgettista(ByVal tes As String)
         err_prov.SetError(txt_datiGen_progett, "")
         If txt_datiGen_progett.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_progett, "")
             DG1_proget = txt_datiGen_progett.Text
         Else
             err_prov.SetError(txt_datiGen_progett, "Testo corto")
@@ -106,7 +106,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaDirettore(ByVal tes As String)
         err_prov.SetError(txt_datiGen_direttLav, "")
         If txt_datiGen_direttLav.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_direttLav, "")
             DG1_dirlav = txt_datiGen_direttLav.Text
         Else
             err_prov.SetError(txt_datiGen_direttLav, "Testo corto")
@@ -117,7 +117,7 @@ Public Class DatiGenerali
     Public Sub DatiAssegnaLocalita(ByVal tes As String)
         err_prov.SetError(txt_datiGen_local, "")
         If txt_datiGen_local.Text.Length > 0 Then
-            err_prov.Dispose()
+            err_prov.SetError(txt_datiGen_local, "")
             DG1_locsito = txt_datiGen_local.Text
         Else
             err_prov.SetError(txt_datiGen_local, "Testo corto")
