@@ -173,9 +173,9 @@ Partial Module Disegni
                 ' Positive values get a +5 x offset and all others a -5 offset, so a zero value
                 ' takes the negative side.
                 If Module1_mur.RIS_sol_elv_TensAccMax(iSez, ccas) > 0.0 Then
-                    dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testo, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoNeutro.Indice)
+                    dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testo, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoNeutro.Indice)
                 Else
-                    dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testo, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoNeutro.Indice)
+                    dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testo, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoNeutro.Indice)
                 End If
             Else
                 testoVer = Module1_mur.g_dp.UnitaMisura.TestoNumero(Module1_mur.RIS_sol_elv_TensAccMax(iSez, ccas), UMisConvenzioni.Tipologia.Tensione, UMis.OpzTesto.Predefinito.OpzioniNumero)
@@ -186,14 +186,14 @@ Partial Module Disegni
                 ' rounds fs to one decimal, so 0.96 reads "1.0" but is still drawn red.
                 If Module1_mur.RIS_sol_elv_TensAcc_fs(iSez, ccas) >= 1.0 Then
                     If Module1_mur.RIS_sol_elv_TensAccMax(iSez, ccas) > 0.0 Then
-                        dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoOk.Indice)
+                        dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoOk.Indice)
                     Else
-                        dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoOk.Indice)
+                        dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoOk.Indice)
                     End If
                 ElseIf Module1_mur.RIS_sol_elv_TensAccMax(iSez, ccas) > 0.0 Then
-                    dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoKo.Indice)
+                    dis.AggiungiTesto(ptFine.Traslato(5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoKo.Indice)
                 Else
-                    dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, G2d.AllinVert.Centro), "", Color.Black, stileTestoKo.Indice)
+                    dis.AggiungiTesto(ptFine.Traslato(-5.0, 0.0), testoVer, 0.0, New G2d.Allineamento(G2d.AllinOriz.Destra, G2d.AllinVert.Centro), "", Color.Black, stileTestoKo.Indice)
                 End If
             End If
         Next
