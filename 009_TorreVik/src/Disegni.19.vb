@@ -396,7 +396,7 @@ Partial Module Disegni
       ' Every outcome other than Superata or NonSuperata shows dashes in the box.
       Select Case ris
          Case RisultatoVerificaMuro.Superata
-            dis.AggiungiCasellaTesto(p1, p2.x - p1.x, 30, lin_txt_("- FS ali pref. - [taglio]" & vbCrLf & " Verificato", "- SF flange - [shear]" & vbCrLf & " Satisfactory", "- CS semelle - [shear]" & vbCrLf & " Vérifié", lc), , , Cad.MCAdattamento.NoWrappingSforaXIncrementi, MarginiRett.Uguali(2), , Color.Black, stl_testo_log.Indice)
+            dis.AggiungiCasellaTesto(p1, p2.x - p1.x, 30, lin_txt_("- FS ali pref. - [taglio]" & vbCrLf & " Verificato", "- SF flange - [shear]" & vbCrLf & " Satisfactory", "- CS semelle - [ef.tranchant]" & vbCrLf & " Vérifié", lc), , , Cad.MCAdattamento.NoWrappingSforaXIncrementi, MarginiRett.Uguali(2), , Color.Black, stl_testo_log.Indice)
             dis.AggiungiCerchio(p1.Traslato(10, 15), 8, , Color.Black)
             dis.AggiungiCerchio(p1.Traslato(10, 15), 7, , Color.LightGreen)
          Case RisultatoVerificaMuro.NonSuperata
