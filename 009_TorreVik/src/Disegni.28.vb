@@ -319,7 +319,7 @@ Partial Module Disegni
 
 
             Case RisultatoVerificaMuro.NonSuperata
-                dis.AggiungiCasellaTesto(pt1, pt2.y - pt1.y, 30.0, lin_txt_("- Fessure -" + vbCrLf + " [mm](fs)", "- Crack width -" + vbCrLf + " [mm](fs)]", "- Ouverture fissure -" + vbCrLf + " [mm](cs)]", lc), PI / 2, New Allineamento(0, 0), MCAdattamento.Libero, MarginiRett.Uguali(2.0), , , s8.Indice)
+                dis.AggiungiCasellaTesto(pt1, pt2.y - pt1.y, 30.0, lin_txt_("- Fessure -" + vbCrLf + " [mm](fs)", "- Crack width -" + vbCrLf + " [mm](fs)", "- Ouverture fissure -" + vbCrLf + " [mm](cs)", lc), PI / 2, New Allineamento(0, 0), MCAdattamento.Libero, MarginiRett.Uguali(2.0), , , s8.Indice)
                 dis.AggiungiCerchio(pt1.Traslato(-15, 10), 8.0)
                 dis.AggiungiCerchio(pt1.Traslato(-15, 10), 7.0, , System.Drawing.Color.Red)
 
