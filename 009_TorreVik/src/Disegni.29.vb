@@ -124,9 +124,9 @@ Partial Module Disegni
         rt2.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
 
         pTitolo1 = New G2dPunto(tgen_sposta - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        ' The frame has a fixed width of 150 and reaches 10 units beyond the first and last
-        ' station levels.
-        pTitolo2 = New G2dPunto(pTitolo1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        ' The frame spans the plot band plus half of opz_dist_grafici on each side and reaches
+        ' 10 units beyond the first and last station levels.
+        pTitolo2 = New G2dPunto(pTitolo1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         Dim pTitolo As G2dPoligono
         pTitolo = New G2dPoligono(5)
         pTitolo.Vertice(0) = pTitolo1
