@@ -360,11 +360,11 @@ Partial Module Disegni
 
                         ' Intermediate arrows are stored in polfr_N_fr_i without a bounds check,
                         ' so the count is capped at the array's second length minus one. The
-                        ' spacing is then stretched so the last arrow (l = s_nf − 1) lands exactly
-                        ' at xf. For example, a cap of 10 on a 150 cm span gives frf = 150 / 9.
+                        ' spacing is then stretched so the step l = s_nf lands exactly at xf, on
+                        ' the end arrow. For example, a cap of 10 on a 150 cm span gives frf = 150 / 9.
                         If s_nf >= polfr_N_fr_i.GetLength(1) Then 'fr inseriti col. numerica
                             s_nf = polfr_N_fr_i.GetLength(1) - 1
-                            frf = (CAR1_Tnas_xf(j) - CAR1_Tnas_xi(j)) / (s_nf - 1)
+                            frf = (CAR1_Tnas_xf(j) - CAR1_Tnas_xi(j)) / s_nf
                         End If
                         polfr_N_numfr(j) = s_nf
                         If CAR1_Tnas_rett(j) Then
@@ -616,7 +616,7 @@ Partial Module Disegni
                 polfr_tst_sx.Trasla(New G2dVettore(pol1.Vertice(0).y - pol1.Vertice(3).y, 0))
                 polfr_tst_dx = pol1.Clone
                 polfr_tst_dx.Ruota(1 / 2 * Math.PI, i.x, i.y)
-                polfr_tst_dx.Trasla(New G2dVettore(pol1.Vertice(3).y - pol1.Vertice(3).y, 0))
+                polfr_tst_dx.Trasla(New G2dVettore(pol1.Vertice(3).y - pol1.Vertice(0).y, 0))
 
                 'nodo centrale testa
                 Dim aste As Double = pol1.Vertice(3).y - pol1.Vertice(0).y
@@ -918,7 +918,7 @@ Partial Module Disegni
                     polfr_pun_sx(j).Trasla(New G2dVettore(pol1.Vertice(0).y - pol1.Vertice(3).y, 0))
                     polfr_pun_dx(j) = pol1.Clone
                     polfr_pun_dx(j).Ruota(1 / 2 * Math.PI, i_c.x, i_c.y)
-                    polfr_pun_dx(j).Trasla(New G2dVettore(pol1.Vertice(3).y - pol1.Vertice(3).y, 0))
+                    polfr_pun_dx(j).Trasla(New G2dVettore(pol1.Vertice(3).y - pol1.Vertice(0).y, 0))
 
                     'nodo centrale testa
                     Dim aste As Double = pol1.Vertice(3).y - pol1.Vertice(0).y
