@@ -124,8 +124,8 @@ Partial Module Disegni
         Dim strato1_pt0 As G2dPunto
         Dim ptFondo1 As G2dPunto = polyFond.vertice(0)
 
-        strato1_pt0 = New G2dPunto(ptFondo1.x, polyDestSup.vertice(0).y)
-        Dim strato2_pt0 As G2dPunto = New G2dPunto(polyFond.vertice(5).x, polyDestSup.vertice(0).y)
+        strato1_pt0 = New G2dPunto(ptFondo1.x + dx, polyDestSup.vertice(0).y)
+        Dim strato2_pt0 As G2dPunto = New G2dPunto(polyFond.vertice(5).x + dx, polyDestSup.vertice(0).y)
 
 
         dis.AggiungiSegmento(strato1_pt0, strato1_pt0.Traslato(0, -altFondDis), , Color.Black)
@@ -235,8 +235,8 @@ Partial Module Disegni
         ' Vertices 0-2 run down one vertical line, and 3-5 repeat 2-0 shifted right by the width.
         ' The six points therefore close as a band split at vertex 1's level.
         polyDestSup.vertice(0) = pt_mdr_s_1.Traslato(dx, dy)
-        polyDestSup.vertice(1) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(1).y)
-        polyDestSup.vertice(2) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(2).y)
+        polyDestSup.vertice(1) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(1).y + dy)
+        polyDestSup.vertice(2) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(2).y + dy)
         polyDestSup.vertice(3) = polyDestSup.vertice(2).Traslato(spessore_magrone, 0)
         polyDestSup.vertice(4) = polyDestSup.vertice(1).Traslato(spessore_magrone, 0)
         polyDestSup.vertice(5) = polyDestSup.vertice(0).Traslato(spessore_magrone, 0)
@@ -245,9 +245,9 @@ Partial Module Disegni
         stratoDestinazione2 = New G2dPoligono(6)
         ' Max and Min of vertices 4 and 5 keep vertex 0 above vertex 1 whichever of the two
         ' outline points is higher.
-        stratoDestinazione2.vertice(0) = New G2dPunto(polyDestSup.vertice(0).x, Math.Max(polyFond.vertice(5).y, polyFond.vertice(4).y))
-        stratoDestinazione2.vertice(1) = New G2dPunto(polyDestSup.vertice(0).x, Math.Min(polyFond.vertice(5).y, polyFond.vertice(4).y))
-        stratoDestinazione2.vertice(2) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(3).y)
+        stratoDestinazione2.vertice(0) = New G2dPunto(polyDestSup.vertice(0).x, Math.Max(polyFond.vertice(5).y, polyFond.vertice(4).y) + dy)
+        stratoDestinazione2.vertice(1) = New G2dPunto(polyDestSup.vertice(0).x, Math.Min(polyFond.vertice(5).y, polyFond.vertice(4).y) + dy)
+        stratoDestinazione2.vertice(2) = New G2dPunto(polyDestSup.vertice(0).x, polyFond.vertice(3).y + dy)
         stratoDestinazione2.vertice(3) = stratoDestinazione2.vertice(2).Traslato(spessore_magrone, 0)
         stratoDestinazione2.vertice(4) = stratoDestinazione2.vertice(1).Traslato(spessore_magrone, 0)
         stratoDestinazione2.vertice(5) = stratoDestinazione2.vertice(0).Traslato(spessore_magrone, 0)
