@@ -52,8 +52,11 @@ Partial Module Disegni
                                           ByVal colsf As Color)
         Dim bm As Bitmap = img_prop_sezione(psez, quo, dat, gcom, dimpix, colsf)
         ' The file is always written as JPEG, whatever extension nf has.
-        bm.Save(nf, Imaging.ImageFormat.Jpeg)
-        bm.Dispose()
+        Try
+            bm.Save(nf, Imaging.ImageFormat.Jpeg)
+        Finally
+            bm.Dispose()
+        End Try
     End Sub
     Friend Function poligono2d_da_sezione_(ByVal psez As Integer, ByVal pcon As Integer) As G2dPoligono
         Dim nver As Integer
@@ -82,9 +85,9 @@ Partial Module Disegni
         Dim z0 As Double = (se2_zmin(psez, pcont) + se2_zmax(psez, pcont)) / 2
         pol2 = New G2dPoligono(nver)
         For i = 0 To nver - 1
-            ' The shift applies to the second coordinate, where dis_vertice_sezione_pianta places
-            ' z, so the z midpoint lands on zcentr.
-            pol2.Vertice(i) = dis_vertice_sezione_pianta(icon, supinf, pcont, i).Traslato(0, zcentr - z0)
+            ' The shift applies to the second coordinate, which holds z, so the z midpoint lands
+            ' on zcentr.
+            pol2.Vertice(i) = New G2dPunto(-se2_yver(psez, pcont, i) + co3_delta_x_(icon, supinf), se2_zver(psez, pcont, i)).Traslato(0, zcentr - z0)
         Next
         Return pol2
     End Function
@@ -101,7 +104,7 @@ Partial Module Disegni
         For i = 0 To nver - 1
             ' The shift applies to the first coordinate, where dis_vertice_sezione_prospetto
             ' places -z.
-            pol2.Vertice(i) = dis_vertice_sezione_prospetto(icon, supinf, pcont, i).Traslato(zcentr - z0, 0)
+            pol2.Vertice(i) = dis_vertice_sezione_prospetto(icon, supinf, pcont, i).Traslato(zcentr + z0, 0)
         Next
         Return pol2
     End Function
