@@ -419,7 +419,7 @@ Partial Module Disegni
         Dim p As Double
         For punfor As Integer = 0 To fe1_nrofor - 1
             p = fe1_Xfor(punfor, 0)
-            MassimoXFerriTot_ = fe1_Xfor(punfor, 0)
+            If punfor = 0 Then MassimoXFerriTot_ = fe1_Xfor(punfor, 0)
             For i As Integer = 0 To fe1_nrover(punfor) - 1
                 p = Min(p, fe1_Xfor(punfor, i))
                 MassimoXFerriTot_ = Max(MassimoXFerriTot_, fe1_Xfor(punfor, i))
