@@ -39,9 +39,9 @@ ricontrolla_elv:
                 Next iElv2
                 If irip = 1 Then
                     fer_EliminaSezioneFusto(i)
-                    ' After a removal the same index i is tested again instead of moving on,
-                    ' because later entries have just shifted down into it.
-                    GoTo ricontrolla_elv
+                    ' After a removal the same index i, while still in range, is tested again
+                    ' instead of moving on, because later entries have just shifted down into it.
+                    If i < RIS_num_elv Then GoTo ricontrolla_elv
                 End If
             End If
         Next
@@ -72,7 +72,7 @@ ricontrolla_fnd:
                 Next iFnd2
                 If irip = 1 Then
                     fer_EliminaSezioneFondazione(i)
-                    GoTo ricontrolla_fnd
+                    If i < RIS_num_fnd Then GoTo ricontrolla_fnd
                 End If
             End If
         Next
@@ -103,7 +103,7 @@ ricontrolla_pal:
                             Next iElv2
                             If irip = 1 Then
                                 fer_EliminaSezionePalo(iPal, i)
-                                GoTo ricontrolla_pal
+                                If i < RIS_num_pal(iPal) Then GoTo ricontrolla_pal
                             End If
                         End If
                     Next
@@ -248,7 +248,8 @@ ricontrolla_pal:
     ''' Each beam element adds two sections, one per end node. Stem and pile sections take the
     ''' node's second coordinate as height, and foundation sections take the first.
     ''' </summary>
-    Public Sub fe3_AssegnaSezioniVerifica(ByVal ritorno As Int32)
+    Public Sub fe3_AssegnaSezioniVerifica(ByRef ritorno As Int32)
+        ritorno = 1
 
         'assegnazione degli elevamenti effettivi  
         Dim i, ipal, ipa, iElv As Int32
