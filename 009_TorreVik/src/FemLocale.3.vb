@@ -194,7 +194,7 @@ Partial Module FemLocale
             'calcolo dello sforzo resistente a taglio
             If ESG1_tipo = Tipo_Muro.a_muratura OrElse ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
                 Dim Area As Double = m_pfd.arcls_ec2
-                If MAT1_NTC_pie_sfrt = 0 Then
+                If (NOR_nor = NormativaUsata.EC AndAlso MAT1_EC_pie_sfrt = 0) OrElse (NOR_nor <> NormativaUsata.EC AndAlso MAT1_NTC_pie_sfrt = 0) Then
                     ' The area is reduced only when the contour stress stored as TensAccMax is not
                     ' positive and the level is not the first stem level (e > 0).
                     If RIS_sol_elv_TensAccMax(e, PunCas) <= 0 AndAlso e > 0 Then
@@ -447,7 +447,7 @@ Partial Module FemLocale
                 SigmaMIN = System.Double.PositiveInfinity
                 SigmaMAX = 0
             Else
-                If ESG1_tipo = Tipo_Muro.a_muratura OrElse ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
+                If ESG1_tipo = Tipo_Muro.a_muratura Then
                     SigmaMIN = Math.Abs(m_pfd.Utl_SigmaMinContorno_(0, 0))
                     SigmaMAX = Math.Abs(m_pfd.Utl_SigmaMaxContorno_(0, 0))
                 Else
