@@ -462,7 +462,7 @@ Partial Module FemLocale
     ''' Creates three unknowns per node and fills each element's incidence row. Columns 1-3 belong
     ''' to node 0 and columns 4-6 to node 1.
     ''' </summary>
-    Public Sub fe3_CreazioneMatriceIncidenza(ByVal ritorno As Integer)
+    Public Sub fe3_CreazioneMatriceIncidenza(ByRef ritorno As Integer)
         Dim ifs As Integer, jfs As Integer
         Dim ss1 As String = ""
 
