@@ -432,7 +432,7 @@ Partial Module FemLocale
 
     ''' <summary>Inserimento delle molle dei vincoli esterni
     '''</summary>
-    Public Sub fe3_InserisciMollaVincoloEsterno_Tirante(ByVal ritorno As Integer)
+    Public Sub fe3_InserisciMollaVincoloEsterno_Tirante(ByRef ritorno As Integer)
         ritorno = 1
 
         Dim incX As Integer, i As Integer, iv As Integer
