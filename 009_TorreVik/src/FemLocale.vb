@@ -600,6 +600,7 @@ Partial Module FemLocale
                     End If
 
                     ' Stabilisce lunghezza di staffatura
+                    lunghezza = 0.0#
                     If (se2_tipo(se2_nro) = FormaSezione.T_Doppia_Simmetrica) Then
                         ' The cover cp1_Cprf is taken off twice for each dimension. The sum is
                         ' halved, with a fixed 12 added for each end.
