@@ -265,27 +265,27 @@ Public Class Fessurazione
             Dim matrice As String(,) = e.Matrice
             Try
                 ' Double.Parse follows the current culture, so the decimal separator must
-                ' match it. If a cell fails to parse, the cells before it keep their new
-                ' values and the rest keep their old ones.
-                NOR_EC_fessl_ordi_freq = Double.Parse(matrice(0, 0))
-                NOR_EC_fessl_aggr_freq = Double.Parse(matrice(0, 1))
-                NOR_EC_fessl_moag_freq = Double.Parse(matrice(0, 2))
+                ' match it. If a cell fails to parse or is outside (0, 1], the cells before it
+                ' keep their new values and the rest keep their old ones.
+                NOR_EC_fessl_ordi_freq = LeggiLimite(matrice(0, 0))
+                NOR_EC_fessl_aggr_freq = LeggiLimite(matrice(0, 1))
+                NOR_EC_fessl_moag_freq = LeggiLimite(matrice(0, 2))
 
-                NOR_EC_fessl_ordi_qper = Double.Parse(matrice(1, 0))
-                NOR_EC_fessl_aggr_qper = Double.Parse(matrice(1, 1))
-                NOR_EC_fessl_moag_qper = Double.Parse(matrice(1, 2))
+                NOR_EC_fessl_ordi_qper = LeggiLimite(matrice(1, 0))
+                NOR_EC_fessl_aggr_qper = LeggiLimite(matrice(1, 1))
+                NOR_EC_fessl_moag_qper = LeggiLimite(matrice(1, 2))
             Catch ex As Exception
             End Try
         Else
             Dim matrice As String(,) = e.Matrice
             Try
-                NOR_NTC_fessl_ordi_freq = Double.Parse(matrice(0, 0))
-                NOR_NTC_fessl_aggr_freq = Double.Parse(matrice(0, 1))
-                NOR_NTC_fessl_moag_freq = Double.Parse(matrice(0, 2))
+                NOR_NTC_fessl_ordi_freq = LeggiLimite(matrice(0, 0))
+                NOR_NTC_fessl_aggr_freq = LeggiLimite(matrice(0, 1))
+                NOR_NTC_fessl_moag_freq = LeggiLimite(matrice(0, 2))
 
-                NOR_NTC_fessl_ordi_qper = Double.Parse(matrice(1, 0))
-                NOR_NTC_fessl_aggr_qper = Double.Parse(matrice(1, 1))
-                NOR_NTC_fessl_moag_qper = Double.Parse(matrice(1, 2))
+                NOR_NTC_fessl_ordi_qper = LeggiLimite(matrice(1, 0))
+                NOR_NTC_fessl_aggr_qper = LeggiLimite(matrice(1, 1))
+                NOR_NTC_fessl_moag_qper = LeggiLimite(matrice(1, 2))
             Catch ex As Exception
             End Try
         End If
@@ -297,6 +297,15 @@ Public Class Fessurazione
         CtrAggiorna()
         m_DisattivaEvento = False
     End Sub
+
+    ''' <summary>
+    ''' Parses a pasted crack-width limit and accepts it only in the range (0, 1].
+    ''' </summary>
+    Private Shared Function LeggiLimite(ByVal testo As String) As Double
+        Dim valore As Double = Double.Parse(testo)
+        If Not (valore > 0.0 AndAlso valore <= 1.0) Then Throw New FormatException()
+        Return valore
+    End Function
 
     ''' <summary>
     ''' Each k factor must be strictly positive. Unlike the crack widths, there is no upper
