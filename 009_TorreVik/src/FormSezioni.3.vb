@@ -304,6 +304,9 @@ Partial Public Class FormSezioni
             att = c_cmcad_gri.Checked
             px = Double.Parse(c_cmcad_grix.Text)
             py = Double.Parse(c_cmcad_griy.Text)
+            ' A step shown as zero by the two-decimal display keeps the current grid step.
+            If px = 0 Then px = c_cad.CadTrappolaGrigliaPassoX
+            If py = 0 Then py = c_cad.CadTrappolaGrigliaPassoY
             ox = Double.Parse(c_cmcad_grix0.Text)
             oy = Double.Parse(c_cmcad_griy0.Text)
         Catch ex As Exception
