@@ -197,6 +197,20 @@ Partial Public Class FormSezioni
 
       Return
     End If
+    ' At most 50 vertices per contour, the same maximum enforced when vertices are added.
+    If e.NumRig > 50 Then
+      If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
+        MessageBox.Show("The maximum number of vertices has been reached.", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+      ElseIf String.Compare(g_dp.CodiceLingua, "fr", True) = 0 Then
+        MessageBox.Show("Le nombre maximum de sommets a été atteint.", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+      Else
+        MessageBox.Show("Raggiunto il numero massimo di vertici.", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Information)
+      End If
+
+      Return
+    End If
     ' The pasted rows replace the whole vertex list of the contour. The count is set before the
     ' values are read.
     se2_nver(m_psez, iCon) = e.NumRig
@@ -212,6 +226,7 @@ Partial Public Class FormSezioni
       Catch ex As Exception
       End Try
     Next
+    se3_sezione_limiti(m_psez, String.Empty, "", 0)
     m_DisattivaEvento = True
     CtrAggiorna()
     CtrDisegnaCad(True)
