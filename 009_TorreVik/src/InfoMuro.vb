@@ -307,9 +307,9 @@ Public Class InfoMuro
                 Me.Label1.Text = "- ACCIAIO ""verticale"" -"
             End If
             Me.Width = 793
-            Me.Height = 270
-            ' Moved up to sit under Panel11, whose bottom edge is at y = 233.
-            Me.bt_esci.Location = New Point(700, 209)
+            Me.Height = 299
+            ' Placed to sit under Panel11, whose bottom edge is at y = 233.
+            Me.bt_esci.Location = New Point(700, 238)
 
         Else
             If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
