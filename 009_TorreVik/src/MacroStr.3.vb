@@ -103,7 +103,7 @@ Partial Public Class MacroStr
 
     Private Sub c_5_A3_ISNumTextChanging(ByVal sender As Object, ByVal e As MideVan.CtrNumero.ISNumTextChangingEventArgs) Handles c_5_A3.ISNumTextChanging
         ' Inclinazione parete interna / esterna
-        c_Cicl.NumValore = Math.Atan((e.ValoreNuovo - c_5_A2.NumValore) / c_5_h1.NumValore) * 180 / Math.PI
+        c_Cicl.NumValore = Math.Atan((e.ValoreNuovo - c_5_A2.NumValore - c_5_h1.NumValore * Math.Tan(c_icl.NumValore * Math.PI / 180)) / c_5_h1.NumValore) * 180 / Math.PI
         c_Cperc.NumValore = Math.Round(Math.Tan(c_Cicl.NumValore * Math.PI / 180) * 100, 1)
     End Sub
 
