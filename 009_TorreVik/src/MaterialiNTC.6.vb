@@ -40,6 +40,8 @@ Partial Public Class MaterialiNTC
 
             'pannelli PIE e TIRANTI disabilitati
             Me.TabControl1.Enabled = True
+            Me.Panel4.Enabled = True
+            Me.Panel12.Enabled = True
             Me.Panel1.Enabled = False
             Me.Panel5.Enabled = False
 
