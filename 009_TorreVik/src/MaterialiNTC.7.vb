@@ -167,7 +167,7 @@ Partial Public Class MaterialiNTC
                         Label26.Text = "- MASONRY -"
                     End If
                 ElseIf (String.Compare(g_dp.CodiceLingua, "fr", True) = 0) Then
-                    TabPage3.Text = "Maçonnerie STEM"
+                    TabPage3.Text = "Maçonnerie VOILE"
                     If MAT1_EC_pie_usa_fnd = True Then
                         TabPage4.Text = "Maçonnerie SEMELLE *"
                         Label26.Text = "- MAÇONNERIE voile -"
@@ -273,7 +273,7 @@ Partial Public Class MaterialiNTC
                     TabPage3.Text = "Maçonnerie VOILE"
                     If MAT1_NTC_pie_usa_fnd = True Then
                         TabPage4.Text = "Maçonnerie SEMELLE *"
-                        Label26.Text = "- MAÇONNERIE stem -"
+                        Label26.Text = "- MAÇONNERIE voile -"
                     Else
                         TabPage4.Text = "Maçonnerie SEMELLE  "
                         Label26.Text = "- MAÇONNERIE -"
@@ -386,7 +386,7 @@ Partial Public Class MaterialiNTC
             AggiornaControlli_pal()
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
         m_eventoff = False
