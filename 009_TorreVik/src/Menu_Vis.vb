@@ -535,6 +535,7 @@ Public Class Menu_Vis
 
         If c > 0 Or c < -ESG1_elev_conc_h(ESG1_elev_conc_num - 1) Then
             e.ConsentiModifica = False
+            Exit Sub
         End If
         ' The box offers a height from -zu to 0, and it becomes a slider percentage measured from
         ' the base. With zu = 300, c = -75 gives ris_pos = 25 and a slider value of 75. A zero zu
@@ -626,8 +627,11 @@ Public Class Menu_Vis
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The bitmap is disposed right after saving.
             Dim immagine As Bitmap = cad.CadImmagineBitmap(1000)
-            immagine.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
-            immagine.Dispose()
+            Try
+                immagine.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
+            Finally
+                immagine.Dispose()
+            End Try
         End If
     End Sub
 
