@@ -366,7 +366,7 @@ Public Class Menu_terreno
         Dim vet As MideVan.G2dVettore = New MideVan.G2dVettore(1, 0)
         Dim vetup As MideVan.G2dVettore = New MideVan.G2dVettore(0, 1)
         vet.Ruota(incl * Math.PI / 180.0)
-        MideVan.G2d.IntersecaRette(p1, vet, New MideVan.G2dPunto(p2.x, p1.y), vetup, pint)
+        If Not MideVan.G2d.IntersecaRette(p1, vet, New MideVan.G2dPunto(p2.x, p1.y), vetup, pint) Then Exit Sub
 
         TRF1_prf_M_x(ind + 1) = pint.x
         TRF1_prf_M_z(ind + 1) = pint.y
@@ -426,7 +426,7 @@ Public Class Menu_terreno
         Dim vet As MideVan.G2dVettore = New MideVan.G2dVettore(-1, 0)
         Dim vetup As MideVan.G2dVettore = New MideVan.G2dVettore(0, 1)
         vet.Ruota(incl * Math.PI / 180.0)
-        MideVan.G2d.IntersecaRette(p1, vet, New MideVan.G2dPunto(p2.x, p1.y), vetup, pint)
+        If Not MideVan.G2d.IntersecaRette(p1, vet, New MideVan.G2dPunto(p2.x, p1.y), vetup, pint) Then Exit Sub
 
         TRF1_prf_V_x(ind + 1) = pint.x
         TRF1_prf_V_z(ind + 1) = pint.y
