@@ -424,7 +424,7 @@ prossimo2:          End If
     ''' existing vertices.
     ''' </summary>
     Sub fe2_aggiungi_tratto_da_rotazione_relativa_xz(ByVal punfor As Integer, ByVal lung As Double _
-            , ByVal ang As Double, Optional ByVal ritorno As Integer = 1)
+            , ByVal ang As Double, Optional ByRef ritorno As Integer = 1)
 
         Dim v_app(1) As Double
         ritorno = 1
@@ -480,7 +480,7 @@ prossimo2:          End If
     ''' earlier vertex is needed.
     ''' </summary>
     Sub fe2_aggiungi_tratto_da_angolo_assoluto_xz(ByVal punfor As Integer, ByVal lung As Double _
-    , ByVal ang As Double, Optional ByVal ritorno As Integer = 1)
+    , ByVal ang As Double, Optional ByRef ritorno As Integer = 1)
 
         Dim v_app(1) As Double
         ritorno = 1
