@@ -104,7 +104,7 @@ Partial Module Module1
             Pa = P1
         End If
         'Punto successivo a P2
-        If ip2 < fe1_nrover(punfor) Then
+        If ip2 < fe1_nrover(punfor) - 1 Then
             Pb = New G2dPunto(fe1_Xfor(punfor, ip2 + 1), fe2_Zfer_(punfor, 0, ip2 + 1))
         Else
             Pb = P2
