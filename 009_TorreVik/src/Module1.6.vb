@@ -743,9 +743,10 @@ Partial Module Module1
             xr = (ESG1_elev_filo_deltay / ESG1_elev_conc_h(ESG1_elev_conc_num - 1) * zp) / ESG1_elev_conc_h(ESG1_elev_conc_num - 1) * zp
         Else
             If ESG1_elev_filo_tipo = Tipo_Filo.a_niente Then
-                ' For Tipo_Filo.a_niente, the offset comes from the segment's y2, its z range and
-                ' co3_delta_x_. Other filo types leave xr at 0.
-                xr = xr + (ESG1_elev_conc_y2(ic) + (zp - yag)) / (yig - yag)
+                ' For Tipo_Filo.a_niente, the offset goes linearly from the segment's top shift
+                ' (y1, through co3_delta_x_) to its bottom shift y2 over its z range. Other filo
+                ' types leave xr at 0.
+                xr = xr + (ESG1_elev_conc_y2(ic) - ESG1_elev_conc_y1(ic)) * (yig - zp) / (yig - yag)
                 xr = xr + co3_delta_x_(ic, 0)
             End If
         End If
