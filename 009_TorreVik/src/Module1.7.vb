@@ -56,10 +56,10 @@ Partial Module Module1
             ' index.
             If fe1_nrover(punfor) - 1 - v1 > v2 Then
                 pnt_fin = New G3dPunto(fe1_Xfor(punfor, 0), fe1_Yfor(punfor, 0), fe1_Zfor(punfor, 0))
-                pnt_fin = pnt_fin.Traslato(-1 * vet2)
+                pnt_fin = pnt_fin.Traslato(vet2)
                 For k = 0 To CInt(v2)
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
-                    pnt1_fer = pnt1_fer.Traslato(-1 * vet2)
+                    pnt1_fer = pnt1_fer.Traslato(vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
                     fe1_Yfor(punfor, k) = pnt1_fer.y
                     fe1_Zfor(punfor, k) = pnt1_fer.z
@@ -69,7 +69,7 @@ Partial Module Module1
             Else
                 For k = CInt(v1) To fe1_nrover(punfor) - 1
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
-                    pnt1_fer = pnt1_fer.Traslato(vet2)
+                    pnt1_fer = pnt1_fer.Traslato(-1 * vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
                     fe1_Yfor(punfor, k) = pnt1_fer.y
                     fe1_Zfor(punfor, k) = pnt1_fer.z
@@ -241,6 +241,8 @@ Partial Module Module1
         fe1_gruppo(fe1_nrofor - 1) = fe1_gruppo(punfor)
         fe1_tipfer(fe1_nrofor - 1) = fe1_tipfer(punfor)
         fe1_etiche(fe1_nrofor - 1) = fe1_etiche(punfor)
+        fe1_Xesp(fe1_nrofor - 1) = fe1_Xesp(punfor)
+        fe1_Zesp(fe1_nrofor - 1) = fe1_Zesp(punfor)
 
         fe_selezionato = fe1_nrofor - 1
 
