@@ -530,7 +530,7 @@ Partial Module Module1_mur
 
         If co3_sezione_da_x_ Then
 
-            Dim var As Double = co3_delta_x_(x, 0)
+            Dim var As Double = co3_delta_x_(x, prodov)
 
             For j As Integer = 0 To se2_ncon(psez) - 1
                 For k As Integer = 0 To se2_nver(psez, j) - 1
