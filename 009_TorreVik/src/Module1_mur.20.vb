@@ -259,6 +259,8 @@ Partial Module Module1_mur
                     RIS_sol_Ali_Mr_int(iy, icas) = Math.Round(mr, 1)
                     RIS_sol_Ali_Mom_FS(iy, icas) = Math.Round(ris_FS_mom, 3)
                     RIS_sol_Ali_Tag_FS(iy, icas) = Math.Round(ris_FS_tag, 3)
+                    RIS_sol_Ali_Tag_res(iy, icas) = Math.Round(VRd_tag, 1)
+                    RIS_sol_Ali_Tag_ag(iy, icas) = Math.Round(ved, 1)
                     'output delle tensioni
                     RIS_sol_Ali_TensAccMax(iy, icas) = tens_acc_tra
                     RIS_sol_Ali_TensClsMax(iy, icas) = tens_acc_comp
