@@ -252,7 +252,7 @@ Partial Module Module1_mur
                             ntc_gam_S = 1
                             ntc_gam_phres = 1
                             ntc_gam_R1 = NOR_NTC_R3s_cap
-                            ntc_gam_R3 = NOR_NTC_R3_sco
+                            ntc_gam_R3 = NOR_NTC_R3s_sco
                     End Select
             End Select
 
