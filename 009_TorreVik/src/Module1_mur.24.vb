@@ -167,6 +167,10 @@ Partial Module Module1_mur
                                 '   terrapieno sommerso 
                                 svp = svp + (TRF1_fld_h_M - TRF1_str_h(s + 1)) * ((TRF1_ter_g_s(iz) - TRF1_ter_g_d(iz)) * CAS1_cM_fldC(ic) + TRF1_ter_g_d(iz) * CAS1_cM_terC(ic))
 
+                            ElseIf TRF1_fld_h_M > TRF1_str_h(s) Then
+                                '   terrapieno sommerso 
+                                svp = svp + (TRF1_str_h(s) - TRF1_str_h(s + 1)) * ((TRF1_ter_g_s(iz) - TRF1_ter_g_d(iz)) * CAS1_cM_fldC(ic) + TRF1_ter_g_d(iz) * CAS1_cM_terC(ic))
+
                             Else
                                 svp = svp + (TRF1_str_h(s) - TRF1_str_h(s + 1)) * TRF1_ter_g_d(iz) * CAS1_cM_terC(ic)
                             End If
