@@ -13,7 +13,7 @@ Partial Module Module1_mur
         ' The compare ignores case, so "EN" or "Fr" also match. Any other code, or a null one,
         ' falls to the Else branch and gets the Italian captions.
         If (String.Compare(g_dp.CodiceLingua, "en", True) = 0) Then
-            parametriRelazione = New MideVan.PrmParametri("Opzioni Muri - Relazione")
+            parametriRelazione = New MideVan.PrmParametri("Wall Options - Report")
         ElseIf (String.Compare(g_dp.CodiceLingua, "fr", True) = 0) Then
             parametriRelazione = New MideVan.PrmParametri("Options Mur - Rapport")
         Else
