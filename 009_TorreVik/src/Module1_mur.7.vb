@@ -276,6 +276,7 @@ Partial Module Module1_mur
         zmax = Math.Max(zmax, z2)
         ymin = Math.Min(ymin, y2)
         ymax = Math.Max(ymax, y2)
+        Pr = Pr + ((y1 - y2) * (y1 - y2) + (z2 - z1) * (z2 - z1)) ^ 0.5
         ' A vertical edge has no area under it, and the slope m would divide by zero.
         If Math.Abs(z2 - z1) < 0.000001 Then Exit Sub
 
@@ -286,7 +287,6 @@ Partial Module Module1_mur
         dA = (y1 + y2) * (z2 - z1) / 2 'Area sottesa
 
         Ar = Ar + dA
-        Pr = Pr + ((y1 - y2) * (y1 - y2) + (z2 - z1) * (z2 - z1)) ^ 0.5
         'Momenti calcolati sull'area infinitesimale espressa in FIGURA1
         Sz = Sz + (m ^ 2 / 3 * (z2 ^ 3 - z1 ^ 3) + p ^ 2 * (z2 - z1) + m * p * (z2 ^ 2 - z1 ^ 2)) / 2
         Sy = Sy + (m / 3 * (z2 ^ 3 - z1 ^ 3) + p / 2 * (z2 ^ 2 - z1 ^ 2))
@@ -300,11 +300,14 @@ Partial Module Module1_mur
 
         ' Swaps vertex i with vertex nver-1-i over the first half; with an odd count the middle
         ' vertex stays. Example: nver = 5 swaps 0 with 4 and 1 with 3. Radii move with their
-        ' vertex.
+        ' edge, which is then traversed the other way, so their sign is inverted.
         For i = 0 To se2_nver(punsez, puncon) \ 2 - 1
             Scambia(se2_zver(punsez, puncon, i), se2_zver(punsez, puncon, se2_nver(punsez, puncon) - 1 - i))
             Scambia(se2_yver(punsez, puncon, i), se2_yver(punsez, puncon, se2_nver(punsez, puncon) - 1 - i))
-            Scambia(se2_rver(punsez, puncon, i), se2_rver(punsez, puncon, se2_nver(punsez, puncon) - 1 - i))
+            Scambia(se2_rver(punsez, puncon, i), se2_rver(punsez, puncon, se2_nver(punsez, puncon) - 2 - i))
+        Next
+        For i = 0 To se2_nver(punsez, puncon) - 1
+            se2_rver(punsez, puncon, i) = -se2_rver(punsez, puncon, i)
         Next
         ' The closing copies are refreshed because vertices 0 and 1 have changed.
         se3_copia_vertice(punsez, puncon, 0, se2_nver(punsez, puncon))
