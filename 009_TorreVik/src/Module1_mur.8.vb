@@ -152,7 +152,7 @@ Partial Module Module1_mur
                 End If
 
                 Dim yme As Double
-                yme = 0.5 * (se2_yver(psez, i, j) + se2_yver(psez, i, j + 1))
+                yme = 0.5 * (se2_yver(psez, i, j) + se2_yver(psez, i, (j + 1) Mod se2_nver(psez, i)))
                 t1 = se3_larghezza_y_(psez, yme)
                 If t1 > 0 Then
                     If flag = False Then
