@@ -103,7 +103,7 @@ Partial Public Class NormeNTC
         c_tip.SetToolTip(Button3, "Imposta i coefficienti di sicurezza secondo normativa NTC18." & vbCrLf & "I coefficienti sulle azioni, in questo caso, vengono tratti dalla Tabella 5.1.V (azioni sui ponti stradali).")
 
         Button1_ec.Text = "     Ripristina"
-        c_tip.SetToolTip(Button1, "Imposta i coefficienti di sicurezza secondo normativa NTC18." & vbCrLf & "I coefficienti sulle azioni, in questo caso, vengono tratti dalla Tabella 6.2.I (progettazione geotecnica).")
+        c_tip.SetToolTip(Button1_ec, "Imposta i coefficienti di sicurezza secondo normativa NTC18." & vbCrLf & "I coefficienti sulle azioni, in questo caso, vengono tratti dalla Tabella 6.2.I (progettazione geotecnica).")
         Annulla_ec.Text = "     Annulla"
         Conferma_ec.Text = "      Conferma"
 
@@ -136,7 +136,7 @@ Partial Public Class NormeNTC
         rb_approc2_ec.Text = "Approccio progettuale 2"
         rb_approc1_ec.Text = "Approccio progettuale 1"
         Button2_ec.Text = "     Unitari"
-        c_tip.SetToolTip(Button2, "Assegna il valore unitario a tutti i coefficiente di sicurezza.")
+        c_tip.SetToolTip(Button2_ec, "Assegna il valore unitario a tutti i coefficiente di sicurezza.")
         Button4_ec.Text = "     Coefficienti"
         Button5_ec.Text = "     Fessuraz."
         Button6_ec.Text = "     Pali"
@@ -240,7 +240,7 @@ Partial Public Class NormeNTC
                          "in this case, are taken from Table 5.1.V " & "(actions on road bridges).")
 
         Button1_ec.Text = "     Restore"
-        c_tip.SetToolTip(Button1, "Restore the safety factors according to NTC18." & vbCrLf & "The partial factors for actions, " & _
+        c_tip.SetToolTip(Button1_ec, "Restore the safety factors according to NTC18." & vbCrLf & "The partial factors for actions, " & _
                          "in this case, are taken from Table 6.2.I " & "(geotechnical design).")
         Annulla_ec.Text = "     Cancel"
         Conferma_ec.Text = "      OK"
@@ -273,7 +273,7 @@ Partial Public Class NormeNTC
         rb_approc2_ec.Text = "Design approach 2"
         rb_approc1_ec.Text = "Design approach 1"
         Button2_ec.Text = "     Unitary"
-        c_tip.SetToolTip(Button2, "Assign a unit value to all the safety factors.")
+        c_tip.SetToolTip(Button2_ec, "Assign a unit value to all the safety factors.")
         Button4_ec.Text = "     Factors"
         Button5_ec.Text = "     Crack wdt."
         Button6_ec.Text = "     Piles"
@@ -378,8 +378,8 @@ Partial Public Class NormeNTC
                          "les actions, en ce cas, sont tirés du Tableau 5.1.V " & "(actions sur les ponts routiers).")
 
         Button1_ec.Text = "     Restaurer"
-        c_tip.SetToolTip(Button1, "Restaurer les facteurs de sécurité selon les NTC18." & vbCrLf & "Les facteurs partiels pour" & _
-                         "les actions, en ce cas, sont tirés du Tableau " & "(conception géotechnique).")
+        c_tip.SetToolTip(Button1_ec, "Restaurer les facteurs de sécurité selon les NTC18." & vbCrLf & "Les facteurs partiels pour " & _
+                         "les actions, en ce cas, sont tirés du Tableau 6.2.I " & "(conception géotechnique).")
         Annulla_ec.Text = "     Annuler"
         Conferma_ec.Text = "      OK"
         GroupBox6_ec.Text = "Facteurs partiels pour les ancrages"
@@ -401,7 +401,7 @@ Partial Public Class NormeNTC
         Label57_ec.Text = "(Charges variables" & vbCrLf & "de trafic)"
         Label35_ec.Text = "(Cohésion effective)"
 
-        Label33_ec.Text = "(Undrained shear " & vbCrLf & "strength)" & vbCrLf
+        Label33_ec.Text = "(Cohésion non " & vbCrLf & "drainée)" & vbCrLf
         Label71_ec.Text = "(Actions permanentes " & vbCrLf & "non structurelles)" & vbCrLf
         Label72_ec.Text = "(Variable)"
         Label73_ec.Text = "(Permanent)"
@@ -410,7 +410,7 @@ Partial Public Class NormeNTC
         rb_approc2_ec.Text = "Approche de calcul 2"
         rb_approc1_ec.Text = "Approche de calcul 1"
         Button2_ec.Text = "     Unitaire"
-        c_tip.SetToolTip(Button2, "Assign a unit value to all the safety factors.")
+        c_tip.SetToolTip(Button2_ec, "Attribuer une valeur unitaire à tous les facteurs partiels.")
         Button4_ec.Text = "     Facteurs"
         Button5_ec.Text = "     Ouv. fissures."
         Button6_ec.Text = "     Piuex"
@@ -594,7 +594,7 @@ Partial Public Class NormeNTC
                         "A1 on structural actions" & vbCrLf & _
                         "A2 on geotechnical actions"
                 ElseIf String.Compare(g_dp.CodiceLingua, "fr", True) = 0 Then
-                    txt_approcci_ec.Text = "APPROCHE DE C" & vbCrLf & _
+                    txt_approcci_ec.Text = "APPROCHE DE C. 3" & vbCrLf & _
                         "(A1 or A2)+M2+R3" & vbCrLf & _
                         " " & vbCrLf & _
                         "A1 sur les actions structurelles" & vbCrLf & _
