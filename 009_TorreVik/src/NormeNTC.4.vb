@@ -36,6 +36,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button4_ec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4_ec.Click
         Dim frm1 As New CoefficientiPsi
@@ -43,6 +44,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim frm1 As New Fessurazione
@@ -50,6 +52,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button5_ec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5_ec.Click
         Dim frm1 As New Fessurazione
@@ -57,6 +60,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim frm1 As New CoefficientiPali
@@ -64,6 +68,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button6_ec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6_ec.Click
         Dim frm1 As New CoefficientiPali
@@ -71,6 +76,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         Dim frm1 As New CoefficientiAltro
@@ -78,6 +84,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     Private Sub Button7_ec_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7_ec.Click
         Dim frm1 As New CoefficientiAltro
@@ -85,6 +92,7 @@ Partial Public Class NormeNTC
         If frm1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
         End If
+        frm1.Dispose()
     End Sub
     ''' <summary>
     ''' Fills the NTC tab from the NOR_NTC_ fields. Assigning Text can raise that box's TextChanged
