@@ -703,10 +703,10 @@ Partial Public Class Principale
         End If
 
         ' inserimento della spinta del terreno in presenza di sisma
-        FEM_temp_sism_sml = cb_opzCal_sism_sml.Checked
-        FEM_temp_sism_smb = cb_opzCal_sism_smb.Checked
-        FEM_temp_sism_aic = cb_opzCal_sism_aic.Checked
-        FEM_temp_sism_aim = cb_opzCal_sism_aim.Checked
+        cb_opzCal_sism_sml.Checked = FEM_temp_sism_sml
+        cb_opzCal_sism_smb.Checked = FEM_temp_sism_smb
+        cb_opzCal_sism_aic.Checked = FEM_temp_sism_aic
+        cb_opzCal_sism_aim.Checked = FEM_temp_sism_aim
 
         rb_opz_Ka_sis.BeginUpdate()
         rb_opz_Ka_sis.Items.Clear()
