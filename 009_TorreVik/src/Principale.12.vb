@@ -125,10 +125,12 @@ Partial Public Class Principale
                 c_muro_mens_iv.NumValore = ESG1_mensF_1_iv
             Case 2
                 c_muro_mens_sm.NumValore = ESG1_mensF_2_c
+                c_muro_mens_dsm.NumValore = ESG1_mensF_2_d
                 c_muro_mens_lm.NumValore = ESG1_mensF_2_g
                 c_muro_mens_lv.NumValore = ESG1_mensF_2_h
                 c_muro_mens_ls.NumValore = ESG1_mensF_2_ls
                 c_muro_mens_sv.NumValore = ESG1_mensF_2_e
+                c_muro_mens_dsv.NumValore = ESG1_mensF_2_f
                 c_muro_mens_im.NumValore = ESG1_mensF_2_im
                 c_muro_mens_is.NumValore = ESG1_mensF_2_is
                 c_muro_mens_iv.NumValore = ESG1_mensF_2_iv
