@@ -177,6 +177,7 @@ Partial Public Class Principale
         If m_eventoff Then
             m_stato = True
         End If
+        m_eventoff = True
         '=================
         'SEZIONI INFERIORI
         '=================
@@ -202,9 +203,9 @@ Partial Public Class Principale
         Next
         cb_co_sezsup.EndUpdate()
 
-        ' Unless m_eventoff is set, this raises cb_co_sezsup_SelectedIndexChanged, which writes
-        ' the index back and rebuilds the foundation.
-        cb_co_sezsup.SelectedIndex = ESG1_elev_punSez_sup(m_icon)
+        ' m_eventoff is set above, so cb_co_sezsup_SelectedIndexChanged does not write the index
+        ' back or rebuild the foundation here.
+        cb_co_sezsup.SelectedIndex = Min(ESG1_elev_punSez_sup(m_icon), cb_co_sezsup.Items.Count - 1)
 
         If Not (m_stato) Then
             m_eventoff = False
