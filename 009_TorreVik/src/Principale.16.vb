@@ -133,6 +133,7 @@ Partial Public Class Principale
 
                 If ESG1_elev_conc_num = 15 Then
                     FunzChiudi()
+                    Exit Sub
                 End If
 
                 If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
