@@ -193,15 +193,15 @@ Partial Public Class Principale
 
 
                 ' Static locals keep their values across calls for the life of this form instance.
-                ' The origin is captured once, from the first segment's start point, the first
-                ' time this branch runs. If there are no segments then, the origin stays at (0,0)
-                ' and first still becomes False.
+                ' The origin is taken from the first segment's start point each time this branch
+                ' runs with segments, so a newly loaded drawing uses its own origin. If there are
+                ' no segments, the origin keeps its last value and first still becomes False.
                 Static ox As Double = 0
                 Static oz As Double = 0
                 Static first As Boolean = True
 
 
-                If first Then
+                If first OrElse dxfl.Segmenti2D.Count > 0 Then
                     If dxfl.Segmenti2D.Count > 0 Then
                         ox = dxfl.Segmenti2D(0).p0.x
                         oz = dxfl.Segmenti2D(0).p0.y
