@@ -10,6 +10,7 @@ Partial Public Class Principale
         ' A masonry wall offers only types 0 and 1, so the stored type is 0 unless rb_mensF_tipo_1
         ' is checked.
         If ESG1_tipo = Tipo_Muro.a_muratura Then 'muro in muratura; c'è 1 tipo di fondazione; visualizza rb disponibili e i rispettivi dati 
+            If rb_mensF_tipo_2.Checked = True Then rb_mensF_tipo_0.Checked = True : rb_mensF_tipo_2.Checked = False
             If rb_mensF_tipo_1.Checked = True Then ESG1_mensF_tipo = 1 Else ESG1_mensF_tipo = 0
             rb_mensF_tipo_0.Enabled = True
             rb_mensF_tipo_1.Enabled = True
