@@ -409,9 +409,12 @@ Optional ByRef val As Double = 0, Optional ByRef i_con As Integer = Nothing)
    ''' Only slot 0 is used, so each undo replaces the previous redo snapshot.
    ''' </summary>
    Public Sub BackUpCrea_xRedo()
+      Dim vecchio As String = Nothing
+      If bk_nomefile_xRedo.Numero > 0 Then vecchio = bk_nomefile_xRedo(0)
       Dim nome As String = System.IO.Path.GetTempFileName()
       SalvaApri.FileSalva(nome)
       bk_nomefile_xRedo(0) = nome
+      If Not String.IsNullOrEmpty(vecchio) AndAlso File.Exists(vecchio) Then File.Delete(vecchio)
    End Sub
 
    ''' <summary>
@@ -437,6 +440,7 @@ Optional ByRef val As Double = 0, Optional ByRef i_con As Integer = Nothing)
          If bk_nomefile.Numero = 0 Then ToolStrip_annulla.Enabled = False
          ToolStrip_redo.Enabled = True
       Catch ex As Exception
+         MessageBox.Show(ex.Message, g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Error)
          Return False
       End Try
       AggiornaTutto()
@@ -445,14 +449,21 @@ Optional ByRef val As Double = 0, Optional ByRef i_con As Integer = Nothing)
    End Function
 
    Public Function BackUpRedo() As Boolean
+      Dim creato As Boolean = False
       Try
          ' BackUpCrea pushes the current state onto the undo list and disables redo before the
          ' redo file is loaded. Redo is single-level: slot 0 is overwritten by each undo and the
          ' button is disabled after one use.
          BackUpCrea()
+         creato = True
          SalvaApri.FileApri(bk_nomefile_xRedo(0))
          ToolStrip_redo.Enabled = False
       Catch ex As Exception
+         If creato Then
+            backUpEliminaUltimo()
+            ToolStrip_redo.Enabled = True
+         End If
+         MessageBox.Show(ex.Message, g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Error)
          Return False
       End Try
       AggiornaTutto()
@@ -478,10 +489,11 @@ Optional ByRef val As Double = 0, Optional ByRef i_con As Integer = Nothing)
    End Sub
 
    Private Sub ToolStrip_annulla_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ToolStrip_annulla.Click
-      ' The result is not checked. Redo and the calculate button are enabled after every click.
-      BackUpRipristina()
-      ToolStrip_redo.Enabled = True
-      BottoneCalcolaVisibile(True)
+      ' Redo and the calculate button are enabled only when the undo succeeds.
+      If BackUpRipristina() Then
+         ToolStrip_redo.Enabled = True
+         BottoneCalcolaVisibile(True)
+      End If
    End Sub
 
 End Class
