@@ -239,8 +239,11 @@ Partial Public Class Principale
         End With
         Dim bm As Bitmap
         bm = cad_principale.CadImmagineBitmap(1000)
-        bm.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
-        bm.Dispose()
+        Try
+            bm.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
+        Finally
+            bm.Dispose()
+        End Try
     End Sub
 
     Private Sub SalvaDXFToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SalvaDXFToolStripMenuItem1.Click
