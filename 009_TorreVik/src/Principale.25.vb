@@ -282,7 +282,7 @@ Partial Public Class Principale
     End Sub
 
     Private Sub rb_all_avalle_CheckedChanged(sender As Object, e As EventArgs) Handles rb_all_avalle.CheckedChanged
-        If m_eventoff = True Then
+        If Not m_eventoff Then
             AggiornaAllineamento()
             ImpostaFondazione()
             AggiornaDatiFond()
@@ -672,6 +672,7 @@ Partial Public Class Principale
         e.ConsentiModifica = True
 
         ImpostaFondazione()
+        AggiornaDatiFond()
         RidisegnaTutto()
     End Sub
 
