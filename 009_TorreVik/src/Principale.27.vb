@@ -365,6 +365,7 @@ Partial Public Class Principale
     End Sub
 
     Private Sub c_pali_cls_bnu_ValueChanged(sender As Object, e As System.EventArgs) Handles c_pali_cls_bnu.ValueChanged
+        If m_eventoff Then Exit Sub
 
         ' The control's Value is converted with CInt, which rounds halves to even. For example,
         ' 2.5 becomes 2.
