@@ -155,11 +155,12 @@ Partial Public Class Principale
     FunzAnnulla()
   End Sub
   Private Sub RelazionePersonalizzataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RelazionePersonalizzataToolStripMenuItem.Click
-    Dim fopt As New OpzRelazione
-    fopt.ShowDialog(Me)
-    ' controllo se è stato premuto il tasto OK
-    ' solo se OK genero la relazione, altrimenti è come un "Annulla"
-    If fopt.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
+    Using fopt As New OpzRelazione
+      fopt.ShowDialog(Me)
+      ' controllo se è stato premuto il tasto OK
+      ' solo se OK genero la relazione, altrimenti è come un "Annulla"
+      If fopt.DialogResult <> Windows.Forms.DialogResult.OK Then Exit Sub
+    End Using
 
     ' ImpostaTipoRel is not called here, so the report uses the rel_cb_* values current after the
     ' dialog closes.
