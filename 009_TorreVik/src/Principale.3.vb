@@ -179,7 +179,7 @@ Partial Public Class Principale
         'menu_sez_fond
         '
         Me.menu_sez_fond.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.RidisegnaToolStripMenuItem3, Me.ToolStripSeparator28, Me.ToolStripMenuItem7, Me.ToolStripMenuItem8, Me.ToolStripSeparator25, Me.ToolStripTextBox3, Me.ToolStripComboBox3, Me.ToolStripSeparator26, Me.ToolStripTextBox4, Me.ToolStripComboBox4})
-        Me.menu_sez_fond.Name = "menu_sez_elev"
+        Me.menu_sez_fond.Name = "menu_sez_fond"
         Me.menu_sez_fond.Size = New System.Drawing.Size(161, 192)
         '
         'RidisegnaToolStripMenuItem3
