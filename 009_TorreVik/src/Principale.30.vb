@@ -128,10 +128,6 @@ Partial Public Class Principale
             Exit Sub
         End If
 
-        ' Drawing is suspended from here. It is lifted again only in the branch for unchecked
-        ' results and at the end of the method.
-        cad_principale.CadSospendiDisegno = True
-
         ' At least one stem result and one footing result are needed. Without them nothing is
         ' cleared or drawn.
         If (RIS_num_elv <= 0) Then
@@ -141,6 +137,10 @@ Partial Public Class Principale
         If (RIS_num_fnd <= 0) Then
             Exit Sub
         End If
+
+        ' Drawing is suspended from here. It is lifted again only in the branch for unchecked
+        ' results and at the end of the method.
+        cad_principale.CadSospendiDisegno = True
 
         ' With results switched off, only the "Ris" layer is emptied. The deformed-shape and
         ' thrust layers keep what they last showed.
