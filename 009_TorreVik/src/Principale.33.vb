@@ -33,6 +33,7 @@ Partial Public Class Principale
                     TRF1_str_iv(0) = 0
                     TRF1_str_punter(0) = 0
                     '
+                    TRF1_ter_num = 1
                     TRF1_ter_col(0) = tercolor0
                     TRF1_ter_desc(0) = "terreno 1 (mcr)"
                     TRF1_ter_tipo(0) = via.m_cmb_0_ter_tipo
