@@ -326,7 +326,7 @@ Partial Public Class Principale
     End Sub
 
     Private Sub c_dent_arm_num_ISNumTextChanging(ByVal sender As System.Object, ByVal e As MideVan.CtrNumero.ISNumTextChangingEventArgs) Handles c_dent_arm_num.ISNumTextChanging
-        If e.ValoreNuovo <= 0 Then
+        If CInt(e.ValoreNuovo) <= 0 Then
             e.ConsentiModifica = False
         Else
             e.ConsentiModifica = True
