@@ -102,6 +102,7 @@ Partial Public Class Principale
         dg.ShowDialog(Me)
         If dg.DialogResult = System.Windows.Forms.DialogResult.OK Then
         End If
+        dg.Dispose()
     End Sub
 
     Private Sub Button5_Click_2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
@@ -165,6 +166,7 @@ Partial Public Class Principale
 
         sp.FormPrincipale = Me
         sp.ShowDialog()
+        sp.Dispose()
         BottoneCalcolaVisibile(True)
     End Sub
     Private Sub Button58_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button58.Click
