@@ -779,7 +779,7 @@ Partial Public Class Principale
         ToolStripMenuItem8.Text = "Salva .dxf"
         ToolStripTextBox3.Text = "evidenzia grippi :"
         ToolStripTextBox3.ToolTipText = "evidenzia o meno i singoli ferri con il colore del gruppo di appartenenza"
-        ToolStripComboBox3.Items.AddRange(New Object() {"SI", "NO"})
+        If ToolStripComboBox3.Items.Count < 2 Then ToolStripComboBox3.Items.AddRange(New Object() {"SI", "NO"})
         ' The AddRange call on the line above ensures at least two entries, so indices 0 and 1
         ' exist when these two lines set them.
         ToolStripComboBox3.Items(0) = "SI"
@@ -787,6 +787,8 @@ Partial Public Class Principale
         ToolStripComboBox3.ToolTipText = "evidenzia o meno i singoli ferri con il colore del gruppo di appartenenza"
         ToolStripTextBox4.Text = "mostra tutti i ferri :"
         ToolStripTextBox4.ToolTipText = "mostra i ferri per la loro intera lunghezza o solo per la lunghezza usata nel calcolo"
+        ToolStripComboBox4.Items(0) = "SI"
+        ToolStripComboBox4.Items(1) = "NO"
         ToolStripComboBox4.ToolTipText = "mostra i ferri per la loro intera lunghezza o solo per la lunghezza usata nel calcolo"
         '
         '******************************************************************************************************************************************
