@@ -313,6 +313,7 @@ Partial Public Class Principale
         ' The YES/NO index order matches ToolStripComboBox1 and ToolStripComboBox2.
         ToolStripComboBox3.Items(0) = "YES" : ToolStripComboBox3.Items(1) = "NO" : ToolStripComboBox3.ToolTipText = "highlights the rebars with the color of the their own group"
         ToolStripTextBox4.Text = "shows all the rebars :" : ToolStripTextBox4.ToolTipText = "displays the rebars with their full length or with the length used in the calculation"
+        ToolStripComboBox4.Items(0) = "YES" : ToolStripComboBox4.Items(1) = "NO"
         ToolStripComboBox4.ToolTipText = "displays the rebars with their full length or with the length used in the calculation"
 
         TabPage12.Text = "Options" : CtrPanTendina_opz10.PanTitolo = "other options for" & vbCrLf & "calculation and checks" & vbCrLf
