@@ -639,8 +639,8 @@ Partial Public Class Principale
         ToolStripTextBox1.Text = "évidence groupes :" '"emphasize groups:"
         ToolStripTextBox1.ToolTipText = "met en évidence les barres d'armature avec la couleur de leur propre groupe" '"highlights rebars with their-group color"
         ' OUI must stay at index 0 and NON at index 1, matching YES and NO. The same pair is set
-        ' in the same order for ToolStripComboBox2 and ToolStripComboBox3. Each list must already
-        ' hold two items.
+        ' in the same order for ToolStripComboBox2, ToolStripComboBox3 and ToolStripComboBox4.
+        ' Each list must already hold two items.
         ToolStripComboBox1.Items(0) = "OUI" '"YES"
         ToolStripComboBox1.Items(1) = "NON" '"NO"
         ToolStripComboBox1.ToolTipText = "met en évidence les barres d'armature avec la couleur de leur propre groupe" '"highlights rebars with their-group color"
@@ -659,6 +659,8 @@ Partial Public Class Principale
         ToolStripComboBox3.ToolTipText = "met en évidence les barres d'armature avec la couleur de leur propre groupe" '"highlights rebars with their-group color"
         ToolStripTextBox4.Text = "montrer toutes les barres :" 'show all rebars:"
         ToolStripTextBox4.ToolTipText = "affiche les barres d'armature avec toute leur longueur ou avec la longueur utilisée dans le calcul" '"shows all rebars length or just the length used in computations"
+        ToolStripComboBox4.Items(0) = "OUI" '"YES"
+        ToolStripComboBox4.Items(1) = "NON" '"NO"
         ToolStripComboBox4.ToolTipText = "affiche les barres d'armature avec toute leur longueur ou avec la longueur utilisée dans le calcul" '"shows all rebars length or just the length used in computations"
         TabPage12.Text = "Options" '"Options"
         ' The caption is three lines, and the final vbCrLf leaves an empty last line. The two
@@ -772,7 +774,7 @@ Partial Public Class Principale
         ' only an image.
         ToolStripButton8.Text = "Nouveau" '"New"
         Apri.Text = "Ouvrir" '"Open"
-        Salva.Text = "Imprimer" '"Save"
+        Salva.Text = "Enregistrer" '"Save"
         ToolStrip_annulla.Text = "Annuler" '"Undo"
         ToolStrip_redo.Text = "Restore last" '"Redo"
         ToolStripButton4.Text = "Données générales" 'general data
