@@ -123,6 +123,7 @@ Partial Public Class Principale
                 If f_pun.Numero > 1 And G2d.DistanzaPuntoPunto2(f_pun.Punto(f_pun.Numero - 1), f_pun.Punto(0)) < 10.0R Then
                     'chiude la spezzata
                     FunzChiudi()
+                    Exit Sub
                 End If
                 ' The prompt numbers the next vertex. After three clicks f_indat is 3 and the
                 ' prompt asks for the 4th vertex.
