@@ -67,8 +67,8 @@ Partial Module Relazione
             ce.ACapo()
             ce.Inserisci(lin_txt_("coeff. = ", "factor = ", "facteur = ", lc) & CAS1_cM_pp(i).ToString & lin_txt_("(pp.), ", "(sw.), ", "(pp.), ", lc) & _
                                               CAS1_cM_terM(i).ToString & lin_txt_("(ter.m.), ", "(soil m.),", "(sol ar.),", lc) & _
-                                              CAS1_cM_fldM(i).ToString & lin_txt_("(fld.m.)", "(wat.m.)", "(eau ar.)", lc) & _
-                                              CAS1_cM_terC(i).ToString & lin_txt_("(ter.cs.), ", "(soil cs.)", "(sol cs.)", lc) & _
+                                              CAS1_cM_fldM(i).ToString & lin_txt_("(fld.m.), ", "(wat.m.), ", "(eau ar.), ", lc) & _
+                                              CAS1_cM_terC(i).ToString & lin_txt_("(ter.cs.), ", "(soil cs.), ", "(sol cs.), ", lc) & _
                                               CAS1_cM_fldC(i).ToString & lin_txt_("(fld.cs.)", "(wat.cs.)", "(eau cs.)", lc), stileElem)
 
             ' The second cell of each row lists every enabled load with its coefficients for case
@@ -89,7 +89,7 @@ Partial Module Relazione
             End If
 
             If num_car_tot = 0 Then
-                ce.Inserisci("nessun carico", stileElem)
+                ce.Inserisci(lin_txt_("nessun carico", "no loads", "aucune charge", lc), stileElem)
             Else
                 ' num_car is a running offset across the load groups. Each group loops j from
                 ' num_car and reads its arrays at j - num_car, so every group is indexed from 0
