@@ -785,7 +785,7 @@ Partial Module Relazione
 
                     cell = New RelTabCella(trig)
                     If ESG1_tipo = Tipo_Muro.a_muratura OrElse ESG1_tipo = Tipo_Muro.a_fusmur_fonca Then
-                        cell.Inserisci(RIS_sol_elv_SMomResPos(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Momento, con, up.OpzioniNumero, StileG)
+                        cell.Inserisci(RIS_sol_elv_SMomResPos(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Pressione, con, up.OpzioniNumero, StileG)
                     Else
                         cell.Inserisci(RIS_sol_elv_SMomResNeg(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Momento, con, up.OpzioniNumero, StileG)
                     End If
@@ -1108,16 +1108,13 @@ Partial Module Relazione
                     If fe_stf_si Then
 
                         cell = New RelTabCella(trig)
-                        cell.Inserisci(Math.Round(RIS_sol_elv_STagVrcd(rg_cz, CAS_cz), 1).ToString, StileG)
                         cell.Inserisci(RIS_sol_elv_STagVrcd(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Forza, con, up.OpzioniNumero, StileG)
 
                         cell = New RelTabCella(trig)
-                        cell.Inserisci(Math.Round(RIS_sol_elv_STagVrsd(rg_cz, CAS_cz), 1).ToString, StileG)
                         cell.Inserisci(RIS_sol_elv_STagVrsd(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Forza, con, up.OpzioniNumero, StileG)
 
                         If fe_stf_intcls_si Then
                             cell = New RelTabCella(trig)
-                            cell.Inserisci(Math.Round(RIS_sol_elv_STagInVrdi(rg_cz, CAS_cz), 1).ToString, StileG)
                             cell.Inserisci(RIS_sol_elv_STagInVrdi(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Forza, con, up.OpzioniNumero, StileG)
                         End If
 
@@ -1260,7 +1257,11 @@ Partial Module Relazione
 
                 End If
                 ' Title span for the stem stress table.
-                cell.IntervalloColonne = 8
+                If FEM_temp_verfes_fu Then
+                    cell.IntervalloColonne = 8
+                Else
+                    cell.IntervalloColonne = 6
+                End If
                 cell.StileCrea()
                 cell.Stile.SfoColore = Drawing.Color.LightGray
 
@@ -1485,7 +1486,11 @@ Partial Module Relazione
                 '5ª linea
                 trig = New RelTabRiga(tabe)
                 cell = New RelTabCella(trig)
-                cell.IntervalloColonne = 8
+                If FEM_temp_verfes_fu Then
+                    cell.IntervalloColonne = 8
+                Else
+                    cell.IntervalloColonne = 6
+                End If
 
                 cell.StileCrea()
                 cell.Stile.RigaInf = False
@@ -1496,7 +1501,11 @@ Partial Module Relazione
                 trig = New RelTabRiga(tabe)
                 cell = New RelTabCella(trig)
 
-                cell.IntervalloColonne = 8
+                If FEM_temp_verfes_fu Then
+                    cell.IntervalloColonne = 8
+                Else
+                    cell.IntervalloColonne = 6
+                End If
                 cell.StileCrea()
                 cell.Stile.RigaInf = False
                 cell.Stile.RigaDes = False
@@ -1721,6 +1730,8 @@ Fine_fusto:
                 ' The panel-flange shear table is tested separately from the bending one, so
                 ' either can be written alone.
                 If RisultatiPerCaso(TipoVerificaMuro.AliCAPTaglio, CAS_cz) Then
+
+                    CAS_pr = True
 
                     Par = New RelEParagrafo(rl)
                     Par.Inserisci(" ")
@@ -2474,10 +2485,10 @@ Fine_armature:
                     cell.Stile.Allineamento = RelStileCel.RelAllCella.Sinistra
 
                     cell = New RelTabCella(trig)
-                    cell.Inserisci(Math.Round(RIS_sol_fnd_SMomResPos(rg_cz, CAS_cz), 1).ToString, StileG)
+                    cell.Inserisci(RIS_sol_fnd_SMomResPos(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Momento, con, up.OpzioniNumero, StileG)
 
                     cell = New RelTabCella(trig)
-                    cell.Inserisci(Math.Round(RIS_sol_fnd_SMomResNeg(rg_cz, CAS_cz), 1).ToString, StileG)
+                    cell.Inserisci(RIS_sol_fnd_SMomResNeg(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Momento, con, up.OpzioniNumero, StileG)
 
                     cell = New RelTabCella(trig)
                     If RIS_sol_fnd_S_Mom_fs(rg_cz, CAS_cz) > 100 Then
@@ -2670,7 +2681,7 @@ Fine_armature:
                     cell.Stile.Allineamento = RelStileCel.RelAllCella.Sinistra
 
                     cell = New RelTabCella(trig)
-                    cell.Inserisci(Math.Round(RIS_sol_fnd_STagRes(rg_cz, CAS_cz), 1).ToString, StileG)
+                    cell.Inserisci(RIS_sol_fnd_STagRes(rg_cz, CAS_cz), UMisConvenzioni.Tipologia.Forza, con, up.OpzioniNumero, StileG)
 
                     cell = New RelTabCella(trig)
 
@@ -3499,8 +3510,7 @@ Fine_fondazione:
                                 Par.Inserisci(ESG1_bulb_plMed(ESG1_tirt_indB(TIR_cz)), UMisConvenzioni.Tipologia.Pressione, con, up)
 
                                 Par = New RelEParagrafo(rl)
-                                Par.Inserisci(lin_txt_("- resistenza del terreno (pl) = ", "- soil strength (pl) = ", "- pression limite du sol (pl) = ", lc))
-                                Par.Inserisci(ESG1_bulb_plNum(ESG1_tirt_indB(TIR_cz)), UMisConvenzioni.Tipologia.Pressione, con, up)
+                                Par.Inserisci(lin_txt_("- resistenza del terreno (numero di pl) = ", "- soil strength (num. of pl) = ", "- pression limite du sol (num. de pl) = ", lc) & ESG1_bulb_plNum(ESG1_tirt_indB(TIR_cz)).ToString)
                             End If
                         ElseIf ESG1_bulb_sptTipo(ESG1_tirt_indB(TIR_cz)) = 0 Then
                             Par = New RelEParagrafo(rl)
