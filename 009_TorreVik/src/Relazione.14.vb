@@ -30,14 +30,15 @@ Partial Module Relazione
         datidis.DisegnaPfdEC2(pfd, dis)
         '
         Try
-            Dim img As Drawing.Image
-            img = MideVan.Cad.ImmagineBitmap(dis, 800)
-            img.Save(nf, Drawing.Imaging.ImageFormat.Jpeg)      ' realizza l'immagine jpeg
+            Using img As Drawing.Image = MideVan.Cad.ImmagineBitmap(dis, 800)
+                img.Save(nf, Drawing.Imaging.ImageFormat.Jpeg)      ' realizza l'immagine jpeg
+            End Using
         Catch ex As Exception
             ' errore
+            Return False
         End Try
-        ' Only a failed strain calculation returns False; errors while rendering or saving the
-        ' JPEG are caught above and not reported.
+        ' A failed strain calculation, or an error while rendering or saving the JPEG,
+        ' returns False.
         Return True
     End Function
 #End Region
