@@ -85,7 +85,7 @@ Partial Module Relazione
 
                         'aggiunto delle dimensioni delle sezioni
                         rtp = New MideVan.RelEParagrafo(rl)
-                        rt = New MideVan.RelTesto(lin_txt_("(monte)", "back", "(face arrière)", lc))
+                        rt = New MideVan.RelTesto(lin_txt_("(monte)", "(back)", "(face arrière)", lc))
                         rt.StileCrea()
                         rt.Stile.CarAltezza = 8
                         rtp.Inserisci(rt)
