@@ -500,9 +500,9 @@ Partial Module Relazione
                     ' The footing class is looked up the same way as the stem class, by position
                     ' in the ClasseCLS declared order.
                     valori = System.Enum.GetValues(GetType(NorEC2p1v2010.ClasseCLS))
-                    cella.Inserisci("- Descrizione = " & NorEC2p1v2010.ClsNome(valori.GetValue(MAT1_EC_cls_tipoCls_fnd)), stileNorm)
+                    cella.Inserisci(lin_txt_("- Descrizione = ", "- Description = ", "- Description = ", lc) & NorEC2p1v2010.ClsNome(valori.GetValue(MAT1_EC_cls_tipoCls_fnd)), stileNorm)
                 Else
-                    cella.Inserisci("- Descrizione = " & NorNTC17gen18.ClsNome(ConvertiIndiceClsANTC(MAT1_NTC_cls_tipoCls_fnd)), stileNorm)
+                    cella.Inserisci(lin_txt_("- Descrizione = ", "- Description = ", "- Description = ", lc) & NorNTC17gen18.ClsNome(ConvertiIndiceClsANTC(MAT1_NTC_cls_tipoCls_fnd)), stileNorm)
                 End If
                 cella.ACapo()
                 cella.Inserisci("- f", stileNorm)
