@@ -57,7 +57,7 @@ Partial Module Relazione
                     For c = 0 To CAR1_Tpun_num - 1
                         par = New RelEParagrafo(rl)
                         ' Loads are numbered from 1 in the report, while the arrays start at 0.
-                        par.Inserisci("Carico " & (c + 1).ToString & ":")
+                        par.Inserisci(lin_txt_("Carico ", "Load ", "Charge ", lc) & (c + 1).ToString & ":")
                         par = New RelEParagrafo(rl)
                         par.Inserisci(vbTab & lin_txt_("- descrizione = ", "- description = ", "- description = ", lc) & CAR1_Tpun_desc(c), sTesGra)
                         par = New RelEParagrafo(rl)
@@ -103,7 +103,7 @@ Partial Module Relazione
                     ' and CAR1_Tnas_num must fit every CAR1_Tnas_* array.
                     For cc = 0 To CAR1_Tnas_num - 1
                         par = New RelEParagrafo(rl)
-                        par.Inserisci("Carico " & (cc + 1).ToString & ":")
+                        par.Inserisci(lin_txt_("Carico ", "Load ", "Charge ", lc) & (cc + 1).ToString & ":")
                         par = New RelEParagrafo(rl)
                         par.Inserisci(vbTab & lin_txt_("- descrizione = ", "- description = ", "- description = ", lc) & CAR1_Tnas_desc(cc), sTesGra)
                         par = New RelEParagrafo(rl)
@@ -337,7 +337,7 @@ Partial Module Relazione
                 par.Inserisci(" ")
                 For c1 = 0 To CAR1_Spun_num - 1
                     par = New RelEParagrafo(rl)
-                    par.Inserisci("Carico " & (c1 + 1).ToString & ":")
+                    par.Inserisci(lin_txt_("Carico ", "Load ", "Charge ", lc) & (c1 + 1).ToString & ":")
                     par = New RelEParagrafo(rl)
                     par.Inserisci(vbTab & lin_txt_(" - descrizione = ", " - description = ", " - description = ", lc) & CAR1_Spun_desc(c1), sTesGra)
                     par = New RelEParagrafo(rl)
