@@ -75,17 +75,21 @@ Partial Module Relazione
         ' quarter of the width.
         Dim alt As Integer = lar / 4
         Dim bm As New Bitmap(lar, alt)
-        Dim g As Graphics = Graphics.FromImage(bm)
-        g.Clear(Color.White)
-        ' This converts the bitmap width from pixels to millimetres for the layout. At 96 dpi, 650
-        ' px gives 25.4 * 650 / 96 ≈ 172 mm, close to the 171 mm default of DisegnaIntestazione.
-        ' At the same dpi, the 162 px height is about 43 mm, which holds the 30 + 2 + 10 mm stack
-        ' of boxes.
-        DisegnaIntestazione(g, 25.4F * lar / g.DpiX)
-        ' The format is given explicitly, so the file holds JPEG data even though GetTempFileName
-        ' names it .tmp.
-        bm.Save(nf, System.Drawing.Imaging.ImageFormat.Jpeg)
-        bm.Dispose()
+        Try
+            Using g As Graphics = Graphics.FromImage(bm)
+                g.Clear(Color.White)
+                ' This converts the bitmap width from pixels to millimetres for the layout. At 96 dpi, 650
+                ' px gives 25.4 * 650 / 96 ≈ 172 mm, close to the 171 mm default of DisegnaIntestazione.
+                ' At the same dpi, the 162 px height is about 43 mm, which holds the 30 + 2 + 10 mm stack
+                ' of boxes.
+                DisegnaIntestazione(g, 25.4F * lar / g.DpiX)
+            End Using
+            ' The format is given explicitly, so the file holds JPEG data even though GetTempFileName
+            ' names it .tmp.
+            bm.Save(nf, System.Drawing.Imaging.ImageFormat.Jpeg)
+        Finally
+            bm.Dispose()
+        End Try
     End Sub
 
     '''' <summary>
@@ -190,6 +194,7 @@ Partial Module Relazione
         img = LogoCalraraPiccolo()
         DisegnaImmagineCentrata(g, img, r3)
         img.Dispose()
+        pn.Dispose()
         '
         ' Disegna i bordi delle altre due restanti finestre
         '
@@ -208,6 +213,7 @@ Partial Module Relazione
                                font, Brushes.DarkGreen, _
                                r4, str)
         font.Dispose()
+        str.Dispose()
 
     End Sub
 
@@ -222,9 +228,12 @@ Partial Module Relazione
         Dim s As System.IO.Stream = asm.GetManifestResourceStream(strName)
         Dim b As System.Drawing.Image
 
-        ' The stream is not closed here. GDI+ needs the source stream to stay open for as long as
-        ' the image built from it is in use.
-        b = Bitmap.FromStream(s, True)
+        ' GDI+ needs the source stream to stay open for as long as the image built from it is in
+        ' use, so a copy is returned and the stream is closed here.
+        Dim src As System.Drawing.Image = Bitmap.FromStream(s, True)
+        b = New Bitmap(src)
+        src.Dispose()
+        s.Close()
         Return b
     End Function
 
