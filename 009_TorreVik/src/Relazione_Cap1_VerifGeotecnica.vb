@@ -672,8 +672,10 @@ Partial Module Relazione
                     Select Case RisultatiPerCaso(TipoVerificaMuro.PaloResistenzaLaterale, i_cnd, i_pal, ff, cc)
                         Case RisultatoVerificaMuro.NonSuperata
                             cel.Inserisci(Math.Round(ff, 2).ToString, StileTesRos)
-                        Case Else
+                        Case RisultatoVerificaMuro.Superata
                             cel.Inserisci(Math.Round(ff, 2).ToString, StileTesVer)
+                        Case Else
+                            cel.Inserisci(" - ", StileNor1)
                     End Select
 
 
@@ -993,6 +995,7 @@ Partial Module Relazione
                 If Img_StabilitaPendio(ff1, i_cnd, MCalPendioEquLimite.Felenius, lc) Then
                     cel.Immagine(ff1, RelImmagine.RelImgFormato.EMF, RelStileImm.RelDimImmagine.CmlLarghezza, 8.5, 8)
                 Else
+                    System.IO.File.Delete(ff1)
                     cel.Inserisci(lin_txt_("ERRORE", "ERROR", "ERREUR", lc))
                 End If
             End If
@@ -1010,6 +1013,7 @@ Partial Module Relazione
                 If Img_StabilitaPendio(ff2, i_cnd, MCalPendioEquLimite.Bishop, lc) Then
                     cel.Immagine(ff2, RelImmagine.RelImgFormato.EMF, RelStileImm.RelDimImmagine.CmlLarghezza, 8.5, 8)
                 Else
+                    System.IO.File.Delete(ff2)
                     cel.Inserisci(lin_txt_("ERRORE", "ERROR", "ERREUR", lc))
                 End If
             End If
