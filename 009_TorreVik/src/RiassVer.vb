@@ -20,7 +20,7 @@ Public Class RiassVer
         ' FormPrincipale must be assigned before this button is used.
         m_prc.TabControl1.SelectedTab = m_prc.TabPage10
 
-        p_ant_rel.ScrollControlIntoView(m_prc.WebBrowser1)
+        m_prc.TabPage10.ScrollControlIntoView(m_prc.WebBrowser1)
         m_prc.WebBrowser1.Focus()
 
         m_prc.WebBrowser1.Document.BackColor = Color.LightGreen
@@ -103,6 +103,8 @@ Public Class RiassVer
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Dim parametro_nothing As Object = ""
+
+        If WebBrowser1.Document Is Nothing Then Return
 
         ' Everything is selected first, so Copy takes the whole table.
         WebBrowser1.Document.ExecCommand("SelectAll", False, parametro_nothing)
