@@ -177,9 +177,9 @@ Public Class SismaEC
         c_coetop.NumValore = Module1_mur.SSM1_coe_top_ec
         cb_tipspe.SelectedIndex = Module1_mur.SSM1_tipo_spe_ec
         cb_catsot.SelectedIndex = Module1_mur.SSM1_coe_ter_ec
-        c_desloc.Text = Module1_mur.SSM1_desloc_ec
         c_ag.NumValore = Module1_mur.SSM1_ag_ec
         c_avg.NumValore = Module1_mur.SSM1_avg_ec
+        c_desloc.Text = Module1_mur.SSM1_desloc_ec
         m_eventoff = False
         ' This runs after the flag is cleared, so in modes 1 and 2 the results are recomputed and
         ' shown as soon as the form loads.
