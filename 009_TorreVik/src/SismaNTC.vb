@@ -803,7 +803,7 @@ Public Class SismaNTC
                     c_descus.Text = "II"
                 ElseIf ImpStr.m3d_s8_coeffUso = 1.5 Then
                     c_descus.Text = "III"
-                ElseIf ImpStr.m3d_s8_coeffUso = 1.2 Then
+                ElseIf ImpStr.m3d_s8_coeffUso = 2 Then
                     c_descus.Text = "IV"
                 Else
                     c_descus.Text = ""
