@@ -598,7 +598,7 @@ Public Class StabPendio
 
         STB1_Ctr_rg_ini = 0.0#
         ' The starting radius becomes the largest distance from any centre to the point (cp2_cx(2,
-        ' 0), cp2_cz(2, 0)), less 100. For example, a farthest distance of 380 gives a start of
+        ' 0), cp2_cz(2, 0)), less 100 but not below zero. For example, a farthest distance of 380 gives a start of
         ' 280, with step 50 and 4 radii.
         Dim ptm As New G2dPunto(cp2_cx(2, 0), cp2_cz(2, 0))
         For ic As Integer = 0 To STB1_Ctr_num - 1
@@ -610,7 +610,7 @@ Public Class StabPendio
 
         STB1_Ctr_rg_pas = 50.0#
         STB1_Ctr_rg_num = 4
-        STB1_Ctr_rg_ini -= 100.0#
+        STB1_Ctr_rg_ini = Max(STB1_Ctr_rg_ini - 100.0#, 0.0#)
 
         c_rag_num.NumValore = STB1_Ctr_rg_num
         c_rag_passo.NumValore = STB1_Ctr_rg_pas
