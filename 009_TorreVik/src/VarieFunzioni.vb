@@ -300,7 +300,7 @@ jump_fuori:
         t(1) = t(1) * modulo
     End Sub
 
-    Sub copia_vettore_e_fissa_lunghezza(ByVal ori() As Double, ByVal dest() As Double, ByVal risclala As Integer, ByVal lungh As Double, ByVal ritorno As Integer)
+    Sub copia_vettore_e_fissa_lunghezza(ByVal ori() As Double, ByVal dest() As Double, ByVal risclala As Integer, ByVal lungh As Double, ByRef ritorno As Integer)
         dest(0) = ori(0)
         dest(1) = ori(1)
         ritorno = 1
@@ -318,7 +318,7 @@ jump_fuori:
         modulo_vettore_ = Math.Sqrt(t(0) * t(0) + t(1) * t(1))
     End Function
 
-    Sub puntopiuvettore(ByVal z0 As Double, ByVal y0 As Double, ByVal z1 As Double, ByVal y1 As Double, ByVal v() As Double)
+    Sub puntopiuvettore(ByVal z0 As Double, ByVal y0 As Double, ByRef z1 As Double, ByRef y1 As Double, ByVal v() As Double)
         z1 = z0 + v(0)
         y1 = y0 + v(1)
     End Sub
