@@ -186,10 +186,10 @@ Partial Public Class Vista3D
                             ' ESG1_tirt_scos, then step by ESG1_tirt_dst_T. A zero spacing repeats
                             ' the same position until the 101 cap.
                             Dim yp As Double = cp2_cy(3, 0) + ESG1_tirt_scos(i1) + i2 * ESG1_tirt_dst_T(i1)
-                            ' Anchor positions are absolute along Y and are not shifted by dz.
-                            ' Each module therefore draws every anchor from the first position up
-                            ' to dz. At i = 0 only the positions with yp <= 0 are drawn.
-                            If yp > dz Then Exit For
+                            ' Anchor positions run along the whole wall, as in the plan view, and
+                            ' each module draws only the positions that fall within its own length.
+                            If yp >= cp2_cy(3, 0) + dz + ESG1_intmod_val Then Exit For
+                            If yp < cp2_cy(3, 0) + dz Then Continue For
                             ' The 2D y becomes z and the row position becomes y.
                             p0 = New G3dPunto(p0b.x, yp, p0b.y)
                             p1 = New G3dPunto(p1b.x, yp, p1b.y)
@@ -539,10 +539,11 @@ Partial Public Class Vista3D
 
                     ' Same repetition rule as the anchors: the first position is from footing
                     ' vertex 3 plus ESG1_pali_scos, the step is ESG1_pali_dst_P, there are at most
-                    ' 101 positions, and the row stops past dz.
+                    ' 101 positions, and the row stops at the end of this module.
                     For ip2 = 0 To 100
                         Dim yp As Double = cp2_cy(3, 0) + ESG1_pali_scos(ip) + ip2 * ESG1_pali_dst_P(ip)
-                        If yp > dz Then Exit For
+                        If yp >= cp2_cy(3, 0) + dz + ESG1_intmod_val Then Exit For
+                        If yp < cp2_cy(3, 0) + dz Then Continue For
                         pz1 = New G3dPunto(ptf.x, yp, ptf.y)
                         pz0 = New G3dPunto(pt0.x, yp, pt0.y)
                         If Me.cb_render.Checked = False Then
@@ -728,8 +729,8 @@ Partial Public Class Vista3D
                     pl_1.Vertice(ind + iv) = New G3dPunto(TRF1_prf_M_x(iv), cp2_cy(0, 0) + dz, TRF1_prf_M_z(iv))
                     pl_2.Vertice(ind + iv) = New G3dPunto(TRF1_prf_M_x(iv), cp2_cy(0, 1) + dz, TRF1_prf_M_z(iv))
                     If cb_ter_vertici.Checked Then
-                        iele.Add(New XnaEleIVBSferaColori(pl_1.Vertice(iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
-                        iele.Add(New XnaEleIVBSferaColori(pl_2.Vertice(iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
+                        iele.Add(New XnaEleIVBSferaColori(pl_1.Vertice(ind + iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
+                        iele.Add(New XnaEleIVBSferaColori(pl_2.Vertice(ind + iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
                     End If
 
 
@@ -782,8 +783,8 @@ Partial Public Class Vista3D
                     pl_3.Vertice(ind + iv) = New G3dPunto(TRF1_prf_V_x(iv), cp2_cy(0, 0) + dz, TRF1_prf_V_z(iv))
                     pl_4.Vertice(ind + iv) = New G3dPunto(TRF1_prf_V_x(iv), cp2_cy(0, 1) + dz, TRF1_prf_V_z(iv))
                     If cb_ter_vertici.Checked Then
-                        iele.Add(New XnaEleIVBSferaColori(pl_3.Vertice(iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
-                        iele.Add(New XnaEleIVBSferaColori(pl_4.Vertice(iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
+                        iele.Add(New XnaEleIVBSferaColori(pl_3.Vertice(ind + iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
+                        iele.Add(New XnaEleIVBSferaColori(pl_4.Vertice(ind + iv), 1, Disegno3DConvertiColore(Color.Yellow), Disegno3DConvertiColore(Color.Yellow), 8, 8, False, False))
                     End If
 
                 Next
@@ -1181,9 +1182,9 @@ Partial Public Class Vista3D
                     ' height of 800 gives 480, and 1200 gives 550.
                     Dim sf As Double = Math.Min(550, 0.6 * ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                     trf.ImpostaScala(sf, sf, sf)
-                    ' Multiplication binds before subtraction, so this is 0.1 * xLast - xFirst.
-                    ' With xFirst = -100 and xLast = 1000 it gives 100 + 100 = 200.
-                    Dim delta As Double = 0.1 * poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x - poldb_prfM.Vertice(0).x
+                    ' The tree stands a tenth of the way along the profile from its first vertex.
+                    ' With xFirst = -100 and xLast = 1000 it gives -100 + 110 = 10.
+                    Dim delta As Double = poldb_prfM.Vertice(0).x + 0.1 * (poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x - poldb_prfM.Vertice(0).x)
 
                     Dim pbk As New G2dPunto(delta, 0.0)
                     For i5 = 0 To poldb_prfM.NumVertici - 2
@@ -1209,7 +1210,7 @@ Partial Public Class Vista3D
                     ' 300, and 1000 gives 400.
                     Dim sf As Double = Math.Min(400, 0.5 * ESG1_elev_conc_h(ESG1_elev_conc_num - 1))
                     trf.ImpostaScala(sf, sf, sf)
-                    Dim delta As Double = 0.15 * poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x - poldb_prfM.Vertice(0).x
+                    Dim delta As Double = poldb_prfM.Vertice(0).x + 0.15 * (poldb_prfM.Vertice(poldb_prfM.NumVertici - 1).x - poldb_prfM.Vertice(0).x)
 
                     Dim pbk As New G2dPunto(delta, 0.0)
                     For i5 = 0 To poldb_prfM.NumVertici - 2
