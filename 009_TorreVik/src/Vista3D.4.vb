@@ -574,12 +574,13 @@ Partial Public Class Vista3D
         If CheckBox2.Checked = False Then
             Exit Sub
         End If
-        Dim frm As New FrmColore
-        frm.ColColore = c_dirX.BackColor
-        If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            c_dirX.BackColor = frm.ColColore
-            Button10.BackColor = frm.ColColore
-        End If
+        Using frm As New FrmColore
+            frm.ColColore = c_dirX.BackColor
+            If frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                c_dirX.BackColor = frm.ColColore
+                Button10.BackColor = frm.ColColore
+            End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -749,6 +750,8 @@ Partial Public Class Vista3D
     Private Sub CheckBox3_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox3.CheckedChanged
         If CheckBox3.Checked = True Then
             ct = CheTasto.VertDx
+        Else
+            ct = CheTasto.Nessuno
         End If
     End Sub
 
