@@ -29,6 +29,7 @@ Module WinCtr
         Dim sf As New StringFormat(StringFormatFlags.NoWrap)
 
 
+        If e.Index < 0 Then Exit Sub
         'Leggo dati
         i = e.Index
         g = e.Graphics
@@ -47,6 +48,7 @@ Module WinCtr
         sf.LineAlignment = StringAlignment.Center
         sf.Trimming = StringTrimming.EllipsisPath
         b = New SolidBrush(Color.LightGray)
+        b.Dispose()
 
         ' Hihlight back if pressed
         If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
@@ -391,7 +393,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_001.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -409,6 +412,8 @@ Module WinCtr
         ' Closing flushes the last buffered bytes to disk, so the file is complete only after this
         ' line.
         outputStream.Close()
+        End Using
+        End Using
     End Sub
 
     ''' <summary>
@@ -422,7 +427,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_002.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -436,6 +442,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema003(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -445,7 +453,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_003.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -459,6 +468,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema004(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -468,7 +479,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_004.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -482,6 +494,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema005(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -491,7 +505,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_005.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -505,6 +520,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema006(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -514,7 +531,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_006.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -528,6 +546,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema007(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -537,7 +557,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_007.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -551,6 +572,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema008(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -560,7 +583,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_008.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -574,6 +598,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema009(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -583,7 +609,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_009.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -597,6 +624,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema010(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -606,7 +635,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_010.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -620,6 +650,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema011(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -629,7 +661,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_011.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -643,6 +676,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema012(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -652,7 +687,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_012.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -666,6 +702,8 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
     Friend Sub RisSchema013(ByVal nf As String)
         Dim myAssembly As System.Reflection.Assembly
@@ -675,7 +713,8 @@ Module WinCtr
         Dim myFileName As String = "TorreVik.mr_013.dbs"
         myStream = myAssembly.GetManifestResourceStream(myFileName)
 
-        Dim outputStream As IO.FileStream = IO.File.Create(nf)
+        Using myStream
+        Using outputStream As IO.FileStream = IO.File.Create(nf)
         Dim buffer(1023) As Byte
         Dim bytesRead As Integer
 
@@ -689,5 +728,7 @@ Module WinCtr
         Loop
 
         outputStream.Close()
+        End Using
+        End Using
     End Sub
 End Module
