@@ -340,7 +340,7 @@ Imports System.Runtime.Serialization
   ''' same value as the constructor.
   ''' </summary>
   Friend Sub ResetStileTacche()
-    m_tpf = Cad.TipoTacca.Verticale
+    StileTacche = Cad.TipoTacca.Verticale
   End Sub
   Friend Function ShouldSerializeStileTacche() As Boolean
     Return m_tpf <> Cad.TipoTacca.Verticale
