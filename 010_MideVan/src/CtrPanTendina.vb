@@ -126,7 +126,7 @@ Public Class CtrPanTendina
     ''' The designer pairs the Reset and ShouldSerialize methods with PanTipoDisegno by their names.
     ''' </summary>
     Friend Sub ResetPanTipoDisegno()
-        m_td = CtrPanTendina.TipoDisegno.Gradiente
+        PanTipoDisegno = CtrPanTendina.TipoDisegno.Gradiente
     End Sub
     Friend Function ShouldSerializePanTipoDisegno() As Boolean
         Return (PanTipoDisegno <> CtrPanTendina.TipoDisegno.Gradiente)
@@ -207,8 +207,7 @@ Public Class CtrPanTendina
     ''' Immagine nel titolo del pannello.
     ''' </summary>
     <Category("MideVan"), _
-    Description("Immagine nel titolo del pannello."), _
-    DefaultValue("")> _
+    Description("Immagine nel titolo del pannello.")> _
     Public Property PanImmagine() As System.Drawing.Image
         Get
             ' Restituisce valore proprietà.
@@ -223,6 +222,13 @@ Public Class CtrPanTendina
             Invalidate()
         End Set
     End Property
+    Friend Sub ResetPanImmagine()
+        ' Imposta valore predefinito.
+        PanImmagine = Nothing
+    End Sub
+    Friend Function ShouldSerializePanImmagine() As Boolean
+        Return (Not m_img Is Nothing)
+    End Function
     ''' <summary>
     ''' Immagine nel titolo del pannello.
     ''' </summary>
