@@ -25,9 +25,13 @@ Module GNA0_grafica_modulo
         '
         dg1.selezioneDiretta(xf, yf, tGI0_indoggdaselez, xapp1, pucar1, ritorno, 1, 1, 1)
         If (ritorno = XUKO) Then
+            penna1.Dispose()
+            gr1.Dispose()
             Exit Sub
         End If
         If (tGI0_indoggdaselez = -1) Then
+            penna1.Dispose()
+            gr1.Dispose()
             Exit Sub
         End If
         '
@@ -82,8 +86,8 @@ Module GNA0_grafica_modulo
                         "Descriz.orig. :     ------"
                 Case 1
                     messaggio = messaggio & vbCr & vbCr & _
-                        "Origine       : (1) arco/cerchio quota " & dg1.gruarc(xapp1) & vbCr & _
-                        "Descriz.orig. : " & dg1.desquo(dg1.gruarc(xapp1))
+                        "Origine       : (1) arco/cerchio quota " & dg1.grparc(xapp1) & vbCr & _
+                        "Descriz.orig. : " & dg1.desquo(dg1.grparc(xapp1))
                 Case 2
                     messaggio = messaggio & vbCr & vbCr & _
                         "Origine       : (2) arco/cerchio ferro esploso" & vbCr & _
@@ -136,6 +140,8 @@ Module GNA0_grafica_modulo
         ' the information box is open.
         dg1.sp2_plotto(nomogg)
         mg3_messaggio(messaggio, "INFORMAZIONE ENTITA' DISEGNO", 0, NA1_00_principale, "OK", "", -1, -1, -1, "CheckBox", vbCr)
+        penna1.Dispose()
+        gr1.Dispose()
     End Sub
 
     '---------------------------------------------------------------------
@@ -264,6 +270,9 @@ Module GNA0_grafica_modulo
                                        angoloDaRadAGradi_(dg1.angtes(tguida)), _
                                        numgr, 0, _
                                        dg1.strtes(tguida), ritorno)
+                If (ritorno = XUKO) Then
+                    Exit Sub
+                End If
             End If
         Next tguida
         '
