@@ -198,22 +198,22 @@ Partial Public Class NA1_00_principale
         x1 = Xan
         y = Yan + r
         y1 = Yan + h - r
-        NA1_10_dis_saldatura(x, y, x1, y1, spesaldatura, distrattini, collin, 0, "non_presente")
+        NA1_10_dis_saldatura(x, y, x1, y1, spesaldatura, distrattini, collin, spessore, descri)
         x += spe
         x1 = x
         ' Swapping the ends reverses the segment, so this seam's offset is mirrored onto the far
         ' face.
         VarieBanali.scambio(y, y1)
-        NA1_10_dis_saldatura(x, y, x1, y1, spesaldatura, distrattini, collin, 0, "non_presente")
+        NA1_10_dis_saldatura(x, y, x1, y1, spesaldatura, distrattini, collin, spessore, descri)
         y = Yan
         ' Arcs of radius spesaldatura at the four section corners.
-        dgfd.aggiungiArco(x, y, spesaldatura, collin, 0, 0, PI / 2, "non_presente")
+        dgfd.aggiungiArco(x, y, spesaldatura, collin, spessore, 0, PI / 2, descri)
         y += h
-        dgfd.aggiungiArco(x, y, spesaldatura, collin, 0, -PI / 2, PI / 2, "non_presente")
+        dgfd.aggiungiArco(x, y, spesaldatura, collin, spessore, -PI / 2, PI / 2, descri)
         x = Xan
-        dgfd.aggiungiArco(x, y, spesaldatura, collin, 0, PI, PI / 2, "non_presente")
+        dgfd.aggiungiArco(x, y, spesaldatura, collin, spessore, PI, PI / 2, descri)
         y = Yan
-        dgfd.aggiungiArco(x, y, spesaldatura, collin, 0, PI / 2, PI / 2, "non_presente")
+        dgfd.aggiungiArco(x, y, spesaldatura, collin, spessore, PI / 2, PI / 2, descri)
     End Sub
 
 
