@@ -758,8 +758,9 @@ Partial Public Class NA1_00_principale
         End If
         '----------------------------
         Call NA1_10_fil_salvafile(nomeSalva, P_destinazione)
-        ' The project file is saved and then the drawing, and only after both is P_destinazione
-        ' tested. Only the value left by the drawing save decides whether to go on.
+        If P_destinazione = 0 Then Exit Sub
+        ' The project file is saved and then the drawing, and P_destinazione is tested after
+        ' each. The drawing is saved only if the project save succeeded.
         Call NA1_10_fil_salvaDisegno(nomeGrb, P_destinazione)
 
         ' Stopping here leaves the project and drawing files already written. The report is not
