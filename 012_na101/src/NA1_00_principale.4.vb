@@ -47,7 +47,22 @@ Partial Public Class NA1_00_principale
         Else
             FormatoFile = Drawing.Imaging.ImageFormat.Jpeg
         End If
-        findis_c.Image.Save(nomefile, FormatoFile)
+        If FormatoFile.Equals(Drawing.Imaging.ImageFormat.Emf) Then
+            Using grRif As Drawing.Graphics = findis_c.CreateGraphics()
+                Dim hdcRif As IntPtr = grRif.GetHdc()
+                Try
+                    Using mf As New Drawing.Imaging.Metafile(nomefile, hdcRif)
+                        Using grMf As Drawing.Graphics = Drawing.Graphics.FromImage(mf)
+                            grMf.DrawImage(findis_c.Image, 0, 0, findis_c.Image.Width, findis_c.Image.Height)
+                        End Using
+                    End Using
+                Finally
+                    grRif.ReleaseHdc(hdcRif)
+                End Try
+            End Using
+        Else
+            findis_c.Image.Save(nomefile, FormatoFile)
+        End If
 
         Process.Start(nomefile)
 
