@@ -159,7 +159,7 @@ Partial Public Class NA1_00_principale
         NA1_33_bascarquo = dgfd.baseCarat_(dgfd.puntipquo_("NAQ-normale", 1), 1)
         NA1_33_altcarquo = dgfd.altCarat_(dgfd.puntipquo_("NAQ-normale", 1), 1)
 
-        NA1_33_bascartesto = dgfd.altCarat_(dgfd.punslt_("NAT-normale", 1), 0)
+        NA1_33_bascartesto = dgfd.baseCarat_(dgfd.punslt_("NAT-normale", 1), 0)
         NA1_33_altcartesto = dgfd.altCarat_(dgfd.punslt_("NAT-normale", 1), 0)
 
         NA1_33_spazio_elementi_stesso_blocco = 60 'cm 60 
