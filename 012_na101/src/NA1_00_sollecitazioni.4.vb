@@ -428,9 +428,9 @@ Partial Public Class NA1_00_sollecitazioni
         ' is cleared again at the end of this routine.
         NA1_34_disattivaclick = 1
         If Tb Is tb_sol_deltaX_ass_valore_c Then
-            ' The stored Double is turned into text with the current culture's format. It is read
+            ' The stored Double is turned into text with the invariant culture's format. It is read
             ' back later with Val.
-            Tb.Text = NA1_31_sol_deltaX_ass_valore : soltro = 1
+            Tb.Text = NA1_31_sol_deltaX_ass_valore.ToString(System.Globalization.CultureInfo.InvariantCulture) : soltro = 1
         End If
 
         For inodo = 0 To 7
