@@ -204,7 +204,7 @@ Partial Module NA1_02_Module1
     Public Sub NA1_50_col_impostacolsfondo(ByVal dg1 As dbGrafico_cond, ByVal pBox As PictureBox)
         ' The background follows NA1_34_coloresfondo: 0 gives black, any other value white.
         pBox.BackColor = NA1_50_gen_colWinsfondo_()
-        dgfd.dbg_colsfondo = NA1_34_coloresfondo
+        dg1.dbg_colsfondo = NA1_34_coloresfondo
     End Sub
     Public Function NA1_50_gen_colWinsfondo_() As Drawing.Color
         If NA1_34_coloresfondo = 0 Then
