@@ -280,7 +280,7 @@ Public Class RL1_relazione_cond
             ' The third closing brace ends the footer group.
             riga = riga & "{\field{\*\fldinst PAGE}}" & " / " & "{\field{\*\fldinst NUMPAGES}}}"
         ElseIf tipo_piede = 2 Then
-            riga = "{\footer\pard\plain\posxr\fs" & RL3_tesg_dime & stringaPiede & " "
+            riga = "{\footer\pard\plain\posxr\fs" & RL3_tesg_dime & " " & stringaPiede & " "
             riga = riga & "{\field{\*\fldinst PAGE}}" & " / " & "{\field{\*\fldinst NUMPAGES}}}"
         End If
         ' After the footer comes the fineHeader marker. \* makes RTF readers skip the group, and
@@ -874,6 +874,7 @@ Optional ByVal parinfondo As Integer = 1)
                             iii = 0
                             Do
                                 riga = sr.ReadLine()
+                                If riga Is Nothing Then Exit Do
                                 riga = RL5_sostituzioni_caratteri_stringa_(riga)
                                 If iii >= inizio Then trovainizio = 1
                                 If iii > fine Then trovainizio = 0
