@@ -384,7 +384,7 @@ Public Class RX1_relazione_cond
         ilstring = 0
         Do
             If strsudd(ilstring) Is Nothing OrElse _
-                strsudd(ilstring).Length <= RX3_vari_nroc Then
+                RTrim(strsudd(ilstring)).Length <= RX3_vari_nroc Then
 
                 ' A piece that fits ends the split. An empty one is dropped from the count.
                 strsudd(ilstring) = Trim(strsudd(ilstring))
