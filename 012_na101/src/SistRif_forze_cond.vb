@@ -62,8 +62,8 @@ Module SistRif_forze_cond
         End If
         If SFR31_reazioni_vincolari = 1 Then
             For i = 0 To 2
-                for_R0(i) = -for_par(i)
-                mom_R0(i) = -mom_par(i)
+                for_R0(i) = -for_R0(i)
+                mom_R0(i) = -mom_R0(i)
             Next i
         End If
         '------- trasformazione dei risultati nel sistema R1 dell'oggetto in esame -------
