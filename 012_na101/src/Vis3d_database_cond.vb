@@ -1010,6 +1010,8 @@ Module Vis3d_database_cond
         p2(0) = p2(0) - zori
         p2(1) = p2(1) - yori
 
+        Call vis3d_db_50_sezione_imposta_origine_supuntodato(punsez, zori, yori)
+
         Call vis3d_db_51_sezione_annullaraggi(punsez)
 
     End Sub
