@@ -172,7 +172,7 @@ Public Class BU3_dati
         ElseIf puntip = 7 Then : Return 3.03
         ElseIf puntip = 8 Then : Return 3.53
         ElseIf puntip = 9 Then : Return 4.59
-        ElseIf puntip = 10 Then : Return 5.81
+        ElseIf puntip = 10 Then : Return 5.61
         ElseIf puntip = 11 Then : Return 6.94
         ElseIf puntip = 12 Then : Return 8.17
         ElseIf puntip = 13 Then : Return 9.76
