@@ -658,7 +658,7 @@ Friend Class dbGrafico_cond
             aggiungiLinea(x_(9), y_(9), x_(10), y_(10), dqf.copslq(pslquo(nroquo)), , "|croce2|", 1, nroquo, ritorno)
             If ritorno = 0 Then Exit Sub
 
-            num_pun = 11
+            num_pun = 12
         Else
             num_pun = 6
 
@@ -683,7 +683,8 @@ Friend Class dbGrafico_cond
 
         ' Added with gruppo 1 and nroquo, so the te1_* functions resolve its style through the
         ' dimension type.
-        aggiungiTesto(testoQuota, x_(6), y_(6), "", v2d.op_vett_piani_cond.angolo_vettore_(quota), stringa, 1, nroquo, 1, -1)
+        aggiungiTesto(testoQuota, x_(6), y_(6), "", v2d.op_vett_piani_cond.angolo_vettore_(quota), stringa, 1, nroquo, ritorno, -1)
+        If ritorno = 0 Then Exit Sub
 
 
         ' Bounds only widen the values passed in; with the default zeros the origin is always
@@ -1014,7 +1015,7 @@ Friend Class dbGrafico_cond
 
         ' Labels take their height in form mm, which looks the same at any zoom; other texts take
         ' sheet mm scaled by scaPlo.
-        If dqf.etcslt(punslt) > 0 Then
+        If gruppo <> 1 AndAlso dqf.etcslt(punslt) > 0 Then
             altezza = mmForm_cmReali_(altezza)
         Else
             altezza = mmFoglio_cmReali_(altezza)
@@ -1113,8 +1114,8 @@ Friend Class dbGrafico_cond
         Dim dxt, dyt As Double
 
         ' The start moves along the text by DxCcat percent of a character width.
-        dxt = xCoor(p1tes(puntes)) + dxot * dqf.DxCcat(dqf.pctslt(PuntiFor)) / 100
-        dyt = yCoor(p1tes(puntes)) + dyot * dqf.DxCcat(dqf.pctslt(PuntiFor)) / 100
+        dxt = xCoor(p1tes(puntes)) + dxot * dqf.DxCcat(te1_punCarTipo_(puntes)) / 100
+        dyt = yCoor(p1tes(puntes)) + dyot * dqf.DxCcat(te1_punCarTipo_(puntes)) / 100
 
         ' Labels are anchored by fractions of the whole text width and of one character height.
         ' Code 10 moves back half the width and half a height.
@@ -1531,7 +1532,10 @@ Friend Class dbGrafico_cond
             spoxYtest = formatta2_(longiz, "(DV_01)(ZR_0)", 1)
             ' Nothing is drawn when the label, counted as at least 3 characters plus one, is wider
             ' than the length: with base 0.2 that needs 0.8, so a length of 0.6 shows nothing.
-            If dbase_ * (Max(spoxYtest.Length, 3) + 1) > longiz Then Exit Sub
+            If dbase_ * (Max(spoxYtest.Length, 3) + 1) > longiz Then
+                grgegr.Dispose()
+                Exit Sub
+            End If
 
             ' The text starts so that it is centred on the measured part, then moves half a
             ' character height across it.
@@ -1543,6 +1547,7 @@ Friend Class dbGrafico_cond
             angolo_ = v2d.op_vett_piani_cond.angolo_vettore_(vettori)
             DisTesto(grgegr, spoxYtest, dx_, dy_, angolo_, dqf.altslt(pScrit), dqf.colslt(pScrit), False, dqf.pctslt(pScrit), dqf.etcslt(pScrit), 1)
         End If
+        grgegr.Dispose()
 
     End Sub
 
@@ -1859,11 +1864,11 @@ uscitaconbeccato:
         Dim norderl(0 To 1), quota(0 To 1) As Double
         Dim xr(0 To 4), yr(0 To 4) As Double
 
-        ' Seeded from the first line's start point, so at least one line should exist.
-        xmin = xCoor(p1lin(0))
-        xmax = xCoor(p1lin(0))
-        ymin = yCoor(p1lin(0))
-        ymax = yCoor(p1lin(0))
+        ' Seeded from extreme values, so every object widens the bounds; an empty drawing gives zeros.
+        xmin = Double.MaxValue
+        xmax = -Double.MaxValue
+        ymin = Double.MaxValue
+        ymax = -Double.MaxValue
 
         For i = 0 To nrolin - 1
             xmin = Min(xmin, xCoor(p1lin(i)))
@@ -1900,6 +1905,10 @@ uscitaconbeccato:
                 Next
             End If
         Next
+
+        If xmin > xmax Then
+            xmin = 0 : xmax = 0 : ymin = 0 : ymax = 0
+        End If
 
     End Sub
 
@@ -2052,8 +2061,10 @@ uscitaconbeccato:
 
         ' Each call makes a new bitmap sized to the control and sets it as the image, so later
         ' Refresh calls repaint this drawing.
+        Dim immPrec As System.Drawing.Image = ImmFondo
         nc.Image = New Bitmap(nc.Width, nc.Height)
         ImmFondo = nc.Image
+        If immPrec IsNot Nothing Then immPrec.Dispose()
 
         grgegr = Graphics.FromImage(ImmFondo)
 
@@ -2079,7 +2090,10 @@ uscitaconbeccato:
         For puntot = 0 To nrotes - 1
             plottotesto(grgegr, puntot, ritorno)
             ' A failing text ends the plot, including the top polylines.
-            If ritorno = 0 Then Exit Sub
+            If ritorno = 0 Then
+                grgegr.Dispose()
+                Exit Sub
+            End If
         Next
 
         For puntot = 0 To pl1_nro - 1
@@ -2087,6 +2101,7 @@ uscitaconbeccato:
                 plottoPolilinea(grgegr, puntot)
             End If
         Next
+        grgegr.Dispose()
 
     End Sub
 
@@ -2107,7 +2122,7 @@ uscitaconbeccato:
         index = grutes(puntes)
         stringa = ""
         ritorno = 1
-        If (index = 0 And psltes(puntes) > dqf.nroslt - 1) Or (index = 1 And pslquo(index) > dqf.nroslq - 1) Then
+        If (index = 0 And psltes(puntes) > dqf.nroslt - 1) Or (index = 1 And pslquo(grptes(puntes)) > dqf.nroslq - 1) Then
             MsgBox("Puntatore a font inesistente!", MsgBoxStyle.Exclamation, TITOLOLOC)
             ritorno = 0
             Exit Sub
@@ -2326,6 +2341,8 @@ uscitaconbeccato:
 
         ' ResetTransform also clears any transform the caller had set on gr.
         gr.ResetTransform()
+        Fontino.Dispose()
+        buono.Dispose()
 
     End Sub
 
@@ -2415,6 +2432,7 @@ uscitaconbeccato:
         y2 = yForm_(yr2)
 
         gr.DrawLine(penna, x, y, x2, y2)
+        penna.Dispose()
 
     End Sub
 
@@ -2491,6 +2509,7 @@ uscitaconbeccato:
 
         diametro = raggio * 2
         If diametro > 0 Then gr.DrawArc(penna, rx, ry, diametro, diametro, rh, rapFoNo)
+        penna.Dispose()
 
     End Sub
 
@@ -2743,6 +2762,9 @@ uscitaconbeccato:
             grgegr.DrawEllipse(trapbeccato, x2 - rb1_rtrap, y2 - rb1_rtrap, rb1_rtrap * 2, rb1_rtrap * 2)
 
         End If
+        trapbeccato.Dispose()
+        penemp.Dispose()
+        grgegr.Dispose()
     End Sub
 
 
