@@ -1378,7 +1378,7 @@ Module formatta
         '           formatta2_ (valore, "(cd_3)", moltip)
         ' moltiplicatore risulta pari a 1 quando la precis. massima in visualizz numerica viene raggiunta
         '--------------------------------------------------------------------------------
-        Dim sa As String = ""
+        Dim sa As String = " "
         Dim risu As String = ""
         Dim nd As Integer
         formatta2_ = ""
@@ -1544,14 +1544,14 @@ Module formatta
                             ' "-123.45" has pup 5, so 4 characters. Here the integer part alone
                             ' fills the width, so the decimals are dropped.
                             If pup - 1 = numero_caratteri Then   'vedere il caso -1 troncando,l'arrotondamento e` ininfluente
-                                sv = Format(valore, StrDup(pup - 1, "#"))
+                                sv = Format(Fix(valore), StrDup(pup - 1, "#"))
                             ElseIf pup - 1 < numero_caratteri Then   'qui c'e` arrotondamento
                                 ' The integer part fits, so the decimals are cut to fill the width
                                 ' exactly: (pup - 1) digits, the period, and (width - pup)
                                 ' decimals. Example: width 6 and 12.345678 (pup 3) use "##.###",
-                                ' giving "12.346". Unlike Str, Format writes the decimal separator
-                                ' of the current culture.
-                                sv = Format(valore, StrDup(pup - 1, "#") & "." & StrDup(numero_caratteri - pup, "#"))
+                                ' giving "12.346". As with Str, the invariant culture writes a
+                                ' period as the decimal separator.
+                                sv = valore.ToString(StrDup(pup - 1, "#") & "." & StrDup(numero_caratteri - pup, "#"), System.Globalization.CultureInfo.InvariantCulture)
                                 If Len(sv) < numero_caratteri Then
                                     pup = posizionepunto_(sv)
                                     ' "#" drops trailing zeros, so a shorter result is filled on
