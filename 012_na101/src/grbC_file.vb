@@ -172,9 +172,9 @@ Class grbC_file
         Dim iferro As Integer
 
         iferro = num_fer - 1
-        ' The limit is checked against this bar's own segment count, not against the total number
-        ' of slots used in the shared segment arrays.
-        ritorno = incrIndice_(num_tratt_fer(iferro), DP1008, "Vertici ferro.", 1, 0)
+        ' The limit is the room left in the shared segment arrays after this bar's start offset,
+        ' so the total number of slots used stays within them.
+        ritorno = incrIndice_(num_tratt_fer(iferro), DP1008 - p_inCoFin_fer(iferro), "Vertici ferro.", 1, 0)
         If ritorno = 0 Then Exit Sub
         ' The new segment's slot is the bar's start offset plus its position. With offset 3, the
         ' second segment gives k = 4.
