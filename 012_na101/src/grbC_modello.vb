@@ -122,9 +122,9 @@ Friend Class grbC_modello
 
         'se non trovato lo aggiunge
         If ind_t = -1 Then
-            ' Base is always passed here as 9999, so it is recomputed from the height. Font is
-            ' always "Courier New", whatever this function received for either.
-            ind_t = gr3_aggiungiStileTesto_(nome, ritorno, 9999, altez, slant, colTes, "Courier New")
+            ' Base and font are passed on as received. A base of 9999 is recomputed from the
+            ' height.
+            ind_t = gr3_aggiungiStileTesto_(nome, ritorno, base, altez, slant, colTes, font)
             If ritorno = 0 Then Return 0
         End If
 
@@ -215,9 +215,12 @@ Friend Class grbC_modello
 
         'se non trovato lo aggiunge
         If ind_t = -1 Then
-            ' Unset arguments are passed on as they are. gr3_aggiungiStileQuota_ therefore gets
-            ' 9999 or -1 for height, decimals and the colours, not its own defaults. Only base,
-            ' text distance, bar height, leader lengths and mark colour are filled in there.
+            ' Unset height, decimals and colours take the defaults of gr3_aggiungiStileQuota_.
+            ' Base, text distance, bar height, leader lengths and mark colour are filled in there.
+            If altez = 9999 Then altez = 2.5
+            If decima = -1 Then decima = 1
+            If colTes = -1 Then colTes = 1
+            If colLin = -1 Then colLin = 2
             ind_t = gr3_aggiungiStileQuota_(nome, ritorno, stile, base, altez, slant, font, decima, disTes, fatSca, altBar, L1m, L2m, colTes, colLin, colMar)
             If ritorno = 0 Then Return 0
         End If
@@ -443,7 +446,7 @@ Friend Class grbC_modello
             ' as it is. Nothing from the gr2_sta arrays is written. The loop stops once ReadLine
             ' returns Nothing.
             elemento1 = filemod_org.ReadLine
-            filestore_des.WriteLine(elemento1)
+            If elemento1 IsNot Nothing Then filestore_des.WriteLine(elemento1)
 
         Loop
 
