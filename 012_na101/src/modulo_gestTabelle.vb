@@ -228,12 +228,12 @@ Class datiTabella
     ''' vettore che contiene i puntatori a colonna relativamente a ciascuna colonna dei contatori per true o false
     ''' </summary>
     ''' <remarks></remarks>
-    Public tb_punCoT(TB1003) As Integer
+    Public tb_punCoT(TB1002) As Integer
     ''' <summary>
     ''' vettore che contiene puntatori a colonna per i contatori interi
     ''' </summary>
     ''' <remarks></remarks>
-    Public cb_punCoT(TB1003) As Integer
+    Public cb_punCoT(TB1002) As Integer
 
     ''' <summary>
     ''' numero di blocchi definiti nella tabella di valori interi
@@ -255,7 +255,7 @@ Class datiTabella
     ''' This is the first setup step: it fixes the column and row counts and marks every column as
     ''' undefined. rd2_definisciColonna must then run for each column, and rd3_assegnazionePuntatori
     ''' must run before any value is stored or read. ritorno is 1 on success and 0 when the column
-    ''' count is outside 1..TB1002; in that case nothing else is changed.
+    ''' count is outside 1..TB1002 or the row count exceeds TB1001; in that case nothing else is changed.
     ''' </summary>
     Public Sub rd1_impostazioniBase(ByRef ritorno As Integer, Optional ByVal rd_titoloForm As String = "gestone tabelle", Optional ByVal rd_menuLibero As Integer = 0,
                                     Optional ByVal rd_numeroRighe As Integer = 0, Optional ByVal rd_numeroColonne As Integer = 0, Optional ByVal rd_righeVisualizzate As Integer = 3,
@@ -302,6 +302,13 @@ Class datiTabella
         'verifica che il numero di colonne inserito sia ammissibile
         If rd_numeroColonne > TB1002 Then
             MsgBox("Si e' raggiunto il numero massimo di colonne inseribili.", MsgBoxStyle.Exclamation, TITOLOTBL)
+            ritorno = 0
+            Exit Sub
+        End If
+
+        'verifica che il numero di righe inserito sia ammissibile
+        If rd_numeroRighe > TB1001 Then
+            MsgBox("Si e' raggiunto il numero massimo di righe inseribili.", MsgBoxStyle.Exclamation, TITOLOTBL)
             ritorno = 0
             Exit Sub
         End If
@@ -621,15 +628,15 @@ Class datiTabella
 
         'azzeramento del vettore che specifica la posizione dei contatori relativi all'interno delle
         'tabelle
-        For ks = 0 To TB1003 - 1
+        For ks = 0 To TB1002 - 1
             ' -1 marks a counter slot that no column uses.
             tb_punCoT(ks) = -1
 
         Next
 
-        ' Only the first TB1004 entries of cb_punCoT are reset, matching the declared maximum of
-        ' boolean variables.
-        For ks = 0 To TB1004 - 1
+        ' Every entry of cb_punCoT is reset, since the number of boolean columns is not limited
+        ' here.
+        For ks = 0 To TB1002
             cb_punCoT(ks) = -1
 
         Next
