@@ -103,8 +103,11 @@ Friend Class datiProfilo
         ey = 0
         R = 0
         r1 = 0
-        ' Only the geometric dimensions and Tw are cleared. Area, Iz, Iy and It are not touched
-        ' here and keep their previous values.
+        ' The geometric dimensions, Tw, Area, Iz, Iy and It are all cleared.
+        Area = 0
+        Iz = 0
+        Iy = 0
+        It = 0
         Tw = ""
     End Sub
 
