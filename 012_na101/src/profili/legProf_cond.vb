@@ -62,8 +62,8 @@ Module legProf_cond
             stream = New System.IO.StreamReader(nomFil)
             ChTmp = stream.ReadLine()
 
-            ' The end marker is compared without trimming here.
-            Do While ChTmp IsNot Nothing AndAlso ChTmp <> CHEND
+            ' The end marker is compared after trimming here.
+            Do While ChTmp IsNot Nothing AndAlso Trim(ChTmp) <> CHEND
                 ' ricerca del profilo
                 ChTmp = Trim(ChTmp)
                 If ChTmp <> CHREM And ChTmp <> CHTIT Then
@@ -341,7 +341,7 @@ Module legProf_cond
                 Dim val As Integer
                 val = 0
                 ChTemp = Trim(ChTmp)
-                ' Unlike the loop in leggiProfilo, this comparison is trimmed.
+                ' As in the loop in leggiProfilo, this comparison is trimmed.
                 If ChTemp = CHEND Then
                     Exit Do
                 End If
@@ -389,6 +389,7 @@ Module legProf_cond
                     If ContNom <> nropro And soloNro = 0 Then
                         ritorno = controlloDimMax_(nropro, UBound(nomipr), "lettura PROFPRO - numero profili", 1)
                         If ritorno = 0 Then
+                            str.Close()
                             Exit Sub
                         End If
                         ' Slots are zero-based: the first name goes to nomipr(0).
@@ -424,16 +425,16 @@ Module legProf_cond
     Public Sub CreaProfilo(profilo As datiProfilo, ByRef nCont As Integer, _
                            nVert() As Integer, xP(,) As Double, yP(,) As Double, _
                            rp(,) As Double)
-        If InStr(profilo.Nome, "UPN") > 0 Then
+        If InStr(UCase(profilo.Nome), "UPN") > 0 Then
             Call CreaC(profilo, 0, nCont, nVert, xP, yP, rp)
 
-        ElseIf InStr(profilo.Nome, "LU") > 0 Or InStr(profilo.Nome, "LD") > 0 Then
+        ElseIf InStr(UCase(profilo.Nome), "LU") > 0 Or InStr(UCase(profilo.Nome), "LD") > 0 Then
             Call CreaL(profilo, 0, nCont, nVert, xP, yP, rp)
 
-        ElseIf InStr(profilo.Nome, "T.QUAD") > 0 Then
+        ElseIf InStr(UCase(profilo.Nome), "T.QUAD") > 0 Then
             Call CreaTQ(profilo, 0, nCont, nVert, xP, yP, rp)
 
-        ElseIf InStr(profilo.Nome, "TUBO") > 0 Then
+        ElseIf InStr(UCase(profilo.Nome), "TUBO") > 0 Then
             Call CreaTC(profilo, 0, nCont, nVert, xP, yP, rp)
         Else
             Call CreaI(profilo, 0, nCont, nVert, xP, yP, rp)
