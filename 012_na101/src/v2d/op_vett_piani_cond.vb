@@ -38,7 +38,7 @@ Module op_vett_piani_cond
         If a2 >= a1 And ai < a2 + NULLOLOC_angolo And ai > a1 - NULLOLOC_angolo Then
             app = 1
         ElseIf a2 < a1 Then
-            If (ai < a2 And ai > -NULLOLOC_angolo) Or (ai > a1 - NULLOLOC_angolo And ai < 2 * Math.PI + NULLOLOC_angolo) Then app = 1
+            If (ai < a2 + NULLOLOC_angolo And ai > -NULLOLOC_angolo) Or (ai > a1 - NULLOLOC_angolo And ai < 2 * Math.PI + NULLOLOC_angolo) Then app = 1
         End If
 
         vettore_interno_da_angoli_ = app
@@ -274,7 +274,7 @@ Module op_vett_piani_cond
         Else
             'aperto
             xc = -determy / (2 * deter)
-            yc = -determx / (2 * deter)
+            yc = determx / (2 * deter)
         End If
     End Sub
     'PROCEDURE DI C.G.-DATI DUE PUNTI E IL RAGGIO DELL'ARCO CHE CONGIUNGE I PUNTI RESTITUISCE IL CENTRO 
@@ -384,6 +384,7 @@ Module op_vett_piani_cond
             'per ogni candidato vede se è interno all'arco ed eventualmente lo aggiunge
             Call vettore_da_segmento(xc, yc, xint(interno), yint(interno), vetI)
             ang = angolo_vettore_(vetI)
+            If ang < angPar - NULLOLOC_angolo Then ang = ang + 2 * Math.PI
             If (ang < angPar + angApe + NULLOLOC_angolo) And (ang > angPar - NULLOLOC_angolo) Then
                 nroInt = nroInt + 1
                 ' Keeps the points inside the arc packed at the front of the arrays. If only the
@@ -513,7 +514,8 @@ Module op_vett_piani_cond
 
         If Math.Abs(dd - (rc1 + rc2)) < NULLOLOC_generico Then
             'cerchi tangenti all'esterno
-            Call punto_medio_segmento(xc1, yc1, xc2, yc2, xint(0), yint(0))
+            Call vettore_da_segmento_e_fissa_lunghezza(xc1, yc1, xc2, yc2, v1, rc1)
+            Call puntopiuvettore(xc1, yc1, xint(0), yint(0), v1)
             nroInt = 1
             xint(1) = xint(0)
             yint(1) = yint(0)
@@ -572,7 +574,7 @@ Module op_vett_piani_cond
         Dim xc As Double, yc As Double, angPar As Double, angApe As Double
 
         Call arco_per_due_punti_e_raggio(x1, y1, x2, y2, raggio, xc, yc, angPar, angApe)
-        Call limitiArco(xc, yc, raggio, angPar, angApe, xmin, xmax, ymin, ymax, aggiornaValori)
+        Call limitiArco(xc, yc, Math.Abs(raggio), angPar, angApe, xmin, xmax, ymin, ymax, aggiornaValori)
 
     End Sub
     'PROCEDURE DI C.G.con angApe è positivo
@@ -608,17 +610,17 @@ Module op_vett_piani_cond
         ymax = Math.Max(ymax, yp)
 
         'ricerca massimi e minimi
-        If angIni < Math.PI / 2 And angFin > Math.PI / 2 Then
+        If (angIni < Math.PI / 2 And angFin > Math.PI / 2) Or (angFin < angIni And (angIni < Math.PI / 2 Or angFin > Math.PI / 2)) Then
             'presente massimo in y
             ymax = Math.Max(ymax, yc + raggio)
         End If
 
-        If angIni < Math.PI And angFin > Math.PI Then
+        If (angIni < Math.PI And angFin > Math.PI) Or (angFin < angIni And (angIni < Math.PI Or angFin > Math.PI)) Then
             'presente minimo in x
             xmin = Math.Min(xmin, xc - raggio)
         End If
 
-        If angIni < 3 * Math.PI / 2 And angFin > 3 * Math.PI / 2 Then
+        If (angIni < 3 * Math.PI / 2 And angFin > 3 * Math.PI / 2) Or (angFin < angIni And (angIni < 3 * Math.PI / 2 Or angFin > 3 * Math.PI / 2)) Then
             'presente minimo in y
             ymin = Math.Min(ymin, yc - raggio)
         End If
@@ -772,6 +774,7 @@ Module op_vett_piani_cond
         ' Directions that differ by π describe the same line, so 0 and π both normalise to 0 and
         ' count as parallel.
         app = Math.Abs(normalizza_angolo_retta_(ang1) - normalizza_angolo_retta_(ang2))
+        If app > Math.PI / 2 Then app = Math.PI - app
         If app <= angToll Then
             rette_quasi_parallele_ = True
         Else
