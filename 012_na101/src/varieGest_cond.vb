@@ -289,7 +289,7 @@ Module varieGest_cond
 
         If vg3_editStampe <> "" Then
 
-            avvio = System.Diagnostics.Process.Start(vg3_editStampe, nomfil)
+            avvio = System.Diagnostics.Process.Start(vg3_editStampe, """" & nomfil & """")
 
         Else
             MsgBox("Nessun editor previsto per la visualizzazione delle stampe!", vbExclamation, p_gest.gest.Gestionale.ge2_TITOLOPROG)
