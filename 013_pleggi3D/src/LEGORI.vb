@@ -24,9 +24,9 @@ Public Class LegOri
                 End If
                 For i = 0 To numero_ori - 1
                     riga = sr.ReadLine
-                    ' CInt rounds the line to a whole number before it is stored as Double.
+                    ' CDbl converts the line to Double, keeping any fractional part.
                     ' Non-numeric text throws and ends in Catch.
-                    angolo_ori(i) = CInt(riga)
+                    angolo_ori(i) = CDbl(riga)
                 Next
                 sr.Close()
             End Using
