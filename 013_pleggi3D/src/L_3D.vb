@@ -59,8 +59,9 @@ Public Class LegRea
         ' noveg = numero intero piccolo messo a 4
         ' nan = numero lungo messo a 4
 
+        Dim FHAND_ As System.IO.FileStream = Nothing
         Try
-            Dim FHAND_ As New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FHAND_ = New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim FREADB As New System.IO.BinaryReader(FHAND_)
 
             ' Header: Int32 k, 4 skipped bytes, Int32 nroses, 4 skipped bytes, 20 characters of
@@ -100,21 +101,24 @@ Public Class LegRea
 
         Catch Err As Exception
             'Lo logico sarebbe: catch ritorno = 0
+            If FHAND_ IsNot Nothing Then FHAND_.Close()
             MsgBox("Errore in lettura del file " + nombin + Chr(13) + "Try: " & Err.Message, vbExclamation, TITOLOMSG)
             ritorno = 0
             Exit Sub
         End Try
 
+        Dim FHAND As System.IO.FileStream = Nothing
         Try
-            Dim FHAND As New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FHAND = New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim FREADB As New System.IO.BinaryReader(FHAND)
 
             ' This skips the 56-byte header counted in the first pass.
             FREADB.ReadBytes(56)
 
             Dim newskipp As Integer
-            newskipp = nronod * nroses
-            ' ReDim sets the upper bound, so each array has nronod*nroses+1 slots. The extra slot
+            newskipp = n
+            ' ReDim sets the upper bound, so each array has one slot per valid record counted in
+            ' the first pass, plus one. The extra slot
             ' can take the name of a skipped record that is read after the last stored one.
             ReDim nomnod(newskipp), punses(newskipp), forx(newskipp), fory(newskipp), forz(newskipp), momx(newskipp), momy(newskipp), momz(newskipp)
             n = -1
@@ -143,6 +147,7 @@ Public Class LegRea
             FHAND.Close()
 
         Catch Err As Exception
+            If FHAND IsNot Nothing Then FHAND.Close()
             MsgBox("Errore nella lettura del file " + nombin + Chr(13) + "Try: " & Err.Message, vbExclamation, TITOLOMSG)
             ritorno = 0
         End Try
@@ -236,8 +241,9 @@ Public Class LegSpo
         ' noveg = numero intero piccolo messo a 4
         ' nan = numero lungo messo a 4
 
+        Dim FHAND_ As System.IO.FileStream = Nothing
         Try
-            Dim FHAND_ As New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FHAND_ = New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim FREADB As New System.IO.BinaryReader(FHAND_)
 
             ' Header: Int32 k, 4 bytes, Int32 nroses, 4 bytes, 20 characters of descr, 20 bytes.
@@ -274,20 +280,23 @@ Public Class LegSpo
 
         Catch Err As Exception
             'Lo logico sarebbe: catch ritorno = 0
+            If FHAND_ IsNot Nothing Then FHAND_.Close()
             MsgBox("Errore in lettura del file " + nombin + Chr(13) + "Try: " & Err.Message, vbExclamation, TITOLOMSG)
             ritorno = 0
             Exit Sub
         End Try
 
+        Dim FHAND As System.IO.FileStream = Nothing
         Try
-            Dim FHAND As New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            FHAND = New System.IO.FileStream(nombin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
             Dim FREADB As New System.IO.BinaryReader(FHAND)
 
             FREADB.ReadBytes(56)
 
             Dim newskipp As Integer
-            newskipp = nronod * nroses
-            ' Upper bound nronod*nroses, one slot beyond the product, for the name of a skipped
+            newskipp = n
+            ' Upper bound equal to the count of valid records from the first pass, one slot beyond
+            ' it, for the name of a skipped
             ' record read after the last stored one.
             ReDim nomnod(newskipp), punses(newskipp), spox(newskipp), spoy(newskipp), spoz(newskipp), rotx(newskipp), roty(newskipp), rotz(newskipp)
             n = -1
@@ -316,6 +325,7 @@ Public Class LegSpo
             FHAND.Close()
 
         Catch Err As Exception
+            If FHAND IsNot Nothing Then FHAND.Close()
             MsgBox("Errore nella lettura del file " + nombin + Chr(13) + "Try: " & Err.Message, vbExclamation, TITOLOMSG)
             ritorno = 0
         End Try
