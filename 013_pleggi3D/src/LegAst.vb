@@ -73,7 +73,7 @@ Public Class LegAst
     Public Sub leggiast(ByVal dirlav As String, ByVal tipo As Byte, ByVal nome As Integer, Optional ByRef ritorno As Integer = 1)
         Dim nas, npr, nes, pos, npt As Integer
         Dim rb As System.IO.BinaryReader
-        Dim fs As System.IO.FileStream
+        Dim fs As System.IO.FileStream = Nothing
 
         ritorno = 1
 
@@ -133,6 +133,7 @@ Public Class LegAst
             nroele = pos + 1
             rb.Close() : fs.Close()
         Catch ex As Exception
+            If fs IsNot Nothing Then fs.Close()
             MsgBox("Errore nella lettura del file " & nombin & vbCr & "Try: " & ex.Message, vbExclamation, TITOLOMSG) : ritorno = 0
         End Try
         Exit Sub
