@@ -24,15 +24,17 @@ Public Class LegCas
         ritorno = 1
 
         Try
-            Dim fs As New System.IO.FileStream(nomebin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+            Using fs As New System.IO.FileStream(nomebin, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
-            Dim rb As New System.IO.BinaryReader(fs)
+            Using rb As New System.IO.BinaryReader(fs)
 
             rb.ReadBytes(8)
             nroses = rb.ReadInt32
             nroses = nroses \ divisore
             rb.Close() : fs.Close()
             If nroses < 1 Then GoTo errore
+            End Using
+            End Using
         Catch ex As Exception
             GoTo errore
         End Try
