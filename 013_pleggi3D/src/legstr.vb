@@ -278,7 +278,7 @@ Public Class LegStr
         '
         ' VIENE LETTO IL FILE STRUTTUR.STR
         Try
-            Using head As System.IO.StreamReader = New System.IO.StreamReader(dirlav & "\struttur.str")
+            Using head As System.IO.StreamReader = New System.IO.StreamReader(dirlav & "\" & nomfil)
                 snl = head.ReadLine()
                 i = InStr(LCase(snl), "release")
                 If i > 0 Then
