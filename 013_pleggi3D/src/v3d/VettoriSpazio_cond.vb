@@ -376,7 +376,7 @@ Friend Module VettoriSpazio_cond
     ''' the segment.
     ''' </summary>
     Public Function IntersezioneSegmentoPiano_(ByVal x1 As Double, ByVal y1 As Double, ByVal z1 As Double, ByVal x2 As Double, ByVal Y2 As Double, ByVal z2 As Double,
-                                                  ByVal a As Double, ByVal b As Double, ByVal c As Double, ByVal d As Double, ByVal xInt As Double, ByVal yInt As Double, ByVal zInt As Double) As Integer
+                                                  ByVal a As Double, ByVal b As Double, ByVal c As Double, ByVal d As Double, ByRef xInt As Double, ByRef yInt As Double, ByRef zInt As Double) As Integer
         'calcola i valori (xInt, yInt, zInt) del punto di intersezione tra: 
         'il segmento che va da (x1,y1,z1) a  (x2, y2, z2)  e il piano di equazione: (a x+ b y+ c z + d = 0)
         'il valore ritornato può assumere i seguenti tre valori:
