@@ -14,7 +14,7 @@ Module Compilare_cond
         If diroot <> "" Then
             posini = InStr(comdiroot, LCase("|diroot="))
             If posini > 0 Then
-                posfin = InStr(posini + 1, comdiroot, LCase("|diroot="))
+                posfin = InStr(posini + 1, comdiroot, "|")
                 If posfin > posini Then
                     comdiroot = Left(comdiroot, posini - 1) & "|diroot=" & Trim(diroot) & "|" & Right(comdiroot, Len(comdiroot) - posfin)
                 Else
