@@ -696,7 +696,7 @@ Public NotInheritable Class CadStileQuota
     ''' constructor default.
     ''' </summary>
     Friend Sub ResetStilePuntaFreccia()
-        m_tpf = Cad.TipoPuntaFreccia.PallinoVuoto
+        StilePuntaFreccia = Cad.TipoPuntaFreccia.PallinoVuoto
     End Sub
     ''' <summary>
     ''' This follows the ShouldSerialize naming convention: the designer persists
