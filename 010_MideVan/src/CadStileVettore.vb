@@ -499,11 +499,11 @@ Imports Microsoft.VisualBasic.CompilerServices
     End Property
     ''' <summary>
     ''' The property grid and the designer serializer find Reset and ShouldSerialize methods
-    ''' by name and use them in place of a DefaultValue attribute. Reset writes the field
-    ''' directly, so unlike the setter it does not call SegnalaStileCambiato.
+    ''' by name and use them in place of a DefaultValue attribute. Reset goes through the
+    ''' setter, so it calls SegnalaStileCambiato when the value changes.
     ''' </summary>
     Friend Sub ResetStileDisposizioneTesto()
-        m_tdt = Cad.TipoDisposizioneTesto.Lettura
+        StileDisposizioneTesto = Cad.TipoDisposizioneTesto.Lettura
     End Sub
     Friend Function ShouldSerializeStileDisposizioneTesto() As Boolean
         ' Must compare against Lettura, the value the constructor assigns; otherwise a new
@@ -642,11 +642,10 @@ Imports Microsoft.VisualBasic.CompilerServices
         End Set
     End Property
     ''' <summary>
-    ''' Like ResetStileDisposizioneTesto, this sets the field without calling
-    ''' SegnalaStileCambiato.
+    ''' Like ResetStileDisposizioneTesto, this goes through the setter.
     ''' </summary>
     Friend Sub ResetStilePuntaFreccia()
-        m_tpf = Cad.TipoPuntaFreccia.FrecciaPiena
+        StilePuntaFreccia = Cad.TipoPuntaFreccia.FrecciaPiena
     End Sub
     ''' <summary>
     ''' Must compare against FrecciaPiena, the value the constructor and
