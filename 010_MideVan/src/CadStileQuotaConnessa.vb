@@ -529,8 +529,7 @@ Public NotInheritable Class CadStileQuotaConnessa
     ''' Metodo utilizzato in fase di deserializzazione del designer.
     ''' </summary>
     Friend Sub ResetStileTacche()
-        ' Writes the field directly, without calling SegnalaStileCambiato.
-        m_tta = Cad.TipoTacca.Verticale
+        StileTacche = Cad.TipoTacca.Verticale
     End Sub
     ''' <summary>
     ''' Metodo utilizzato in fase di serializzazione del designer, che serve ad indicare se è
