@@ -11,7 +11,7 @@ Module Compilare_cond
         If mdir <> "" Then
             grotta = InStr(comdiroot, LCase("|diroot="))
             If grotta > 0 Then
-                grotinib = InStr(grotta + 1, comdiroot, LCase("|diroot="))
+                grotinib = InStr(grotta + 1, comdiroot, "|")
                 If grotinib > grotta Then
                     comdiroot = Left(comdiroot, grotta - 1) & "|diroot=" & Trim(mdir) & "|" & Right(comdiroot, Len(comdiroot) - grotinib)
                 Else
