@@ -31,7 +31,7 @@ Module Compilare_cond
             ' InStr is 1-based and returns 0 when the text is absent, so ap1 > 0 means an entry
             ' exists.
             If ap1 > 0 Then
-                pp1 = InStr(ap1 + 1, comdiroot, LCase("|diroot="))
+                pp1 = InStr(ap1 + 1, comdiroot, "|")
                 If pp1 > ap1 Then
                     comdiroot = Left(comdiroot, ap1 - 1) & "|diroot=" & Trim(cmdLine) & "|" & Right(comdiroot, Len(comdiroot) - pp1)
                 Else
