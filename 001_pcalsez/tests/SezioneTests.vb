@@ -24,6 +24,27 @@ Public Class SezioneTests
     End Sub
 
     <Fact>
+    Public Sub ReazioniPoligonoConIlMassimoDeiVertici()
+        ' Poligono regolare di 50 vertici (il massimo di New PfdEc2()), raggio 20, un vertice in
+        ' alto e uno in basso. Il piano di deformazione lascia fuori dalla fascia del tratto
+        ' parabolico (-ec2 .. 0) solo i due vertici estremi: la sottozona ha 48 vertici piu' 4
+        ' intersezioni, piu' la copia di chiusura.
+        Dim pfd As New PfdEc2()
+        Dim ritorno As Integer = 1
+        For k As Integer = 0 To 49
+            Dim a As Double = Math.PI / 2 - k * 2 * Math.PI / 50
+            calcoliFacilitatiCA.CA2_InserisciVertice(pfd, 20 * Math.Cos(a), 20 * Math.Sin(a), 0, ritorno)
+        Next
+        calcoliFacilitatiCA.CA2_inserDatiFissiSezione(pfd)
+        calcoliFacilitatiCA.CA2_inserisciMaterialiSLU(pfd, New materiali08_dati(), ritorno)
+        ' eps = -0.001 - 0.0000502 y: -0.002004 in cima, -0.001996 al vertice seguente
+        pfd.defoeq_ec2(1) = -0.0000502 : pfd.defoeq_ec2(3) = -0.001
+        pfd.Ec2_calcoloreazioni(ritorno, 1, 0)
+        Assert.Equal(1, ritorno)
+        Assert.Equal(25 * 400 * Math.Sin(2 * Math.PI / 50), pfd.arcls_ec2, 6)
+    End Sub
+
+    <Fact>
     Public Sub LegamiCalcestruzzoEAcciaio()
         Dim mat As New materiali08_dati()
         ' C25/30: parabola fino a ec2 = 0.002, poi -fcd; nulla in trazione
