@@ -3,6 +3,7 @@ Imports System.Windows.Forms
 Imports p_leggi3D
 Imports Xunit
 
+<Collection("Messaggi")>
 Public Class LegStrTests
 
     ''' <summary>Cartella di lavoro temporanea con il file struttur.str scritto dalle righe date.</summary>
@@ -46,6 +47,18 @@ Public Class LegStrTests
         Assert.Equal("Solaio piano primo", str3d.m3d_dessol(0))
         Assert.Equal(50, str3d.m3d_sbn_VitaNominale_Domanda)
         Assert.Equal("Toscana", str3d.m3d_s8_Regione)
+    End Sub
+
+    <Fact>
+    Public Sub LeggeOrientamentiConDecimali()
+        Dim dirlav As String = CartellaConStruttura(Struttura)
+        File.WriteAllLines(dirlav & "\orientam", {"2", (22.5).ToString(), "90"})
+        Dim ori As New LegOri()
+        Dim ritorno As Integer
+        ori.legori(dirlav, ritorno)
+        Assert.Equal(1, ritorno)
+        Assert.Equal(2, ori.numero_ori)
+        Assert.Equal(22.5, ori.angolo_ori(0))
     End Sub
 
     <Fact>

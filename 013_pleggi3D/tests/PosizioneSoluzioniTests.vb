@@ -6,6 +6,7 @@ Imports Xunit
 ''' I risultati del caso 1 del lavoro del programma 3D (astec1: asta 1, progressive 0, 150, 300, due
 ''' sestetti; defoc1: nodi 1 e 2, due sestetti): un record trovato e uno mancante.
 ''' </summary>
+<Collection("Messaggi")>
 Public Class PosizioneSoluzioniTests
 
     Private Shared Function LavoroEsempio() As String
@@ -41,6 +42,40 @@ Public Class PosizioneSoluzioniTests
         ' il nodo 3 non c'e'
         spo.punPosSol_(3, 0, ritorno)
         Assert.Equal(0, ritorno)
+    End Sub
+
+    <Fact>
+    Public Sub RecordValidiNonMultipliDelGruppo()
+        ' Due gruppi di due sestetti, l'ultimo record scartato (nome 0): tre record validi. Le
+        ' reazioni (reavc1) e gli spostamenti (defoc1) hanno lo stesso tracciato.
+        Dim dirlav As String = Path.Combine(Path.GetTempPath(), "pleggi3D_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dirlav)
+        Using ms As New MemoryStream, bw As New BinaryWriter(ms)
+            bw.Write(2) : bw.Write(0) : bw.Write(2) : bw.Write(0)
+            bw.Write(New String(" "c, 20).ToCharArray) : bw.Write(New Byte(19) {})
+            For Each nome As Integer In {1, 1, 2, 0}
+                bw.Write(nome) : bw.Write(0)
+                For q As Integer = 1 To 6 : bw.Write(nome * 10.0 + q) : Next
+            Next
+            File.WriteAllBytes(dirlav & "\reavc1", ms.ToArray)
+            File.WriteAllBytes(dirlav & "\defoc1", ms.ToArray)
+        End Using
+        ' un eventuale messaggio d'errore si chiude da se'
+        Dim chiudi As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler chiudi.Tick, Sub() Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList.ForEach(Sub(f) f.Close())
+        chiudi.Start()
+        Dim ritRea As Integer = 1, ritorno As Integer = 1
+        Dim rea As New LegRea
+        rea.e(dirlav, 1, 1, ritRea)
+        Dim spo As New LegSpo
+        spo.LegSpo(dirlav, 1, 1, ritorno)
+        chiudi.Stop()
+        Assert.Equal(1, ritRea)
+        Assert.Equal(3, rea.nroele)
+        Assert.Equal(26.0, rea.momz(2))
+        Assert.Equal(1, ritorno)
+        Assert.Equal(2, spo.punPosSol_(2, 0, ritorno))
+        Assert.Equal(21.0, spo.spox(2))
     End Sub
 
 End Class
