@@ -74,6 +74,19 @@ Public Class CadTests
       Assert.False(st.Equals(c))
    End Sub
 
+   '  Lo stile ripristinato dall'editor delle proprieta' segnala il cambiamento
+   <Fact>
+   Public Sub StileRipristinatoDallEditorSegnalaIlCambiamento()
+      Dim ins As New CadInsStili()
+      Dim st As CadStile = ins.Aggiungi(New CadStileScalaGraduata())
+      CType(st, CadStileScalaGraduata).StileTacche = Cad.TipoTacca.Obliqua
+      Dim cambi As Integer = 0
+      AddHandler ins.StileCambiato, Sub(s, e) cambi += 1
+      System.ComponentModel.TypeDescriptor.GetProperties(st)("StileTacche").ResetValue(st)
+      Assert.Equal(Cad.TipoTacca.Verticale, CType(st, CadStileScalaGraduata).StileTacche)
+      Assert.Equal(1, cambi)
+   End Sub
+
    '  Il comando che sposta i nodi, avviato dalla coda su un CtrMiniCad, cambia il disegno
    <Fact>
    Public Sub SpostaNodiSuCtrMiniCadCambiaIlDisegno()

@@ -75,6 +75,18 @@ Public Class CtrTests
   End Sub
 
   <Fact>
+  Public Sub PannelloTendina_ImmagineRipristinataDallEditor()
+    Using pan As New CtrPanTendina, img As New Bitmap(4, 4)
+      Dim pd As System.ComponentModel.PropertyDescriptor = System.ComponentModel.TypeDescriptor.GetProperties(pan)("PanImmagine")
+      Assert.False(pd.ShouldSerializeValue(pan))
+      pan.PanImmagine = img
+      Assert.True(pd.ShouldSerializeValue(pan))
+      pd.ResetValue(pan)
+      Assert.Null(pan.PanImmagine)
+    End Using
+  End Sub
+
+  <Fact>
   Public Sub Griglia_ModificaCella_EventiConIndici()
     Using frm As New Form, gri As New CtrGriStringhe
       gri.Dock = DockStyle.Fill
