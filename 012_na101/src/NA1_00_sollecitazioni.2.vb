@@ -88,7 +88,7 @@ Partial Public Class NA1_00_sollecitazioni
         Else
             tb_sol_deltaX_ass_valore_c.ReadOnly = True
         End If
-        tb_sol_deltaX_ass_valore_c.Text = NA1_02_Module1.NA1_50_sol_deltaX_valore_()
+        tb_sol_deltaX_ass_valore_c.Text = NA1_02_Module1.NA1_50_sol_deltaX_valore_().ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Sub
     ''' <summary>
     ''' Returns 1 if force set punsol holds the minimum (row 0) or maximum (row 1) of any component,
