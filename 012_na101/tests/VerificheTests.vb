@@ -61,6 +61,19 @@ Public Class VerificheTests
     End Sub
 
     <Fact>
+    Public Sub BulloniM30()
+        Dim ritorno As Integer
+        NodoTests.AvviaDopoChiave()
+
+        NA1_02_Module1.NA1_32_bul_dati.tipo = 10
+        NodoTests.Sollecitazione({-500, 200, 100, 0, 0, 0})
+        NA1_02_Module1.NA1_50_ver_principale(1, ritorno)
+        Assert.Equal(1, ritorno)
+        ' resistant area of M30: 5.61 cm²
+        Assert.Equal(0.6 * 8000 * 5.61 / 1.25, NA1_02_Module1.NA1_34_ver_bul_FvRd, 6)
+    End Sub
+
+    <Fact>
     Public Sub PiastraConDueNervature()
         Dim ritorno As Integer
         NodoTests.AvviaDopoChiave()
