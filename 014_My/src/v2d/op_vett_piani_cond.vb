@@ -53,7 +53,7 @@ Module op_vett_piani_cond
             'caso vettore interno normale
             vettore_interno_da_angoli_ = 1
         ElseIf a2 < a1 Then
-            If (ai < a2 And ai > -NULLOLOC_angolo) Or (ai > a1 - NULLOLOC_angolo And ai < Math.PI * 2 + NULLOLOC_angolo) Then
+            If (ai < a2 + NULLOLOC_angolo And ai > -NULLOLOC_angolo) Or (ai > a1 - NULLOLOC_angolo And ai < Math.PI * 2 + NULLOLOC_angolo) Then
                 vettore_interno_da_angoli_ = 1
             End If
         End If
@@ -327,7 +327,7 @@ Module op_vett_piani_cond
             End If
         Else
             xc = -b / (2 * a)
-            yc = -c / (2 * a)
+            yc = c / (2 * a)
         End If
     End Sub
     ''' <summary>
@@ -471,6 +471,7 @@ Module op_vett_piani_cond
             vettore_da_segmento(xc, yc, xint(kk), yint(kk), M)
             Dim ang As Double
             ang = angolo_vettore_(M)
+            If ang < angPar - NULLOLOC_angolo Then ang = ang + 2 * Math.PI
             If ang < angPar + angApe + NULLOLOC_angolo And ang > angPar - NULLOLOC_angolo Then
                 nroInt = nroInt + 1
                 ' Only a lone valid second point is moved. If both points are valid they already
@@ -611,7 +612,8 @@ Module op_vett_piani_cond
             nroInt = 0
         ElseIf Abs(d - (rc1 + rc2)) < NULLOLOC_geometria Then
             'sono tg  esterni
-            punto_medio_segmento(xc1, yc1, xc2, yc2, xint(0), yint(0))
+            vettore_da_segmento_e_fissa_lunghezza(xc1, yc1, xc2, yc2, vv1, rc1)
+            puntopiuvettore(xc1, yc1, xint(0), yint(0), vv1)
             nroInt = 1
             xint(1) = xint(0) : yint(1) = yint(0)
         Else
@@ -666,7 +668,7 @@ Module op_vett_piani_cond
         Dim ang As Integer
         ang = 1
         arco_per_due_punti_e_raggio(x1, y1, x2, y2, raggio, xc, yc, b, a, ang)
-        limitiArco(xc, yc, raggio, b, a, xmin, xmax, ymin, ymax, aggiornaValori)
+        limitiArco(xc, yc, Abs(raggio), b, a, xmin, xmax, ymin, ymax, aggiornaValori)
     End Sub
     ''' <summary>
     ''' The box holds both end points plus each axis extreme that the counterclockwise sweep
@@ -715,11 +717,11 @@ Module op_vett_piani_cond
         'verifico se intercetta gli assi principali
         'e completo eventualmente i limiti
         'asse y in alto
-        If angIni < Math.PI / 2 And angFin > Math.PI / 2 Then ymax = Max(ymax, yc + raggio)
+        If (angIni < Math.PI / 2 And angFin > Math.PI / 2) Or (angFin < angIni And (angIni < Math.PI / 2 Or angFin > Math.PI / 2)) Then ymax = Max(ymax, yc + raggio)
         'asse x sx
-        If angIni < Math.PI And angFin > Math.PI Then xmin = Min(xmin, xc - raggio)
+        If (angIni < Math.PI And angFin > Math.PI) Or (angFin < angIni And (angIni < Math.PI Or angFin > Math.PI)) Then xmin = Min(xmin, xc - raggio)
         'asse y in basso
-        If angIni < 3 / 2 * Math.PI And angFin > 3 / 2 * Math.PI Then ymin = Min(ymin, yc - raggio)
+        If (angIni < 3 / 2 * Math.PI And angFin > 3 / 2 * Math.PI) Or (angFin < angIni And (angIni < 3 / 2 * Math.PI Or angFin > 3 / 2 * Math.PI)) Then ymin = Min(ymin, yc - raggio)
         'asse x dx
         If angIni < 2 * Math.PI And angFin > 0 And angFin < angIni Then xmax = Max(xmax, xc + raggio)
     End Sub
@@ -846,6 +848,7 @@ Module op_vett_piani_cond
         Dim delta As Double
         rette_quasi_parallele_ = False
         delta = Abs(normalizza_angolo_retta_(ang1) - normalizza_angolo_retta_(ang2))
+        If delta > Math.PI / 2 Then delta = Math.PI - delta
         If delta <= angToll Then
             Return True
         End If
