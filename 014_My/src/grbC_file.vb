@@ -151,7 +151,7 @@ Friend Class grbC_file
         Dim pcf As Integer
         Dim pfer As Integer
         pfer = num_fer - 1
-        ritorno = VarBan.VarieBanali.incrIndice_(num_tratt_fer(pfer), DP1008, "Vertici ferro.", 1, 0)
+        ritorno = VarBan.VarieBanali.incrIndice_(num_tratt_fer(pfer), DP1008 - p_inCoFin_fer(pfer), "Vertici ferro.", 1, 0)
         If ritorno = 0 Then Exit Sub
         ' Uses the segment count after it was increased, so the new segment goes in the last slot
         ' of this bar's range.
