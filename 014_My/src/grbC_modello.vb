@@ -107,7 +107,7 @@ Friend Class grbC_modello
 
         If IndiceLoc = -1 Then
             '   Stile nuovo
-            IndiceLoc = gr3_aggiungiStileTesto_(nome, ritorno, , altez, slant, colTes, "Courier New")
+            IndiceLoc = gr3_aggiungiStileTesto_(nome, ritorno, base, altez, slant, colTes, font)
             ' Nothing converts to 0, which is also a valid index. Callers must test ritorno, not
             ' the returned value.
             If ritorno = 0 Then Return Nothing
@@ -195,6 +195,10 @@ Friend Class grbC_modello
 
         If IndiceLoc = -1 Then
             '   Stile nuovo
+            If altez = 9999 Then altez = 2.5
+            If decima = -1 Then decima = 1
+            If colTes = -1 Then colTes = 1
+            If colLin = -1 Then colLin = 2
             IndiceLoc = gr3_aggiungiStileQuota_(nome, ritorno, stile, base, altez, slant, font, decima _
                      , disTes, fatSca, altBar, L1m, L2m, colTes, colLin, colMar)
             If ritorno = 0 Then Return Nothing
@@ -416,7 +420,7 @@ Friend Class grbC_modello
         ' unchanged until ReadLine returns Nothing. The gr2_sta_* arrays are never written back.
         While Not stringa1 Is Nothing
             stringa1 = fai.ReadLine
-            fat.WriteLine(stringa1)
+            If stringa1 IsNot Nothing Then fat.WriteLine(stringa1)
         End While
 
         fat.Close()
