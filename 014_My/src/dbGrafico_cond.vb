@@ -780,7 +780,7 @@ Friend Class dbGrafico_cond
         End If
         'ora in altnum è riportata l'altezza del carattere espressa in mm-foglio elettronico
         'se etic > 0 segue in altezza l'etichetta prima determinata
-        If dqf.etcslt(punslt) > 0 Then
+        If gruppo <> 1 AndAlso dqf.etcslt(punslt) > 0 Then
             ' Label styles give height in screen mm, so it ignores zoom; other styles give sheet
             ' mm scaled by scaPlo.
             altnum = mmForm_cmReali_(altnum)
@@ -856,8 +856,8 @@ Friend Class dbGrafico_cond
         Dim XP As Double
         Dim yp As Double
         ' The start moves by DxCcat percent of a character width along the text.
-        XP = xCoor(p1tes(puntes)) + altX * dqf.DxCcat(dqf.pctslt(ipuntatoreafont)) / 100
-        yp = yCoor(p1tes(puntes)) + altY * dqf.DxCcat(dqf.pctslt(ipuntatoreafont)) / 100
+        XP = xCoor(p1tes(puntes)) + altX * dqf.DxCcat(te1_punCarTipo_(puntes)) / 100
+        yp = yCoor(p1tes(puntes)) + altY * dqf.DxCcat(te1_punCarTipo_(puntes)) / 100
         ' Labels move back by a fraction of the whole text width and of the height, as given by
         ' spostamentoTestoEtichetta.
         If te1_etichetta_(puntes) > 0 Then
@@ -1209,7 +1209,10 @@ Friend Class dbGrafico_cond
             lunMedia = frm.formatta.formatta2_(oglung, "(DV_01)(ZR_0)", 1)
             ' The label is skipped when (characters + 1) widths do not fit along the length,
             ' counting at least 3 characters. Example: four characters with basecar 2 need 10.
-            If basecar * (Math.Max(lunMedia.Length, 3) + 1) > oglung Then Exit Sub
+            If basecar * (Math.Max(lunMedia.Length, 3) + 1) > oglung Then
+                nomogg2.Dispose()
+                Exit Sub
+            End If
             ' The text is centred between base and cursor, then moved sideways by half a character
             ' height.
             v2d.op_vett_piani_cond.vettore_da_segmento_e_fissa_lunghezza(xhold, yhold, xfin, yfin, vdholdt, (oglung - basecar * lunMedia.Length) / 2)
@@ -1221,6 +1224,7 @@ Friend Class dbGrafico_cond
             DisTesto(nomogg2, lunMedia, spotesX, spotesY, rotazione, _
                   dqf.altslt(ipuntatoreafont), dqf.colslt(ipuntatoreafont), False, dqf.pctslt(ipuntatoreafont), dqf.etcslt(ipuntatoreafont))
         End If
+        nomogg2.Dispose()
     End Sub
     'estremo antico
     Public Sub rb2_aggancioPunto(ByRef xr As Double, ByRef yr As Double, Optional ByVal tipiOggetto As String = "|tutti|", Optional ByVal descrOggetto As String = "|tutti|", _
@@ -1435,10 +1439,10 @@ fine:
 
         Dim xseg(4) As Double
         Dim Yseg(4) As Double
-        xmin = xCoor(p1lin(0))
-        xmax = xCoor(p1lin(0))
-        ymin = yCoor(p1lin(0))
-        ymax = yCoor(p1lin(0))
+        xmin = Double.MaxValue
+        xmax = -Double.MaxValue
+        ymin = Double.MaxValue
+        ymax = -Double.MaxValue
 
         For y1 = 0 To nrolin - 1
             xmin = Math.Min(xmin, xCoor(p1lin(y1))) : xmax = Math.Max(xmax, xCoor(p1lin(y1)))
@@ -1462,6 +1466,9 @@ fine:
                 Next itesto
             End If
         Next y1
+        If xmin > xmax Then
+            xmin = 0 : xmax = 0 : ymin = 0 : ymax = 0
+        End If
     End Sub
 
     Public Sub spostaFinestra()
@@ -1590,10 +1597,12 @@ fine:
 
         'deve impostare la grafica di disegno su Immagine di fondo
 
+        Dim immPrec As Image = ImmFondo
         nc.Image = New Bitmap(nc.Width, nc.Height)
         ' Each call replaces the image with a new bitmap of the box size; ImmFondo keeps this
         ' drawing without rubber-band lines.
         ImmFondo = nc.Image
+        If immPrec IsNot Nothing Then immPrec.Dispose()
         'disegna con la grafica di default la stampa dello sfondo
         gr = System.Drawing.Graphics.FromImage(ImmFondo)
         gr.Clear(nc.BackColor)
@@ -1620,11 +1629,15 @@ fine:
             Call plottotesto(gr, nloc, stestes, 0)
             ' A failing text ends the whole plot; later texts and the upper polylines are not
             ' drawn.
-            If stestes = 0 Then Exit Sub
+            If stestes = 0 Then
+                gr.Dispose()
+                Exit Sub
+            End If
         Next nloc
         For nloc = 0 To pl1_nro - 1
             If pl1_sopra(nloc) Then plottoPolilinea(gr, nloc)
         Next nloc
+        gr.Dispose()
 
     End Sub
     Public Sub plottotesto(ByVal gr As System.Drawing.Graphics, ByVal puntes As Integer, Optional ByRef ritorno As Integer = 1, Optional ByVal pertest As Integer = 0)
@@ -1634,7 +1647,7 @@ fine:
         ritorno = 1
         'controllo di correttezza del puntatore al font
         If (daquale = 0 And psltes(puntes) > dqf.nroslt - 1) _
-        Or (daquale = 1 And pslquo(daquale) > dqf.nroslq - 1) Then
+        Or (daquale = 1 And pslquo(grptes(puntes)) > dqf.nroslq - 1) Then
             MsgBox("Puntatore a font inesistente!", MsgBoxStyle.Exclamation, TITOLOLOC) : ritorno = 0 : Exit Sub
         End If
         ' testoopaco=N in the description paints a box of colour N under the text, enlarged by the
@@ -1771,6 +1784,8 @@ fine:
             ritorno = 0
         End Try
         gr.ResetTransform()
+        gratxt.Dispose()
+        colFon2.Dispose()
     End Sub
     ''' <summary>
     ''' Codes 10 to 18 give the fractions of width and height by which the start moves back. Other
@@ -1836,6 +1851,7 @@ fine:
         x_2 = xForm_(xr2)
         y_2 = yForm_(yr2)
         gr.DrawLine(linea, x_1, y_1, x_2, y_2)
+        linea.Dispose()
     End Sub
     ''' <summary>
     ''' With dbg_colsfondo 1, white becomes black and ColInteroDaDolmen_ 4, 2 and 8 become green,
@@ -1898,6 +1914,7 @@ fine:
         xdimens = raggio * 2
 
         If xdimens > 0 Then gr.DrawArc(tondo, xInizio, YInizio, xdimens, xdimens, verso, angoLarghezza)
+        tondo.Dispose()
 
     End Sub
     '-------------------------------------------------------------------
@@ -2050,6 +2067,9 @@ fine:
             rb1_xtrap = x2 : rb1_ytrap = y2
             noggdis.DrawEllipse(pentrap, x2 - rb1_rtrap, y2 - rb1_rtrap, rb1_rtrap * 2, rb1_rtrap * 2)
         End If
+        pentrap.Dispose()
+        penbase.Dispose()
+        noggdis.Dispose()
 
     End Sub
 
