@@ -734,7 +734,7 @@ Partial Friend Class DBGeoMassi
     Friend Sub se3_l2d_copia(punori As Integer, pundest As Integer)
         Dim i As Integer
 
-        For i = 0 To se2_l2d_nve(punori)
+        For i = 0 To se2_l2d_nve(punori) - 1
             se2_l2d_xver(pundest, i) = se2_l2d_xver(punori, i)
             se2_l2d_yver(pundest, i) = se2_l2d_yver(punori, i)
         Next i
