@@ -252,9 +252,12 @@ Partial Friend Class DBGeoMassi
                 iris = Me.db3_dividi_lato(l_tri(kt), iris, x0, y0, z0, k0, k1, k2)
                 If iris = 0 Then
                     ' k0 comes back from the split. It is dropped from the work list so it is not
-                    ' processed again, and nt shrinks to match.
-                    If l_tri.Remove(k0) Then
+                    ' processed again, and nt shrinks to match; kt steps back when it lay before.
+                    Dim pk0 As Integer = l_tri.IndexOf(k0)
+                    If pk0 >= 0 Then
+                        l_tri.RemoveAt(pk0)
                         nt = nt - 1
+                        If pk0 <= kt Then kt -= 1
                     End If
                 Else
                     rp3_infittisci_tri_fossato_ = iris
