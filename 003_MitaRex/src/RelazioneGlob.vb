@@ -2109,6 +2109,11 @@ Friend Module RelazioneGlob
                     img.DidInserisci("Percorso della traiettoria più lunga")
                 End If
                 par = New RelEParagrafo(rel)
+            Else
+                Try
+                    IO.File.Delete(ift)
+                Catch
+                End Try
             End If
 
         End If
