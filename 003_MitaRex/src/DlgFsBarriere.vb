@@ -318,6 +318,10 @@ Public Class DlgFsBarriere
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
+    Private Sub DlgFsBarriere_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any close other than OK, including the title-bar button, leaves g_db as it was on opening.
+        If Me.DialogResult <> Windows.Forms.DialogResult.OK Then BackupRipristina()
+    End Sub
 
 
 End Class
