@@ -732,4 +732,9 @@ Partial Public Class DlgImportaShp
         Me.Close()
     End Sub
 
+    Private Sub DlgImportaShp_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any close other than OK, including the title-bar button, leaves g_db as it was on opening.
+        If DialogResult <> Windows.Forms.DialogResult.OK Then BackupRipristina()
+    End Sub
+
 End Class
