@@ -511,12 +511,13 @@ Friend Module ImportaEsporta
 
         ' When a direction is given, the horizontal velocity becomes its signed component
         ' along that unit vector; otherwise it is the horizontal magnitude. Example: velocity
-        ' (3, 4) gives 3 with direction (1, 0, 0) and 5 without one. The standard deviation
-        ' vector is treated the same way.
+        ' (3, 4) gives 3 with direction (1, 0, 0) and 5 without one. With a direction, the
+        ' standard deviation components are combined as independent dispersions along it, so
+        ' the value is never negative.
         v = New G3dVettore(db.zd2_di_velx(izd), db.zd2_di_vely(izd), 0.0)
         dz2.VelH = If(vpp.HasValue, v * vpp.Value, v.Modulo)
         v = New G3dVettore(db.zd2_di_velx_sdev(izd), db.zd2_di_vely_sdev(izd), 0.0)
-        dz2.VelHSdev = If(vpp.HasValue, v * vpp.Value, v.Modulo)
+        dz2.VelHSdev = If(vpp.HasValue, Math.Sqrt((v.u * vpp.Value.u) ^ 2 + (v.v * vpp.Value.v) ^ 2), v.Modulo)
         dz2.VelV = db.zd2_di_velz(izd)
         dz2.VelVSdev = db.zd2_di_velz_sdev(izd)
 
