@@ -261,6 +261,39 @@ Public Class LavoroTests
   End Sub
 
   ''' <summary>
+  ''' Sezione 2D tracciata da monte a valle (y decrescente), massi con deviazione standard della
+  ''' velocita' lungo y di 50 cm/s: il distacco 2D ha deviazione orizzontale 50 cm/s.
+  ''' </summary>
+  <Fact>
+  Public Sub Sezione2d_DallAlto_DeviazioneDellaVelocita()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    db.zd2_di_velx_sdev(0) = 0 : db.zd2_di_vely_sdev(0) = 50
+    db.se2_p2d_x0 = 5500 : db.se2_p2d_y0 = 19000 : db.se2_p2d_x1 = 5500 : db.se2_p2d_y1 = 0
+    Dim sez As GeoMassi.EstGeoMassiDatiSezione2D = ImportaEsporta.EsportaSezione2d(db, True)
+    Assert.Equal(50.0, sez.Disgaggi(0).VelHSdev, 6)
+  End Sub
+
+  ''' <summary>
+  ''' Massi usciti dal versante (traiettorie disattivate) nella vista 3D colorata per energia: ogni
+  ''' tratto della traiettoria parte dal suo punto, non dall'origine.
+  ''' </summary>
+  <Fact>
+  Public Sub Vista3d_TraiettoriaDisattivata_TrattiSulPercorso()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    CalcoliGlob.calcola_traiettorie(db, Module1.g_ri, Nothing)
+    Dim tr As GeoCadutaMassi3D.DatiTraiettoria = Module1.g_ri.cm2_da.DatiTraiettorie.Traiettoria(0)
+    Assert.True(tr.Disattiva)
+    Dim p As G3dPunto
+    Disegni.d3D_colore_traiettoria_(db, Module1.g_ri, 0, 1, 0.0, Module1Glob.ColoreTraiettorie.Energia, p)
+    Assert.Equal(tr.Evento(1).Punto.y, p.y, 3)
+    Assert.Equal(tr.Evento(1).Punto.z, p.z, 3)
+  End Sub
+
+  ''' <summary>
   ''' Masso di 40 cm col peso di volume predefinito (85.43 kg), fermo a 500 cm sopra un piano: all'urto
   ''' m g h = 4188.8 J, 4.19 kJ nello shapefile delle traiettorie, 9.90 m/s in quello dei triangoli; la
   ''' verifica d'impatto ha diametro e velocita' in m e m/s.
