@@ -318,9 +318,9 @@ Partial Public Class MacroStr
 
         c_Cicl.NumValore = Math.Atan(c_Cperc.NumValore / 100) * 180 / Math.PI
         ' The rib inclination in degrees is taken from the precast geometry: the horizontal offset
-        ' A3 − A2 over the height h1. For example, A3 − A2 = 0.1 and h1 = 2 give atan(0.05) ≈
-        ' 2.86°.
-        c_Cicl.NumValore = Math.Atan((c_5_A3.NumValore - c_5_A2.NumValore) / c_5_h1.NumValore) * 180 / Math.PI
+        ' A3 − A2, less the panel term h1 tan(panel), over the height h1. For example, with the
+        ' panel at 0°, A3 − A2 = 0.1 and h1 = 2 give atan(0.05) ≈ 2.86°.
+        c_Cicl.NumValore = Math.Atan((c_5_A3.NumValore - c_5_A2.NumValore - c_5_h1.NumValore * Math.Tan(c_icl.NumValore * Math.PI / 180)) / c_5_h1.NumValore) * 180 / Math.PI
         ' The same angle is shown as a percent slope, rounded to one decimal: tan(2.86°) × 100 ≈
         ' 5.0.
         c_Cperc.NumValore = Math.Round(Math.Tan(c_Cicl.NumValore * Math.PI / 180) * 100, 1)
