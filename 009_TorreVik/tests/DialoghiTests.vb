@@ -204,4 +204,64 @@ Public Class DialoghiTests
         Assert.Equal(100.0 * RIS_VolTotaleMuro, RIS_C_t_cls, 6)
     End Sub
 
+    ''' <summary>
+    ''' Il bottone Esci di Info Muro largo (staffe) sta sotto il pannello dell'acciaio trasversale
+    ''' (fondo a 233) e dentro la finestra.
+    ''' </summary>
+    <Fact>
+    Public Sub InfoMuro_Largo_EsciSottoIlPannello()
+        Avvio()
+        fe_stf_si = True
+        Using f As New InfoMuro
+            f.Show()
+            Assert.True(f.bt_esci.Top >= f.Panel11.Bottom)
+            Assert.True(f.bt_esci.Bottom <= f.ClientSize.Height)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Le caselle rifiutano i valori che il loro controllo esclude: 0.4 barre di fissaggio (sarebbero
+    ''' 0) e csi4 negativo dei pali.
+    ''' </summary>
+    <Fact>
+    Public Sub Caselle_RifiutanoBarreNulleECsi4Negativo()
+        Avvio()
+        Using f As New Armatura_di_Fissaggio
+            f.Show()
+            f.c_anccos_arm_a_nb0.Text = "4"
+            f.c_anccos_arm_a_nb0.Text = "0.4"
+            Assert.Equal(4, fe_armF_anccos_arm_a_nb0)
+        End Using
+        Dim csi4 As Double = NOR_NTC_csi4_pa
+        Using f As New CoefficientiPali
+            f.Show()
+            f.c_csi4.Text = "-1"
+        End Using
+        Assert.Equal(csi4, NOR_NTC_csi4_pa)
+    End Sub
+
+    ''' <summary>
+    ''' Prefabbricato col pannello a 5 gradi: la base inferiore data a mano da' l'inclinazione delle
+    ''' costole della formula della base (A3 = A2 + h1 tan(costole) + h1 tan(pannello)), e il dialogo
+    ''' confermato e riaperto tiene inclinazione e base.
+    ''' </summary>
+    <Fact>
+    Public Sub MacroMuro_BaseInferioreColPannelloInclinato_DaLeCostole()
+        Avvio()
+        Dim a3 As Double = Math.Round(27 + 500 * Math.Tan(10 * Math.PI / 180) + 500 * Math.Tan(5 * Math.PI / 180), 1)
+        Using f As New MacroStr
+            f.Show()
+            f.c_icl.NumValore = 5
+            f.c_5_A3.NumValore = a3
+            Assert.Equal(10.0, f.c_Cicl.NumValore, 1)
+            f.Button1.PerformClick()
+        End Using
+        Using f As New MacroStr
+            f.Show()
+            Assert.Equal(10.0, f.c_Cicl.NumValore, 1)
+            ' la pendenza in percentuale, arrotondata a un decimale, sposta la base di poco
+            Assert.Equal(a3, f.c_5_A3.NumValore, 0.5)
+        End Using
+    End Sub
+
 End Class

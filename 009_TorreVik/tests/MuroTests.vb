@@ -388,4 +388,67 @@ Public Class MuroTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Nel caso SLD la resistenza allo scorrimento e' divisa per il fattore R3 sismico, come nello
+    ''' SLV: dimezzato il fattore, raddoppia.
+    ''' </summary>
+    <Fact>
+    Public Sub ScorrimentoSLD_ColFattoreR3Sismico()
+        Avvio()
+        SismaAttivo()
+        ' i casi SLV e SLD con kv su e giu' ci sono dalla seconda analisi, come nelle successive
+        Analisi(True)
+        Analisi(True)
+        Dim sld As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLD)
+        Dim vlim As Double = RIS_Sc_VlimD(sld)
+        Assert.True(vlim > 0)
+        NOR_NTC_R3s_sco = NOR_NTC_R3s_sco / 2
+        Analisi(True)
+        Assert.Equal(2 * vlim, RIS_Sc_VlimD(sld), vlim * 0.000001)
+    End Sub
+
+    ''' <summary>
+    ''' Con la falda nel primo strato, uno strato intermedio tutto sotto falda entra col peso immerso
+    ''' nella sovraspinta di Wood: lo stesso terreno diviso in tre strati la da' uguale.
+    ''' </summary>
+    <Fact>
+    Public Sub SovraspintaDiWood_StratoIntermedioSottoFalda()
+        Avvio()
+        SismaAttivo()
+        ImpostaCasiDefault()
+        Dim slv As Integer = Array.IndexOf(CAS1_tipo, tipo_cas.SLV)
+        TRF1_fld_si = True
+        TRF1_fld_h_M = -50
+        Dim unico As Double = CalcolaSvpSism_Wood(slv)
+        Assert.True(unico > 0)
+        TRF1_str_num = 3
+        TRF1_str_h(1) = -100 : TRF1_str_h(2) = -200
+        TRF1_str_punter(1) = 0 : TRF1_str_punter(2) = 0
+        Assert.Equal(unico, CalcolaSvpSism_Wood(slv), unico * 0.000000001)
+    End Sub
+
+    ''' <summary>Area della sezione 21 di un solo contorno di vertici (z, y) e raggi r.</summary>
+    Private Shared Function AreaContorno(ByVal z As Double(), ByVal y As Double(), ByVal r As Double()) As Double
+        se2_ncon(21) = 1
+        se2_nver(21, 0) = z.Length
+        For i As Integer = 0 To z.Length - 1
+            se2_zver(21, 0, i) = z(i) : se2_yver(21, 0, i) = y(i) : se2_rver(21, 0, i) = r(i)
+        Next
+        se3_sezione_limiti(21, "noerrori=1")
+        Return se2_AclG(21)
+    End Function
+
+    ''' <summary>
+    ''' Un contorno dato nel verso opposto a quello del programma si rovescia con i suoi archi: il
+    ''' rettangolo 200 x 100 con un arco di raggio 150 sul lato lungo ha la stessa area nei due versi
+    ''' (l'arco toglie o aggiunge il segmento circolare di corda 200, non quello di corda 100).
+    ''' </summary>
+    <Fact>
+    Public Sub Sezione_ContornoRovesciato_TieneGliArchi()
+        Avvio()
+        Dim rovesciato As Double = AreaContorno({0, 200, 200, 0}, {0, 0, 100, 100}, {150, 0, 0, 0})
+        Assert.Equal(AreaContorno({0, 200, 200, 0}, {100, 100, 0, 0}, {0, 0, -150, 0}), rovesciato, 6)
+        Assert.True(Math.Abs(rovesciato - 20000) > 4000)
+    End Sub
+
 End Class
