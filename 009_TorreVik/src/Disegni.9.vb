@@ -494,10 +494,11 @@ Partial Module Disegni
         rt1.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
         rt1.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
 
-        ' The background frame starts half the graph spacing left of gx and is 150 wide. It
-        ' extends 10 units beyond the elevations of the first and last used stations.
+        ' The background frame starts half the graph spacing left of gx and is
+        ' opz_larg_grafici + opz_dist_grafici wide. It extends 10 units beyond the elevations of
+        ' the first and last used stations.
         pp0 = New G2dPunto(gx - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10.0)
-        pp1 = New G2dPunto(pp0.x + 150.0, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
+        pp1 = New G2dPunto(pp0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
         ppg = New G2dPoligono(5)
         ppg.Vertice(0) = pp0
         ppg.Vertice(1) = New G2dPunto(pp1.x, pp0.y)
