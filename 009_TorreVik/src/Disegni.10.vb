@@ -117,11 +117,11 @@ Partial Module Disegni
         ' area per simbolizzare il confronto
         Dim ps0 As MideVan.G2dPunto
         Dim ps1 As MideVan.G2dPunto
-        ' The frame is a fixed 150 units wide and starts half of opz_dist_grafici before ox. Its
-        ' height runs from RIS_quo_elv(0) + 10 to RIS_quo_elv(RIS_num_elv - 2) - 10, so
-        ' RIS_num_elv must be at least 2.
+        ' The frame is opz_larg_grafici + opz_dist_grafici wide and starts half of opz_dist_grafici
+        ' before ox. Its height runs from RIS_quo_elv(0) + 10 to RIS_quo_elv(RIS_num_elv - 2) - 10,
+        ' so RIS_num_elv must be at least 2.
         ps0 = New MideVan.G2dPunto(ox - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10.0)
-        ps1 = New MideVan.G2dPunto(ps0.x + 150.0, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
+        ps1 = New MideVan.G2dPunto(ps0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
         ' disegno area 
         pgArea = New MideVan.G2dPoligono(5)
         pgArea.Vertice(0) = ps0
@@ -274,7 +274,7 @@ Partial Module Disegni
         Dim ps0 As MideVan.G2dPunto
         Dim ps1 As MideVan.G2dPunto
         ps0 = New MideVan.G2dPunto(ox - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10.0)
-        ps1 = New MideVan.G2dPunto(ps0.x + 150.0, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
+        ps1 = New MideVan.G2dPunto(ps0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10.0)
         ' disegno area 
         pgArea = New MideVan.G2dPoligono(5)
         pgArea.Vertice(0) = ps0
