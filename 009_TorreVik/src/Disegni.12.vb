@@ -318,10 +318,11 @@ Partial Module Disegni
         stilPolSfo.Riempimento.Colore = MideVan.Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
 
 
-        ' The caption frame starts half of opz_dist_grafici left of the diagram and is a fixed 150
-        ' wide. It reaches 10 above the first section and 10 below the last one drawn.
+        ' The caption frame starts half of opz_dist_grafici left of the diagram and is
+        ' opz_larg_grafici + opz_dist_grafici wide. It reaches 10 above the first section and 10
+        ' below the last one drawn.
         p1o = New MideVan.G2dPunto(Xpos - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        p2o = New MideVan.G2dPunto(p1o.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        p2o = New MideVan.G2dPunto(p1o.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         polio = New MideVan.G2dPoligono(5)
         polio.Vertice(0) = p1o
         polio.Vertice(1) = New MideVan.G2dPunto(p2o.x, p1o.y)
