@@ -142,11 +142,11 @@ Partial Module Disegni
         srCas.Riempimento.Tipo = CadDatiTinta.TipoRetino.Normale
         srCas.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
 
-        ' The background box starts half the gap between diagrams left of xSx and is 150 units
-        ' wide. In y it runs from elevation 0 plus 10 to elevation RIS_num_elv - 2 minus 10,
-        ' covering every elevation the loop draws.
+        ' The background box starts half the gap between diagrams left of xSx and is
+        ' opz_larg_grafici + opz_dist_grafici wide. In y it runs from elevation 0 plus 10 to
+        ' elevation RIS_num_elv - 2 minus 10, covering every elevation the loop draws.
         Dim p0RDT As New G2dPunto(xSx - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        Dim p1RDT As New G2dPunto(p0RDT.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        Dim p1RDT As New G2dPunto(p0RDT.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         Dim poliRDT As New G2dPoligono(5)
         poliRDT.Vertice(0) = p0RDT
         poliRDT.Vertice(1) = New G2dPunto(p1RDT.x, p0RDT.y)
@@ -357,7 +357,7 @@ Partial Module Disegni
         srCas.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
 
         Dim p0RDT As New G2dPunto(xSx - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        Dim p1RDT As New G2dPunto(p0RDT.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        Dim p1RDT As New G2dPunto(p0RDT.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         Dim poliRDT As New G2dPoligono(5)
         poliRDT.Vertice(0) = p0RDT
         poliRDT.Vertice(1) = New G2dPunto(p1RDT.x, p0RDT.y)
