@@ -138,9 +138,9 @@ Partial Module Disegni
 
         Dim p1, p2 As MideVan.G2dPunto
         p1 = New MideVan.G2dPunto(xs - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        ' Needs RIS_num_elv >= 2, otherwise this index is negative. The frame's width is a fixed
-        ' 150, whatever opz_larg_grafici is.
-        p2 = New MideVan.G2dPunto(p1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        ' Needs RIS_num_elv >= 2, otherwise this index is negative. The frame is
+        ' opz_larg_grafici + opz_dist_grafici wide.
+        p2 = New MideVan.G2dPunto(p1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
 
         Dim poli As New MideVan.G2dPoligono(5)
         poli.Vertice(0) = p1
