@@ -173,7 +173,7 @@ Partial Module Disegni
 
         'disegno del rettangolo che contiene i diagrammi
         Dim p_1 As New G2dPunto(xmin - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        Dim p_2 As New G2dPunto(p_1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        Dim p_2 As New G2dPunto(p_1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         Dim pol_r As New G2dPoligono(5)
         pol_r(0) = p_1
         pol_r(1) = New G2dPunto(p_2.x, p_1.y)
@@ -423,7 +423,7 @@ Partial Module Disegni
 
         'disegno del rettangolo che contiene i diagrammi
         Dim p_1 As New G2dPunto(xmin - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-        Dim p_2 As New G2dPunto(p_1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        Dim p_2 As New G2dPunto(p_1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
         Dim pol_r As New G2dPoligono(5)
         pol_r(0) = p_1
         pol_r(1) = New G2dPunto(p_2.x, p_1.y)
