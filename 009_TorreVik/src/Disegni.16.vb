@@ -127,9 +127,9 @@ Partial Module Disegni
 
         P0 = New G2dPunto(Xip - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
         ' RIS_num_elv must be at least 2, because index RIS_num_elv - 2 is the last elevation
-        ' drawn. The box extends 10 beyond the first and last drawn elevations and is a fixed 150
-        ' wide.
-        P1 = New G2dPunto(P0.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+        ' drawn. The box extends 10 beyond the first and last drawn elevations and is
+        ' opz_larg_grafici + opz_dist_grafici wide.
+        P1 = New G2dPunto(P0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
 
         rettangolo = New G2dPoligono(5)
         rettangolo.Vertice(0) = P0
