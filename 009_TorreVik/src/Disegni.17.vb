@@ -135,9 +135,10 @@ Partial Module Disegni
         stileSfondo.Riempimento.Tipo = CadDatiTinta.TipoRetino.Pieno
         stileSfondo.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8F)
         ptA = New G2dPunto(xBase - Module1_mur.opz_dist_grafici * 0.5, Module1_mur.RIS_quo_elv(0) + 10.0)
-        ' The frame is 150 wide and extends 10 beyond the first and last drawn heights. The index
+        ' The frame is opz_larg_grafici + opz_dist_grafici wide and extends 10 beyond the first and
+        ' last drawn heights. The index
         ' RIS_num_elv - 2 requires RIS_num_elv to be at least 2.
-        ptB = New G2dPunto(ptA.x + 150.0, Module1_mur.RIS_quo_elv(Module1_mur.RIS_num_elv - 2) - 10.0)
+        ptB = New G2dPunto(ptA.x + Module1_mur.opz_larg_grafici + Module1_mur.opz_dist_grafici, Module1_mur.RIS_quo_elv(Module1_mur.RIS_num_elv - 2) - 10.0)
         polRiquadro = New G2dPoligono(5)
         polRiquadro.Vertice(0) = ptA
         polRiquadro.Vertice(1) = New G2dPunto(ptB.x, ptA.y)
