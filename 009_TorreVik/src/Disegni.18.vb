@@ -155,7 +155,7 @@ Partial Module Disegni
             ' The frame reaches 10 past the first and last drawn levels. It encloses them only if
             ' RIS_quo_elv falls as the index rises.
             P = New MideVan.G2dPunto(x - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-            Q = New MideVan.G2dPunto(P.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+            Q = New MideVan.G2dPunto(P.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
 
             ' Five vertices: the last repeats the first to close the rectangle.
             Dim S_bordi As New MideVan.G2dPoligono(5)
