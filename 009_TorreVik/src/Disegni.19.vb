@@ -134,7 +134,7 @@ Partial Module Disegni
       p1 = New G2dPunto(XIniz - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
       ' The frame only reaches elevation RIS_num_elv - 2, matching the last row the loop reads.
       ' Index RIS_num_elv - 1 is never drawn.
-      p2 = New G2dPunto(p1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+      p2 = New G2dPunto(p1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
 
       Dim p As New G2dPoligono(5)
       p.Vertice(0) = p1 : p.Vertice(1) = New G2dPunto(p2.x, p1.y) : p.Vertice(2) = p2 : p.Vertice(3) = New G2dPunto(p1.x, p2.y) : p.Vertice(4) = p.Vertice(0)
@@ -340,7 +340,7 @@ Partial Module Disegni
       stile_retino.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8F)
 
       p1 = New G2dPunto(XIniz - opz_dist_grafici * 0.5, RIS_quo_elv(0) + 10)
-      p2 = New G2dPunto(p1.x + 150, RIS_quo_elv(RIS_num_elv - 2) - 10)
+      p2 = New G2dPunto(p1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_elv(RIS_num_elv - 2) - 10)
 
       Dim p As New G2dPoligono(5)
       p.Vertice(0) = p1 : p.Vertice(1) = New G2dPunto(p2.x, p1.y) : p.Vertice(2) = p2 : p.Vertice(3) = New G2dPunto(p1.x, p2.y) : p.Vertice(4) = p.Vertice(0)
