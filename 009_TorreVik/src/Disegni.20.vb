@@ -109,9 +109,10 @@ Partial Module Disegni
     sr_rett.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
     sr_rett.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
     Dim p_VB As New G2dPunto(x0 - opz_dist_grafici * 0.5, RIS_quo_pal(ipal, 0) + 10)
-    ' The background is 150 wide and extends 10 beyond the first and last levels. Its edges assume
+    ' The background is opz_larg_grafici + opz_dist_grafici wide and extends 10 beyond the first
+    ' and last levels. Its edges assume
     ' levels decrease with the station index, like dz_pal below.
-    Dim p_AD As New G2dPunto(p_VB.x + 150, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
+    Dim p_AD As New G2dPunto(p_VB.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
 
     Dim pl_rett As New G2dPoligono(5)
     pl_rett.Vertice(0) = p_VB
@@ -290,7 +291,7 @@ Partial Module Disegni
     sr_rett.Riempimento.Tipo = CadDatiTinta.TipoRetino.Solido
     sr_rett.Riempimento.Colore = Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8)
     Dim p_VB As New G2dPunto(x0 - opz_dist_grafici * 0.5, RIS_quo_pal(ipal, 0) + 10)
-    Dim p_AD As New G2dPunto(p_VB.x + 150, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
+    Dim p_AD As New G2dPunto(p_VB.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
 
     Dim pl_rett As New G2dPoligono(5)
     pl_rett.Vertice(0) = p_VB
