@@ -173,9 +173,9 @@ Partial Module Disegni
         ' The background box starts half a chart gap left of the chart origin and reaches 10 units
         ' above the first level.
         sold1 = New MideVan.G2dPunto(yraif - (opz_dist_grafici * 0.5), RIS_quo_pal(ipal, 0) + 10.0)
-        ' Fixed width of 150, independent of opz_larg_grafici. It reaches 10 units below the last
+        ' Width opz_larg_grafici + opz_dist_grafici. It reaches 10 units below the last
         ' level.
-        sold2 = New MideVan.G2dPunto(sold1.x + 150.0, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10.0)
+        sold2 = New MideVan.G2dPunto(sold1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10.0)
 
         pol2 = New MideVan.G2dPoligono(5)
         pol2.Vertice(0) = sold1
@@ -413,7 +413,7 @@ Partial Module Disegni
         retino_sfondo.Riempimento.Colore = MideVan.Col.MoltiplicaAlpha(Color.WhiteSmoke, 0.8F)
 
         sold1 = New MideVan.G2dPunto(yraif - (opz_dist_grafici * 0.5), RIS_quo_pal(ipal, 0) + 10.0)
-        sold2 = New MideVan.G2dPunto(sold1.x + 150.0, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10.0)
+        sold2 = New MideVan.G2dPunto(sold1.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10.0)
 
         pol2 = New MideVan.G2dPoligono(5)
         pol2.Vertice(0) = sold1
