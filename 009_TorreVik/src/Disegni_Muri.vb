@@ -127,7 +127,7 @@ Partial Module Disegni
       ' The frame extends 10 above the first level and 10 below the last one, so the first level
       ' is taken as the top.
       Q0 = New G2dPunto(xcentr - opz_dist_grafici * 0.5, RIS_quo_pal(ipal, 0) + 10)
-      Dim Q1 As New G2dPunto(Q0.x + 150, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
+      Dim Q1 As New G2dPunto(Q0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
       Dim P1 As New G2dPoligono(5)
       P1.Vertice(0) = Q0
       P1.Vertice(1) = New G2dPunto(Q1.x, Q0.y)
@@ -288,7 +288,7 @@ Partial Module Disegni
       SRi.Riempimento.Colore = Col.MoltiplicaAlpha(System.Drawing.Color.WhiteSmoke, 0.8)
 
       Q0 = New G2dPunto(xcentr - opz_dist_grafici * 0.5, RIS_quo_pal(ipal, 0) + 10)
-      Dim Q1 As New G2dPunto(Q0.x + 150, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
+      Dim Q1 As New G2dPunto(Q0.x + opz_larg_grafici + opz_dist_grafici, RIS_quo_pal(ipal, RIS_num_pal(ipal) - 1) - 10)
       Dim P1 As New G2dPoligono(5)
       P1.Vertice(0) = Q0
       P1.Vertice(1) = New G2dPunto(Q1.x, Q0.y)
