@@ -556,9 +556,9 @@ Partial Module Relazione
             im = MideVan.Cad.ImmagineBitmap(gr, 800)
             im.Save(nf, Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
+            Return False
         End Try
-        ' True means the analysis produced results and the drawing was built; a failed save above
-        ' still returns True.
+        ' True means the analysis produced results and the drawing was built and saved.
         Return True
     End Function
     Function Img_SpintaTerreno(ByVal nf As String, ByVal ic As Integer, ByVal ka As Boolean, ByVal zc As Double, ByVal lc As String) As Boolean
@@ -593,6 +593,7 @@ Partial Module Relazione
             im = MideVan.Cad.ImmagineBitmap(gr, 800)
             im.Save(nf, Imaging.ImageFormat.Jpeg)
         Catch ex As Exception
+            Return False
         End Try
         Return True
     End Function
