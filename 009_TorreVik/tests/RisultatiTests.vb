@@ -151,4 +151,58 @@ Public Class RisultatiTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' La relazione delle verifiche strutturali scrive le resistenze nell'unita' delle intestazioni
+    ''' (kN, kN·m), una volta per casella: quelle a taglio del fusto con le staffe e quelle della
+    ''' fondazione (momento negativo e taglio), non i valori interni in daN e daN·cm.
+    ''' </summary>
+    <Fact>
+    Public Sub RelazioneVerifiche_ResistenzeNellUnitaDelleIntestazioni()
+        Avvio()
+        ' staffe nel fusto: un tratto alto quanto il fusto, 4 bracci di 8 mm a passo 20
+        fe_stf_si = True
+        fe_stf_numTratti = 1
+        fe_stf_altTratti(0) = ESG1_elev_conc_h(ESG1_elev_conc_num - 1)
+        fe_stf_numB_T(0) = 4
+        fe_stf_pasS_T(0) = 20
+        fe_stf_diam_T(0) = 0.8
+        Calcola()
+        Dim rl As New RelRelazione
+        Relazione.Cap_VerStr(rl, "it", g_dp.UnitaMisura)
+        Dim f As String = Path.Combine(m_dir, "verifiche_resistenze.html")
+        Rel.GeneraHtml(rl, f)
+        Dim testo As String = File.ReadAllText(f)
+        Dim mNeg As Double = Enumerable.Range(0, RIS_num_fnd).Min(Function(r) RIS_sol_fnd_SMomResNeg(r, 0))
+        For Each v As KeyValuePair(Of Double, UMisConvenzioni.Tipologia) In {
+                New KeyValuePair(Of Double, UMisConvenzioni.Tipologia)(RIS_sol_elv_STagVrcd(1, 0), UMisConvenzioni.Tipologia.Forza),
+                New KeyValuePair(Of Double, UMisConvenzioni.Tipologia)(RIS_sol_elv_STagVrsd(1, 0), UMisConvenzioni.Tipologia.Forza),
+                New KeyValuePair(Of Double, UMisConvenzioni.Tipologia)(RIS_sol_fnd_STagRes(1, 0), UMisConvenzioni.Tipologia.Forza),
+                New KeyValuePair(Of Double, UMisConvenzioni.Tipologia)(mNeg, UMisConvenzioni.Tipologia.Momento)}
+            Assert.DoesNotContain(Math.Round(v.Key, 1).ToString, testo)
+            Assert.Contains(g_dp.UnitaMisura.TestoNumero(v.Key, v.Value, UMis.OpzTesto.Predefinito.OpzioniNumero), testo)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Il riquadro del grafico del taglio sul fusto e' largo quanto il passo tra i grafici
+    ''' (larghezza piu' distanza delle opzioni) anche con valori diversi da quelli di partenza.
+    ''' </summary>
+    <Fact>
+    Public Sub GraficoTaglioFusto_IlRiquadroSegueLaLarghezzaDeiGrafici()
+        Avvio()
+        Calcola()
+        opz_larg_grafici = 60
+        opz_dist_grafici = 20
+        Try
+            Dim dis As New CadDisegno
+            PreparaTuttiILayerDelMinicad(dis)
+            Disegni.DisegnaSollecitazioni_elv_Tag(dis, 0, 0, "it", False)
+            Dim riquadro As CadElemento = dis.Elementi.Single(Function(el) el.Colore.ToArgb() = Drawing.Color.Red.ToArgb())
+            Assert.Equal(80, riquadro.Limiti().Base, 6)
+        Finally
+            opz_larg_grafici = 100
+            opz_dist_grafici = 50
+        End Try
+    End Sub
+
 End Class
