@@ -227,17 +227,17 @@ Public Class SismaNTC
         cb_cattop.SelectedIndex = SSM1_CatTopo
         cb_catsot.SelectedIndex = SSM1_CatSott
 
-        c_desloc.Text = SSM1_desloc
-        c_desvno.Text = SSM1_desvno
-        c_descus.Text = SSM1_descus
-        c_desslu.Text = SSM1_desslu
-        c_dessle.Text = SSM1_dessle
-
         c_fov.NumValore = SSM1_Fov
         c_agv.NumValore = SSM1_agv
 
         c_fod.NumValore = SSM1_Fod
         c_agd.NumValore = SSM1_agd
+
+        c_desloc.Text = SSM1_desloc
+        c_desvno.Text = SSM1_desvno
+        c_descus.Text = SSM1_descus
+        c_desslu.Text = SSM1_desslu
+        c_dessle.Text = SSM1_dessle
 
         ' Math.Round rounds midpoints to even, for example 0.12345 becomes 0.1234.
         c_betaMv.NumValore = Math.Round(SSm1_bmv, 4)
