@@ -11,14 +11,14 @@ Imports Xunit
 Public Class RegoleCalcoloTests
 
     ''' <summary>
-    ''' Un cls C28/35 o C32/40 (NTC) entra nella sezione del fusto che il calcolo verifica con il suo
-    ''' fck: 280 e 320 daN/cm2.
+    ''' Un cls C28/35, C32/40 o C90/105 (NTC) entra nella sezione del fusto che il calcolo verifica
+    ''' con il suo fck: 280, 320 e 900 daN/cm2.
     ''' </summary>
     <Fact>
     Public Sub ClasseCls_C28eC32_DannoIlLoroFckAllaSezioneDelFusto()
         Avvio()
         Calcola()
-        For Each c In {(NorNTC17gen18.ClasseCLS.C28_35, 280.0), (NorNTC17gen18.ClasseCLS.C32_40, 320.0)}
+        For Each c In {(NorNTC17gen18.ClasseCLS.C28_35, 280.0), (NorNTC17gen18.ClasseCLS.C32_40, 320.0), (NorNTC17gen18.ClasseCLS.C90_105, 900.0)}
             CalcolaValoriCls(ConvertiIndiceClsDaNTC(c.Item1))
             Dim pmat As New p_calsez.materialiCA08_funzioniedati.materiali08_dati
             ModuloCalcolo.prepara_pfd_fusto(RIS_quo_elv(1), 0, False, New p_calsez.pfd_classePrincipale.PfdEc2(50, 200, 20, 4, 10), pmat)
@@ -107,6 +107,89 @@ Public Class RegoleCalcoloTests
             Assert.Equal(RisultatoVerificaMuro.Superata, RisultatiPerCaso(TipoVerificaMuro.AliCAPFessure, Array.IndexOf(CAS1_tipo, tipo), -1, fsmin, fsmax))
             Assert.Equal(100, fsmin)
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Fusto in muratura con la norma EC e lo scorrimento sul letto di malta (scelta EC, anche se
+    ''' quella NTC e' l'altra): a 80 cm dalla testa l'eccentricita' e = M / N sta tra h/6 e h/2 del
+    ''' fusto di 30 cm, la sezione e' parzializzata e la coesione agisce sulla sola parte compressa,
+    ''' 3 (h/2 - e) / h dell'area di 100 x 30: (fvk0 A' + mu |N|) / gamma M.
+    ''' </summary>
+    <Fact>
+    Public Sub MuraturaEC_ScorrimentoSulLettoDiMalta_SezioneReagenteRidotta()
+        Avvio()
+        ESG1_tipo = Tipo_Muro.a_muratura
+        NOR_nor = NormativaUsata.EC
+        AssegnaValoriMuratura(NormativaUsata.EC)
+        MAT1_NTC_pie_sfrt = 1
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        ' Opzioni: "Fusto: considera l'effetto dello Sforzo Normale", scelta della finestra.
+        Dim nfu As Boolean = FEM_temp_vermom_nfu
+        FEM_temp_vermom_nfu = True
+        Try
+            Calcola()
+        Finally
+            FEM_temp_vermom_nfu = nfu
+        End Try
+        Dim i As Integer = Array.FindIndex(RIS_quo_elv, Function(q) Math.Abs(q + 80) < 0.01)
+        Dim n As Double = -RIS_sol_elv_Nor(i, 0)
+        Dim ecc As Double = RIS_sol_elv_Mom(i, 0) / n
+        Assert.InRange(ecc, 5, 15)
+        Dim a As Double = 3000 * 3 * (15 - ecc) / 30
+        Assert.Equal((MAT1_EC_pie_fvk0i * a + MAT1_EC_pie_mui * n) / MAT1_EC_pie_gammaM, RIS_sol_elv_STagRes(i, 0), 6)
+    End Sub
+
+    ''' <summary>
+    ''' Dati > Sisma (NTC ed EC) aperto e confermato tiene la localita' e le altre descrizioni
+    ''' salvate: caricare ag e Fo nelle caselle non le cancella.
+    ''' </summary>
+    <Fact>
+    Public Sub Sisma_ApertoEConfermato_TieneLaLocalita()
+        Avvio()
+        SSM1_desloc = "Roma" : SSM1_desvno = "50 anni"
+        Using f As New SismaNTC
+            f.Show()
+            f.Button1.PerformClick()
+        End Using
+        Assert.Equal("Roma", SSM1_desloc)
+        Assert.Equal("50 anni", SSM1_desvno)
+        SSM1_desloc_ec = "Roma"
+        Using f As New SismaEC
+            f.Show()
+            f.Button1.PerformClick()
+        End Using
+        Assert.Equal("Roma", SSM1_desloc_ec)
+    End Sub
+
+    ''' <summary>
+    ''' Un tratto di ferro portato da 100 a 150 misura 150 anche quando il primo vertice scelto e'
+    ''' quello di indice maggiore, sia che si sposti l'inizio del ferro sia che se ne sposti la coda.
+    ''' </summary>
+    <Fact>
+    Public Sub TrattoFerro_AllungatoDalVerticeDiIndiceMaggiore()
+        Avvio()
+        fe1_nrofor = 1 : fe1_nrover(0) = 3
+        For k As Integer = 0 To 2
+            fe1_Xfor(0, k) = 100 * k : fe1_Yfor(0, k) = 0 : fe1_Zfor(0, k) = 0
+        Next
+        Module1.Modifica_Ferro_lung(0, 1, 0, 150)
+        Assert.Equal(150, fe1_Xfor(0, 1) - fe1_Xfor(0, 0), 6)
+        Module1.Modifica_Ferro_lung(0, 2, 1, 150)
+        Assert.Equal(150, fe1_Xfor(0, 2) - fe1_Xfor(0, 1), 6)
+    End Sub
+
+    ''' <summary>
+    ''' Sezione di 100 x 30 con il lato corto arrotondato (raggio 15): l'area e' il rettangolo piu' il
+    ''' semicerchio in 20 corde, 3000 + 10 * 15^2 * sin(pi / 20).
+    ''' </summary>
+    <Fact>
+    Public Sub Sezione_LatoAdArco_AreaDelSemicerchio()
+        Avvio()
+        se3_imposta_sezione_predefinita(0, FormaSezione.Rettangolare)
+        se2_rver(0, 0, 1) = 15
+        se3_sezione_limiti(0, String.Empty, "", 0)
+        Assert.Equal(3000 + 10 * 15 ^ 2 * Math.Sin(Math.PI / 20), se2_AclG(0), 6)
     End Sub
 
 End Class
