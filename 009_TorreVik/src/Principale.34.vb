@@ -475,9 +475,13 @@ Partial Public Class Principale
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             jpg = cad_prova_elv.CadImmagineBitmap(1000)
-            jpg.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
-            ' The bitmap is disposed once saved, since a new one is created on every export.
-            jpg.Dispose()
+            Try
+                jpg.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
+            Finally
+                ' The bitmap is disposed after the save, even a failed one, since a new one is created on
+                ' every export.
+                jpg.Dispose()
+            End Try
         Else
             Exit Sub
         End If
@@ -492,8 +496,11 @@ Partial Public Class Principale
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             jpg = cad_prova.CadImmagineBitmap(1000)
-            jpg.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
-            jpg.Dispose()
+            Try
+                jpg.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
+            Finally
+                jpg.Dispose()
+            End Try
         Else
             Exit Sub
         End If
