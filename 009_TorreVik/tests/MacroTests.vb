@@ -144,4 +144,20 @@ Public Class MacroTests
             Assert.True(f.dati_3.Enabled)
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Macro > terreno monostrato su un lavoro con tre terreni: ne resta uno solo.
+    ''' </summary>
+    <Fact>
+    Public Sub MacroTerreno_Monostrato_UnSoloTerreno()
+        DaMenu(Of MacroGeo)(Function(p)
+                                p.AggiungiTerreno() : p.AggiungiTerreno()
+                                Return p.CreazioneAutomaticaTerrenoToolStripMenuItem
+                            End Function,
+                            Sub(f)
+                                f.rb_0.Checked = True
+                                f.Button1.PerformClick()
+                            End Sub)
+        Assert.Equal(1, TRF1_ter_num)
+    End Sub
 End Class

@@ -123,4 +123,73 @@ Public Class ModificheTests
         Assert.Equal(50.0, ESG1_mensF_0_g)
     End Sub
 
+    ''' <summary>
+    ''' Annullata una modifica, il lavoro ripreso dalla copia ha l'opzione sismica che aveva
+    ''' (muri liberi: no), e la casella la mostra.
+    ''' </summary>
+    <Fact>
+    Public Sub Annulla_RipristinaLOpzioneSismica()
+        Dim prima As Boolean = FEM_temp_sism_sml
+        Dim sml, casella As Boolean
+        Finestra(Sub(p)
+                     p.cb_opzCal_sism_sml.Checked = False
+                     p.BackUpCrea()
+                     p.cb_opzCal_sism_sml.Checked = True
+                     p.ToolStrip_annulla.PerformClick()
+                     sml = FEM_temp_sism_sml
+                     casella = p.cb_opzCal_sism_sml.Checked
+                 End Sub)
+        FEM_temp_sism_sml = prima
+        Assert.False(sml)
+        Assert.False(casella)
+    End Sub
+
+    ''' <summary>
+    ''' Senza risultati del calcolo, una casella dei risultati non lascia sospeso il disegno.
+    ''' </summary>
+    <Fact>
+    Public Sub CasellaRisultatiSenzaCalcolo_IlDisegnoNonRestaSospeso()
+        Dim nelv As Integer = RIS_num_elv
+        Dim sospeso As Boolean
+        RIS_num_elv = 0
+        Finestra(Sub(p)
+                     p.cb_ris_elv_N.Checked = Not p.cb_ris_elv_N.Checked
+                     sospeso = p.cad_principale.CadSospendiDisegno
+                 End Sub)
+        RIS_num_elv = nelv
+        Assert.False(sospeso)
+    End Sub
+
+    ''' <summary>
+    ''' Un tratto dei profili a 90 gradi (verticale) non si puo' fare: i profili di monte e di valle
+    ''' restano quelli che erano.
+    ''' </summary>
+    <Fact>
+    Public Sub InclinazioneTratto90_LasciaIProfili()
+        Avvio()
+        Dim prima As Double() = {TRF1_prf_M_x(1), TRF1_prf_M_z(1), TRF1_prf_V_x(1), TRF1_prf_V_z(1)}
+        Using m As New Menu_terreno
+            m.ImpostaInclinazioneTrattoM(0, 90)
+            m.ImpostaInclinazioneTrattoV(0, 90)
+        End Using
+        Assert.Equal(prima, {TRF1_prf_M_x(1), TRF1_prf_M_z(1), TRF1_prf_V_x(1), TRF1_prf_V_z(1)})
+    End Sub
+
+    ''' <summary>
+    ''' Un numero di ferri del dente sotto 0.5 (che darebbe 0 ferri) e' rifiutato: il numero e il
+    ''' passo restano quelli che erano.
+    ''' </summary>
+    <Fact>
+    Public Sub FerriDente_SottoMezzo_Rifiutato()
+        Dim passo, passoPrima As Double
+        Finestra(Sub(p)
+                     p.c_dent_arm_num.NumValore = 4
+                     passoPrima = p.c_dent_arm_passo.NumValore
+                     p.c_dent_arm_num.NumValore = 0.3
+                     passo = p.c_dent_arm_passo.NumValore
+                 End Sub)
+        Assert.Equal(4, feD_num)
+        Assert.Equal(passoPrima, passo)
+    End Sub
+
 End Class
