@@ -217,9 +217,8 @@ Friend Module LeggiElemStr_cond
                     linTmp = nf.ReadLine
                     IK1 = VarieBanali.Valore_(linTmp, " ")
                     CondizLoc = VarieBanali.Valore_(linTmp, " ")
-                    ' CInt rounds to a whole number with banker's rounding (2.5 gives 2) before
-                    ' the value is kept as Double.
-                    val1 = CInt(VarieBanali.Valore_(linTmp, " "))
+                    ' The value is kept as Double, fractional part included.
+                    val1 = VarieBanali.Valore_(linTmp, " ")
                     ' nEle was set in the member-load block, which runs under the same
                     ' (CARICHIASTE) test.
                     For i = 0 To nEle - 1
