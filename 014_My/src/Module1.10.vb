@@ -435,9 +435,9 @@ Partial Module Module1
             Next j
         Next
 
-        ' Points closer together than 1/200 of the larger intercept are merged, e.g. intercepts
-        ' 400 and 300 give 2.
-        dz = Math.Max(sfo1, sfo2) / 200
+        ' Points closer together than 1/200 of the larger intercept magnitude are merged, e.g.
+        ' intercepts 400 and 300 give 2.
+        dz = Math.Max(Math.Abs(sfo1), Math.Abs(sfo2)) / 200
         i = 0
         Do While i <= nPunDI - 2
             dx = lunghezza_segmento_piano_(ZpunDI(i), YpunDI(i), ZpunDI(i + 1), YpunDI(i + 1))
