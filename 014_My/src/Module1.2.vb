@@ -301,7 +301,7 @@ Partial Module Module1
         Dim imp1 As Double
         Dim imp2 As Double
 
-        If punsfo >= 4 Then
+        If punsfo >= 4 AndAlso punsol <> -1 Then
             'esamina le imperfezione geometriche
             If aggImperfGeo = 1 AndAlso puncam <> 1 AndAlso attivaimperfezioni_(po1_puncas(punsol)) = 1 Then
                 aggImperfGeo = 1
