@@ -183,7 +183,7 @@ Partial Module Module1
         Dim i, j As Integer, perc As Integer
         Dim strpla As String
         Dim Msg As String
-        Dim jesis(2) As Integer
+        Dim jesis(Math.Max(nrofil - 1, 2)) As Integer
         Dim nomtit As String
         '*********************************************************************************************************************
         filesovrascrivibili_ = 1
