@@ -40,7 +40,7 @@ Partial Module Module1
 
         punstaffe = pi2_punStT(punast, cr2_pcstf_(punast, i))
 
-        diastf = pi2_diaStC(punast, i)
+        diastf = pi2_diaStC(punast, cr2_pcstf_(punast, i))
         nrobrX = stf_stt_nrobra_(1, pi2_punsez(punast), punstaffe, 0)
         nrobrY = stf_stt_nrobra_(0, pi2_punsez(punast), punstaffe, 0)
 
