@@ -232,7 +232,7 @@ Partial Class Principale
             ' Dfer = 1.6 gives "1-16".
             testoF = (ift + 1) & "-" & fse(punast).Dfer(ift) * 10
 
-            distSfac = Math.Sqrt(bc * testoF.Length + hc) / 2
+            distSfac = Math.Sqrt((bc * testoF.Length) ^ 2 + hc ^ 2) / 2
 
 
             'Distanza del ferro dalle barre
