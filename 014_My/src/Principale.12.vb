@@ -79,6 +79,7 @@ Partial Class Principale
                 ' funattOperativaPr already holds funzione, so it is set back to 0 to leave no
                 ' function active.
                 funattOperativaPr = 0
+                disattivaclick = 0
                 Exit Sub
             End If
             aiuto_c.Text = "ASSEGNA STAFFA-TIPO CORRENTE A CAMPI"
@@ -99,6 +100,7 @@ Partial Class Principale
             If presenzaStaffaTipo_() = 0 Then
                 ' Nothing is active when the user declines to create a staffa-tipo.
                 funattOperativaPr = 0
+                disattivaclick = 0
                 Exit Sub
             End If
             impostazioniIserisciStaffe()
@@ -109,6 +111,7 @@ Partial Class Principale
         ElseIf funzione = 52 Then 'inserisci pezzo-staffa+tiranti a chiusura rettangolare in modalita staffe tipo 
             If presenzaStaffaTipo_() = 0 Then
                 funattOperativaPr = 0
+                disattivaclick = 0
                 Exit Sub
             End If
             impostazioniIserisciStaffe()
