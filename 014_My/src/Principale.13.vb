@@ -182,7 +182,7 @@ fine:
         End If
     End Sub
 
-    Public Sub leggiDa3D_IDmultipli(ByVal ritorno As Integer)
+    Public Sub leggiDa3D_IDmultipli(ByRef ritorno As Integer)
         Dim stValore As String
         Dim indici() As Integer
         Dim nomeFile As String
@@ -366,7 +366,10 @@ fine:
         riempiStiliQuota(ris)
         If ris = 0 Then Exit Sub
         fg1_leggiStiliQuota(1)
-        If gn1_cad2dconnesso = 1 Then gr7_aggiornaStiliQuotaDaDolmenplan(mdp, k)
+        If gn1_cad2dconnesso = 1 Then
+            gr7_aggiornaStiliQuotaDaDolmenplan(mdp, ris)
+            If ris = 0 Then Exit Sub
+        End If
 
         fm1_nuovolavoro(ris)
         ' The 3D workflow continues only when launched from "dol3d". Otherwise loading ends here.
