@@ -279,9 +279,9 @@ Partial Friend Class Principale
                 If datoOperativoI2Pr = 0 And pi2_prepli = 1 Then
                     pi2_spepli = valD
                 Else
-                    ' The zing_ of the current transverse section is kept, and the typed value
-                    ' replaces the other side.
-                    se3_inserisciSezioneStandard(pi3(pi3_nrosez), "RETTANGOLARE", nsost, pi3(pi2_psetra(datoOperativoI2Pr)).zing_(), _
+                    ' The zing_ of the current transverse section, or of the member's section when
+                    ' there is none, is kept, and the typed value replaces the other side.
+                    se3_inserisciSezioneStandard(pi3(pi3_nrosez), "RETTANGOLARE", nsost, If(pi2_psetra(datoOperativoI2Pr) < 0, pi3(pi2_punsez(datoOperativoI2Pr)).zing_(), pi3(pi2_psetra(datoOperativoI2Pr)).zing_()), _
                                                  valD, 0, 0, "non_definito")
                     If nsost = 0 Then Exit Sub ''non ho inserito la sezione
                     cp = se3_punsezCercaAggiungi_(pi3, pi3_nrosez, nsost, 0, 1)
@@ -446,13 +446,13 @@ Partial Friend Class Principale
         resetArmarure(-1)
         aggiustacampistaffe()
         isc = 0
-        ' Exit For stops at the first member with no default schema, so members after it are left
-        ' without bars too, not only the one that failed.
+        ' A member with no default schema is skipped, and the loop goes on with the members after
+        ' it.
         For inda = 0 To pi2_nroast - 1
             schema = sf3_schemaFerriDefault_(pi2_punsez(inda))
             If schema = -1 Then
                 isc = 1
-                Exit For
+                Continue For
             End If
             sf3_esegui(sf3_nomfil_(schema), inda, 1, 0, nscha)
             sf3_messaggioapplicabilita()
