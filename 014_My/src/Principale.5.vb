@@ -494,7 +494,7 @@ Partial Friend Class Principale
 
             ylMaxDI = Math.Max(ylMaxDI, yori)
 
-            zcentro = (yori + yiniz) * 0.5 - it2_minZ_(puncas, punast, -1) / (it2_maxZ_(puncas, punast, -1) - it2_minZ_(puncas, punast, -1))
+            zcentro = (yori + yiniz) * 0.5 - (it2_maxZ_(puncas, punast, -1) + it2_minZ_(puncas, punast, -1)) * 0.5 * scalaAsta(punast)
             ll_soglia = Math.Min(Xmax_carp, cr2_xmaxastaNet_(punast))
             ' Places the origin so the highest My point lies 10 units below that limit.
             ycentro = ll_soglia - it2_maxY_(puncas, punast, -1) * scalaAsta(punast) - 10
