@@ -371,7 +371,7 @@ again1:
                                     sesin = k
                                 End If
                                 rsol = po2_punsolCerca_(j, cas, sesin)
-                                If rsol = -1 Then GoTo again2
+                                If rsol = -1 Then Continue For
                                 If vissestut_c.Checked OrElse vissesevi_c.Checked OrElse sest = sesin Then
                                     If sest = sesin Then
                                         ' Only the colour tells the selected direction (0) from
@@ -629,8 +629,7 @@ again1:
 puntosuc:
                         Next k
                     End If
-' A missing solution for any direction jumps here, so this member also loses its reinforcement,
-' slenderness, Nmax and value-label drawings for this diagram.
+' End of the drawings of this member for this diagram.
 again2:
 
                 Next j
