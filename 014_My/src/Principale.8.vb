@@ -195,7 +195,7 @@ Partial Friend Class Principale
 
             ' Bar markers are skipped only for a single circular section when numcatpadri_ returns
             ' 1.
-            If (Module1.zt1_nro = 1 AndAlso Module1.pi3(Module1.pi2_punsez(0)).se2_tipo = "CIRCOLARE" AndAlso Module1.f3d.numcatpadri_() = 1) = False Then
+            If (Module1.zt1_nro = 1 AndAlso Module1.pi3(Module1.pi2_punsez(punSe)).se2_tipo = "CIRCOLARE" AndAlso Module1.f3d.numcatpadri_() = 1) = False Then
                 servizioDisegnoIndicatoriFerri(i, Zarc, x1, moltC, zMaxSez, y1)
             End If
 
@@ -230,6 +230,7 @@ Partial Friend Class Principale
 
         Dim dest As String
         Dim descri As String
+        Dim descriArc As String
 
         Dim yPrec As Double
         Dim zPrec As Double
@@ -380,14 +381,14 @@ Partial Friend Class Principale
                             ' Points are generated from j = 0, but the first one only seeds zPrec
                             ' and yPrec; chords are drawn from j = 1.
                             For j = 0 To numArc
-                                descri = descri & "punspezArc=" & j & "|"
+                                descriArc = descri & "punspezArc=" & j & "|"
                                 ang1 = ang0 + angTot * j
 
-                                zp = Zarc + Module1.fT1(piStaTip1).Rstf(altiProg, i) * Cos(ang1) * moltC + zSec
-                                yp = Xarc + Module1.fT1(piStaTip1).Rstf(altiProg, i) * Sin(ang1) * moltC + yOri
+                                zp = Zarc * moltC + Module1.fT1(piStaTip1).Rstf(altiProg, i) * Cos(ang1) * moltC + zSec
+                                yp = Xarc * moltC + Module1.fT1(piStaTip1).Rstf(altiProg, i) * Sin(ang1) * moltC + yOri
 
                                 If j > 0 Then
-                                    dg1.aggiungiLinea(zPrec, yPrec, zp, yp, Module1.pr1.VuteI(44), Module1.pr1.VuteD(45), descri, 3, piStaTip1, ritorno, DashStyle.Solid, "DB grafico")
+                                    dg1.aggiungiLinea(zPrec, yPrec, zp, yp, Module1.pr1.VuteI(44), Module1.pr1.VuteD(45), descriArc, 3, piStaTip1, ritorno, DashStyle.Solid, "DB grafico")
                                     If ritorno = 0 Then Exit Sub
                                 End If
 
