@@ -182,7 +182,7 @@ Partial Class Principale
         End If
         ' Same check for the text run between points 2 and 3; only points 3 and 4 move.
         If dxtesto < 2 * dLL(6) Then
-            dx1 = 2 * dLL(6) - dx1
+            dx1 = 2 * dLL(6) - dxtesto
             For i = 0 To contaFer - 1
                 For j = 3 To 4
                     punxl(i, j) = punxl(i, j) + dx1
