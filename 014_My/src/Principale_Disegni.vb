@@ -318,7 +318,7 @@ Partial Class Principale
     ''' head back to z2 + 15 at ±7.5, shaft out to z2 + 35 at ±2.5.
     ''' </summary>
     Sub evidenziaCampoAttivo(ByVal z1 As Double, ByVal x1 As Double, ByVal z2 As Double, ByVal x2 As Double, _
-                             ritorno As Integer)
+                             ByRef ritorno As Integer)
         Dim lcar As Double
         Dim colore As Integer
 
