@@ -318,9 +318,9 @@ Public Class SezioInp
         If (pi3(punsez).se2_tipo = "RETTANGOLARE") Then
             c_tiposez.SelectedIndex = 0
             c_des0.Text = "base"
-            c_dim0.Text = CStr(pi3(punsez).dimen_(0))
+            c_dim0.Text = pi3(punsez).dimen_(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
             c_des1.Text = "altezza"
-            c_dim1.Text = CStr(pi3(punsez).dimen_(1))
+            c_dim1.Text = pi3(punsez).dimen_(1).ToString(System.Globalization.CultureInfo.InvariantCulture)
             c_des0.Visible = True
             c_dim0.Visible = True
             c_des1.Visible = True
@@ -329,7 +329,7 @@ Public Class SezioInp
         ElseIf (pi3(punsez).se2_tipo = "CIRCOLARE") Then
             c_tiposez.SelectedIndex = 1
             c_des0.Text = "diametro"
-            c_dim0.Text = CStr(pi3(punsez).dimen_(0))
+            c_dim0.Text = pi3(punsez).dimen_(0).ToString(System.Globalization.CultureInfo.InvariantCulture)
             c_des0.Visible = True
             c_dim0.Visible = True
             c_des1.Visible = False
@@ -404,7 +404,9 @@ Public Class SezioInp
                 disegnoAnteprima(cante_(i), isel)
             Else
                 ' An empty bitmap replaces any earlier thumbnail in the unused slots.
+                Dim vecchia As Image = cante_(i).Image
                 cante_(i).Image = New Bitmap(cante_(i).Width, cante_(i).Height)
+                If vecchia IsNot Nothing Then vecchia.Dispose()
             End If
         Next i
 
@@ -528,9 +530,9 @@ Public Class SezioInp
             k = punve0 + i
             If (k < pi3(punsez).se2_NroVer(puncon)) Then
                 cindice_(i).Text = CStr(k + 1)
-                cz_(i).Text = CStr(pi3(punsez).se2_Zver(puncon, k))
-                cy_(i).Text = CStr(pi3(punsez).se2_Yver(puncon, k))
-                cr_(i).Text = CStr(pi3(punsez).se2_Rver(puncon, k))
+                cz_(i).Text = pi3(punsez).se2_Zver(puncon, k).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                cy_(i).Text = pi3(punsez).se2_Yver(puncon, k).ToString(System.Globalization.CultureInfo.InvariantCulture)
+                cr_(i).Text = pi3(punsez).se2_Rver(puncon, k).ToString(System.Globalization.CultureInfo.InvariantCulture)
                 cindice_(i).Visible = True
                 cz_(i).Visible = True
                 cy_(i).Visible = True
@@ -639,7 +641,7 @@ Public Class SezioInp
 
         ' Only the vertex grid is reloaded, starting at the scroll value. The drawing is not
         ' redrawn.
-        riempiVertici(, , c_Vscroll1.Value)
+        riempiVertici(, , e.NewValue)
 
     End Sub
 
