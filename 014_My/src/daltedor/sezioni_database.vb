@@ -58,13 +58,13 @@ Class sezioni_database
     ''' every side of every contour twice.
     ''' </summary>
     Public Function dimen_(ByVal punDim As Integer) As Double       ' 0 per y,   1 per z
-        If LCase(Trim(se2_tipo)) = "RETTANGOLARE" Then  ' RETTANGOLARE  CIRCOLARE  GENERICA
+        If UCase(Trim(se2_tipo)) = "RETTANGOLARE" Then  ' RETTANGOLARE  CIRCOLARE  GENERICA
             If punDim = 0 Then
                 dimen_ = zing_()
             Else
                 dimen_ = ying_()
             End If
-        ElseIf LCase(Trim(se2_tipo)) = "CIRCOLARE" Then
+        ElseIf UCase(Trim(se2_tipo)) = "CIRCOLARE" Then
             dimen_ = zing_()
         Else '     generica
             If punDim = 0 Then
