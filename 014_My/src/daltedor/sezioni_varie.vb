@@ -180,10 +180,10 @@ Module sezioni_varie
             '
             g = dim1
             For v = 0 To par1 - 1
-                ' Vertex v lies at angle dim1 + 2*pi*v/par1 on a circle of diameter dim0, with
+                ' Vertex v lies at angle dim1 - 2*pi*v/par1 on a circle of diameter dim0, with
                 ' dim1 read as a start angle in radians. par1 = 4, dim0 = 20, dim1 = 0 gives
-                ' (10,0), (0,10), (-10,0), (0,-10).
-                g = dim1 + 2 * Math.PI / par1 * v
+                ' (10,0), (0,-10), (-10,0), (0,10).
+                g = dim1 - 2 * Math.PI / par1 * v
                 ds1.se2_Zver(0, v) = dim0 / 2 * Math.Cos(g)
                 ds1.se2_Yver(0, v) = dim0 / 2 * Math.Sin(g)
             Next
@@ -942,7 +942,7 @@ fine:
                                              ByVal zvs As Double, ByVal yvs As Double, ByVal rvs As Double,
                                              ByVal distanza As Double,
                                              ByRef zint As Double, ByRef yint As Double,
-                                             Optional ByVal dove As Integer = 0, Optional ByVal ritorno As Integer = 1)
+                                             Optional ByVal dove As Integer = 0, Optional ByRef ritorno As Integer = 1)
         Dim z6 As Double
         Dim y6 As Double
         Dim ri As Double
