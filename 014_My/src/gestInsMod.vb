@@ -37,8 +37,12 @@ Public Class gestInsMod
     End Sub
 
     Private Sub ok_c_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ok_c.Click
+        Dim betay As Double = CType(betay_c.Text, Double)
+        Dim lunasty As Double = CType(lastassy.Text, Double)
+        Dim betaz As Double = CType(betaz_c.Text, Double)
+        Dim lunastz As Double = CType(lastassz.Text, Double)
         'y
-        insh1_beta(infoperformModale0, 0) = CType(betay_c.Text, Double)
+        insh1_beta(infoperformModale0, 0) = betay
         If comey0_c.Checked Then
             insh1_come(infoperformModale0, 0) = 0
         ElseIf comey1_c.Checked Then
@@ -46,11 +50,11 @@ Public Class gestInsMod
         Else
             insh1_come(infoperformModale0, 0) = 2
         End If
-        ' Converted even when the box is disabled. Empty or non-numeric text makes CType throw, so
-        ' fields written earlier keep their new values and the flag stays 0.
-        insh1_lunast(infoperformModale0, 0) = CType(lastassy.Text, Double)
+        ' All boxes are converted above, even when disabled. Empty or non-numeric text makes CType
+        ' throw before any field is written, and the flag stays 0.
+        insh1_lunast(infoperformModale0, 0) = lunasty
         'z
-        insh1_beta(infoperformModale0, 1) = CType(betaz_c.Text, Double)
+        insh1_beta(infoperformModale0, 1) = betaz
         If comez0_c.Checked Then
             insh1_come(infoperformModale0, 1) = 0
         ElseIf comez1_c.Checked Then
@@ -58,7 +62,7 @@ Public Class gestInsMod
         Else
             insh1_come(infoperformModale0, 1) = 2
         End If
-        insh1_lunast(infoperformModale0, 1) = CType(lastassz.Text, Double)
+        insh1_lunast(infoperformModale0, 1) = lunastz
         ' Set only here. Load resets it to 0, so Annulla or closing the window leaves 0 and the
         ' values count as unconfirmed.
         infoperformModale1 = 1
