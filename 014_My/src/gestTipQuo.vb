@@ -54,6 +54,8 @@ Public Class gestTipQuo
                 Else
                     dqf.altslq(riga) = la
                 End If
+                ' Keeps the edits in the other boxes of the visible rows before the redraw.
+                salvaRighePannello()
                 ' Redraws from dqf so the box shows the stored value in its standard format.
                 riempiPannelloTipQuo()
                 disattClickLoc = 0
@@ -254,20 +256,28 @@ Public Class gestTipQuo
         Close()
     End Sub
 
-    Private Sub ok_c_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ok_c.Click
+    ''' <summary>
+    ''' Copies the visible rows into dqf. Each row is stored in the style named by its index label.
+    ''' </summary>
+    Private Sub salvaRighePannello()
         Dim j As Integer
-        Dim ok As Integer
-        For j = 0 To dqf.nroslq - 1
+        For j = 0 To Math.Min(dqf.nroslq, TQ1_RIGPANNELLO) - 1
+            Dim riga As Integer = CInt(Val(cindice_(j).Text)) - 1
             ' Reverses the +1 applied when the panel was filled.
-            dqf.pctslq(j) = Val(cpct_(j).Text) - 1
-            dqf.altslq(j) = Val(caltezza_(j).Text)
-            dqf.cotslq(j) = Val(ccotint_(j).Text)
-            dqf.copslq(j) = Val(ccopint_(j).Text)
-            dqf.dipslq(j) = Val(cdiapal_(j).Text)
-            dqf.ditslq(j) = Val(cdistes_(j).Text)
-            dqf.decslq(j) = Val(cdeci_(j).Text)
-            dqf.desslq(j) = cdescri_(j).Text
+            dqf.pctslq(riga) = Val(cpct_(j).Text) - 1
+            dqf.altslq(riga) = Val(caltezza_(j).Text)
+            dqf.cotslq(riga) = Val(ccotint_(j).Text)
+            dqf.copslq(riga) = Val(ccopint_(j).Text)
+            dqf.dipslq(riga) = Val(cdiapal_(j).Text)
+            dqf.ditslq(riga) = Val(cdistes_(j).Text)
+            dqf.decslq(riga) = Val(cdeci_(j).Text)
+            dqf.desslq(riga) = cdescri_(j).Text
         Next j
+    End Sub
+
+    Private Sub ok_c_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ok_c.Click
+        Dim ok As Integer
+        salvaRighePannello()
 
         ' Writes to the saved defaults only when the box is checked. The values above are copied
         ' into dqf either way.
@@ -419,6 +429,7 @@ Public Class gestTipQuo
         ' The refill sets the scroll Value itself, so scroll events raised during a refill are
         ' ignored.
         If disattClickLoc = 1 Then Exit Sub
+        salvaRighePannello()
         riempiPannelloTipQuo(VScrollBar1.Value)
     End Sub
 
