@@ -6,8 +6,6 @@ Module grafica_locale
 
     Public Sub grLoc_infoDisegno(ByVal dg1 As dbGrafico_cond, ByVal nomogg As PictureBox, ByVal xf As Integer, ByVal yf As Integer, Optional ByRef ritorno As Integer = 1)
         Dim obj As Integer
-        Dim grafico As Graphics = nomogg.CreateGraphics
-        Dim pens As New Pen(dg1.rb1_colrab(dg1.dbg_colsfondo))
         Dim punes As Integer
         Dim puncar As Integer
         Dim info As String = ""
@@ -35,7 +33,7 @@ Module grafica_locale
             ElseIf dg1.grulin(punes) = 3 Then
                 info = info & Chr(13) & Chr(13) & "Origine       : (3) linea staffa esplosa" & Chr(13) & "Descriz.orig. :     ------"
             Else
-                info = info & Chr(13) & Chr(13) & "Origine       : (" & Chr(dg1.grulin(punes)) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
+                info = info & Chr(13) & Chr(13) & "Origine       : (" & dg1.grulin(punes) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
             End If
         ElseIf obj = 1 Then
             dg1.sp1_nroarc = 1
@@ -46,14 +44,14 @@ Module grafica_locale
             If dg1.gruarc(punes) = 0 Then
                 info = info & Chr(13) & Chr(13) & "Origine       : (0) arco/cerchio semplice" & Chr(13) & "Descriz.orig. :     ------"
             ElseIf dg1.gruarc(punes) = 1 Then
-                info = info & Chr(13) & Chr(13) & "Origine       : (1) arco/cerchio quota " & dg1.gruarc(punes) & Chr(13) & _
-                              "Descriz.orig. : " & dg1.desquo(dg1.gruarc(punes))
+                info = info & Chr(13) & Chr(13) & "Origine       : (1) arco/cerchio quota " & dg1.grparc(punes) & Chr(13) & _
+                              "Descriz.orig. : " & dg1.desquo(dg1.grparc(punes))
             ElseIf dg1.gruarc(punes) = 2 Then
                 info = info & Chr(13) & Chr(13) & "Origine       : (2) arco/cerchio ferro esploso" & Chr(13) & "Descriz.orig. :     ------"
             ElseIf dg1.gruarc(punes) = 3 Then
                 info = info & Chr(13) & Chr(13) & "Origine       : (3) arco/cerchio staffa esplosa" & Chr(13) & "Descriz.orig. :     ------"
             Else
-                info = info & Chr(13) & Chr(13) & "Origine       : (" & Chr(dg1.gruarc(punes)) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
+                info = info & Chr(13) & Chr(13) & "Origine       : (" & dg1.gruarc(punes) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
             End If
         ElseIf obj = 2 Then
             dg1.sp1_nrotes = 1
@@ -74,7 +72,7 @@ Module grafica_locale
             ElseIf dg1.grutes(punes) = 3 Then
                 info = info & Chr(13) & Chr(13) & "Origine       : (3) testo staffa esplosa" & Chr(13) & "Descriz.orig. :     ------"
             Else
-                info = info & Chr(13) & Chr(13) & "Origine       : (" & Chr(dg1.grutes(punes)) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
+                info = info & Chr(13) & Chr(13) & "Origine       : (" & dg1.grutes(punes) & ") ERRORE ORIGINE" & Chr(13) & "Descriz.orig. :     ------"
             End If
         End If
         ' The drawing is redrawn before the message box opens, so the highlight is visible while
@@ -233,6 +231,7 @@ Module grafica_locale
                 estraistringadatesto_(dg1.destes(i), "punliv", cadCopre, "=", "|", 0)
                 pesliv = CInt(Val(cadCopre))
                 gcf.dp2_aggiungitesto(dg1.xCoor(dg1.p1tes(i)), dg1.yCoor(dg1.p1tes(i)), puntoCarattere, angoloDaRadAGradi_(dg1.angtes(i)), pesliv, 0, dg1.strtes(i), ritorno)
+                If ritorno = 0 Then Exit Sub
             End If
 
         Next i
