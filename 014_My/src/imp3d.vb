@@ -268,7 +268,7 @@ ritornoo:
     End Sub
     Sub puntatoriPilastro3d(ByVal punast As Integer, ByVal puncam As Integer, ByVal numpro As Integer, _
     ByRef past_pil3d As Integer, ByRef ppro_pil3d As Integer, ByRef coef1_pil3d As Double, _
-    ByRef coef2_pil3d As Double, ByVal ritorno As Integer)
+    ByRef coef2_pil3d As Double, ByRef ritorno As Integer)
         Dim dis_ini, distot, dis_prec, inc As Double
         Dim ia, numasta As Integer
         ritorno = 1
@@ -436,6 +436,7 @@ inserisci:
         If pil_imp3d.nroate = 0 Then
             MsgBox("Numero aste da cercare = 0", MsgBoxStyle.Exclamation, "IMPORTAZIONE DATI DA 3D")
             ritorno = 0
+            Exit Sub
         End If
         For ia = 0 To pil_imp3d.nroate - 1
             puncor = str_imp3d.punAstaDaNome_(pil_imp3d.nomata(ia))
@@ -503,7 +504,7 @@ inserisci:
             ' If the restraint angle lies within 45 degrees (pi/4) of the first element's
             ' orientation, dimensions and offsets keep their Y/Z order. Otherwise they are
             ' swapped.
-            If rette_quasi_parallele_(angoloDaGradiARad_(str_vin3d.datvin(puno0, 1)), angoloDaGradiARad_(p3d.angOri(0)), 0.7853981633974483) Then
+            If rette_quasi_parallele_(angoloDaGradiARad_(str_vin3d.datvin(puno0, 1)), angoloDaGradiARad_(pil_imp3d.angOri(0)), 0.7853981633974483) Then
                 pi2_laYpli = str_vin3d.datvin(puno0, 2)
                 pi2_laZpli = str_vin3d.datvin(puno0, 3)
                 pi2_dypli = str_vin3d.datvin(puno0, 5)
@@ -519,7 +520,7 @@ inserisci:
             pi2_prepli = 0
         End If
     End Sub
-    Sub cercaTraviIncidenti(ByVal past_pil3d As Integer, ByVal pcor As Integer, ByVal punnod As Integer, ByVal ritorno As Integer)
+    Sub cercaTraviIncidenti(ByVal past_pil3d As Integer, ByVal pcor As Integer, ByVal punnod As Integer, ByRef ritorno As Integer)
         Dim pt, psez, creataNuova As Integer
         For pt = 0 To str_imp3d.m3d_nroast - 1
             'oltre a controllare che sia diversa dalla pilastrata
@@ -544,7 +545,7 @@ inserisci:
             End If
         Next
     End Sub
-    Sub cercaGusciIncidenti(ByVal past_pil3d As Integer, ByVal pcor As Integer, ByVal punnod As Integer, ByVal ritorno As Integer)
+    Sub cercaGusciIncidenti(ByVal past_pil3d As Integer, ByVal pcor As Integer, ByVal punnod As Integer, ByRef ritorno As Integer)
         Dim ig, psez, creataNuova As Integer
         Dim sp As New p_leggi3D.legSpe
         sp.legspe(p_gest.gest.Gestionale.ge2_dir.dirlav, ritorno)
@@ -558,7 +559,7 @@ inserisci:
                 ' Zero-thickness shells (up to 1e-7) are skipped.
                 se3_inserisciSezioneStandard(pi3(pi3_nrosez), "RETTANGOLARE", ritorno, 100, sp.spepia(str_imp3d.m3d_punspe(ig)), 0, 0, "non_definito")
                 If ritorno = 0 Then Exit Sub
-                psez = se3_punsezCercaAggiungi_(pi3, pi3_nrosez, ritorno, 0, 1)
+                psez = se3_punsezCercaAggiungi_(pi3, pi3_nrosez, ritorno, creataNuova, 1)
                 If ritorno = 0 Then Exit Sub
                 If pi2_psetra(punnod) = -1 Then
                     pi2_psetra(punnod) = psez
@@ -885,11 +886,11 @@ Optional ByVal rotazione As Double = 0) As Integer
         ' The working copy starts from the current column so its ID preselects the list entry.
         gestioneClassiPilastro3D.pil3d_copiadatabase(p3d, pil_imp3d)
         str_imp3d.legstr(p_gest.gest.Gestionale.ge2_dir.dirlav, "struttur.str", ritorno, 1, 0)
-        If ritorno = 0 Then Me.Close()
+        If ritorno = 0 Then Me.Close() : Exit Sub
         str_ori3d.legori(p_gest.gest.Gestionale.ge2_dir.dirlav, ritorno)
-        If ritorno = 0 Then Me.Close()
+        If ritorno = 0 Then Me.Close() : Exit Sub
         str_vin3d.LegVin(p_gest.gest.Gestionale.ge2_dir.dirlav, ritorno)
-        If ritorno = 0 Then Me.Close()
+        If ritorno = 0 Then Me.Close() : Exit Sub
         ServizioRiempioCerca()
 
         ' Modes 0/3 import everything and modes 1/4 import forces only. Any mode other than -1
