@@ -553,6 +553,7 @@ Module imporSezio_cond
             ritorno = 0
             MsgBox("Sezione utente non trovata.", MsgBoxStyle.Exclamation, _
                    TITOLOLOC)
+            Exit Sub
 
         Catch ex As Exception
 
