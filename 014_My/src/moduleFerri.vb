@@ -392,7 +392,8 @@ Module moduleFerri
 
                     xme = dbar + pr1.VuteD(24)
 
-                    f3d.nrofer += 1
+                    ritorno = incrIndice_(f3d.nrofer, UBound(f3d.nroVer), "f3d.nrofer", 1, 0)
+                    If ritorno = 0 Then Exit Sub
                     f3d.Dfer(f3d.nrofer - 1) = fse(i).Dfer(j)
 
 
@@ -423,7 +424,8 @@ Module moduleFerri
                     fe3_arrotonda_ferro(f3d.nrofer - 1, pr1.VuteD(34), 1)
                 ElseIf trovati(i, j) = 2 Or trovati(i, j) >= 100 Then
 
-                    f3d.nrofer += 1
+                    ritorno = incrIndice_(f3d.nrofer, UBound(f3d.nroVer), "f3d.nrofer", 1, 0)
+                    If ritorno = 0 Then Exit Sub
 
                     If trovati(i, j) = 2 Then
                         f3d.Dfer(f3d.nrofer - 1) = fse(i).Dfer(j)
@@ -790,7 +792,7 @@ endd:
 
             Next j
 
-            If nrife >= 50 Then
+            If nrife > UBound(diafe) Then
                 Return "****"
             End If  ' per non bloccarsi in loops assurdi
 
