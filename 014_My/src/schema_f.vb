@@ -18,9 +18,9 @@ Public Class schema_f
         pscret = pr1.VuteI(25)
         psccir = pr1.VuteI(26)
         settaggio_preliminare(pscret, psccir, ritorno)
-        ' ritorno holds the result of the last file read. With no files it stays 0 and the panel
+        ' nroschemi counts the "nessuno" entry, so with no valid scheme files it stays 1 and the panel
         ' is not filled.
-        If ritorno = 0 Then Exit Sub
+        If nroschemi <= 1 Then Exit Sub
         pannello_schemi(pscret, psccir)
     End Sub
 
@@ -132,6 +132,7 @@ Public Class schema_f
 
     Private Sub c_inserisci_Click(sender As Object, e As EventArgs) Handles c_inserisci.Click
         Dim nas, nai, i, level, ritorno As Integer
+        Dim insRett, insCirc As Boolean
         ' Item 0 is "tutte", so bar i is at item i + 1.
         If c_aste.SelectedIndex = 0 Then
             nas = 0
@@ -144,17 +145,19 @@ Public Class schema_f
             resetArmarure(nas)
         End If
         For i = nas To nai
-            If Val(c_schemaRettNumero.Text) <> 0 Then
-                If pi3(pi2_punsez(i)).se2_tipo = "RETTANGOLARE" Then
+            If Val(c_schemaRettNumero.Text) <> 0 OrElse Val(c_schemaCircNumero.Text) <> 0 Then
+                If pi3(pi2_punsez(i)).se2_tipo = "RETTANGOLARE" AndAlso Val(c_schemaRettNumero.Text) <> 0 Then
                     level = c_schemaRettLivelli.SelectedIndex + 1
+                    insRett = True
                     SchemaFerri.sf3_esegui(SchemaFerri.sf3_nomfil_(c_schemaRettNumero.Text), i, level, 0, ritorno)
                     ' The loop stops at the first failing bar, leaving later bars and the drawings
                     ' unchanged.
                     If ritorno = 0 Then Exit Sub
                     SchemaFerri.sf3_messaggioapplicabilita()
                     If SchemaFerri.sf2_applicabilita = 0 Then Exit Sub
-                ElseIf pi3(pi2_punsez(i)).se2_tipo = "CIRCOLARE" Then
+                ElseIf pi3(pi2_punsez(i)).se2_tipo = "CIRCOLARE" AndAlso Val(c_schemaCircNumero.Text) <> 0 Then
                     level = c_schemaCircLivelli.SelectedIndex + 1
+                    insCirc = True
                     SchemaFerri.sf3_esegui(SchemaFerri.sf3_nomfil_(c_schemaCircNumero.Text), i, level, 0, ritorno)
                     If ritorno = 0 Then Exit Sub
                     SchemaFerri.sf3_messaggioapplicabilita()
@@ -166,10 +169,10 @@ Public Class schema_f
 
         ' The level advances after each insertion so the next click applies the next level. It
         ' stops at the last one.
-        If c_schemaRettLivelli.SelectedIndex < c_schemaRettLivelli.Items.Count - 1 Then
+        If insRett AndAlso c_schemaRettLivelli.SelectedIndex < c_schemaRettLivelli.Items.Count - 1 Then
             c_schemaRettLivelli.SelectedIndex += 1
         End If
-        If c_schemaCircLivelli.SelectedIndex < c_schemaCircLivelli.Items.Count - 1 Then
+        If insCirc AndAlso c_schemaCircLivelli.SelectedIndex < c_schemaCircLivelli.Items.Count - 1 Then
             c_schemaCircLivelli.SelectedIndex += 1
         End If
         Principale.pannelloStaffe(-1, -1, -1)
