@@ -686,12 +686,12 @@ Partial Public Class Sollecitazioni
 
     Private Sub c_Vscroll1_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles c_Vscroll1.Scroll
         ' Only the case list moves. The lower list gets -1 and keeps its position.
-        aggiorna_pannello_sollecitazioni(c_Vscroll1.Value)
+        aggiorna_pannello_sollecitazioni(e.NewValue)
     End Sub
 
     Private Sub c_Vscroll2_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles c_Vscroll2.Scroll
         ' The case list gets -1 and keeps its position while the lower list scrolls.
-        aggiorna_pannello_sollecitazioni(-1, c_Vscroll2.Value)
+        aggiorna_pannello_sollecitazioni(-1, e.NewValue)
     End Sub
 
     Private Sub c_selCas00_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles c_selCas00.CheckedChanged
