@@ -223,6 +223,7 @@ fine:
 
         'zlmin e zlmax (coordinate limite)
 
+        If punsez = -1 Then Return 0
         zlmin = pi3(punsez).coorLim_(punass, 0)
         zlmax = pi3(punsez).coorLim_(punass, 1)
 
@@ -559,7 +560,7 @@ fine:
 
         For i As Integer = 0 To stf1.nroVeS(punPzz) - 2
 
-            If stf1.raggioNullo_(punPzz, i) = 0 Then
+            If stf1.raggioNullo_(punPzz, i) = 1 Then
                 zmin = Math.Min(zmin, stf1.Zstf(punPzz, i))
                 zmax = Math.Max(zmax, stf1.Zstf(punPzz, i))
                 ymin = Math.Min(ymin, stf1.Ystf(punPzz, i))
