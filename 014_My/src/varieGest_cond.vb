@@ -211,6 +211,7 @@ Module varieGest_cond
 
         If edStampe <> "" Then
             vg3_editStampe = edStampe
+            Exit Sub
         End If
 
         nomfil = ge2_dir.dirimp & "\dolmen.ini"
