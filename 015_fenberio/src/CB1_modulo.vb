@@ -78,9 +78,9 @@ Module CB1_modulo
         fattA = 0.9 * (assefine1(1) - asseY(1)) / AccEla.Max
 
         Dim pixEse() As Integer
-        ReDim pixEse(T_ese.Length - 1)
+        ReDim pixEse(Math.Max(T_ese.Length, T_ela.Length) - 1)
         Dim pixEla() As Integer
-        ReDim pixEla(T_ese.Length - 1)
+        ReDim pixEla(Math.Max(T_ese.Length, T_ela.Length) - 1)
 
         ' Only entries from index 1 are divided by RD1_34_q(tipoSpettro); entry 0 is copied
         ' unchanged, so the design curve starts at the same value as the elastic one.
@@ -295,6 +295,12 @@ Module CB1_modulo
         '************************FINE DELLE ISTRUZIONI COMUNI AD OGNI TIPO DI TABELLA**********************
 
         CB5_salvaBMP(bmp, percorso)
+        g.Dispose()
+        bmp.Dispose()
+        penna1.Dispose()
+        penna3.Dispose()
+        fontAsse.Dispose()
+        fontAltro.Dispose()
 
     End Sub
 
@@ -486,6 +492,12 @@ Module CB1_modulo
         End While
 
         CB5_salvaBMP(bmp, percorso)
+        g.Dispose()
+        bmp.Dispose()
+        penna1.Dispose()
+        penna3.Dispose()
+        fontAsse.Dispose()
+        fontAltro.Dispose()
     End Sub
 
     Sub CB4_CreaBitmapScala(ByVal percorso As String, ByVal classePre As Integer, ByVal classePost As Integer, ByVal qualiDati As Integer)
@@ -545,14 +557,20 @@ Module CB1_modulo
         End If
 
         CB5_salvaBMP(bmp, percorso)
+        g.Dispose()
+        bmp.Dispose()
+        fontAltro.Dispose()
     End Sub
 
     Sub CB4_BMPanteprima(ByVal percorso As String)
 
         CB1_creaBMP.Show()
-        ' Image.FromFile keeps the file open while the image is in use, so saving to the same path
-        ' again during that time fails.
-        CB1_creaBMP.Pn_anteprima.BackgroundImage = Image.FromFile(percorso)
+        ' The image is copied into memory, so the file is not kept open and can be saved again.
+        Dim vecchia As Image = CB1_creaBMP.Pn_anteprima.BackgroundImage
+        Using fs As New IO.FileStream(percorso, IO.FileMode.Open, IO.FileAccess.Read), img As Image = Image.FromStream(fs)
+            CB1_creaBMP.Pn_anteprima.BackgroundImage = New Bitmap(img)
+        End Using
+        If Not IsNothing(vecchia) Then vecchia.Dispose()
     End Sub
     Sub CB5_salvaBMP(ByVal bmp As Bitmap, ByVal percorso As String)
 
