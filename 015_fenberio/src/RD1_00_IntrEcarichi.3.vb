@@ -113,7 +113,7 @@ Partial Class RD1_00_IntrEcarichi
         RL1.RL5_ins_testo("{|txt=Norme per la disciplina delle opere di conglomerato cementizio armato, normale e precompresso ed a struttura metallica.|corsivo=1|}", 2, 2)
         RL1.RL5_ins_testo("Circ. M. n. 11951 del 14/02/1974", 1, 2)
         RL1.RL5_ins_testo("{|txt=Istruzioni per le applicazione della legge n. 1086.|corsivo=1|}", 2, 2)
-        RL1.RL5_ins_testo("Legge 2 febbraio 194 n. 64 (G.U. 21 marzo 1974 n. 76)", 1, 2)
+        RL1.RL5_ins_testo("Legge 2 febbraio 1974 n. 64 (G.U. 21 marzo 1974 n. 76)", 1, 2)
         RL1.RL5_ins_testo("{|txt=Provvedimenti per le costruzioni con particolari prescrizioni per le zone sismiche. Indicazioni progettive per le nuove costruzioni in zone sismiche a cura del Ministero per la Ricerca scientifica - Roma 1981.|corsivo=1|}", 2, 2)
         RL1.RL5_ins_testo("D.M. Infrastrutture Trasporti 17 gennaio 2018 (G.U. 20 febbraio 2018 n. 42 - Suppl. Ord.)", 1, 2)
         RL1.RL5_ins_testo("{txt=Norme Tecniche per le Costruzioni.|corsivo=1|}", 2, 2)
