@@ -11,12 +11,13 @@ Partial Public Class RD1_00_IntrEcarichi
     Public Sub RD1_10_SalvataggioRelIntr(ByVal destinazione As String, ByRef ritorno As Integer)
 
         Dim fs As FileStream
+        Dim verificato As Boolean = False
 
         If File.Exists(destinazione) Then
 
-            ' Any exception inside this Try lands in the Catch below and shows the same "close the
-            ' file" message, whether it comes from the lock test, the generation, loading the
-            ' preview or the copy.
+            ' Any exception inside this Try lands in the Catch below; the "close the file" message
+            ' is shown only for the lock test, later errors from the generation, loading the
+            ' preview or the copy show their own text.
             Try
 
                 ' Try to open the file to see if it can be opened    
@@ -26,6 +27,7 @@ Partial Public Class RD1_00_IntrEcarichi
                 fs.Close()
                 fs.Dispose()
                 fs = Nothing
+                verificato = True
 
                 ' Avvisa che il file esite e chiede se sovrascrivere
                 Dim resp As Integer
@@ -75,6 +77,12 @@ Partial Public Class RD1_00_IntrEcarichi
                 ' still being written to    
                 ' or being processed by another thread    
 
+                Pb_generazione_intr.Hide()
+                Lb_generazione_intr.Hide()
+                If verificato Then
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Salva Relazione Illustrativa")
+                    Exit Sub
+                End If
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Illustrativa")
                 Exit Sub
 
@@ -218,17 +226,17 @@ Partial Public Class RD1_00_IntrEcarichi
                 End If
             End If
             If Ck_AccPercent_intr.Checked = True Then
-                If RD1_34_Imm3DI_quante(23) > 0 Or RD1_34_Imm3DI_quante(24) > 0 Then
+                If RD1_34_Imm3DI_quante(24) > 0 Or RD1_34_Imm3DI_quante(25) > 0 Then
                     RL1.RL5_ins_titolo3("UTILIZZO PERCENTUALE DELLE ASTE IN ACCIAIO", 1, 0, 0, 1)
                 End If
             End If
             If Ck_AccTensioni_intr.Checked = True Then
-                If RD1_34_Imm3DI_quante(25) > 0 Or RD1_34_Imm3DI_quante(26) > 0 Or RD1_34_Imm3DI_quante(27) > 0 Or RD1_34_Imm3DI_quante(28) > 0 Then
+                If RD1_34_Imm3DI_quante(26) > 0 Or RD1_34_Imm3DI_quante(27) > 0 Or RD1_34_Imm3DI_quante(28) > 0 Or RD1_34_Imm3DI_quante(29) > 0 Then
                     RL1.RL5_ins_titolo3("TENSIONI NELLE ASTE IN ACCIAIO", 1, 0, 0, 1)
                 End If
             End If
             If Ck_LegnoPercent_intr.Checked = True Then
-                If RD1_34_Imm3DI_quante(21) > 0 Or RD1_34_Imm3DI_quante(22) > 0 Then
+                If RD1_34_Imm3DI_quante(22) > 0 Or RD1_34_Imm3DI_quante(23) > 0 Then
                     RL1.RL5_ins_titolo3("UTILIZZO PERCENTUALE DELLE ASTE IN LEGNO", 1, 0, 0, 1)
                 End If
             End If
