@@ -12,16 +12,18 @@ Partial Public Class RD1_00_IntrEcarichi
         Dim testo As String = ""
         path = Gestionale.ge2_dir.dirlav & "\Relazione\RD_rel_illustrativa.rtf"
         If System.IO.File.Exists(path) Then
+            Dim procStream As System.IO.FileStream = Nothing
             Try
                 ' The file is opened with FileShare.None, so Open throws if any other program
                 ' still holds the report open. That lock failure is what the catch below reports
                 ' to the user.
-                Dim procStream As System.IO.FileStream = System.IO.File.Open(path, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
+                procStream = System.IO.File.Open(path, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
                 Me.Rt_IntrEcarichi.LoadFile(procStream, RichTextBoxStreamType.RichText)
                 procStream.Close()
                 procStream.Dispose()
                 procStream = Nothing
             Catch ex As Exception
+                If procStream IsNot Nothing Then procStream.Dispose()
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Introduzione e Carichi")
                 ' Closing from inside Load does not stop this handler, so Exit Sub is needed to
                 ' keep the panel setup below from running on a form that is closing.
