@@ -28,6 +28,7 @@ Public Class RD1_00_impostazioni
         If selectf = 1 Then
             Tb_int_file.Enabled = True
         ElseIf selectf = 2 Then
+            Tb_int_file.Enabled = False
             RD1_02_Module1.RD1_31_intest_testo = ""
             Tb_int_file.Text = RD1_02_Module1.RD1_31_intest_testo
         Else
@@ -52,6 +53,7 @@ Public Class RD1_00_impostazioni
         If selectp = 2 Then
             Tb_piede_file.Enabled = True
         ElseIf selectp = 3 Then
+            Tb_piede_file.Enabled = False
             RD1_02_Module1.RD1_31_piede_testo = ""
             Tb_piede_file.Text = RD1_02_Module1.RD1_31_piede_testo
         Else
@@ -82,7 +84,9 @@ Public Class RD1_00_impostazioni
             ' Reading through a stream inside Using releases the file handle at once. That way
             ' Logo.bmp can be replaced by the next load or copied when saving to CUSTOM.
             Using FileStream = New IO.FileStream(RD1_02_Module1.RD1_34_PathSup & "Logo.bmp", IO.FileMode.Open, IO.FileAccess.Read)
-                Pb_logo.Image = Image.FromStream(FileStream)
+                Using img As Image = Image.FromStream(FileStream)
+                    Pb_logo.Image = New Bitmap(img)
+                End Using
                 FileStream.Close()
             End Using
         End If
@@ -336,7 +340,9 @@ Public Class RD1_00_impostazioni
         End If
         If System.IO.File.Exists(RD1_02_Module1.RD1_34_PathSup & "Logo.bmp") Then
             Using FileStream = New IO.FileStream(RD1_02_Module1.RD1_34_PathSup & "Logo.bmp", IO.FileMode.Open, IO.FileAccess.Read)
-                Pb_logo.Image = Image.FromStream(FileStream)
+                Using img As Image = Image.FromStream(FileStream)
+                    Pb_logo.Image = New Bitmap(img)
+                End Using
                 FileStream.Close()
             End Using
         End If
