@@ -6,14 +6,16 @@ Public Class RD1_00_materiali
         Dim percorsofilecorrente As String = ge2_dir.dirlav & "\Relazione\RD_materiali.rtf" 'filesul quale si va a lavorare
 
         If System.IO.File.Exists(percorsofilecorrente) Then
+            Dim fsControllo As System.IO.FileStream = Nothing
             Try
                 'provo ad aprire il file, se lo impegno con la open esco subito con errore
-                Dim fsControllo As System.IO.FileStream = System.IO.File.Open(percorsofilecorrente, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
+                fsControllo = System.IO.File.Open(percorsofilecorrente, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
                 Rt_materiali.LoadFile(fsControllo, RichTextBoxStreamType.RichText)
                 fsControllo.Close()
                 fsControllo.Dispose()
                 fsControllo = Nothing
             Catch ex As Exception
+                If fsControllo IsNot Nothing Then fsControllo.Close()
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Materiali")
                 ' Close does not stop Load, so Exit Sub is needed to skip the setup that follows.
                 Me.Close()
@@ -187,7 +189,7 @@ Public Class RD1_00_materiali
         ' turns non-numeric text into 0, so a damaged entry reads as unticked or as index 0.
         If res = 1 Then Ck_cls_elev_mat.Checked = BooleanoDaIntero_(CInt(Val(nomevar)))
         res = impostazionesufile_(RD1_34_PathSup & "RD_pannelli.imp", "Ck_cls_fond_mat", nomevar, "", 0, " ")
-        If res = 1 Then Ck_cls_fond_mat.Checked = BooleanoDaIntero_(CInt(Val(nomevar)))
+        If res = 1 Then Ck_cls_fond_mat.Checked = BooleanoDaIntero_(CInt(Val(nomevar))) AndAlso RD1_34_FondTipo <> -1
         res = impostazionesufile_(RD1_34_PathSup & "RD_pannelli.imp", "Ck_acciaioCarp_mat", nomevar, "", 0, " ")
         If res = 1 Then Ck_acciaioCarp_mat.Checked = BooleanoDaIntero_(CInt(Val(nomevar)))
         res = impostazionesufile_(RD1_34_PathSup & "RD_pannelli.imp", "Ck_prescrizioni_mat", nomevar, "", 0, " ")
@@ -549,8 +551,8 @@ Public Class RD1_00_materiali
         'controllo sovrascrittura
         If System.IO.File.Exists(destinazione) Then  'file già esistente
             ' This is the same exclusive-open probe as in Load. The catch also covers generation,
-            ' preview loading and FileCopy below, so any failure there shows the same "close the
-            ' file" message.
+            ' preview loading and FileCopy below; any failure there sets ritorno to 0 and shows
+            ' the "close the file" message only for I/O errors.
             Try
                 Dim fsControllo As System.IO.FileStream = _
                                   System.IO.File.Open(destinazione, IO.FileMode.Open, _
@@ -584,7 +586,10 @@ Public Class RD1_00_materiali
                     RD1_10_fileINI_salvaPanel_mat()
                 End If
             Catch ex As Exception
-                MsgBox("Chiudere il file della relazione!", vbCritical, "Modifica Relazione Materiali")
+                ritorno = 0
+                Lb_generazione_mat.Hide()
+                Pb_generazione_mat.Hide()
+                MsgBox(If(TypeOf ex Is System.IO.IOException, "Chiudere il file della relazione!", ex.Message), vbCritical, "Modifica Relazione Materiali")
             End Try
         Else          'file da creare
             'CICLO BASE DELLE DUE IF
@@ -697,9 +702,11 @@ Public Class RD1_00_materiali
         If RD1_34_disattivaclick = 1 Or Tb.ReadOnly = True Then Exit Sub
         'dichiarazioni
         Dim trovato_loc As Integer = 0
-        ' Val reads only the leading number and always uses '.' as the decimal mark. "25mm" gives
-        ' 25, and text without a number gives 0.
-        Dim vFormattato As Double = Val(Tb.Text) 'valore formattato
+        ' The text is read first with the current culture's decimal mark. Otherwise Val reads
+        ' only the leading number with '.' as the decimal mark. "25mm" gives 25, and text without
+        ' a number gives 0.
+        Dim vFormattato As Double 'valore formattato
+        If Not Double.TryParse(Tb.Text, Globalization.NumberStyles.Float, Globalization.CultureInfo.CurrentCulture, vFormattato) Then vFormattato = Val(Tb.Text)
         Dim vNonFormattato As String = Tb.Text 'valore non formattato
         Dim vStringaConv As Double = Val(Tb.Text)
         'routine
