@@ -205,16 +205,21 @@ Partial Public Class RD1_00_principale
         If System.IO.File.Exists(ge2_dir.dirlav & "\c3_spettri_rel.tmp") Then
 
             RD1_10_leggiDatiSpettri(ge2_dir.dirlav & "\c3_spettri_rel.tmp", ritorno)
+            If ritorno = 0 Then Exit Sub
 
             CB1_modulo.CB4_ImpostazioniIniziali(600, 400, Pens.Red, Pens.Blue, Pens.Orchid, Pens.Green)
             'ELASTICO ORIZZONTALE (ESERCIZIO)
             RD1_50_fil_leggiFileBicolonna(ge2_dir.dirlav & "\c3_spettro_eserc_h.tmp", RD1_02_Module1.RD1_34_TEsH, RD1_02_Module1.RD1_34_AccEsH, ritorno)
+            If ritorno = 0 Then Exit Sub
             'ELASTICO ORIZZONTALE
             RD1_50_fil_leggiFileBicolonna(ge2_dir.dirlav & "\c3_spettro_elast_h.tmp", RD1_02_Module1.RD1_34_TElH, RD1_02_Module1.RD1_34_AccElH, ritorno)
+            If ritorno = 0 Then Exit Sub
             'ELASTICO VERTICALE (ESERCIZIO)
             RD1_50_fil_leggiFileBicolonna(ge2_dir.dirlav & "\c3_spettro_eserc_v.tmp", RD1_02_Module1.RD1_34_TEsV, RD1_02_Module1.RD1_34_AccEsV, ritorno)
+            If ritorno = 0 Then Exit Sub
             'ELASTICO VERTICALE + VERT. ESERCIZIO
             RD1_50_fil_leggiFileBicolonna(ge2_dir.dirlav & "\c3_spettro_elast_v.tmp", RD1_02_Module1.RD1_34_TElV, RD1_02_Module1.RD1_34_AccElV, ritorno)
+            If ritorno = 0 Then Exit Sub
 
 
             'conversione da da m/s2 in g
@@ -473,6 +478,7 @@ fine:
         ' ritorno stays 1 unless an exception is caught.
         ritorno = 1
         Try
+            nomfilsenzapath = VarieBanali.nomefilesenzapath_(nomfil) 'restituisce il nome del file senza la path e senza l'estensione
 
             Using sr As New System.IO.StreamReader(nomfil)
                 Do While rigaletta IsNot Nothing
@@ -514,7 +520,6 @@ fine:
                     End If
 
                 Loop
-                nomfilsenzapath = VarieBanali.nomefilesenzapath_(nomfil) 'restituisce il nome del file senza la path e senza l'estensione
             End Using
             Exit Sub
 
