@@ -13,7 +13,7 @@ Public Class RD1_00_sismica
     Private Sub RD1_00_sismica_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim nomefile As String
         Dim k_startpath As String = ""
-        Dim stream As FileStream
+        Dim stream As FileStream = Nothing
 
         ' recupera i parametri sismici dalla struttura 3d
         Call RD1_10_AssegnaDa3d_sismica()
@@ -35,6 +35,7 @@ Public Class RD1_00_sismica
                 stream.Dispose()
                 stream = Nothing
             Catch ex As Exception
+                If stream IsNot Nothing Then stream.Dispose()
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Sismica")
                 Me.Close()
                 Exit Sub
@@ -556,7 +557,7 @@ Public Class RD1_00_sismica
             '
             Call RL1.RL5_ins_testo("{txt=determinazione dei coefficienti di amplificazione stratigrafica e topografica;|elenco=1|}", 1, 2)
             '
-            Call RL1.RL5_ins_testo("{txt=calcolo del periodo|elenco=1T{|txt=c|pedice=1} corrispondente all'inizio del tratto a velocit\'E0 costante dello Spettro.", 1, 2)
+            Call RL1.RL5_ins_testo("{txt=calcolo del periodo|elenco=1|} T{|txt=c|pedice=1|} corrispondente all'inizio del tratto a velocit\'E0 costante dello Spettro.", 1, 2)
             Call RL1.RL5_ins_cambiolinea(1)
             '
             Call RL1.RL5_ins_testo("I dati cos\'EC calcolati sono stati utilizzati per determinare gli Spettri di Progetto nelle verifiche agli Stati Limite considerati.", 2, 2)
@@ -769,13 +770,13 @@ Public Class RD1_00_sismica
         Call RL1.RL5_ins_titolo3("COMBINAZIONE DELLE COMPONENTI DELL'AZIONE SISMICA", 1, 0, 0, 1)
         Call RL1.RL5_ins_titolo3("ECCENTRICIT\'C0 ACCIDENTALI", 1, 0, 0, 1)
         '
-        If RD1_32_str3d.m3d_liv_numero > 0 Then
-            Call RL1.RL5_ins_titolo3("SOLAI RIGIDI", 1, 0, 0, 1)
+        If RD1_32_str3d.m3d_liv_numero > 0 AndAlso Array.IndexOf(RD1_32_str3d.m3d_liv_rigido, 1, 0, RD1_32_str3d.m3d_liv_numero) >= 0 Then
+            Call RL1.RL5_ins_titolo3("LIVELLI RIGIDI", 1, 0, 0, 1)
         End If
         Call RL1.RL5_ins_cambiolinea(1)
 
-        If Ck_ImmSpettroO_sis.Checked = True Or Ck_ImmSpettroV_sis.Checked = True Then
-            If File.Exists(RD1_34_PathSup & "Spettro_ori.bmp") = True Or File.Exists(RD1_34_PathSup & "Spettro_ver.bmp") = True Then
+        If File.Exists(RD1_34_PathSup & "Spettro_ori.bmp") = True Then
+            If RD1_50_CalcoloSismico_() = 2 Or (RD1_50_CalcoloSismico_() = 1 And RD1_32_str3d.m3d_s8_statica_flagSd = 1) Then
                 Call RL1.RL5_ins_titolo2("SPETTRI DI PROGETTO PER SLU E SLD", 1, 0, 0, 1)
                 Call RL1.RL5_ins_cambiolinea(1)
             End If
