@@ -142,8 +142,9 @@ Partial Public Class RD1_00_tabulati
         Next
 
         cont = 0
-        ' GetFiles throws if the fondaz subfolder does not exist. Nothing in this method catches
-        ' that.
+        ' GetFiles throws if the fondaz subfolder does not exist, so it is scanned only when
+        ' present.
+        If System.IO.Directory.Exists(ge2_dir.dirlav & "\fondaz") Then
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(ge2_dir.dirlav & "\fondaz", FileIO.SearchOption.SearchTopLevelOnly, "*.txt")
             If foundFile.Length > 5 AndAlso Strings.Right(LCase(foundFile), 4) = ".txt" Then
                 If InStr(LCase(foundFile), "pg_cpo") <> 0 Or InStr(LCase(foundFile), "pg_ced") <> 0 Then
@@ -153,6 +154,7 @@ Partial Public Class RD1_00_tabulati
                 End If
             End If
         Next
+        End If
 
         For Each foundFile As String In My.Computer.FileSystem.GetFiles(ge2_dir.dirlav, FileIO.SearchOption.SearchTopLevelOnly, "*.rtf")
             If foundFile.Length > 5 AndAlso Strings.Right(LCase(foundFile), 4) = ".rtf" Then
@@ -449,8 +451,8 @@ Partial Public Class RD1_00_tabulati
             dispQuota = 0
             ind = 0
             ReDim vet(300)
-            ' The copy needs at least 301 values in RD1_34_Tr_quotanNd3Dini. All 301 slots are
-            ' sorted, including the unused ones past RD1_34_TrLette.
+            ' The copy needs at least 301 values in RD1_34_Tr_quotanNd3Dini. Only the first
+            ' RD1_34_TrLette slots are sorted; the unused ones past them are left in place.
             Array.Copy(RD1_34_Tr_quotanNd3Dini, vet, 301)
             ' The paths go back to read order, which the elevations follow, before either sort.
             For k = 0 To RD1_34_TrLette - 1
@@ -462,10 +464,10 @@ Partial Public Class RD1_00_tabulati
                 RD1_34_Tab_TraviOrd(q) = -1
             Next
             If modoTravi = 1 Then
-                Array.Sort(Of Double, Integer)(vet, RD1_34_Tab_TraviOrd)
+                Array.Sort(Of Double, Integer)(vet, RD1_34_Tab_TraviOrd, 0, RD1_34_TrLette)
                 ' The compaction writes back into the same array it is enumerating. This is safe
-                ' because dispcas never passes the current read position. Example: the sort leaves
-                ' (-1, 2, -1, 0, 1, ...), and the first three slots become (2, 0, 1). Slots from
+                ' because dispcas never passes the current read position. Example: if the array holds
+                ' (-1, 2, -1, 0, 1, ...), the first three slots become (2, 0, 1). Slots from
                 ' dispcas onward keep their earlier contents.
                 For Each w In RD1_34_Tab_TraviOrd
                     If w <> -1 Then
