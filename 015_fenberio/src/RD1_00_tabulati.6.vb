@@ -11,16 +11,18 @@ Partial Public Class RD1_00_tabulati
     ''' </summary>
     Public Sub RD1_10_SalvataggioRelTab(ByVal destinazione As String, ByRef ritorno As Integer)
         If System.IO.File.Exists(destinazione) Then
+            Dim verificato As Boolean = False
             Try
                 Dim fs As System.IO.FileStream
                 ' The existing file is opened with FileShare.None only to test that no other
                 ' program holds it; if it is held, Open throws and the catch shows the "close the
-                ' file" message. The catch also covers every later step, so a failure in
-                ' generation, loading or copying shows the same message.
+                ' file" message. The catch also covers every later step, where a failure in
+                ' generation, loading or copying shows its own error and sets ritorno to 0.
                 fs = System.IO.File.Open(destinazione, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
                 fs.Close()
                 fs.Dispose()
                 fs = Nothing
+                verificato = True
                 Dim esito As Integer = MsgBox("Relazione già esistente. Sovrascrivere?", MsgBoxStyle.YesNo, "Salva Relazione Tabulati di calcolo")
                 ' 6 is the Yes result of MsgBox. Any other answer leaves the file untouched and
                 ' generates nothing.
@@ -52,7 +54,14 @@ Partial Public Class RD1_00_tabulati
                     RD1_10_fileINI_salvaPanel_tab()
                 End If
             Catch ex As Exception
-                MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Tabulati di calcolo")
+                If verificato Then
+                    Pb_generazione_tab.Hide()
+                    Lb_generazione_tab.Hide()
+                    ritorno = 0
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Salva Relazione Tabulati di calcolo")
+                Else
+                    MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Tabulati di calcolo")
+                End If
             End Try
         Else
             If RD1_02_Module1.RD1_34_disattivaclick = 1 Then Exit Sub
