@@ -13,7 +13,7 @@ Partial Public Class RD1_00_tabulati
                                           ByRef fineblocco As Integer, _
                                           ByRef ritorno As Integer)
         Dim i As Integer
-        Dim xs As StreamReader
+        Dim xs As StreamReader = Nothing
         Dim stringa As String = ""
         ritorno = 1
         inizioblocco = -1
@@ -53,6 +53,7 @@ Partial Public Class RD1_00_tabulati
             Loop Until xs.EndOfStream
             xs.Close()
         Catch ex As Exception
+            If xs IsNot Nothing Then xs.Close()
             ritorno = 0
             MsgBox("nome file : " + nomefile + Chr(13) + "Try: " + ex.Message, MsgBoxStyle.Information, "ERRORE IN LETTURA FILE")
             Exit Sub
@@ -64,7 +65,8 @@ Partial Public Class RD1_00_tabulati
     Sub RD1_10_blocchi_reset()
         Dim i As Integer
         For i = 0 To RD1_34_Bloc_nroblocchi - 1
-            Array.Clear(RD1_34_Bloc_testo, 0, RD1_34_Bloc_nrorighe(i))
+            Array.Clear(RD1_34_Bloc_testo, i * RD1_34_Bloc_testo.GetLength(1), RD1_34_Bloc_nrorighe(i))
+            RD1_34_Bloc_nrorighe(i) = 0
         Next
 
         RD1_34_Bloc_nroblocchi = 0
