@@ -5,7 +5,7 @@ Partial Public Class RD1_00_tabulati
     Private Sub RD1_00_tabulati_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim FilTabulati As String = ""
 
-        Dim stream As IO.FileStream
+        Dim stream As IO.FileStream = Nothing
 
         FilTabulati = Gestionale.ge2_dir.dirlav & "\Relazione\RD_tabulati.rtf"
         If IO.File.Exists(FilTabulati) Then
@@ -20,6 +20,7 @@ Partial Public Class RD1_00_tabulati
                 stream = Nothing
 
             Catch ex As Exception
+                If stream IsNot Nothing Then stream.Close()
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Tabulati di calcolo")
                 Me.Close()
                 Exit Sub
