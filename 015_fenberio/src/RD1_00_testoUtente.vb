@@ -36,20 +36,20 @@ Public Class RD1_00_testoUtente
         ' Any other value saves nothing and leaves the form open.
         If RD1_02_Module1.RD1_34_txt_dadove = 0 Then
             Using sw As New StreamWriter(RD1_02_Module1.RD1_34_PathSup + "Descr_opere.txt", False, System.Text.Encoding.UTF8)
-                ' WriteLine adds a line break after the text, and the next load reads it back into
-                ' the box.
-                sw.WriteLine(Tb_testo.Text)
+                ' Write stores the text exactly as it is, so the next load reads back the same
+                ' text.
+                sw.Write(Tb_testo.Text)
             End Using
             Me.Close()
 
         ElseIf RD1_02_Module1.RD1_34_txt_dadove = 1 Then
             Using sw As New StreamWriter(RD1_02_Module1.RD1_34_PathSup + "Descr_fond.txt", False, System.Text.Encoding.UTF8)
-                sw.WriteLine(Tb_testo.Text)
+                sw.Write(Tb_testo.Text)
             End Using
             Me.Close()
         ElseIf RD1_02_Module1.RD1_34_txt_dadove = 2 Then
             Using sw As New StreamWriter(RD1_02_Module1.RD1_34_PathSup + "AnalisiCarichi.txt", False, System.Text.Encoding.UTF8)
-                sw.WriteLine(Tb_testo.Text)
+                sw.Write(Tb_testo.Text)
             End Using
             Me.Close()
 
