@@ -473,7 +473,7 @@ Module RD1_02_Module1
         ' chosen file once the stream closes. The save to destinazione runs inside the Using
         ' block, while the stream is still open.
         Using fs = New FileStream(nfile, FileMode.Open, FileAccess.Read) 'necessario per evitare ad map file in uso
-            RD1_00_immagini.pb00_c.Image = Image.FromStream(fs)
+            RD1_00_immagini.pb00_c.Image = New Bitmap(Image.FromStream(fs))
             'salvataggio della immagine caricata in cartella "Destinazione"
             RD1_50_salva_immaginePictureBox(RD1_00_immagini.pb00_c, destinazione)
         End Using
@@ -699,8 +699,8 @@ Module RD1_02_Module1
         'il tipo di composizione
         Dim valore As String = ""
         For i As Integer = 0 To RD1_32_casi3d.nrocas_cas - 1
-            ' A case with no TIPOVER entry ends the scan at once with 0, even if an earlier case
-            ' had already set 1 or 2.
+            ' A case with no TIPOVER entry is skipped and the scan goes on, keeping any 1 or 2
+            ' already set.
             If estraistringadatesto_(RD1_32_casi3d.infagg_cas(i), "TIPOVER", valore, "=", "|", 0) = 1 Then
                 ' InStr returns the position of the match. With Option Strict Off any nonzero
                 ' position counts as True.
@@ -723,7 +723,7 @@ Module RD1_02_Module1
                     End If
                 End If
             Else
-                Return 0
+                Continue For
             End If
         Next
 
@@ -1121,10 +1121,9 @@ Module RD1_02_Module1
                         ' So if fine never appears, every line after inizio is stored up to end of
                         ' file, followed by one Nothing entry.
                         stringa = r.ReadLine
-                        ' The end marker is tested before the start marker, so a line holding both
-                        ' ends the read without storing anything. Exit Sub inside the Using block
-                        ' still closes the reader.
-                        If InStr(stringa, fine) <> 0 Then
+                        ' The end marker is tested only once the start marker has been seen.
+                        ' Exit Sub inside the Using block still closes the reader.
+                        If enable = 1 AndAlso InStr(stringa, fine) <> 0 Then
                             enable = 0
                             Exit Sub
                         End If
