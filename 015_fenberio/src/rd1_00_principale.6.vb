@@ -17,12 +17,13 @@ Partial Public Class RD1_00_principale
 
         'Trova indice di tipo di cls
         If RD1_02_Module1.RD1_34_FondTipo <> -1 Then
+            RD1_02_Module1.RD1_34_IndiceFond = 0
 
             ' Type 0 only accepts files whose TrTipo is 2. Any other type accepts any file with a
             ' nonzero fck.
             If RD1_02_Module1.RD1_34_FondTipo = 0 Then '- trave rovescia       
                 'Trova il primo file utile              
-                For j = 1 To fileLetti - 1
+                For j = 0 To fileLetti - 1
                     ' Only files with flag 0 can be chosen. Any other flag value excludes the file
                     ' from selection.
                     If flag(j) = 0 Then
@@ -36,7 +37,7 @@ Partial Public Class RD1_00_principale
                 Next
 
             Else '- platea 
-                For j = 1 To fileLetti - 1
+                For j = 0 To fileLetti - 1
                     If flag(j) = 0 Then
                         If fck(j) <> 0 Then
                             RD1_02_Module1.RD1_34_IndiceFond = j
@@ -45,8 +46,8 @@ Partial Public Class RD1_00_principale
                 Next
             End If
 
-            ' This reads fck at an index that may have been left over from earlier, when the loops
-            ' above found no match. The same index later selects classeCLS.
+            ' This reads fck at the chosen index, which stays 0 when the loops above found no
+            ' match. The same index later selects classeCLS.
             Dim fckIndiceFond As Double = fck(RD1_02_Module1.RD1_34_IndiceFond)
 
             If RD1_02_Module1.RD1_34_FondTipo = 0 Then
@@ -80,6 +81,7 @@ Partial Public Class RD1_00_principale
                 Exit Sub
             End Try
 
+            Try
             RD1_02_Module1.RD1_pf1.WriteLine()
             RD1_02_Module1.RD1_pf1.WriteLine("FONDAZIONE")
             RD1_02_Module1.RD1_pf1.WriteLine()
@@ -100,7 +102,9 @@ Partial Public Class RD1_00_principale
                 Next
             End If
 
-            RD1_02_Module1.RD1_pf1.Close()
+            Finally
+                RD1_02_Module1.RD1_pf1.Close()
+            End Try
         Else
 
             Dim nomerel As String = (RD1_02_Module1.RD1_34_PathRel & "RD_riepilogo.txt")
