@@ -227,4 +227,96 @@ Public Class PilastroTests
         Assert.Equal(0, po1_sponod3d_X_punses(0, 1))
     End Sub
 
+    ''' <summary>Chiude ogni finestra modale (i messaggi) appena si apre.</summary>
+    Private Shared Function ChiudeMessaggi() As Windows.Forms.Timer
+        Dim t As New Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                                   If f.Modal Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub DopoLaStaffaTipoMancanteICheckBoxRispondonoAncora()
+        Dim ritorno As Integer = 1
+
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        ' la funzione 12 sul campo corrente senza staffa-tipo esce dopo il messaggio
+        pi2_punStT(Pr.astacor_(), Pr.campocor_()) = -1
+        Pr.solvis_c.Checked = True
+        Pr.solCas_c.SelectedIndex = 0
+        Pr.deform_c.Checked = False
+        Dim senza As Integer = EntitaDisegnate()
+        Using ChiudeMessaggi()
+            Pr.attivaFunzioneOperativaPr(12)
+        End Using
+        Pr.deform_c.Checked = True
+        Assert.True(EntitaDisegnate() > senza)
+        Pr.deform_c.Checked = False
+    End Sub
+
+    <Fact>
+    Public Sub SchemiDiDefaultAncheDopoUnaSezioneGenerica()
+        Dim nsost As Integer
+
+        PilastroDiProva(-15000)
+        ' l'asta 1 (la prima) ha una sezione generica 30x40, senza schema ferri di default
+        daltedor.sezioni_varie.se3_inserisciSezioneStandard(pi3(pi3_nrosez), "RETTANGOLARE", nsost, 30, 40, 0, 0, "non_definito")
+        pi2_punsez(0) = daltedor.sezioni_varie.se3_punsezCercaAggiungi_(pi3, pi3_nrosez, nsost, 0, 1)
+        pi3(pi2_punsez(0)).se2_tipo = "GENERICA"
+        Using ChiudeMessaggi()
+            Pr.m_inserDefaults.PerformClick()
+        End Using
+        Assert.Equal(0, fse(0).nroFer)
+        Assert.True(fse(1).nroFer > 0)
+    End Sub
+
+    <Fact>
+    Public Sub DirezioneMancanteNonTogliePiuIDiagrammiDellAsta()
+        Dim ritorno As Integer = 1
+
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        ' caso slu in due direzioni: l'asta 1 ha soltanto la seconda, l'asta 2 soltanto la prima
+        pcs_nroses(0) = 2
+        po1_punses(0) = 1
+        Pr.solvis_c.Checked = True
+        ' cambiare caso riempie la lista delle direzioni; si guarda la seconda
+        Pr.solCas_c.SelectedIndex = 1
+        Pr.solCas_c.SelectedIndex = 0
+        Pr.solsest_c.SelectedIndex = 1
+        Dim linee As Integer = 0
+        For k As Integer = 0 To dgr(0).nrolin - 1
+            If dgr(0).deslin(k).Contains("diagrammaGenerico") AndAlso dgr(0).deslin(k).Contains("|punast=0|") Then linee += 1
+        Next
+        Assert.True(linee > 0)
+    End Sub
+
+    <Fact>
+    Public Sub DiagrammaDiInterazioneCentratoNellaSuaFascia()
+        Dim ritorno As Integer = 1
+
+        PilastroDiProva(-15000)
+        Pr.solvis_c.Checked = True
+        Pr.solCas_c.SelectedIndex = 0
+        Pr.DIcalc_c.Checked = True
+        Pr.diagInt_c.Checked = True
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        ' un ferro in piu' su un lato: il campo di Mz non e' piu' centrato sullo zero
+        fer_aggiungiFerro(0, -1, -5, 3, 2.0)
+        it2_principale(ritorno)
+        Assert.Equal(1, ritorno)
+        Pr.disegnoFinestraSX()
+        Assert.Equal(zmaxDI - pr1.VuteD(50) / 2, (it1_zmin(0) + it1_zmax(0)) / 2, 6)
+        Pr.diagInt_c.Checked = False
+        Pr.DIcalc_c.Checked = False
+    End Sub
+
 End Class
