@@ -564,7 +564,8 @@ Friend Class dbGrafico_cond
         VarBan.VarieBanali.aggiungi_info(desquo(nroquo), "ytescen=" & Math.Round(y1, 2), 1, 0, 1)
         ' The text goes in with gruppo 1 and grupunogg = nroquo, which te1_punfon_ later uses to
         ' reach the dimension type.
-        aggiungiTesto(stringa0, puntiSeg(6), punTest(6), "", v2d.op_vett_piani_cond.angolo_vettore_(vettore), zstr1, 1, nroquo)
+        aggiungiTesto(stringa0, puntiSeg(6), punTest(6), "", v2d.op_vett_piani_cond.angolo_vettore_(vettore), zstr1, 1, nroquo, ritorno)
+        If ritorno = 0 Then Exit Sub
         ' xmin..ymax are ByRef and only ever widened, so the result also contains the box passed
         ' in. With the defaults of 0 it always contains the origin.
         For inum = 0 To nultimo
@@ -909,7 +910,7 @@ Friend Class dbGrafico_cond
         Optional ByVal pc2 As Integer = -1, Optional ByVal espandi As Integer = 0)
         '###gestione compatibilità
 
-        Dim ripuntoseg(3), riyseg(3) As Double
+        Dim ripuntoseg(4), riyseg(4) As Double
         rettangoloTesto(puntes, ripuntoseg, riyseg, pc1, pc2, espandi)
         x0 = ripuntoseg(0)
         y0 = riyseg(0)
