@@ -200,10 +200,12 @@ Friend Class grbC_file
         pLiv_CerAr(num_CerAr - 1) = punliv
     End Sub
     Public Sub dp2_aggiungitesto(ByVal x0 As Double, ByVal y0 As Double, ByVal punstl As Integer, ByVal inclin As Double, ByVal punliv As Integer, ByVal alline As Integer, ByVal testo As String, ByRef ritorno As Integer)
+        Dim pre_1 As Integer
+        pre_1 = dp2_puntacoordinata_(x0, y0, ritorno)
+        If ritorno = 0 Then Exit Sub
         ritorno = VarBan.VarieBanali.incrIndice_(num_txt, DP1006, "Testi.", 1, 0)
         If ritorno = 0 Then Exit Sub
-        p_coo_txt(num_txt - 1) = dp2_puntacoordinata_(x0, y0, ritorno)
-        If ritorno = 0 Then Exit Sub
+        p_coo_txt(num_txt - 1) = pre_1
         p_stl_txt(num_txt - 1) = punstl
         incli_txt(num_txt - 1) = inclin
         p_Liv_txt(num_txt - 1) = punliv
@@ -213,20 +215,24 @@ Friend Class grbC_file
     Public Sub dp2_aggiungiquota(ByVal x0 As Double, ByVal y0 As Double, ByVal x1 As Double, ByVal y1 As Double, ByVal punstl As Integer, ByVal direzi As String, ByVal punliv As Integer, ByVal disquo As Double, ByRef ritorno As Integer, Optional ByVal posiztesti As Integer = 0, Optional ByVal xt As Double = 0, Optional ByVal yt As Double = 0, Optional ByVal testo As String = "Stringa_di_default")
         ' An empty text is stored as the same default string used when none is passed.
         If testo = "" Then testo = "Stringa_di_default"
-        ritorno = VarBan.VarieBanali.incrIndice_(num_quo, DP1009, "Quote.", 1, 0)
+        Dim pre_1 As Integer
+        Dim pre_2 As Integer
+        Dim pre_3 As Integer = -1
+        pre_1 = dp2_puntacoordinata_(x0, y0, ritorno)
         If ritorno = 0 Then Exit Sub
-        p_c1_quo(num_quo - 1) = dp2_puntacoordinata_(x0, y0, ritorno)
-        If ritorno = 0 Then Exit Sub
-        p_c2_quo(num_quo - 1) = dp2_puntacoordinata_(x1, y1, ritorno)
+        pre_2 = dp2_puntacoordinata_(x1, y1, ritorno)
         If ritorno = 0 Then Exit Sub
         ' Only posiztesti = 1 stores an explicit text point. Any other value stores -1, meaning no
         ' text point.
         If posiztesti = 1 Then
-            p_c3_quo(num_quo - 1) = dp2_puntacoordinata_(xt, yt, ritorno)
+            pre_3 = dp2_puntacoordinata_(xt, yt, ritorno)
             If ritorno = 0 Then Exit Sub
-        Else
-            p_c3_quo(num_quo - 1) = -1
         End If
+        ritorno = VarBan.VarieBanali.incrIndice_(num_quo, DP1009, "Quote.", 1, 0)
+        If ritorno = 0 Then Exit Sub
+        p_c1_quo(num_quo - 1) = pre_1
+        p_c2_quo(num_quo - 1) = pre_2
+        p_c3_quo(num_quo - 1) = pre_3
         direz_quo(num_quo - 1) = direzi
         p_stl_quo(num_quo - 1) = punstl
         dista_quo(num_quo - 1) = disquo
