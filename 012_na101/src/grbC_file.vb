@@ -239,12 +239,12 @@ Class grbC_file
                           ByVal punliv As Integer, ByVal alline As Integer, _
                           ByVal testo As String, ByRef ritorno As Integer)
         'ex dp2
+        Dim p0 As Integer
+        p0 = dp2_puntacoordinata_(x0, y0, ritorno)
+        If ritorno = 0 Then Exit Sub
         ritorno = incrIndice_(num_txt, DP1006, "Testi.", 1, 0)
         If ritorno = 0 Then Exit Sub
-        ' Here the text slot is already reserved, so a coordinate failure leaves num_txt counting
-        ' an entry whose fields are not set.
-        p_coo_txt(num_txt - 1) = dp2_puntacoordinata_(x0, y0, ritorno)
-        If ritorno = 0 Then Exit Sub
+        p_coo_txt(num_txt - 1) = p0
         p_stl_txt(num_txt - 1) = punstl
         incli_txt(num_txt - 1) = inclin
         p_Liv_txt(num_txt - 1) = punliv
@@ -266,19 +266,23 @@ Class grbC_file
         'testo è aggiunto perchè sostituisce le quote nel testo
         If testo = "" Then testo = "Stringa_di_default"
 
-        ritorno = incrIndice_(num_quo, DP1009, "Quote.", 1, 0)
+        Dim p0 As Integer
+        Dim pn As Integer
+        Dim pm As Integer = -1
+        p0 = dp2_puntacoordinata_(x0, y0, ritorno)
         If ritorno = 0 Then Exit Sub
-        p_c1_quo(num_quo - 1) = dp2_puntacoordinata_(x0, y0, ritorno)
-        If ritorno = 0 Then Exit Sub
-        p_c2_quo(num_quo - 1) = dp2_puntacoordinata_(x1, y1, ritorno)
+        pn = dp2_puntacoordinata_(x1, y1, ritorno)
         If ritorno = 0 Then Exit Sub
         ' The third point is stored only when posiztesti is 1. Otherwise -1 takes its place.
         If posiztesti = 1 Then
-            p_c3_quo(num_quo - 1) = dp2_puntacoordinata_(xt, yt, ritorno)
+            pm = dp2_puntacoordinata_(xt, yt, ritorno)
             If ritorno = 0 Then Exit Sub
-        Else
-            p_c3_quo(num_quo - 1) = -1
         End If
+        ritorno = incrIndice_(num_quo, DP1009, "Quote.", 1, 0)
+        If ritorno = 0 Then Exit Sub
+        p_c1_quo(num_quo - 1) = p0
+        p_c2_quo(num_quo - 1) = pn
+        p_c3_quo(num_quo - 1) = pm
         direz_quo(num_quo - 1) = direzi
         p_stl_quo(num_quo - 1) = punstl
         dista_quo(num_quo - 1) = disquo
