@@ -297,7 +297,7 @@ Friend Class grbC_modello
         '
         '   Apertura file originale da cui inserire le righe iniziali e finali 
         '
-        Dim fai As New System.IO.StreamReader(Me.gr2_nomfilModello)
+        Dim fai As New System.IO.StreamReader(Me.gr2_nomfilModello, System.Text.Encoding.Default)
         '
         '   Apertura file temporaneo
         '
