@@ -314,7 +314,7 @@ Friend Class grbC_modello
         ' The copy goes to the name from nomebase_ plus .tmp.
         Dim filestore_org As String = nomebase_(gr2_nomfilModello, 0) & ".tmp"
         ' File errors are not caught in this sub and reach the caller.
-        Dim filemod_org As New System.IO.StreamReader(gr2_nomfilModello)
+        Dim filemod_org As New System.IO.StreamReader(gr2_nomfilModello, System.Text.Encoding.Default)
         ' False replaces any earlier .tmp rather than appending. Encoding.Default is the system
         ' ANSI code page on .NET Framework.
         Dim filestore_des As New System.IO.StreamWriter(filestore_org, False, System.Text.Encoding.Default)
