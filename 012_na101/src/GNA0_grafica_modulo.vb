@@ -67,7 +67,7 @@ Module GNA0_grafica_modulo
                         "Descriz.orig. :     ------"
                 Case Else
                     messaggio = messaggio & vbCr & vbCr & _
-                        "Origine       : (" & Chr(dg1.grulin(xapp1)) & ") ERRORE ORIGINE" & vbCr & _
+                        "Origine       : (" & dg1.grulin(xapp1) & ") ERRORE ORIGINE" & vbCr & _
                         "Descriz.orig. :     ------"
             End Select
         ElseIf (tGI0_indoggdaselez = 1) Then
@@ -98,7 +98,7 @@ Module GNA0_grafica_modulo
                         "Descriz.orig. :     ------"
                 Case Else
                     messaggio = messaggio & vbCr & vbCr & _
-                        "Origine       : (" & Chr(dg1.gruarc(xapp1)) & ") ERRORE ORIGINE" & vbCr & _
+                        "Origine       : (" & dg1.gruarc(xapp1) & ") ERRORE ORIGINE" & vbCr & _
                         "Descriz.orig. :     ------"
             End Select
         ElseIf (tGI0_indoggdaselez = 2) Then
@@ -132,7 +132,7 @@ Module GNA0_grafica_modulo
                         "Descriz.orig. :     ------"
                 Case Else
                     messaggio = messaggio & vbCr & vbCr & _
-                        "Origine       : (" & Chr(dg1.grutes(xapp1)) & ") ERRORE ORIGINE" & vbCr & _
+                        "Origine       : (" & dg1.grutes(xapp1) & ") ERRORE ORIGINE" & vbCr & _
                         "Descriz.orig. :     ------"
             End Select
         End If
