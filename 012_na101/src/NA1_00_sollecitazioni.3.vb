@@ -324,7 +324,7 @@ Partial Public Class NA1_00_sollecitazioni
     End Sub
     '
     Private Sub c_casiVscroll1_Scroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles c_casiVscroll1.Scroll
-        NA1_11_pnn_casi_di_carico_3d(c_casiVscroll1.Value, True)
+        NA1_11_pnn_casi_di_carico_3d(e.NewValue, True)
     End Sub
     Private Sub c_casi_slu_Click(sender As Object, e As System.EventArgs) Handles c_casi_slu.Click
         NA1_50_solo_casi_slu(1)
@@ -668,7 +668,7 @@ Partial Public Class NA1_00_sollecitazioni
     '
     Private Sub c_nodiScroll_Scroll(sender As Object, e As System.Windows.Forms.ScrollEventArgs) Handles c_nodiScroll.Scroll
         ' The scroll value is passed as the node index for the geometry view.
-        NA1_11_pnn_geometria(c_nodiScroll.Value)
+        NA1_11_pnn_geometria(e.NewValue)
     End Sub
     '
     Private Sub c_nomenodo00_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles c_nomenodo00.KeyDown
