@@ -115,4 +115,51 @@ Partial Public Class PilastroTests
         Assert.Equal(-1, sg7_sezioneSimmetrica_(0))
     End Sub
 
+    <Fact>
+    Public Sub StaffaCircolareHaILimitiDelCerchio()
+        ' due archi di raggio 10 da (10, 0) a (-10, 0) e ritorno: i limiti sono quelli del cerchio
+        Dim stf As New pilStaffeTipo
+        Dim zmin, zmax, ymin, ymax As Double
+        stf.nroPzz = 1
+        stf.nroVeS(0) = 3
+        stf.Zstf(0, 0) = 10 : stf.Zstf(0, 1) = -10 : stf.Zstf(0, 2) = 10
+        stf.Rstf(0, 0) = 10 : stf.Rstf(0, 1) = 10
+        stf_pezzo_limiti(stf, 0, zmin, zmax, ymin, ymax)
+        Assert.Equal(-10.0, zmin, 6)
+        Assert.Equal(10.0, zmax, 6)
+        Assert.Equal(-10.0, ymin, 6)
+        Assert.Equal(10.0, ymax, 6)
+    End Sub
+
+    <Fact>
+    Public Sub StaffeEsportateColDiametroDelCampoCentrale()
+        ' senza zona critica il campo inferiore rinvia al centrale: diametro e passo sono i suoi
+        Dim diastf, passoZC, passoFZC, passoNodo As Double
+        Dim nrobrX, nrobrY As Integer
+        Dim ritorno As Integer = 1
+        PilastroDiProva(-15000)
+        Pr.progettoPilastro(ritorno)
+        Assert.Equal(1, ritorno)
+        pi2_diaStC(0, 0) = 0.6
+        pi2_diaStC(0, 1) = 1.0
+        sierc2_rett_datistaffe(0, diastf, nrobrX, nrobrY, passoZC, passoFZC, passoNodo)
+        Assert.Equal(1.0, diastf)
+        Assert.Equal(pi2_pasStC(0, 1), passoZC)
+    End Sub
+
+    <Fact>
+    Public Sub SchemaRettangolareNonAvanzaIlLivelloCircolare()
+        ' lo schema 1 per le sezioni rettangolari e per le circolari; le due aste sono rettangolari
+        PilastroDiProva(-15000)
+        Using f As New schema_f
+            f.Show()
+            Assert.Equal(0, f.c_schemaRettLivelli.SelectedIndex)
+            Assert.Equal(0, f.c_schemaCircLivelli.SelectedIndex)
+            f.c_inserisci.PerformClick()
+            Assert.Equal(1, f.c_schemaRettLivelli.SelectedIndex)
+            Assert.Equal(0, f.c_schemaCircLivelli.SelectedIndex)
+            f.Close()
+        End Using
+    End Sub
+
 End Class
