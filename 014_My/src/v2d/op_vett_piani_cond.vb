@@ -996,7 +996,7 @@ Module op_vett_piani_cond
             scambio(x1, x2)
             scambio(y1, y2)
             Return 1
-        ElseIf y2 < y1 Then
+        ElseIf Abs(x2 - x1) <= NULLOLOC_geometria AndAlso y2 < y1 Then
             scambio(x1, x2)
             scambio(y1, y2)
             Return 1
