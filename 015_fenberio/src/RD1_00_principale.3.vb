@@ -177,8 +177,8 @@ Partial Public Class RD1_00_principale
         cls1 = RD1_34_ClsFck(0)
 
         ' The loop does not exit on a match, so the last current elevation beam (type 0) with a
-        ' nonzero fck wins. If none qualifies, RD1_34_TrIndiceElev keeps whatever value it already
-        ' held.
+        ' nonzero fck wins. If none qualifies, RD1_34_TrIndiceElev stays 0.
+        RD1_34_TrIndiceElev = 0
         For i = 1 To RD1_34_TrLette - 1
 
             If RD1_34_TrFlag(i) = 0 Then
