@@ -793,8 +793,8 @@ Public Class RD1_00_fondazioni
         Dim nomefile As String = Ln.ge2_dir.dirlav & "\Relazione\RD_fondazioni.rtf"
 
         If File.Exists(nomefile) Then
+            Dim fs As System.IO.FileStream = Nothing
             Try
-                Dim fs As System.IO.FileStream
                 'in sola lettura
                 fs = File.Open(nomefile, FileMode.Open, FileAccess.Read, FileShare.None)
                 Rt_fondazioni.LoadFile(fs, RichTextBoxStreamType.RichText)
@@ -802,6 +802,7 @@ Public Class RD1_00_fondazioni
                 fs.Dispose()
                 fs = Nothing
             Catch ex As Exception
+                If fs IsNot Nothing Then fs.Close()
                 MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Materiali")
                 Me.Close()
                 Exit Sub
@@ -928,7 +929,10 @@ Public Class RD1_00_fondazioni
                     RD1_10_fileINI_salvaPanel_fond()
                 End If
             Catch ex As Exception
-                MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Materiali")
+                ritorno = 0
+                Lb_generazione_fond.Hide()
+                Pb_generazione_fond.Hide()
+                MsgBox(If(TypeOf ex Is System.IO.IOException, "Chiudere il file della relazione!", ex.Message), MsgBoxStyle.Critical, "Modifica Relazione Materiali")
             End Try
         Else
             'il file non è ancora stato generato
