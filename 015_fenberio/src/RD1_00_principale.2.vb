@@ -351,9 +351,9 @@ fine:
                 End If
 
             Catch ex As Exception
-                ' This Catch covers the whole Yes path, so a failure while writing, copying or
-                ' opening the report also shows this message.
-                MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Relazione Neve e Vento")
+                ' This Catch covers the whole Yes path; the "close the file" message is shown only
+                ' for I/O errors, other failures while writing or opening the report show their own.
+                MsgBox(If(TypeOf ex Is System.IO.IOException, "Chiudere il file della relazione!", ex.Message), MsgBoxStyle.Critical, "Relazione Neve e Vento")
                 Exit Sub
             End Try
         Else
