@@ -467,7 +467,7 @@ Partial Public Class RD1_00_principale
     ''' <summary>
     ''' Later loops overwrite earlier ones, so the result is, in order of priority: 0 for a .trc
     ''' file with a type-2 element, 1 for any .pli file, 2 for an .ebd file with a "sì" entry. If no
-    ''' rule fires, RD1_34_FondTipo keeps the value it had.
+    ''' rule fires, RD1_34_FondTipo is -1 (no foundation).
     ''' </summary>
     Sub RD1_10_RiconosciTipoFond()
 
@@ -477,6 +477,7 @@ Partial Public Class RD1_00_principale
 
         Dim i As Integer
 
+        RD1_34_FondTipo = -1
         For Each contaf In My.Computer.FileSystem.GetFiles(p_gest.gest.Gestionale.ge2_dir.dirlav, FileIO.SearchOption.SearchTopLevelOnly, "*.ebd")
 
             Select Case True
