@@ -705,9 +705,8 @@ Module RD1_02_Module1
                 ' InStr returns the position of the match. With Option Strict Off any nonzero
                 ' position counts as True.
                 If InStr(valore, "SLU") Then 'controllo che sia SLU
-                    ' For an SLU case, a missing "contenuto" entry also returns 0 at once. A
-                    ' present entry without SISMA just moves on to the next case, and so does a
-                    ' missing "tiposomma".
+                    ' For an SLU case, a missing "contenuto" entry, a present entry without SISMA
+                    ' or a missing "tiposomma" just moves on to the next case.
                     If estraistringadatesto_(RD1_32_casi3d.infagg_cas(i), "contenuto", valore, "=", "|", 0) = 1 Then
                         If InStr(valore, "SISMA") Then  'controllo che sia sisma
                             If estraistringadatesto_(RD1_32_casi3d.infagg_cas(i), "tiposomma", valore, "=", "|", 0) = 1 Then
@@ -719,7 +718,7 @@ Module RD1_02_Module1
                             End If
                         End If
                     Else
-                        Return 0
+                        Continue For
                     End If
                 End If
             Else
