@@ -279,15 +279,15 @@ Public Class RD1_00_sismica
     ''' <summary>
     ''' If the destination exists, it is first opened with FileShare.None only to check that no
     ''' other program holds it. The user is then asked to confirm before it is overwritten.
-    ''' Answering No regenerates nothing and leaves ritorno as the caller passed it. Any exception
-    ''' in the block, including from generation or from the copy, lands in the one catch and its
-    ''' message.
+    ''' Answering No regenerates nothing and leaves ritorno as the caller passed it. An exception
+    ''' from generation, loading or the copy shows its own message and sets ritorno to 0.
     ''' </summary>
     Public Sub RD1_10_SalvataggioRelSis(ByVal destinazione As String, ByRef ritorno As Integer)
         Dim stream As FileStream
         Dim risp As Integer
         '
         If File.Exists(destinazione) Then
+            Dim verificato As Boolean = False
             Try
                 '
                 ' verifica se file rtf già aperto
@@ -296,6 +296,7 @@ Public Class RD1_00_sismica
                 stream.Close()
                 stream.Dispose()
                 stream = Nothing
+                verificato = True
                 '
                 ' richiede se sovrascrivere il file
                 '
@@ -338,7 +339,14 @@ Public Class RD1_00_sismica
 
                 End If
             Catch ex As Exception
-                MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Materiali")
+                If verificato Then
+                    Lb_generazione_sis.Hide()
+                    Pb_generazione_sis.Hide()
+                    ritorno = 0
+                    MsgBox(ex.Message, MsgBoxStyle.Critical, "Salva Relazione Sismica")
+                Else
+                    MsgBox("Chiudere il file della relazione!", MsgBoxStyle.Critical, "Modifica Relazione Materiali")
+                End If
             End Try
             '
         Else
