@@ -281,4 +281,68 @@ Public Class RelazioneTests
         Assert.Contains("FILE CASI.TXT ASSENTE", File.ReadAllText(Path.Combine(Gestionale.ge2_dir.dirlav, "Relazione", "RD_rel_illustrativa.rtf"), Text.Encoding.Default))
     End Sub
 
+    <Fact>
+    Public Sub SismicaLivelliRigidiEPeriodoTc()
+        ' two levels, the upper one rigid
+        File.AppendAllText(Path.Combine(radice, "lavori", "esempio", "struttur.str"), "2 [livelli]" & vbCrLf & "0 0.15 0 5" & vbCrLf & "3 0.15 1 3" & vbCrLf)
+        Assert.Equal(99, AvviaDopoControlloChiave())
+        Dim frm = Global.fenberio.My.MyProject.Forms.RD1_00_sismica
+        frm.Show()
+        Dim rtf = Capitolo(frm, "RD_sismica.rtf", Sub(d) frm.RD1_10_SalvataggioRelSis(d, 0))
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(rtf, "LIVELLI RIGIDI").Count)   ' index and body
+        Assert.Contains("calcolo del periodo T{\sub c} corrispondente", rtf)
+        Assert.Empty(messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub SismicaConUnCasoSLUNonSismico()
+        ' a second SLU case, without the seismic action, after the seismic one
+        Dim lavoro As String = Path.Combine(radice, "lavori", "esempio")
+        Dim righe = File.ReadAllLines(Path.Combine(lavoro, "combinaz.tot"))
+        File.WriteAllLines(Path.Combine(lavoro, "combinaz.tot"), {"2"}.Concat(righe.Skip(1).Take(9)).Concat({"2", "SLU fondamentale", "1", "TIPOVER=SLU|", "1", "1", "1.3", "", "0"}).Concat(righe.Skip(10)))
+        File.Copy(Path.Combine(lavoro, "astec1"), Path.Combine(lavoro, "astec2"))
+        Assert.Equal(99, AvviaDopoControlloChiave())
+        Assert.Equal(2, RD1_50_CalcoloSismico_())
+    End Sub
+
+    <Fact>
+    Public Sub TabulatiSenzaCartellaFondazioni()
+        Directory.Delete(Path.Combine(radice, "lavori", "esempio", "fondaz"), True)
+        Assert.Equal(99, AvviaDopoControlloChiave())
+        Dim frm = Global.fenberio.My.MyProject.Forms.RD1_00_tabulati
+        frm.Show()
+        frm.Ck_DatiStr_tab.Checked = True
+        Assert.Contains("DATI DELLA STRUTTURA", Capitolo(frm, "RD_tabulati.rtf", Sub(d) frm.Bt_SalvaChiu_tab.PerformClick()))
+        Assert.Empty(messaggi)
+    End Sub
+
+    <Fact>
+    Public Sub TraviOrdinatePerQuota()
+        ' beams T1 at 6 m and T2 at 3 m: by elevation T2 comes first
+        RD1_34_TrLette = 2
+        RD1_34_Tab_FilePresenti(5) = 1
+        Array.Clear(RD1_34_Tr_quotanNd3Dini, 0, RD1_34_Tr_quotanNd3Dini.Length)
+        RD1_34_Tr_quotanNd3Dini(0) = 6
+        RD1_34_Tr_quotanNd3Dini(1) = 3
+        RD1_34_Tab_nomTravi(0) = "T1.txt"
+        RD1_34_Tab_nomTravi(1) = "T2.txt"
+        Using frm As New RD1_00_tabulati
+            frm.RD1_10_CriteriOrd(1)
+        End Using
+        Assert.Equal({1, 0}, RD1_34_Tab_TraviOrd.Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub TestoUtenteRiapertoERisalvato()
+        Assert.Equal(99, AvviaDopoControlloChiave())
+        RD1_34_txt_dadove = 0
+        For volta As Integer = 1 To 2
+            Dim testo As New RD1_00_testoUtente
+            testo.Show()
+            If volta = 1 Then testo.Tb_testo.Text = "Pilastro isolato." & vbCrLf & "Fondazione a plinto."
+            testo.Bt_salvaEchiudi.PerformClick()
+        Next
+        Assert.Equal("Pilastro isolato." & vbCrLf & "Fondazione a plinto.", File.ReadAllText(RD1_34_PathSup & "Descr_opere.txt"))
+    End Sub
+
 End Class
