@@ -920,7 +920,7 @@ Optional ByVal rotazione As Double = 0) As Integer
         If pilda3d_come <> -1 Then tastoOk()
     End Sub
     Private Sub c_Vscroll1_Scroll(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles c_Vscroll1.Scroll
-        riempiNomiAste(c_Vscroll1.Value)
+        riempiNomiAste(e.NewValue)
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Close()
