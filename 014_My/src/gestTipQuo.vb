@@ -430,7 +430,7 @@ Public Class gestTipQuo
         ' ignored.
         If disattClickLoc = 1 Then Exit Sub
         salvaRighePannello()
-        riempiPannelloTipQuo(VScrollBar1.Value)
+        riempiPannelloTipQuo(e.NewValue)
     End Sub
 
 
