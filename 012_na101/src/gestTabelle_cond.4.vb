@@ -278,7 +278,7 @@ Partial Public Class GestTabelle_cond
         ' that box still belongs to the old row. The refill below then puts another row's data
         ' into it.
         VScrollBar1.Focus()
-        tb3_riempiPannello(VScrollBar1.Value) 'una routine nasconde tutte le righe e ricrea le conti0ene su essename
+        tb3_riempiPannello(e.NewValue) 'una routine nasconde tutte le righe e ricrea le conti0ene su essename
     End Sub
 
     ''' <summary>
