@@ -140,7 +140,7 @@ Partial Module Disegni
       dis.AggiungiSegmento(p1, p2, "", Color.FromArgb(255, 255, 180, 20))
 
       ' Zero falls into the else branch and is labelled like a negative force.
-      If RIS_sol_pal_Nor(ipal, ip, ccas) > CDbl(0.0) Then
+      If RIS_sol_pal_Nor(ipal, ip, ccas) > 0.0 Then
         Dim stmp As String = g_dp.UnitaMisura.TestoNumero(RIS_sol_pal_Nor(ipal, ip, ccas), UMisConvenzioni.Tipologia.Forza, UMis.OpzTesto.Predefinito.OpzioniNumero)
         dis.AggiungiTesto(p2.Traslato(-5, 0), stmp, 0, New G2d.Allineamento(G2d.AllinOriz.Sinistra, 0), "", Color.Black, ST.Indice)
       Else
@@ -331,7 +331,7 @@ Partial Module Disegni
       If verRIS = RisultatoVerificaMuro.Nessuno Then
         'non serve il verificato (vedi "else")
         dis.AggiungiTesto(p2.Traslato(5, 0), Math.Round(arg, 1).ToString, 0, New G2d.Allineamento(G2d.AllinOriz.Destra, 0), "", Color.Black, ST_no.Indice)
-      ElseIf RIS_sol_pal_S_Mom_fs(ipal, ip, ccas) > CDbl(1.0) Then
+      ElseIf RIS_sol_pal_S_Mom_fs(ipal, ip, ccas) > 1.0 Then
         'fs>1
         dis.AggiungiTesto(p2.Traslato(5, 0), Math.Round(arg, 1).ToString, 0, New G2d.Allineamento(G2d.AllinOriz.Destra, 0), "", Color.Black, ST_ok.Indice)
       Else
