@@ -215,11 +215,11 @@ Partial Friend Module Disegni
 
                         pTmp = poligonoFondazione.Vertice(1)
 
-                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(CInt(2)).Traslato(vetto), 0.5)
+                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(2).Traslato(vetto), 0.5)
                         ' For the vertical dimensions the anchor moves 5 in x instead of y.
                         PuntoMezzeria.x = PuntoMezzeria.x - 5
-                        suffisso = "|info=sm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(-poligonoFondazione.Vertice(CInt(1)).y + poligonoFondazione.Vertice(CInt(2)).y), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(2)), poligonoFondazione.Vertice(CInt(1)), (pTmp.Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
+                        suffisso = "|info=sm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(-poligonoFondazione.Vertice(1).y + poligonoFondazione.Vertice(2).y), 1).ToString & "|"
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(1), (pTmp.Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
 
                         vetto = New G2dVettore(poligonoFondazione.Vertice(3), poligonoFondazione.Vertice(2))
                         ' This edge is taken from vertex 3 to vertex 2, so it is turned by 270
@@ -232,10 +232,10 @@ Partial Friend Module Disegni
                             vetto.Modulo += ESG1_magr_spes
                         End If
                         pTmp = poligonoFondazione.Vertice(2)
-                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(CInt(3)).Traslato(vetto), 0.5)
+                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(3).Traslato(vetto), 0.5)
                         PuntoMezzeria.y = PuntoMezzeria.y + 5.0
-                        suffisso = "|info=ls|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(-poligonoFondazione.Vertice(CInt(3)).x + poligonoFondazione.Vertice(CInt(2)).x), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(2)), poligonoFondazione.Vertice(CInt(3)), (poligonoFondazione.Vertice(3).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                        suffisso = "|info=ls|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(-poligonoFondazione.Vertice(3).x + poligonoFondazione.Vertice(2).x), 1).ToString & "|"
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(3), (poligonoFondazione.Vertice(3).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
 
                         ' The right side style differs from the left one only in its LightGray
@@ -263,7 +263,7 @@ Partial Friend Module Disegni
                         PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(5).Traslato(vetto), 0.5)
                         PuntoMezzeria.y += 5.0
                         suffisso = "|info=lv|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(-poligonoFondazione.Vertice(4).x + poligonoFondazione.Vertice(5).x), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(4)), poligonoFondazione.Vertice(CInt(5)), (pTmp.Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(4), poligonoFondazione.Vertice(5), (pTmp.Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
 
                     ' Here the horizontal dimensions use a fixed vertical offset rather than a
@@ -286,15 +286,15 @@ Partial Friend Module Disegni
 
                         ' The far end is found by adding the horizontal gap to vertex 0. This
                         ' relies on vertex 1 lying at larger x, as the note above assumes.
-                        PuntoMezzeria = G2d.PuntoMedio(pr54, poligonoFondazione.Vertice(0).Traslato(vetto).Traslato(Math.Abs(poligonoFondazione.Vertice(CInt(0)).x - poligonoFondazione.Vertice(1).x), 0), 0.5)
+                        PuntoMezzeria = G2d.PuntoMedio(pr54, poligonoFondazione.Vertice(0).Traslato(vetto).Traslato(Math.Abs(poligonoFondazione.Vertice(0).x - poligonoFondazione.Vertice(1).x), 0), 0.5)
                         PuntoMezzeria.y = PuntoMezzeria.y + 5
 
-                        suffisso = "|info=lm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(CInt(0)).x - poligonoFondazione.Vertice(1).x), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(0)), poligonoFondazione.Vertice(CInt(1)), (poligonoFondazione.Vertice(0).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                        suffisso = "|info=lm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(0).x - poligonoFondazione.Vertice(1).x), 1).ToString & "|"
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(0), poligonoFondazione.Vertice(1), (poligonoFondazione.Vertice(0).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
                         'fa vedere la quota di altezza di sbalzo
                         If (ESG1_mensF_tipo = 1 And ESG1_mensF_1_d > 0) Or (ESG1_mensF_tipo = 2 And ESG1_mensF_2_im > 0) Then
-                            vetto = New G2dVettore(poligonoFondazione.Vertice(CInt(1)), poligonoFondazione.Vertice(2))
+                            vetto = New G2dVettore(poligonoFondazione.Vertice(1), poligonoFondazione.Vertice(2))
                             vetto.Ruota90a()
                             vetto.Modulo = 15.0
 
@@ -302,9 +302,9 @@ Partial Friend Module Disegni
                             pr54 = pTmp.Traslato(vetto)
                             ' The midpoint spans from vertex 1 up by the height difference to
                             ' vertex 0, all along the offset line.
-                            PuntoMezzeria = G2d.PuntoMedio(pr54.Traslato(0, Math.Abs(poligonoFondazione.Vertice(1).y - poligonoFondazione.Vertice(CInt(0)).y)), poligonoFondazione.Vertice(1).Traslato(vetto), 0.5)
+                            PuntoMezzeria = G2d.PuntoMedio(pr54.Traslato(0, Math.Abs(poligonoFondazione.Vertice(1).y - poligonoFondazione.Vertice(0).y)), poligonoFondazione.Vertice(1).Traslato(vetto), 0.5)
                             PuntoMezzeria.x = PuntoMezzeria.x - 5
-                            suffisso = "|info=dsm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(CInt(0)).y - poligonoFondazione.Vertice(1).y), 1).ToString & "|"
+                            suffisso = "|info=dsm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(0).y - poligonoFondazione.Vertice(1).y), 1).ToString & "|"
                             dis.AggiungiQuota(poligonoFondazione.Vertice(1), poligonoFondazione.Vertice(0), (pTmp.Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
                         End If
 
@@ -320,7 +320,7 @@ Partial Friend Module Disegni
                         PuntoMezzeria.x = PuntoMezzeria.x - 5
 
                         suffisso = "|info=sm|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(1).y - poligonoFondazione.Vertice(2).y), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(2)), poligonoFondazione.Vertice(CInt(1)), (pTmp.Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(1), (pTmp.Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
 
                         'lato 2-3
                         If ESG1_magr_si Then
@@ -332,7 +332,7 @@ Partial Friend Module Disegni
                         End If
                         ' The line is anchored at whichever of vertices 2 and 3 has the smaller y,
                         ' so the offset is measured from that corner.
-                        If (poligonoFondazione.Vertice(2).y >= poligonoFondazione.Vertice(CInt(3)).y) Then
+                        If (poligonoFondazione.Vertice(2).y >= poligonoFondazione.Vertice(3).y) Then
 
                             pr54 = poligonoFondazione.Vertice(3).Traslato(vetto)
                             pTmp = poligonoFondazione.Vertice(3).Traslato(vetto)
@@ -340,7 +340,7 @@ Partial Friend Module Disegni
                             PuntoMezzeria.y = PuntoMezzeria.y + 5
 
                             suffisso = "|info=ls|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(3).x - poligonoFondazione.Vertice(2).x), 1).ToString & "|"
-                            dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(CInt(3)), (poligonoFondazione.Vertice(3).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                            dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(3), (poligonoFondazione.Vertice(3).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
                         Else
 
@@ -349,8 +349,8 @@ Partial Friend Module Disegni
                             PuntoMezzeria = G2d.PuntoMedio(pr54, pTmp.Traslato(-1 * Math.Abs(poligonoFondazione.Vertice(3).x - Math.Abs(poligonoFondazione.Vertice(2).x)), 0), 0.5)
                             PuntoMezzeria.y = PuntoMezzeria.y + 5
 
-                            suffisso = "|info=ls|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(3).x - poligonoFondazione.Vertice(CInt(2)).x), 1).ToString & "|"
-                            dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(CInt(3)), (poligonoFondazione.Vertice(2).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                            suffisso = "|info=ls|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(3).x - poligonoFondazione.Vertice(2).x), 1).ToString & "|"
+                            dis.AggiungiQuota(poligonoFondazione.Vertice(2), poligonoFondazione.Vertice(3), (poligonoFondazione.Vertice(2).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
 
                         End If
@@ -390,17 +390,17 @@ Partial Friend Module Disegni
 
 
                         'Quota misura destra estensione verso destra basso
-                        vetto = New G2dVettore(poligonoFondazione.Vertice(CInt(3)), poligonoFondazione.Vertice(4))
+                        vetto = New G2dVettore(poligonoFondazione.Vertice(3), poligonoFondazione.Vertice(4))
                         ' The vertical dimension is measured along the edge from vertex 3 to
                         ' vertex 4 and placed 15 off it.
                         vetto.Ruota90a()
                         vetto.Modulo = 15.0
-                        pTmp = poligonoFondazione.Vertice(CInt(3))
-                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(CInt(4)).Traslato(vetto), 0.5)
+                        pTmp = poligonoFondazione.Vertice(3)
+                        PuntoMezzeria = G2d.PuntoMedio(pTmp.Traslato(vetto), poligonoFondazione.Vertice(4).Traslato(vetto), 0.5)
 
                         PuntoMezzeria.x = PuntoMezzeria.x - 5
-                        suffisso = "|info=sv|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(CInt(4)).y - poligonoFondazione.Vertice(CInt(3)).y), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(4)), poligonoFondazione.Vertice(CInt(3)), (poligonoFondazione.Vertice(4).Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
+                        suffisso = "|info=sv|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(4).y - poligonoFondazione.Vertice(3).y), 1).ToString & "|"
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(4), poligonoFondazione.Vertice(3), (poligonoFondazione.Vertice(4).Traslato(vetto)), TipoQuota.DirettaDestra, alli1, suffisso, Color.Blue)
 
                         QuotaVerticeFDestro = dis.Stili.AggiungiStileQuota(opz_h_txt_quote, "Arial", True)
                         QuotaVerticeFDestro.StilePuntaFreccia = TipoPuntaFreccia.FrecciaLSU
@@ -422,11 +422,11 @@ Partial Friend Module Disegni
                         vetto = New G2dVettore(0, 15.0)
                         ' The base line sits a fixed 15 above vertex 5, as with the top dimension.
                         pr54 = poligonoFondazione.Vertice(5).Traslato(vetto)
-                        PuntoMezzeria = G2d.PuntoMedio(pr54.Traslato(-1 * (Math.Abs(poligonoFondazione.Vertice(CInt(4)).x) - Math.Abs(poligonoFondazione.Vertice(CInt(5)).x)), 0), poligonoFondazione.Vertice(5).Traslato(vetto), 0.5)
+                        PuntoMezzeria = G2d.PuntoMedio(pr54.Traslato(-1 * (Math.Abs(poligonoFondazione.Vertice(4).x) - Math.Abs(poligonoFondazione.Vertice(5).x)), 0), poligonoFondazione.Vertice(5).Traslato(vetto), 0.5)
                         PuntoMezzeria.y = PuntoMezzeria.y + 5
 
-                        suffisso = "|info=lv|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(CInt(4)).x - poligonoFondazione.Vertice(5).x), 1).ToString & "|"
-                        dis.AggiungiQuota(poligonoFondazione.Vertice(CInt(4)), poligonoFondazione.Vertice(CInt(5)), (poligonoFondazione.Vertice(5).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
+                        suffisso = "|info=lv|xp=" & PuntoMezzeria.x.ToString & "|yp=" & PuntoMezzeria.y.ToString & "|val=" & Math.Round(Math.Abs(poligonoFondazione.Vertice(4).x - poligonoFondazione.Vertice(5).x), 1).ToString & "|"
+                        dis.AggiungiQuota(poligonoFondazione.Vertice(4), poligonoFondazione.Vertice(5), (poligonoFondazione.Vertice(5).Traslato(vetto)), TipoQuota.DirettaSopra, alli1, suffisso, Color.Blue)
 
                 End Select
 
