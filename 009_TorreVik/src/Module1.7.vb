@@ -33,7 +33,7 @@ Partial Module Module1
                 ' The reference point is kept on vertex 0, so whenever vertex 0 moves, Xfin/Zfin
                 ' must be moved with it.
                 pnt_fin = pnt_fin.Traslato(-1 * vet2)
-                For k = 0 To CInt(v1)
+                For k = 0 To v1
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
                     pnt1_fer = pnt1_fer.Traslato(-1 * vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
@@ -43,7 +43,7 @@ Partial Module Module1
                 fe1_Xfin(punfor) = pnt_fin.x
                 fe1_Zfin(punfor) = pnt_fin.z
             Else
-                For k = CInt(v2) To fe1_nrover(punfor) - 1
+                For k = v2 To fe1_nrover(punfor) - 1
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
                     pnt1_fer = pnt1_fer.Traslato(vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
@@ -57,7 +57,7 @@ Partial Module Module1
             If fe1_nrover(punfor) - 1 - v1 > v2 Then
                 pnt_fin = New G3dPunto(fe1_Xfor(punfor, 0), fe1_Yfor(punfor, 0), fe1_Zfor(punfor, 0))
                 pnt_fin = pnt_fin.Traslato(vet2)
-                For k = 0 To CInt(v2)
+                For k = 0 To v2
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
                     pnt1_fer = pnt1_fer.Traslato(vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
@@ -67,7 +67,7 @@ Partial Module Module1
                 fe1_Xfin(punfor) = pnt_fin.x
                 fe1_Zfin(punfor) = pnt_fin.z
             Else
-                For k = CInt(v1) To fe1_nrover(punfor) - 1
+                For k = v1 To fe1_nrover(punfor) - 1
                     Dim pnt1_fer As New G3dPunto(fe1_Xfor(punfor, k), fe1_Yfor(punfor, k), fe1_Zfor(punfor, k))
                     pnt1_fer = pnt1_fer.Traslato(-1 * vet2)
                     fe1_Xfor(punfor, k) = pnt1_fer.x
