@@ -505,17 +505,17 @@ Partial Public Class Principale
     Private Sub CtrGri_profMonte_ISGriSelectedIndexChanged(ByVal sender As Object, ByVal e As MideVan.CtrGriStringhe.ISGriSelectedIndexChangedEventArgs) Handles CtrGri_profMonte.ISGriSelectedIndexChanged
         ' Remembers the selected vertex row for the redraw. Leaving the grid resets it to -1,
         ' meaning no vertex is selected.
-        prfM_i_vert = DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig
+        prfM_i_vert = e.IRig
         RidisegnaTutto()
     End Sub
     Private Sub CtrGri_profMonte_ISGriTextChanging(ByVal sender As System.Object, ByVal e As MideVan.CtrGriStringhe.ISGriTextChangingEventArgs) Handles CtrGri_profMonte.ISGriTextChanging
         Dim tolleranza As Double = 0.0001
-        Select Case DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).ICol
+        Select Case e.ICol
             Case 0 'COLONNA 0 (CORDINATA X)
                 ' The X of the first uphill vertex is never typed. It is derived from its Z by
                 ' CalcolaXprfM. The warning language follows CodiceLingua, compared
                 ' case-insensitively: English, French, and Italian for any other code.
-                If DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig = 0 Then
+                If e.IRig = 0 Then
                     If String.Compare(g_dp.CodiceLingua, "en", True) = 0 Then
 
                         MessageBox.Show("The coord. ""X"" of the first vertex is automatically computed from the ""Z"" value (tangent to the structure).", g_dp.TitoloProg, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -527,21 +527,21 @@ Partial Public Class Principale
                     End If
                     e.ConsentiModifica = False
                     Exit Sub
-                ElseIf (DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig > 0) AndAlso (TRF1_prf_M_x(DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig - 1) >= e.ValoreNumeroNuovo) Then
+                ElseIf (e.IRig > 0) AndAlso (TRF1_prf_M_x(e.IRig - 1) >= e.ValoreNumeroNuovo) Then
                     e.ConsentiModifica = False : Exit Sub
-                ElseIf (DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig < (TRF1_prf_M_num - 1)) AndAlso (TRF1_prf_M_x(DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig + 1) <= e.ValoreNumeroNuovo) Then
+                ElseIf (e.IRig < (TRF1_prf_M_num - 1)) AndAlso (TRF1_prf_M_x(e.IRig + 1) <= e.ValoreNumeroNuovo) Then
                     e.ConsentiModifica = False : Exit Sub
                 Else
-                    TRF1_prf_M_x(DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig) = e.ValoreNumeroNuovo
+                    TRF1_prf_M_x(e.IRig) = e.ValoreNumeroNuovo
                 End If
             Case 1 'COLONNA 1 (CORDINATA Z)
-                If DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig = 0 Then
+                If e.IRig = 0 Then
                     ' The first vertex Z must be zero or negative. Accepting it recomputes X(0)
                     ' and moves the top of stratum 0 to the same Z, which keeps the two in step.
                     If e.ValoreNumeroNuovo > 0 Then
                         e.ConsentiModifica = False : Exit Sub
                     Else
-                        TRF1_prf_M_z(DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig) = e.ValoreNumeroNuovo
+                        TRF1_prf_M_z(e.IRig) = e.ValoreNumeroNuovo
                         TRF1_prf_M_x(0) = CalcolaXprfM(e.ValoreNumeroNuovo, 0)
                         TRF1_str_h(0) = TRF1_prf_M_z(0)
                         ' The stratum field is refreshed only when stratum 0 is the one shown, so
@@ -550,7 +550,7 @@ Partial Public Class Principale
                     End If
                 Else
                     ' Z values of the other vertices are accepted without limits.
-                    TRF1_prf_M_z(DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig) = e.ValoreNumeroNuovo
+                    TRF1_prf_M_z(e.IRig) = e.ValoreNumeroNuovo
                 End If
         End Select
         e.ConsentiModifica = True
@@ -567,7 +567,7 @@ Partial Public Class Principale
 
 #Region "GriglieCoordinate_profValle"
     Private Sub CtrGri_profValle_ISGriSelectedIndexChanged(ByVal sender As Object, ByVal e As MideVan.CtrGriStringhe.ISGriSelectedIndexChangedEventArgs) Handles CtrGri_profValle.ISGriSelectedIndexChanged
-        prfV_i_vert = DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig
+        prfV_i_vert = e.IRig
         RidisegnaTutto()
     End Sub
 #End Region
