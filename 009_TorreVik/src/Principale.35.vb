@@ -404,7 +404,7 @@ Partial Public Class Principale
         Try
 
             Dim fmio As New StreamReader("C:\da_cancellare\prova_.dxf")
-            CType(dxfl, DXFLettore).Leggi(fmio)
+            dxfl.Leggi(fmio)
             fmio.Close()
 
             FunzAvvia(NumeroFunzione.Sposta_Dxf)
