@@ -348,9 +348,9 @@ Public Class SchemiInseriscii
             ' brackets comes from that same run. The number is i + 1 with three digits, e.g. index
             ' 0 gives "001".
             If SchemaAdatto(i, False) Then
-                c_lstsch.Items.Add(String.Format("{0:000} - [V] - {1} ({2})", CType(i + 1, Object), m_lnf.Elemento(i), sf2_nomsch))
+                c_lstsch.Items.Add(String.Format("{0:000} - [V] - {1} ({2})", i + 1, m_lnf.Elemento(i), sf2_nomsch))
             Else
-                c_lstsch.Items.Add(String.Format("{0:000} - [X] - {1} ({2})", CType(i + 1, Object), m_lnf.Elemento(i), sf2_nomsch))
+                c_lstsch.Items.Add(String.Format("{0:000} - [X] - {1} ({2})", i + 1, m_lnf.Elemento(i), sf2_nomsch))
             End If
         Next i
         c_lstsch.EndUpdate()
