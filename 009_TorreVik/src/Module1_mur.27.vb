@@ -25,8 +25,7 @@ Partial Module Module1_mur
             Case RisultatoVerificaMuro.Superata
                 ' From Superata, only a NonSuperata result changes the outcome. Any other new
                 ' value, including one that is neither of these two, keeps Superata.
-                Dim res = If(nuovo = RisultatoVerificaMuro.NonSuperata, RisultatoVerificaMuro.NonSuperata, RisultatoVerificaMuro.Superata)
-                Return res
+                Return If(nuovo = RisultatoVerificaMuro.NonSuperata, RisultatoVerificaMuro.NonSuperata, RisultatoVerificaMuro.Superata)
             Case RisultatoVerificaMuro.NonSuperata
                 Return RisultatoVerificaMuro.NonSuperata
             ' An old value other than Superata or NonSuperata is replaced by nuovo as it is.
