@@ -124,7 +124,7 @@ Partial Public Class Vista3D
     ''' Mode 3 is the same mouse mode set by the rotation menu item.
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        c_dirX.XnaModoMouse = CType(3, ModoMouse)
+        c_dirX.XnaModoMouse = ModoMouse.RuotaVista
     End Sub
 
 
@@ -132,7 +132,7 @@ Partial Public Class Vista3D
     ''' Mode 1 is the same mouse mode set by the translation menu item.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        c_dirX.XnaModoMouse = CType(1, ModoMouse)
+        c_dirX.XnaModoMouse = ModoMouse.Trasla
     End Sub
 
     ''' <summary>
@@ -329,11 +329,11 @@ Partial Public Class Vista3D
     End Sub
 
     Private Sub TraslazionetastoCentraleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TraslazionetastoCentraleToolStripMenuItem.Click
-        c_dirX.XnaModoMouse = CType(1, ModoMouse)
+        c_dirX.XnaModoMouse = ModoMouse.Trasla
     End Sub
 
     Private Sub RotazionetastoCentraleToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RotazionetastoCentraleToolStripMenuItem.Click
-        c_dirX.XnaModoMouse = CType(3, ModoMouse)
+        c_dirX.XnaModoMouse = ModoMouse.RuotaVista
     End Sub
 
     ''' <summary>
