@@ -243,7 +243,7 @@ Partial Module Disegni
                                 ' lower.
                                 If g_dp.ParGlo(0).ParBoolean(20) Then 'case numerate piano quota
                                     pA = poldb_prfM.Vertice(0)
-                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, CType(0, Cad.DimensioniStile))
+                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, Cad.DimensioniStile.Riferimento)
                                     pA.x = pol.Vertice(3).x
                                     pA.y += 30 + dq * (0.1 + CAR1_Tnas_num - 1) - dq * j
                                 End If
@@ -347,7 +347,7 @@ Partial Module Disegni
                                 Dim pA As New G2dPunto(pol.Vertice(3).x, Math.Max(pol.Vertice(3).y, pf.Vertice(3).y))
                                 If g_dp.ParGlo(0).ParBoolean(20) Then 'case numerate piano quota
                                     pA = poldb_prfM.Vertice(0)
-                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, CType(0, Cad.DimensioniStile))
+                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, Cad.DimensioniStile.Riferimento)
                                     pA.x = pol.Vertice(3).x
                                     pA.y += 30 + dq * (0.1 + CAR1_Tnas_num - 1) - dq * j
                                 End If
@@ -437,7 +437,7 @@ Partial Module Disegni
                                 Dim pA As New G2dPunto(pol.Vertice(3).x, Math.Max(pol.Vertice(3).y, pf.Vertice(3).y))
                                 If g_dp.ParGlo(0).ParBoolean(20) Then 'case numerate piano quota
                                     pA = poldb_prfM.Vertice(0)
-                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, CType(0, Cad.DimensioniStile))
+                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, Cad.DimensioniStile.Riferimento)
                                     pA.x = pol.Vertice(3).x
                                     pA.y += 30 + dq * (0.1 + CAR1_Tnas_num - 1) - dq * j
                                 End If
@@ -552,7 +552,7 @@ Partial Module Disegni
                                 Dim pA As G2dPunto = New G2dPunto(pol.Vertice(3).x, Math.Max(pol.Vertice(3).y, pf.Vertice(3).y))
                                 If g_dp.ParGlo(0).ParBoolean(20) Then 'case numerate piano quota
                                     pA = poldb_prfM.Vertice(0)
-                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, CType(0, Cad.DimensioniStile))
+                                    Dim dq As Double = 5 * .LunghezzaRealeDaStile(opz_h_txt_str, Cad.DimensioniStile.Riferimento)
                                     pA.x = pol.Vertice(3).x
                                     pA.y += 30 + dq * (0.1 + CAR1_Tnas_num - 1) - dq * j
                                 End If
