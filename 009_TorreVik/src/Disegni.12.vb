@@ -204,7 +204,7 @@ Partial Module Disegni
         For i = 0 To RIS_num_fnd - 1
             ' The text is rotated by pi/2 so it runs vertically, and it shows the coordinate
             ' shifted by Dxp, not the raw RIS_quo_fnd value.
-            dis.AggiungiTesto(New MideVan.G2dPunto(RIS_quo_fnd(i) + Dxp, p1.y - 28), Math.Round(RIS_quo_fnd(i) + Dxp, 1).ToString, 1.5707963267948966, New MideVan.G2D.Allineamento(MideVan.G2d.AllinOriz.Sinistra, MideVan.G2d.AllinVert.VMezzo), , Color.Black, stilT.indice)
+            dis.AggiungiTesto(New MideVan.G2dPunto(RIS_quo_fnd(i) + Dxp, p1.y - 28), Math.Round(RIS_quo_fnd(i) + Dxp, 1).ToString, Math.PI / 2, New MideVan.G2D.Allineamento(MideVan.G2d.AllinOriz.Sinistra, MideVan.G2d.AllinVert.VMezzo), , Color.Black, stilT.indice)
             dis.AggiungiSegmento(New MideVan.G2dPunto(RIS_quo_fnd(i) + Dxp, p1.y - 30), New MideVan.G2dPunto(RIS_quo_fnd(i) + Dxp, p1.y - 40), , System.Drawing.Color.Black, stilTrSpess.indice)
         Next
         dis.AggiungiSegmento(p1.Traslato(-10, -30), p1.Traslato(Lfnd + 10, -30), , System.Drawing.Color.Black, stilTrSpess.indice)
