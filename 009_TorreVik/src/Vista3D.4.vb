@@ -88,19 +88,13 @@ Partial Public Class Vista3D
         Ridisegna3D(CInt(c_nm.NumValore))
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this handler is wired to cb_muro_vertici.
-    ''' </summary>
-    Private Sub cb_mensola_CheckedChanged(sender As Object, e As EventArgs) Handles cb_muro_vertici.CheckedChanged
+    Private Sub cb_muro_vertici_CheckedChanged(sender As Object, e As EventArgs) Handles cb_muro_vertici.CheckedChanged
         ' Redraws with the element count currently shown in c_nm.
         If m_DisattivaEvento Then Exit Sub
         Ridisegna3D(CInt(c_nm.NumValore))
     End Sub
 
-    ''' <summary>
-    ''' Despite its name, this handler is wired to cb_muro_ingombri.
-    ''' </summary>
-    Private Sub cb_mens_trasp_CheckedChanged(sender As Object, e As EventArgs) Handles cb_muro_ingombri.CheckedChanged
+    Private Sub cb_muro_ingombri_CheckedChanged(sender As Object, e As EventArgs) Handles cb_muro_ingombri.CheckedChanged
         If m_DisattivaEvento Then Exit Sub
         Ridisegna3D(CInt(c_nm.NumValore))
     End Sub
