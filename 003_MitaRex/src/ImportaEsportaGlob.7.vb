@@ -77,7 +77,7 @@ Friend NotInheritable Class DatiStlAsc : Inherits StlAscLettore
     Private Sub Triangola(ByVal coef As Double)
         ' elem43f is always 200000, so lunacc is at most 66666 faces (199998 vertices). Faces
         ' beyond that are silently dropped.
-        Dim elem43f = Math.Min(200000, 1200000)
+        Dim elem43f = Math.Min(Module1Glob.VE1001, Module1Glob.VE1002)
         Dim lunacc = Math.Min(elem43f \ 3, NumFace)
 
         ' Both counters restart from zero, so any earlier mesh is overwritten rather than appended
@@ -124,7 +124,7 @@ Friend NotInheritable Class DatiStlAsc : Inherits StlAscLettore
 
         ' The loop bound is inclusive and clears 400001 entries, so both arrays need at least that
         ' length.
-        For i = 0 To 400000
+        For i = 0 To Module1Glob.VE1003
             m_db.ve2_iter(i) = 0
             m_db.ve2_ifor(i) = 0
         Next
@@ -156,7 +156,7 @@ Friend NotInheritable Class DatiStlBin : Inherits StlBinLettore
     End Sub
 
     Private Sub Triangola(ByVal coef As Double)
-        Dim elem43f = Math.Min(200000, 1200000)
+        Dim elem43f = Math.Min(Module1Glob.VE1001, Module1Glob.VE1002)
         Dim lunacc = Math.Min(elem43f \ 3, NumFace)
         m_db.ve2_nro = 0
         m_db.ve2_nind = 0
@@ -194,7 +194,7 @@ Friend NotInheritable Class DatiStlBin : Inherits StlBinLettore
             End If
         Next
 
-        For i = 0 To 400000
+        For i = 0 To Module1Glob.VE1003
             m_db.ve2_iter(i) = 0
             m_db.ve2_ifor(i) = 0
         Next
