@@ -191,7 +191,7 @@ Partial Friend Class DBGeoMassi
 
         ' Clears 400001 slots (0..400000) on every reset, so each ve2_adi* array must hold at
         ' least that many.
-        For gpInd = 0 To 400000
+        For gpInd = 0 To Module1Glob.VE1003
             Me.ve2_adi0t(gpInd) = -1
             Me.ve2_adi0l(gpInd) = -1
             Me.ve2_adi1t(gpInd) = -1

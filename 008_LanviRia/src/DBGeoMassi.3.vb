@@ -18,22 +18,22 @@ Partial Friend Class DBGeoMassi
         gr2_file_rsb = String.Empty
         ve2_nro = 0
         ' The range 0 To 200000 clears 200001 vertex slots.
-        For k As Integer = 0 To 200000
+        For k As Integer = 0 To Module1Glob.VE1001
             ve2_x(k) = 0
             ve2_y(k) = 0
             ve2_z(k) = 0
         Next
         ve2_nind = 0
         ' 1,200,000 is 3 × 400,000, three vertex indices for each triangle slot cleared below.
-        For k As Integer = 0 To 1200000
+        For k As Integer = 0 To Module1Glob.VE1002
             ve2_ind(k) = 0
         Next
-        For k As Integer = 0 To 400000
+        For k As Integer = 0 To Module1Glob.VE1003
             ve2_iter(k) = 0
             ve2_ifor(k) = 0
         Next
         ve2_adi = 0
-        For k As Integer = 0 To 400000
+        For k As Integer = 0 To Module1Glob.VE1003
             ve2_adi0t(k) = 0
             ve2_adi0l(k) = 0
             ve2_adi1t(k) = 0

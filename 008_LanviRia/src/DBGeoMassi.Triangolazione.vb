@@ -186,14 +186,14 @@ Partial Friend Class DBGeoMassi
                                        ) As Integer
     ' All capacity checks come before any write, so a refusal leaves the mesh unchanged. 1 means
     ' the vertex limit, 2 the triangle or index limit, and 0 success.
-    If ve2_nro >= 200000 Then
+    If ve2_nro >= Module1Glob.VE1001 Then
       Return 1
     End If
 
-    If ve2_nind + 6 > 1200000 Then
+    If ve2_nind + 6 > Module1Glob.VE1002 Then
       Return 2
     End If
-    If ve2_nind \ 3 + 2 > 400000 Then
+    If ve2_nind \ 3 + 2 > Module1Glob.VE1003 Then
       Return 2
     End If
 
@@ -310,7 +310,7 @@ Partial Friend Class DBGeoMassi
       Return -1
     End If
     ' Verifica il punto
-    If ve2_nro >= 200000 Then
+    If ve2_nro >= Module1Glob.VE1001 Then
       Return 1
     End If
 
@@ -331,10 +331,10 @@ Partial Friend Class DBGeoMassi
     ' one is added (three).
     If it1 >= 0 AndAlso it11 >= 0 Then
       ' Verifiche
-      If ve2_nind + 6 > 1200000 Then
+      If ve2_nind + 6 > Module1Glob.VE1002 Then
         Return 2
       End If
-      If ve2_nind \ 3 + 2 > 400000 Then
+      If ve2_nind \ 3 + 2 > Module1Glob.VE1003 Then
         Return 2
       End If
       ' Neighbouring triangles normally run a shared edge in opposite directions (copp True), but
@@ -353,10 +353,10 @@ Partial Friend Class DBGeoMassi
       End If
     Else
       ' Verifiche
-      If ve2_nind + 3 > 1200000 Then
+      If ve2_nind + 3 > Module1Glob.VE1002 Then
         Return 2
       End If
-      If ve2_nind \ 3 + 1 > 400000 Then
+      If ve2_nind \ 3 + 1 > Module1Glob.VE1003 Then
         Return 2
       End If
     End If
