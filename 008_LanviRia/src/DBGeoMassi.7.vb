@@ -832,8 +832,7 @@ Partial Friend Class DBGeoMassi
     End Sub
 
     Friend Function se3_l2d_punto2d_(ipol As Integer, iver As Integer) As MideVan.G2dPunto
-        Dim p As New MideVan.G2dPunto(se2_l2d_xver(ipol, iver), se2_l2d_yver(ipol, iver))
-        se3_l2d_punto2d_ = p
+        se3_l2d_punto2d_ = New MideVan.G2dPunto(se2_l2d_xver(ipol, iver), se2_l2d_yver(ipol, iver))
     End Function
 
     Friend Function se3_l2d_polilinea2d_(ipol As Integer) As MideVan.G2dPolilinea

@@ -159,8 +159,7 @@ Partial Class DBGeoMassi
     ''' </summary>
     Friend Function se3_a2d_punto2d_(ByVal ipol As Integer, ByVal iver As Integer) As G2dPunto
         iver = iver Mod se2_a2d_nve(ipol)
-        Dim p2 As New G2dPunto(se2_a2d_xver(ipol, iver), se2_a2d_yver(ipol, iver))
-        Return p2
+        Return New G2dPunto(se2_a2d_xver(ipol, iver), se2_a2d_yver(ipol, iver))
     End Function
 
     Friend Function se3_a2d_poligono2d_(ByVal ipol As Integer) As G2dPoligono
