@@ -165,9 +165,7 @@ Partial Public Class Principale
         If m_DisattivaEvento = True Then Exit Sub
         Dim j As Integer = c_bar.SelectedIndex
         If j < 0 Then Exit Sub
-        ' The changing arguments are cast to the index type to read the column. DirectCast throws
-        ' InvalidCastException if the grid raises any other argument type.
-        Dim i As Integer = DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).ICol
+        Dim i As Integer = e.ICol
         Select Case i
             ' Only column 2, the post height stored in ba2_hi, must be strictly positive. The x
             ' and y columns in 0 and 1 accept any number.
@@ -217,7 +215,7 @@ Partial Public Class Principale
         If m_DisattivaEvento = True Then Exit Sub
         Dim j As Integer = c_bar.SelectedIndex
         If j < 0 Then Exit Sub
-        Dim i As Integer = DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).ICol
+        Dim i As Integer = e.ICol
         Select Case i
             ' Column 0 of the module grid cannot be edited.
             Case 0
@@ -226,8 +224,8 @@ Partial Public Class Principale
                 ' Only rows 0 to npt-2 hold a module, because a barrier with npt posts has npt-1
                 ' modules between them. With 5 posts, rows 0 to 3 take a new length and row 4 or
                 ' later is refused. The length must also be strictly positive. Or evaluates both
-                ' sides, so the row cast runs even when the value is already rejected.
-                If e.ValoreNumeroNuovo <= 0.0# Or DirectCast(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).IRig >= g_db.ba2_npt(j) - 1 Then
+                ' sides, so the row is read even when the value is already rejected.
+                If e.ValoreNumeroNuovo <= 0.0# Or e.IRig >= g_db.ba2_npt(j) - 1 Then
                     e.ConsentiModifica = False
                 End If
         End Select

@@ -554,9 +554,7 @@ Partial Public Class Principale
     ''' </summary>
     Private Sub c_rpa_pt_ISGriTextChanging(ByVal sender As Object, ByVal e As MideVan.CtrGriStringhe.ISGriTextChangingEventArgs)
         If m_DisattivaEvento Then Return
-        ' The cast requires e to also be an ISGriIndexEventArgs; any other runtime type throws
-        ' InvalidCastException.
-        Dim iCol As Integer = CType(e, MideVan.CtrGriStringhe.ISGriIndexEventArgs).ICol
+        Dim iCol As Integer = e.ICol
         ' Only column 2 (the value stored in ba2_hi) must be strictly positive. Columns 0 and 1
         ' accept any number, including zero and negatives.
         If iCol = 2 Then
