@@ -340,81 +340,81 @@ Partial Public Class DlgNormaN08
             ' Must be at least 1. A value of 0.5 is rejected and the previous value is shown
             ' again.
             If (Val(Tb.Text) < 1) Then GoTo LabelUscita
-            g_db.nr2_N08_Fer_Kappa(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Fer_Kappa(1) = Val(Tb.Text)
         ElseIf Tb Is c_clstra_gc Then
             ' The 0.000001 threshold means "strictly positive". Zero, negative and non-numeric
             ' entries are all discarded.
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_ClT_Gammac(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_ClT_Gammac(1) = Val(Tb.Text)
         ElseIf Tb Is c_fer_gs Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_Fer_Gammas(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Fer_Gammas(1) = Val(Tb.Text)
         ElseIf Tb Is c_rckmol Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
             ' The typed value is divided by MOLEPS, so the box and the stored field differ by a
             ' factor of 100.
-            g_db.nr2_RckMol(1) = CDbl(Val(Tb.Text)) / MOLEPS
+            g_db.nr2_RckMol(1) = Val(Tb.Text) / MOLEPS
         ElseIf Tb Is c_fer_omogen Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_Fer_Omogen(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Fer_Omogen(1) = Val(Tb.Text)
         ElseIf Tb Is c_cav_gs Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_Cav_Gammas(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Cav_Gammas(1) = Val(Tb.Text)
         ElseIf Tb Is c_cav_moltDc Then
             ' Accepted only in the range (0.000001, 1]. A value of 1.2 or 0 is rejected.
             If (Val(Tb.Text) < 0.000001 Or Val(Tb.Text) > 1) Then GoTo LabelUscita
-            g_db.nr2_N08_Cav_moltDc(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Cav_moltDc(1) = Val(Tb.Text)
         ElseIf Tb Is c_cav_fptk Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_Cav_fptk(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Cav_fptk(1) = Val(Tb.Text)
         ElseIf Tb Is c_cav_fyk Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_Cav_fyk(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_Cav_fyk(1) = Val(Tb.Text)
         ElseIf Tb Is c_clstra_Eute Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_clT_Eute(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_clT_Eute(1) = Val(Tb.Text)
         ElseIf Tb Is c_clstra_EtaglioUte Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_clT_EtaglioUte(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_clT_EtaglioUte(1) = Val(Tb.Text)
         ElseIf Tb Is c_coprinf Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_coprinf(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_coprinf(1) = Val(Tb.Text)
         ElseIf Tb Is c_coprsup Then
             If (Val(Tb.Text) < 0.000001) Then GoTo LabelUscita
-            g_db.nr2_N08_coprsup(1) = CDbl(Val(Tb.Text))
+            g_db.nr2_N08_coprsup(1) = Val(Tb.Text)
         ElseIf Tb Is c_epsCS Then
             ' From here on, zero is accepted and only negatives are rejected. Because Val gives 0
             ' for non-numeric text, such text stores 0 in these fields.
             If (Val(Tb.Text) < 0) Then GoTo LabelUscita
             ' Same scaling as c_rckmol. For example, an entry of 30 is stored as 0.3.
-            g_db.pe2_epsCS(1) = CDbl(Val(Tb.Text)) / MOLEPS
+            g_db.pe2_epsCS(1) = Val(Tb.Text) / MOLEPS
         ElseIf Tb Is c_fiFluage Then
             If (Val(Tb.Text) < 0) Then GoTo LabelUscita
-            g_db.pe2_fiFluage(1) = CDbl(Val(Tb.Text))
+            g_db.pe2_fiFluage(1) = Val(Tb.Text)
         ElseIf Tb Is c_ro1000_cl1 Then
             If (Val(Tb.Text) < 0) Then GoTo LabelUscita
             ' The second index selects the tendon class: 0 for c_ro1000_cl1 and 1 for
             ' c_ro1000_cl2.
-            g_db.pe2_ro1000(1, 0) = CDbl(Val(Tb.Text))
+            g_db.pe2_ro1000(1, 0) = Val(Tb.Text)
         ElseIf Tb Is c_ro1000_cl2 Then
             If (Val(Tb.Text) < 0) Then GoTo LabelUscita
-            g_db.pe2_ro1000(1, 1) = CDbl(Val(Tb.Text))
+            g_db.pe2_ro1000(1, 1) = Val(Tb.Text)
         ElseIf Tb Is c_ril_coefRid Then
             If (Val(Tb.Text) < 0) Then GoTo LabelUscita
-            g_db.pe2_ril_coefRid(1) = CDbl(Val(Tb.Text))
+            g_db.pe2_ril_coefRid(1) = Val(Tb.Text)
         ElseIf Tb Is tb_tg2_Mz_trasl_tetafis Then
-            g_db.tg2_Mz_trasl_tetafis(1) = CDbl(Val(Tb.Text))
+            g_db.tg2_Mz_trasl_tetafis(1) = Val(Tb.Text)
         ElseIf Tb Is tb_tg2_Mz_trasl_tetavar Then
-            g_db.tg2_Mz_trasl_tetavar(1) = CDbl(Val(Tb.Text))
+            g_db.tg2_Mz_trasl_tetavar(1) = Val(Tb.Text)
         ElseIf Tb Is tb_tg2_tetamax Then
             ' Accepted only in the range [1, 2.5]. A value of 0.8 or 3 is rejected and the old
             ' value is shown again.
             If (Val(Tb.Text) < 1 Or Val(Tb.Text) > 2.5) Then GoTo LabelUscita
-            g_db.tg2_tetamax(1) = CDbl(Val(Tb.Text))
+            g_db.tg2_tetamax(1) = Val(Tb.Text)
         ElseIf Tb Is tb_tg2_scabrezza_c Then
-            g_db.tg2_scabrezza_c(1) = CDbl(Val(Tb.Text))
+            g_db.tg2_scabrezza_c(1) = Val(Tb.Text)
         ElseIf Tb Is tb_tg2_scabrezza_mu Then
-            g_db.tg2_scabrezza_mu(1) = CDbl(Val(Tb.Text))
+            g_db.tg2_scabrezza_mu(1) = Val(Tb.Text)
         End If
 LabelUscita:
         ' Reached on every path, whether the entry was stored, rejected or cancelled, so the panel
