@@ -8,13 +8,13 @@ Partial Public Class DlgNormaN08
 
     Public Sub PannelloDipendenzeFisse()
         Dim cav_omo As Double
-        Dim EduPieno As Double
-        Dim Rirasx As Double
+        Dim spm As Double
+        Dim fyd As Double
         Dim disatt As Boolean
-        Dim EsiDN As Integer
+        Dim spe5cm As Integer
 
         ' The 0.8* prefix appears in the labels only when this value is 1.
-        EsiDN = vb1_interoDaBooleano_(c_clstra_SpeMin5cm.Checked)
+        spe5cm = vb1_interoDaBooleano_(c_clstra_SpeMin5cm.Checked)
 
         ' The flag is saved and restored rather than reset to False, so a refresh called while
         ' events are already suppressed leaves them suppressed. Setting it True here stops the
@@ -50,12 +50,12 @@ Partial Public Class DlgNormaN08
         c_clstra_Eauto.Text = CStr(Math.Round(nr3_N08_ClT_Ecm_(-1, 1, 1), 1))
 
         c_cls_EseRaraComp_Sc.Text = CStr(Math.Round(nr3_N08_clT_EseRaraComp_Sc_(-1, 1, cav_omo, 1), 2))
-        c_labelcls_EseRaraComp_Sc.Text = DescrizioneSigmaMax_(0, cav_omo, EsiDN)
+        c_labelcls_EseRaraComp_Sc.Text = DescrizioneSigmaMax_(0, cav_omo, spe5cm)
         c_ClG_EseRaraComp_Sc.Text = CStr(Math.Round(nr3_N08_clG_EseRaraComp_Sc_(1, cav_omo), 2))
         c_labelClG_EseRaraComp_Sc.Text = DescrizioneSigmaMax_(0, cav_omo)
 
         c_cls_EseQPComp_Sc.Text = CStr(Math.Round(nr3_N08_clT_EseQPComp_Sc_(-1, 1, cav_omo), 2))
-        c_labelcls_EseQPComp_Sc.Text = DescrizioneSigmaMax_(1, cav_omo, EsiDN)
+        c_labelcls_EseQPComp_Sc.Text = DescrizioneSigmaMax_(1, cav_omo, spe5cm)
         c_ClG_EseQPComp_Sc.Text = CStr(Math.Round(nr3_N08_clG_EseQPComp_Sc_(1, cav_omo), 2))
         c_labelClG_EseQPComp_Sc.Text = DescrizioneSigmaMax_(1, cav_omo)
 
@@ -116,11 +116,11 @@ Partial Public Class DlgNormaN08
 
         'visualizzazione dello storico delle tensioni se stessi ed appoggiati
         c_cls_InizCom1_Sc.Text = CStr(Math.Round(nr3_N08_clT_EseRaraComp_Sc_(sp3_stepDiTaglio_(), 1, cav_omo, 0), 2))
-        c_labelcls_InizCom1_Sc.Text = DescrizioneSigmaMax_(3, cav_omo, EsiDN)
+        c_labelcls_InizCom1_Sc.Text = DescrizioneSigmaMax_(3, cav_omo, spe5cm)
 
         'con sc>s0
         c_cls_InizComp_Sc.Text = CStr(Math.Round(nr3_N08_clT_EseRaraComp_Sc_(sp3_stepDiTaglio_(), 1, cav_omo, 1), 2))
-        c_labelcls_InizComp_Sc.Text = DescrizioneSigmaMax_(3, cav_omo, EsiDN)
+        c_labelcls_InizComp_Sc.Text = DescrizioneSigmaMax_(3, cav_omo, spe5cm)
 
         c_clsget_E.Text = CStr(Math.Round(nr3_N08_ClG_Ecm_(1), 1))
 
@@ -195,16 +195,16 @@ Partial Public Class DlgNormaN08
 
         ' Anchorage lengths use 90% of the initial tendon stress; for example, ssi = 1400 passes
         ' 1260.
-        EduPieno = 0.9 * nr3_N08_cav_ssi_(1, 0)
-        c_anc_lpt0.Text = CStr(Math.Round(nr3_N08_anc_lpt0_(1.0, EduPieno, -1, 1), 0))
-        c_anc_lpt1.Text = CStr(Math.Round(nr3_N08_anc_lpt1_(1.0, EduPieno, -1, 1), 0))
-        c_anc_lpt2.Text = CStr(Math.Round(nr3_N08_anc_lpt2_(1.0, EduPieno, -1, 1), 0))
+        spm = 0.9 * nr3_N08_cav_ssi_(1, 0)
+        c_anc_lpt0.Text = CStr(Math.Round(nr3_N08_anc_lpt0_(1.0, spm, -1, 1), 0))
+        c_anc_lpt1.Text = CStr(Math.Round(nr3_N08_anc_lpt1_(1.0, spm, -1, 1), 0))
+        c_anc_lpt2.Text = CStr(Math.Round(nr3_N08_anc_lpt2_(1.0, spm, -1, 1), 0))
 
         ' The design anchorage length uses 90% of sRa with fyd as its companion value, not the
         ' initial stress used just above.
-        EduPieno = 0.9 * nr3_N08_cav_sRa_(1)
-        Rirasx = nr3_N08_cav_fyd_(1)
-        c_anc_lbpd.Text = CStr(Math.Round(nr3_N08_anc_lbpd_(1.0, EduPieno, Rirasx, 1), 0))
+        spm = 0.9 * nr3_N08_cav_sRa_(1)
+        fyd = nr3_N08_cav_fyd_(1)
+        c_anc_lbpd.Text = CStr(Math.Round(nr3_N08_anc_lbpd_(1.0, spm, fyd, 1), 0))
 
         Dim ck_tx As Boolean
         ck_tx = c_anc_automatico.Checked
