@@ -369,9 +369,9 @@ Module GNA0_grafica_modulo
                 puncar = Val(nome1)
 
                 estraistringadatesto_(dg1.desquo(tguida), "xtescen", nome1, "=", "|", 0)
-                xtescen = CDbl(Val(nome1))
+                xtescen = Val(nome1)
                 estraistringadatesto_(dg1.desquo(tguida), "ytescen", nome1, "=", "|", 0)
-                ytescen = CDbl(Val(nome1))
+                ytescen = Val(nome1)
 
                 ' nome1 is reused for every key. The "testosost" value must be extracted
                 ' immediately before dp2_aggiungiquota, because that call takes nome1 as the
