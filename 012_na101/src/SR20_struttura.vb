@@ -95,8 +95,7 @@ Friend Class SR20_struttura
     ''' </summary>
     Public Function SR32_X1o_(ByVal asse As Int32) As Double
         'coordinata in R1 dell'origine di R0
-        Dim valore As Double = -(SR32_AT_(asse, 0) * SR31_Xo1(0) + SR32_AT_(asse, 1) * SR31_Xo1(1) + SR32_AT_(asse, 2) * SR31_Xo1(2))
-        Return valore
+        Return -(SR32_AT_(asse, 0) * SR31_Xo1(0) + SR32_AT_(asse, 1) * SR31_Xo1(1) + SR32_AT_(asse, 2) * SR31_Xo1(2))
     End Function
 
     ''' <summary>
@@ -139,8 +138,7 @@ Friend Class SR20_struttura
     ''' asse is 0, 1 or 2 and picks one coordinate of the point.
     ''' </summary>
     Public Function SR32_X0_(ByVal R1_x As Double, ByVal R1_y As Double, ByVal R1_z As Double, ByVal asse As Int32) As Double
-        Dim valore As Double = SR31_A0(asse, 0) * R1_x + SR31_A0(asse, 1) * R1_y + SR31_A0(asse, 2) * R1_z + SR31_Xo1(asse)
-        Return valore
+        Return SR31_A0(asse, 0) * R1_x + SR31_A0(asse, 1) * R1_y + SR31_A0(asse, 2) * R1_z + SR31_Xo1(asse)
     End Function
 
     Public Sub SR32_forzeR1(ByVal forR0() As Double, ByVal momR0() As Double, ByVal forR1() As Double, ByVal momR1() As Double)
@@ -174,8 +172,7 @@ Friend Class SR20_struttura
     End Sub
 
     Public Function SR32_X1_(ByVal R0_x As Double, ByVal R0_y As Double, ByVal R0_z As Double, ByVal asse As Int32) As Double
-        Dim valore As Double = SR32_AT_(asse, 0) * R0_x + SR32_AT_(asse, 1) * R0_y + SR32_AT_(asse, 2) * R0_z + SR32_X1o_(asse)
-        Return valore
+        Return SR32_AT_(asse, 0) * R0_x + SR32_AT_(asse, 1) * R0_y + SR32_AT_(asse, 2) * R0_z + SR32_X1o_(asse)
     End Function
 
 End Class
