@@ -129,8 +129,7 @@ Friend Class grbC_modello
         End If
 
         'restituisce indice
-        gr3_puntaStileTesto_ = ind_t
-        Return gr3_puntaStileTesto_
+        Return ind_t
 
     End Function
 
@@ -169,8 +168,7 @@ Friend Class grbC_modello
         gr2_stt_font(ind) = font
 
         'restituisce indice
-        gr3_aggiungiStileTesto_ = ind
-        Return gr3_aggiungiStileTesto_
+        Return ind
 
     End Function
 
@@ -226,8 +224,7 @@ Friend Class grbC_modello
         End If
 
         'restituisce indice
-        gr3_puntaStileQuota_ = ind_t
-        Return gr3_puntaStileQuota_
+        Return ind_t
 
     End Function
 
@@ -287,8 +284,7 @@ Friend Class grbC_modello
         gr2_stq_colMar(ind) = colMar
 
         'restituisce indice
-        gr3_aggiungiStileQuota_ = ind
-        Return gr3_aggiungiStileQuota_
+        Return ind
 
     End Function
 
