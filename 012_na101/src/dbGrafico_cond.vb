@@ -1198,16 +1198,12 @@ Friend Class dbGrafico_cond
     End Function
 
     Public Function xReale_(ByVal xform As Integer) As Double
-        Dim xreale As Double
         ' Divides by scala, so scala must not be zero.
-        xreale = (xform - xOri) / scala
-        Return xreale
+        Return (xform - xOri) / scala
     End Function
 
     Public Function yReale_(ByVal yform As Integer) As Double
-        Dim yreale As Double
-        yreale = -(yform - yOri) / scala
-        Return yreale
+        Return -(yform - yOri) / scala
     End Function
 
     Public Sub svuotaDataBase(Optional ByVal scaplottaggiopertesti As Double = -1, Optional ByVal dimTrappola As Integer = -1)
