@@ -587,9 +587,7 @@ fine_seconda_ricerca:
                                               Optional ByRef VRsd As Double = 0.0, _
                                               Optional ByVal pilCircolare As Integer = 0) As Double
         'calcolo di Vrd in una sezione rettangolare in forma sintetica
-        Dim funz As Double
-        funz = CA4_taglio_VRd_conStaffe_(pfd, pmat.m82_fyd_, pmat.m82_fcd_, Asw, passo, ritorno, asseY, coprAsse, bw, ComeAsl, tetaVar, cTeta, cTetMax, VRcd, VRsd, pilCircolare)
-        Return funz
+        Return CA4_taglio_VRd_conStaffe_(pfd, pmat.m82_fyd_, pmat.m82_fcd_, Asw, passo, ritorno, asseY, coprAsse, bw, ComeAsl, tetaVar, cTeta, cTetMax, VRcd, VRsd, pilCircolare)
     End Function
     Public Function CA4_taglio_VRd_conStaffe_(ByVal pfd As PfdEc2, _
                                               ByVal fyd As Double, _
@@ -729,9 +727,7 @@ no_available:
                                                 Optional ByVal bw As Double = -1.0, _
                                                 Optional ByVal ComeAsl As Integer = 1) As Double
         'calcolo di Vrd in una sezione rettangolare
-        Dim funz As Double
-        funz = CA4_taglio_VRd_senzaStaffe_(pfd, pmat.m82_fyd_, pmat.m82_fck_(-1), pmat.m82_fcd_, pmat.m82_gammac_, ritorno, assecartesiano, coprAsse, bw, ComeAsl)
-        Return funz
+        Return CA4_taglio_VRd_senzaStaffe_(pfd, pmat.m82_fyd_, pmat.m82_fck_(-1), pmat.m82_fcd_, pmat.m82_gammac_, ritorno, assecartesiano, coprAsse, bw, ComeAsl)
     End Function
     Public Function CA4_taglio_VRd_senzaStaffe_(ByVal pfd As PfdEc2, _
                                                 ByVal fyd As Double, _
