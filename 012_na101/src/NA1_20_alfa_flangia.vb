@@ -38,7 +38,7 @@ Public Class NA1_20_alfa_flangia
         alfa(4) = 5.5
         alfa(5) = 6.0
         ' This is 2π, shown as 6.283 in its block header.
-        alfa(6) = 6.283185307179586
+        alfa(6) = 2 * Math.PI
         alfa(7) = 7.0
         alfa(8) = 8.0
         '*********************************************************************
