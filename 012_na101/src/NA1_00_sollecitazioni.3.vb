@@ -55,7 +55,7 @@ Partial Public Class NA1_00_sollecitazioni
         Do Until f_stampa = ""
             ' The row is then written at Numero - 1, so this relies on the call having advanced
             ' Numero. 3700 is the same row cap checked in the duplicate handler.
-            ii = VarieBanali.incrIndice_(NA1_32_sol(1).Numero, 3700, "sollecitazioni-sestetti", 1, 0)
+            ii = VarieBanali.incrIndice_(NA1_32_sol(1).Numero, NA1_30_MAXSOL, "sollecitazioni-sestetti", 1, 0)
             ' If the row limit is refused, the whole table is emptied rather than kept partly
             ' filled. Too many pasted lines therefore give an empty table, not a truncated one.
             If ii = 0 Then
@@ -146,7 +146,7 @@ Partial Public Class NA1_00_sollecitazioni
             Exit Sub
         End If
         ' Same 3700 row cap used when parsing pasted text.
-        If NA1_32_sol(1).Numero >= 3700 Then
+        If NA1_32_sol(1).Numero >= NA1_30_MAXSOL Then
             MsgBox("E' stato raggiunto il numero massimo di sestetti.", 0 + 48, "DUPLICA SESTETTO")
             Exit Sub
         End If

@@ -21,7 +21,7 @@ Partial Module NA1_02_Module1
         ' Indexed as (sestetto, point). The first index goes up to 3700, so an
         ' NA1_32_sol(0).Numero above 3701 raises an out-of-range error in the loops below. The
         ' second index goes up to 5, which covers the six gusset points of the widest inner loop.
-        Dim ver_stampa(3700, 5) As Integer
+        Dim ver_stampa(NA1_30_MAXSOL, 5) As Integer
         Dim tt, ii As Integer
         Dim dadove_dest As Integer
         Dim fs_min As Double

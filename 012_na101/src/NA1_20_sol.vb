@@ -16,11 +16,11 @@ Public Class NA1_20_sol
     ''' Only indices 0 to Numero - 1 hold load cases. All seven arrays share that index and hold at
     ''' most 3701 entries.
     ''' </summary>
-    Public Nr(3700) As Double
-    Public Ty(3700) As Double
-    Public Tz(3700) As Double
-    Public MomT(3700) As Double
-    Public MomY(3700) As Double
-    Public MomZ(3700) As Double
-    Public descr(3700) As String
+    Public Nr(NA1_30_MAXSOL) As Double
+    Public Ty(NA1_30_MAXSOL) As Double
+    Public Tz(NA1_30_MAXSOL) As Double
+    Public MomT(NA1_30_MAXSOL) As Double
+    Public MomY(NA1_30_MAXSOL) As Double
+    Public MomZ(NA1_30_MAXSOL) As Double
+    Public descr(NA1_30_MAXSOL) As String
 End Class
