@@ -132,7 +132,7 @@ Partial Module NA1_02_Module1
     ''' <summary>
     ''' Indices run from 0 to 1200, matching NA1_30_numeromassimoprofili.
     ''' </summary>
-    Public NA1_31_profili_nome(1200) As String
+    Public NA1_31_profili_nome(NA1_30_numeromassimoprofili) As String
 
     Public rl1 As New RL1_relazione_cond
     Public rx1 As New RX1_relazione_cond
