@@ -130,7 +130,7 @@ Public Class MA1_materiali_cond
         TB_gammaM1_c.Text = MA4_gammaM1_()
 
         ' modulo Young
-        TB_Young_c.Text = 2100000.0
+        TB_Young_c.Text = NA1_30_YOUNG
 
         'fyk profili
         TB_fyk_min_c.Text = MA4_acc_fyk_min_(-1, 1)
