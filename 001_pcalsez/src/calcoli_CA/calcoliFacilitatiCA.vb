@@ -1469,7 +1469,7 @@ no_sol:
                                               ByVal epsC2 As Double, _
                                               ByVal epsCu As Double, _
                                               ByVal fcd As Double, _
-                                              Optional ByVal EdopoRott As Double = 1000.0, _
+                                              Optional ByVal EdopoRott As Double = CA1_ECLSDOPOROTTURA, _
                                               Optional ByVal descri As String = "cls_slu", _
                                               Optional ByRef ritorno As Integer = 1)
         'inserisce in pfd.punmat_ec2(punmat) un materiale relativo a cls generico per calcoli in SLU
@@ -1542,9 +1542,9 @@ no_sol:
                                              ByVal epsUd As Double, _
                                              ByVal fyd As Double, _
                                              ByVal ftd As Double, _
-                                             Optional ByVal EclsDopoRott As Double = 1000.0, _
-                                             Optional ByVal Eacc As Double = 2100000, _
-                                             Optional ByVal EaDopoRott As Double = 10000, _
+                                             Optional ByVal EclsDopoRott As Double = CA1_ECLSDOPOROTTURA, _
+                                             Optional ByVal Eacc As Double = CA1_EACCIAIO, _
+                                             Optional ByVal EaDopoRott As Double = CA1_EACCDOPOROTTURA, _
                                              Optional ByRef ritorno As Integer = 1)
         'inserisce in pfd i materiali del cls e dell'acciaio per il calcolo in SLU
         'di default EclsDopoRott e' a 1000.0
