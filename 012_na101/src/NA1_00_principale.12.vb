@@ -72,7 +72,7 @@ Partial Public Class NA1_00_principale
         ' The tip reaches a further 0.4·diam_bul, and points 21 and 22 close it.
         op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x1, y1, esternox(7), esternoy(7), vett, diam_bul * 0.8 / 2)
         op_vett_piani_cond.puntopiuvettore(esternox(16), esternoy(16), esternox(21), esternoy(21), vett)
-        op_vett_piani_cond.puntopiuvettore(esternox(23), esternoy(23), esternox(PAN_tasto_giu_altezza), esternoy(PAN_tasto_giu_altezza), vett)
+        op_vett_piani_cond.puntopiuvettore(esternox(23), esternoy(23), esternox(22), esternoy(22), vett)
 
 
         'aggiunta disegno
@@ -97,8 +97,8 @@ Partial Public Class NA1_00_principale
         dgfd.aggiungiLinea(esternox(19), esternoy(19), esternox(20), esternoy(20), NA1_33_collin_bul, 0, "non_presente", 0, 0, 1, Drawing2D.DashStyle.Dash)
         dgfd.aggiungiLinea(esternox(16), esternoy(16), esternox(21), esternoy(21), NA1_33_collin_bul, spessore, descri)
 
-        dgfd.aggiungiLinea(esternox(21), esternoy(21), esternox(PAN_tasto_giu_altezza), esternoy(PAN_tasto_giu_altezza), NA1_33_collin_bul, spessore, descri)
-        dgfd.aggiungiLinea(esternox(PAN_tasto_giu_altezza), esternoy(PAN_tasto_giu_altezza), esternox(23), esternoy(23), NA1_33_collin_bul, spessore, descri)
+        dgfd.aggiungiLinea(esternox(21), esternoy(21), esternox(22), esternoy(22), NA1_33_collin_bul, spessore, descri)
+        dgfd.aggiungiLinea(esternox(22), esternoy(22), esternox(23), esternoy(23), NA1_33_collin_bul, spessore, descri)
 
     End Sub
 
