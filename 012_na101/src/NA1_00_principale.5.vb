@@ -40,8 +40,8 @@ Partial Public Class NA1_00_principale
         cmb_fla_tstub_cont_c.Items.Add("Presenza forze di contatto")
 
         cmb_bul_dati_c.Items.Clear()
-        ' The upper bound is inclusive, so PAN_tasto_giu_altezza + 1 entries are added.
-        For i = 0 To PAN_tasto_giu_altezza
+        ' The upper bound is inclusive, so BU5_numerotipi entries are added.
+        For i = 0 To BU5_numerotipi - 1
             cmb_bul_dati_c.Items.Add(NA1_32_bul_dati.sigla_(i))
         Next
         CB_profili_c.Checked = True
