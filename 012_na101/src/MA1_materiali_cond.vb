@@ -45,13 +45,13 @@ Public Class MA1_materiali_cond
         Dim t As Integer
 
         ' classe 
-        If 5 <> CB_viti_classe_c.Items.Count OrElse MA4_viti_classe_tipo(1) <> CB_viti_classe_c.SelectedIndex Then
+        If MA4_NUMVITI <> CB_viti_classe_c.Items.Count OrElse MA4_viti_classe_tipo(1) <> CB_viti_classe_c.SelectedIndex Then
 
             ' lista tipi di viti
             CB_viti_classe_c.Items.Clear()
-            ' The bound must stay one less than the 5 in the count test above, or the list is
+            ' The bound must stay one less than MA4_NUMVITI in the count test above, or the list is
             ' rebuilt on every call.
-            For t = 0 To 4
+            For t = 0 To MA4_NUMVITI - 1
                 CB_viti_classe_c.Items.Add(MA4_viti_nome_(t, 1))
             Next
 
@@ -60,12 +60,12 @@ Public Class MA1_materiali_cond
         End If
 
         ' esposizione
-        If 3 <> CB_viti_esposiz_c.Items.Count OrElse MA4_viti_esposiz_tipo(1) <> CB_viti_esposiz_c.SelectedIndex Then
+        If MA4_NUMESPOSIZ <> CB_viti_esposiz_c.Items.Count OrElse MA4_viti_esposiz_tipo(1) <> CB_viti_esposiz_c.SelectedIndex Then
 
             ' lista tipi di esposizione
             CB_viti_esposiz_c.Items.Clear()
-            ' The 3 in the count test above must match this 0 To 2 range.
-            For t = 0 To 2
+            ' MA4_NUMESPOSIZ in the count test above must match this range.
+            For t = 0 To MA4_NUMESPOSIZ - 1
                 CB_viti_esposiz_c.Items.Add(MA4_viti_esposiz_(t, 1))
             Next
 
@@ -110,12 +110,12 @@ Public Class MA1_materiali_cond
 
 
         ' nome acciaio
-        If 14 <> CB_acc_nome_c.Items.Count OrElse MA4_acc_tipo(1) <> CB_acc_nome_c.SelectedIndex Then
+        If MA4_NUMACC <> CB_acc_nome_c.Items.Count OrElse MA4_acc_tipo(1) <> CB_acc_nome_c.SelectedIndex Then
 
             ' lista tipi di acciaio
             CB_acc_nome_c.Items.Clear()
-            ' 14 grades, matching the count test above.
-            For t = 0 To 13
+            ' MA4_NUMACC grades, matching the count test above.
+            For t = 0 To MA4_NUMACC - 1
                 CB_acc_nome_c.Items.Add(MA4_acc_nome_(t, 0))
             Next
 
