@@ -212,7 +212,7 @@ Partial Module NA1_02_Module1
         Ritorno = 1
 
         ' At 100 nodes nothing changes and ritorno = 0.
-        If NA1_32_sol(1).nronod_3d >= 100 Then
+        If NA1_32_sol(1).nronod_3d >= NA1_30_MAXNOD_3D Then
             MsgBox("E' stato raggiunto il numero massimo di nodi possibili.", MsgBoxStyle.Exclamation, "AGGIUNGI NODO 3D")
             Ritorno = 0
             Exit Sub

@@ -3,13 +3,13 @@ Public Class NA1_20_sol
     Public sbalzo_3d As Integer
     Public raccor_3d As Integer
     Public nronod_3d As Integer
-    Public nomnod_3d(100) As Integer        'i paletti sono visualizzati con numerazione diverse
-    Public nomarc_3d(100) As Integer
-    Public nomsba_3d(100) As Integer
-    Public nomrac_3d(100) As Integer
-    Public nomtrvSX_3d(100) As Integer
-    Public nomtrvDX_3d(100) As Integer
-    Public cas_attivo_3d(100) As Integer
+    Public nomnod_3d(NA1_30_MAXNOD_3D) As Integer        'i paletti sono visualizzati con numerazione diverse
+    Public nomarc_3d(NA1_30_MAXNOD_3D) As Integer
+    Public nomsba_3d(NA1_30_MAXNOD_3D) As Integer
+    Public nomrac_3d(NA1_30_MAXNOD_3D) As Integer
+    Public nomtrvSX_3d(NA1_30_MAXNOD_3D) As Integer
+    Public nomtrvDX_3d(NA1_30_MAXNOD_3D) As Integer
+    Public cas_attivo_3d(NA1_30_MAXCAS_3D) As Integer
     'Una sollecitazione permette piu' combinazioni: e' un'area di memoria 2d
     Public Numero As Integer = 0 'numero casi inseriti
     ''' <summary>
