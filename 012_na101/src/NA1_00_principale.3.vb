@@ -430,7 +430,7 @@ Partial Public Class NA1_00_principale
 
         ' With no loads the check is not started. Style 48 shows the exclamation icon.
         If NA1_32_sol(0).Numero = 0 Then
-            Call MsgBox("Sollecitazioni assenti", 48, "CALCOLO")
+            Call MsgBox("Sollecitazioni assenti", MsgBoxStyle.Exclamation, "CALCOLO")
             Exit Sub
         End If
         '---------------------------------------
@@ -752,9 +752,9 @@ Partial Public Class NA1_00_principale
         If Dir(nomeSalva) <> "" Or Dir(nomeGrb) <> "" Or Dir(nomeTxt) <> "" Then
             ' Style 4 shows Yes and No buttons. One prompt covers all three files, and a single
             ' existing file is enough to trigger it. The return value 7 is No.
-            ritorno = MsgBox("Uno o piu' file sono esistenti." & Chr(13) & "Vuoi sostituirli ?", 4, "SALVA TUTTO")
+            ritorno = MsgBox("Uno o piu' file sono esistenti." & Chr(13) & "Vuoi sostituirli ?", MsgBoxStyle.YesNo, "SALVA TUTTO")
             '---------------------------------------------------------
-            If ritorno = 7 Then Exit Sub
+            If ritorno = MsgBoxResult.No Then Exit Sub
         End If
         '----------------------------
         Call NA1_10_fil_salvafile(nomeSalva, P_destinazione)
@@ -774,7 +774,7 @@ Partial Public Class NA1_00_principale
         messaggio = "File salvati: " & Chr(13) & Chr(10) & nomeSalva & Chr(13) & Chr(10) & nomeGrb & Chr(13) & Chr(10) & nomeTxt
         ' Style 64 shows the information icon. The list is shown only when all three saves left
         ' P_destinazione non-zero.
-        Call MsgBox(messaggio, 64, "SALVA TUTTO")
+        Call MsgBox(messaggio, MsgBoxStyle.Information, "SALVA TUTTO")
     End Sub
     '------------------------------------------------------------------------------ fm1_filSalvDisegno
     Public Sub fm1_filSalvDisegno()

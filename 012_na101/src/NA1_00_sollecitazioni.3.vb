@@ -147,7 +147,7 @@ Partial Public Class NA1_00_sollecitazioni
         End If
         ' Same 3700 row cap used when parsing pasted text.
         If NA1_32_sol(1).Numero >= NA1_30_MAXSOL Then
-            MsgBox("E' stato raggiunto il numero massimo di sestetti.", 0 + 48, "DUPLICA SESTETTO")
+            MsgBox("E' stato raggiunto il numero massimo di sestetti.", MsgBoxStyle.Exclamation, "DUPLICA SESTETTO")
             Exit Sub
         End If
         '
@@ -210,7 +210,7 @@ Partial Public Class NA1_00_sollecitazioni
         ' rebuild, clear without asking.
         If dadove = 1 Then
             ' 4 shows Yes/No buttons, and 7 is the value returned for No.
-            If MsgBox("Sei sicuro di voler rimuovere tutti i sestetti?", 4, "RIMUOVI TUTTO") = 7 Then
+            If MsgBox("Sei sicuro di voler rimuovere tutti i sestetti?", MsgBoxStyle.YesNo, "RIMUOVI TUTTO") = MsgBoxResult.No Then
                 Exit Sub
             End If
         End If
@@ -254,7 +254,7 @@ Partial Public Class NA1_00_sollecitazioni
     '
     Private Sub BT_cancellanodi_c_Click(sender As Object, e As System.EventArgs) Handles BT_cancellanodi_c.Click
         ' Answering No (7) keeps the nodes. On Yes only the node count is reset.
-        If MsgBox("Sei sucuro di voler rimuovere tutti i sestetti?", 4, "RIMUOVI TUTTO") = 7 Then
+        If MsgBox("Sei sucuro di voler rimuovere tutti i sestetti?", MsgBoxStyle.YesNo, "RIMUOVI TUTTO") = MsgBoxResult.No Then
             Exit Sub
         End If
         NA1_32_sol(1).nronod_3d = 0

@@ -814,7 +814,7 @@ Partial Module NA1_02_Module1
         ' Only negative positions are rejected, with a warning box. Indexes above Numero - 1 are
         ' the caller's concern.
         If origine < 0 Or destinaz < 0 Then
-            MsgBox("Copia sestetto: posizione incompatibile.", 0 + 48)
+            MsgBox("Copia sestetto: posizione incompatibile.", MsgBoxStyle.Exclamation)
             Exit Sub
         End If
         If origine = destinaz Then Exit Sub
