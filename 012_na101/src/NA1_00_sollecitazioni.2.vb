@@ -125,13 +125,13 @@ Partial Public Class NA1_00_sollecitazioni
         ' Keeps the 8-row window inside the list. With 20 cases, a request for 15 becomes 12 and
         ' shows cases 13 to 20. With fewer than 8 cases the result is negative, so the next line
         ' raises it to 0.
-        puncas = Math.Min(puncas, NA1_32_casi3d.nrocas_cas - 8)
+        puncas = Math.Min(puncas, NA1_32_casi3d.nrocas_cas - PANN_CASI_NRORIGHE)
         puncas = Math.Max(puncas, 0)
 
         Dim i As Integer
         Dim i1 As Integer
         Dim ind As Boolean
-        For i = 0 To 7
+        For i = 0 To PANN_CASI_NRORIGHE - 1
             i1 = puncas + i
             If i1 < NA1_32_casi3d.nrocas_cas Then
                 ccasisel_(i).Checked = BooleanoDaIntero_(NA1_32_sol(1).cas_attivo_3d(i1))
@@ -159,13 +159,13 @@ Partial Public Class NA1_00_sollecitazioni
             ccasides_(i).Enabled = abilitato
             ccasitiver_(i).Enabled = abilitato
         Next
-        If NA1_32_casi3d.nrocas_cas > 8 Then
+        If NA1_32_casi3d.nrocas_cas > PANN_CASI_NRORIGHE Then
             c_casiVscroll1.Visible = True
             c_casiVscroll1.Minimum = 0
             ' With Maximum = count - 1 and LargeChange = 8, the highest value the scroll bar
             ' reaches is count - 8, the same limit as the clamp above. For 20 cases that is 12.
             c_casiVscroll1.Maximum = NA1_32_casi3d.nrocas_cas - 1
-            c_casiVscroll1.LargeChange = 8
+            c_casiVscroll1.LargeChange = PANN_CASI_NRORIGHE
             c_casiVscroll1.Value = puncas
         Else
             c_casiVscroll1.Visible = False
@@ -192,12 +192,12 @@ Partial Public Class NA1_00_sollecitazioni
         mar_abilitato = bln_tuttovero_(BooleanoDaIntero_(NA1_32_sol(1).sbalzo_3d), geo_abilitato)
         raccor_abilitato = bln_tuttovero_(BooleanoDaIntero_(NA1_32_sol(1).raccor_3d), geo_abilitato)
         ' Same clamp as for load cases. 8 rows are shown starting at punnod.
-        punnod = Math.Min(punnod, NA1_32_sol(1).nronod_3d - 8)
+        punnod = Math.Min(punnod, NA1_32_sol(1).nronod_3d - PANN_NODI_NRORIGHE)
         punnod = Math.Max(punnod, 0)
         Dim i As Integer
         Dim i1 As Integer
         Dim ind As Boolean
-        For i = 0 To 7
+        For i = 0 To PANN_NODI_NRORIGHE - 1
             i1 = punnod + i
             If i1 < NA1_32_sol(1).nronod_3d Then
                 cindicenodo_(i).Text = i1 + 1
@@ -225,11 +225,11 @@ Partial Public Class NA1_00_sollecitazioni
             cnomesbalzo_(i).Enabled = mar_abilitato
             cnomeraccordo_(i).Enabled = raccor_abilitato
         Next
-        If NA1_32_sol(1).nronod_3d > 8 Then
+        If NA1_32_sol(1).nronod_3d > PANN_NODI_NRORIGHE Then
             c_nodiScroll.Visible = True
             c_nodiScroll.Minimum = 0
             c_nodiScroll.Maximum = NA1_32_sol(1).nronod_3d - 1
-            c_nodiScroll.LargeChange = 8
+            c_nodiScroll.LargeChange = PANN_NODI_NRORIGHE
             c_nodiScroll.Value = punnod
         Else
             c_nodiScroll.Visible = False

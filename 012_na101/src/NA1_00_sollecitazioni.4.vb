@@ -358,7 +358,7 @@ Partial Public Class NA1_00_sollecitazioni
         If Tb Is tb_sol_deltaX_ass_valore_c Then
             assegnaconcontrollo(NA1_31_sol_deltaX_ass_valore, controlloDouble, controllo) : soltro = 1
         End If
-        For inodo = 0 To 7
+        For inodo = 0 To PANN_NODI_NRORIGHE - 1
             ' Each box belongs to at most one row and one column. The loop stops after the first
             ' match, and the ElseIf chain tests only one column per row.
             If soltro = 1 Then Exit For
@@ -396,7 +396,7 @@ Partial Public Class NA1_00_sollecitazioni
         Dim soltro As Integer = 0
         Dim idep As Integer, inodo As Integer, controllo As Integer
         Dim valore As Double
-        For inodo = 0 To 7
+        For inodo = 0 To PANN_NODI_NRORIGHE - 1
             If soltro = 1 Then Exit For
             If Lb Is Me.cindicenodo_(inodo) Then
                 idep = CInt(Me.cindicenodo_(inodo).Text) - 1
@@ -433,7 +433,7 @@ Partial Public Class NA1_00_sollecitazioni
             Tb.Text = NA1_31_sol_deltaX_ass_valore.ToString(System.Globalization.CultureInfo.InvariantCulture) : soltro = 1
         End If
 
-        For inodo = 0 To 7
+        For inodo = 0 To PANN_NODI_NRORIGHE - 1
             If soltro = 1 Then Exit For
             If Tb Is Me.cnomenodo_(inodo) Then
                 idep = CInt(Me.cindicenodo_(inodo).Text) - 1
@@ -477,6 +477,6 @@ Partial Public Class NA1_00_sollecitazioni
                 Exit Do
             End If
             icask = icask + 1
-        Loop Until icask > 7
+        Loop Until icask > PANN_CASI_NRORIGHE - 1
     End Sub
 End Class
