@@ -1054,7 +1054,7 @@ Partial Class GestTabelle_cond
                 cuni_(tll.punCtr(ind1)).Left = rigaIni
                 larghCol = ctb_(0, tll.punCtr(ind1)).Width
             End If
-            rigaIni = rigaIni + larghCol + 5
+            rigaIni = rigaIni + larghCol + TB2_SPAZCOLONNE
         Next
         ' vbar1
         rigaIni = rigaIni + VScrollBar1.Width
