@@ -22,7 +22,7 @@ Partial Public Class NA1_00_principale
 
         ' Points 0,4 and 3,7 lie diam_bul either side of the axis, so both blocks are 2·diam_bul
         ' across (40 for diam_bul 20).
-        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x0, y0, x1, y1, vett, diam_bul * 2 / 2)
+        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x0, y0, x1, y1, vett, diam_bul * BUL_diametromaxdado / 2)
         op_vett_piani_cond.puntopiuvettore(x0, y0, esternox(0), esternoy(0), vett)
         op_vett_piani_cond.puntopiuvettore(x1, y1, esternox(4), esternoy(4), vett)
         op_vett_piani_cond.invertiversovettore(vett)
@@ -31,20 +31,20 @@ Partial Public Class NA1_00_principale
 
         ' This is normal to an across-axis segment, so the offset runs along the axis. The x0
         ' block is 0.65·diam_bul thick (13 for diam_bul 20).
-        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x0, y0, esternox(0), esternoy(0), vett, diam_bul * 0.65)
+        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x0, y0, esternox(0), esternoy(0), vett, diam_bul * BUL_altezzatesta)
         op_vett_piani_cond.puntopiuvettore(esternox(0), esternoy(0), esternox(1), esternoy(1), vett)
         op_vett_piani_cond.puntopiuvettore(esternox(3), esternoy(3), esternox(2), esternoy(2), vett)
 
         ' The x1 block is 0.8·diam_bul thick. The inversion sends it along the axis the opposite
         ' way from the x0 block offset.
-        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x1, y1, esternox(4), esternoy(4), vett, diam_bul * 0.8)
+        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(x1, y1, esternox(4), esternoy(4), vett, diam_bul * BUL_altezzadado)
         op_vett_piani_cond.invertiversovettore(vett)
         op_vett_piani_cond.puntopiuvettore(esternox(4), esternoy(4), esternox(5), esternoy(5), vett)
         op_vett_piani_cond.puntopiuvettore(esternox(7), esternoy(7), esternox(6), esternoy(6), vett)
 
         ' Across-axis offset of diam_bul/2. It is inverted for points on the other side, so the
         ' inner edge lines pair up symmetrically about the axis.
-        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(esternox(0), esternoy(0), esternox(1), esternoy(1), vett, diam_bul * 2 / 4)
+        op_vett_piani_cond.vettore_ortogonale_da_segmento_e_fissa_lunghezza(esternox(0), esternoy(0), esternox(1), esternoy(1), vett, diam_bul * BUL_diametromaxdado / 4)
         op_vett_piani_cond.puntopiuvettore(esternox(0), esternoy(0), esternox(8), esternoy(8), vett)
         op_vett_piani_cond.puntopiuvettore(esternox(1), esternoy(1), esternox(9), esternoy(9), vett)
         op_vett_piani_cond.puntopiuvettore(esternox(4), esternoy(4), esternox(15), esternoy(15), vett)
