@@ -143,9 +143,7 @@ Module op_vett_piani_cond
     End Sub
     'PROCEDURE DI BASE. FORNISCE IL MODULO DEL VETTORE T (CAMPO VARIABILE := ZONA)
     Function modulo_vettore_(ByVal t() As Double) As Double
-        Dim modulo As Double
-        modulo = Math.Sqrt(t(0) * t(0) + t(1) * t(1))
-        modulo_vettore_ = modulo
+        modulo_vettore_ = Math.Sqrt(t(0) * t(0) + t(1) * t(1))
     End Function
     'PROCEDURE DI BASE. VETTORE = PUNTO + VETTORE
     Sub puntopiuvettore(ByVal z0 As Double, ByVal y0 As Double, ByRef z1 As Double, ByRef y1 As Double, ByVal v() As Double)
@@ -229,9 +227,7 @@ Module op_vett_piani_cond
     End Sub
     'PROCEDURE DI BASE. RESTITUISCE IL PRODOTTO SCALARE DEI VETTORI U E V
     Function prodottoscalare_(ByVal u() As Double, ByVal v() As Double) As Double
-        Dim t As Double
-        t = u(0) * v(0) + u(1) * v(1)
-        prodottoscalare_ = t
+        prodottoscalare_ = u(0) * v(0) + u(1) * v(1)
     End Function
     'PROCEDURE DI C.G. DATI TRE PUNTI 2D RESTITUISCE IL CENTRO DEL CERCHIO PASSANTE PER ESSI
     Sub centro_cerchio(ByVal x1 As Double, ByVal y1 As Double, ByVal x2 As Double, ByVal y2 As Double, ByVal x3 As Double, ByVal y3 As Double, ByRef xc As Double, ByRef yc As Double)
