@@ -75,9 +75,7 @@ Friend Module VettoriSpazio_cond
     ''' The result lies in [0, PI]. A degenerate vector gives PI/2, because Acos(0) is PI/2.
     ''' </summary>
     Public Function AngoloTraDueVettori_(ByVal u() As Double, ByVal v() As Double, Optional ByRef ritorno As Integer = 1) As Double
-        Dim angolo As Double
-        angolo = System.Math.Acos(CosenoTraDueVettoriSpazio_(u, v, ritorno))
-        AngoloTraDueVettori_ = angolo
+        AngoloTraDueVettori_ = System.Math.Acos(CosenoTraDueVettoriSpazio_(u, v, ritorno))
     End Function
 
     ''' <summary>
@@ -122,9 +120,7 @@ Friend Module VettoriSpazio_cond
     End Sub
 
     Public Function modulo_vettore_spazio_(ByVal t() As Double) As Double
-        Dim modulo As Double
-        modulo = Math.Sqrt(t(0) * t(0) + t(1) * t(1) + t(2) * t(2))
-        modulo_vettore_spazio_ = modulo
+        modulo_vettore_spazio_ = Math.Sqrt(t(0) * t(0) + t(1) * t(1) + t(2) * t(2))
     End Function
     ''' <summary>
     ''' The offset pi selects the first of the three elements, so each array needs at least pi+3
@@ -222,11 +218,9 @@ Friend Module VettoriSpazio_cond
     ''' a right-handed set.
     ''' </summary>
     Public Function ProdottoMisto_(ByVal u() As Double, ByVal v() As Double, ByVal w() As Double) As Double
-        Dim coeff As Double
         Dim usv(2) As Double
         ProdottoVettoriale(u, v, usv)
-        coeff = ProdottoScalare_(usv, w)
-        ProdottoMisto_ = coeff
+        ProdottoMisto_ = ProdottoScalare_(usv, w)
     End Function
 
     Public Function ProdottoScalare_(ByVal t() As Double, ByVal v() As Double, Optional ByVal pi As Integer = 0) As Double
