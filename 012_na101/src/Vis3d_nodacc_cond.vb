@@ -347,10 +347,8 @@ Module Vis3d_nodacc_cond
     End Sub
 
     Function vis3d_na_50_nomefile_() As String
-        Dim nomefile As String
         ' The file goes in the temp folder and is named after the ini file plus "_vis3d.tmp".
-        nomefile = p_gest.gest.Gestionale.ge2_dir.dirTem & "\" & p_gest.gest.Gestionale.ge2_INIFILE & VIS3D_NA_VIS3D_ESTENSIONENOME
-        vis3d_na_50_nomefile_ = nomefile
+        vis3d_na_50_nomefile_ = p_gest.gest.Gestionale.ge2_dir.dirTem & "\" & p_gest.gest.Gestionale.ge2_INIFILE & VIS3D_NA_VIS3D_ESTENSIONENOME
     End Function
     Private Sub vis3d_na_51_sezione_inserisci_profilo(
 ByVal punsez As Integer,
