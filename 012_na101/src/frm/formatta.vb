@@ -1342,11 +1342,9 @@ Module formatta
     ''' Rounds valore to cifre significant digits. The callers here pass only cifre greater than 0.
     ''' </summary>
     Function cifre_significative_(ByVal valore As Double, ByVal cifre As Integer) As Double
-        Dim risu As Double
         ' The mantissa is written as "." followed by cifre digits, and the text is parsed back.
         ' Example: cifre 3 and 1234.5 give ".123E+04", which parses to 1230. 0 stays 0.
-        risu = CDbl(Format(valore, "." & StrDup(cifre, "0") & "E+00"))
-        cifre_significative_ = risu
+        cifre_significative_ = CDbl(Format(valore, "." & StrDup(cifre, "0") & "E+00"))
     End Function
 
     ''' <summary>
