@@ -296,9 +296,9 @@ Module grafica_locale
                 grbposiztesto = CInt(Val(cadCopre))
 
                 estraistringadatesto_(dg1.desquo(i), "xtescen", cadCopre, "=", "|", 0)
-                xtescen = CDbl(Val(cadCopre))
+                xtescen = Val(cadCopre)
                 estraistringadatesto_(dg1.desquo(i), "ytescen", cadCopre, "=", "|", 0)
-                ytescen = CDbl(Val(cadCopre))
+                ytescen = Val(cadCopre)
                 estraistringadatesto_(dg1.desquo(i), "testosost", cadCopre, "=", "|", 0)
                 gcf.dp2_aggiungiquota(vf1, vf2, vf3, vf4, puntoCarattere, "P", 0, 0.0, ritorno, grbposiztesto, xtescen, ytescen, cadCopre)
                 If ritorno = 0 Then Exit Sub
