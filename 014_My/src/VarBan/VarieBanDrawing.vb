@@ -12,7 +12,7 @@ Module VarieBanDrawing
         ' Precondition: colInt must be non-negative. The low byte is red, the next byte green and
         ' the third blue. For example, 33023 gives (255, 128, 0).
         valColore = colInt Mod 256
-        rosso = CInt(valColore)
+        rosso = valColore
 
         ' Int() floors the floating division, which equals integer division for non-negative
         ' values. Any bits above the third byte are ignored.
