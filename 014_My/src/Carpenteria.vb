@@ -371,11 +371,7 @@ Module Carpenteria
 
     Public Function cr2_xmediaAsta_(punast As Integer) As Double
 
-        Dim xme As Double
-
-        xme = (cr2_xmaxastaNet_(punast) + cr2_xminastaNet_(punast)) / 2
-
-        Return xme
+        Return (cr2_xmaxastaNet_(punast) + cr2_xminastaNet_(punast)) / 2
 
     End Function
     '' Lunghezza libera effettiva
