@@ -15,11 +15,7 @@ Module moduleFerri
     ''' <param name="lunminDia">numero di diametri minimo: se vale 30, vuol dire 30 diametri</param>
     ''' <param name="lunminCm">lunghezza minima in cm</param>
     Function fe4_lunghezza_ancoraggio_(ByVal diametro As Double, ByVal lunminDia As Double, ByVal lunminCm As Double) As Double
-        Dim ris As Double
-
-        ris = Math.Max(lunminDia * diametro, lunminCm)
-
-        Return ris
+        Return Math.Max(lunminDia * diametro, lunminCm)
     End Function
 
     ''' <summary>
@@ -875,10 +871,8 @@ enddo:
 
     End Function
     Function fer_diametroParametriMinimo_() As Double
-        Dim x As Double
         ' Takes the smallest of the three parameter diameters, divided by 10.
-        x = minimo_(pr1.VuteD(16), pr1.VuteD(17), pr1.VuteD(18)) / 10
-        fer_diametroParametriMinimo_ = x
+        fer_diametroParametriMinimo_ = minimo_(pr1.VuteD(16), pr1.VuteD(17), pr1.VuteD(18)) / 10
     End Function
     ''' <summary>
     ''' Picks, among the parameter diameters pr1.VuteD(16) to pr1.VuteD(18) given in tenths, one
@@ -889,7 +883,6 @@ enddo:
     Function fer_diametroCompensazione_(ByVal diaSopra As Double, ByVal diaSotto As Double) As Double
         Dim iPr1 As Integer
         Dim DiaP1, areaRif As Double
-        Dim ris As Double
 
         DiaP1 = diaSopra
         areaRif = areaCerchio_(diaSopra)
@@ -902,9 +895,7 @@ enddo:
             End If
         Next
 
-        ris = DiaP1
-
-        Return ris
+        Return DiaP1
 
     End Function
 
