@@ -581,9 +581,7 @@ Optional ByVal rotazione As Double = 0) As Integer
         se3_ruotasezione(pi3(pi3_nrosez), angoloDaGradiARad_(rotazione), 1)
         se3_poszionaSezione(pi3(pi3_nrosez), 0)
         se3_arrotondaCoordinate(pi3(pi3_nrosez), 3)
-        Dim psez As Integer
-        psez = se3_punsezCercaAggiungi_(pi3, pi3_nrosez, ritorno, creataNuova, 1)
-        Return psez
+        Return se3_punsezCercaAggiungi_(pi3, pi3_nrosez, ritorno, creataNuova, 1)
     End Function
     Function puntatoreInstabilDa3D_(ByVal pins3D As Integer, ByRef ritorno As Integer, Optional ByRef creataNuova As Integer = 0, _
     Optional ByVal rotazione As Double = 0) As Integer
@@ -742,20 +740,16 @@ Optional ByVal rotazione As Double = 0) As Integer
 
     Function xcoor_asso_(ByVal xc As Double, ByVal yc As Double, ByVal zc As Double, ByVal alfa As Double, _
     ByVal beta As Double) As Double
-        Dim aaa As Double
         ' Horizontal screen coordinate, depending only on beta. With alfa = beta = 0 the view is x
         ' horizontal and z vertical.
-        aaa = (xc * Math.Cos(beta * Math.PI / 180) + yc * Math.Sin(beta * Math.PI / 180))
-        Return aaa
+        Return (xc * Math.Cos(beta * Math.PI / 180) + yc * Math.Sin(beta * Math.PI / 180))
     End Function
 
     Function zcoor_asso_(ByVal xc As Double, ByVal yc As Double, ByVal zc As Double, ByVal alfa As Double, _
     ByVal beta As Double) As Double
-        Dim aaa As Double
-        aaa = (-xc * Math.Sin(alfa * Math.PI / 180) * Math.Sin(beta * Math.PI / 180) + _
+        Return (-xc * Math.Sin(alfa * Math.PI / 180) * Math.Sin(beta * Math.PI / 180) + _
         yc * Math.Sin(alfa * Math.PI / 180) * Math.Cos(beta * Math.PI / 180) + _
         zc * Math.Cos(alfa * Math.PI / 180))
-        Return aaa
     End Function
 
     Sub AggiornaPannelloImporta()
