@@ -348,13 +348,10 @@ Partial Class Principale
     End Sub
 
     Function servizioQuotaStaffe_(ByVal punast As Integer, puncam As Integer) As String
-        Dim queste As String
 
         'quotaStaffe: diametro/passo(sezione)
-        queste = Chr(216) + CStr(CInt(pi2_diaStC(punast, puncam) * 10)) + _
+        servizioQuotaStaffe_ = Chr(216) + CStr(CInt(pi2_diaStC(punast, puncam) * 10)) + _
                 "/" + CStr(CInt(pi2_pasStC(punast, puncam))) + "(" + letteraSezioneDaNumero_(pi2_punszT(punast, puncam)) + ")"
-
-        servizioQuotaStaffe_ = queste
     End Function
 
     ''' <summary>
