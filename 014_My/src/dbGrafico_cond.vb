@@ -936,14 +936,10 @@ Friend Class dbGrafico_cond
     ''' Inverse of xForm_; takes whole pixels.
     ''' </summary>
     Public Function xReale_(ByVal xform As Integer) As Double
-        Dim xr1_ As Double
-        xr1_ = (xform - xOri) / scala
-        xReale_ = xr1_
+        xReale_ = (xform - xOri) / scala
     End Function
     Public Function yReale_(ByVal yform As Integer) As Double
-        Dim yr1_ As Double
-        yr1_ = -(yform - yOri) / scala
-        yReale_ = yr1_
+        yReale_ = -(yform - yOri) / scala
     End Function
 
     'svuotamento database-------------------------------------------------------
