@@ -434,7 +434,6 @@ Partial Public Class RD1_00_principale
     Public Function RD1_10_fileConRelazione_(ByVal nomfil As String, ByRef ritorno As Integer) As Integer
         Dim ris As String = ""
         Dim riga As String = ""
-        Dim iret As Integer
 
         Try
             Using sr As StreamReader = New StreamReader(nomfil)
@@ -443,12 +442,10 @@ Partial Public Class RD1_00_principale
                     If VarieBanali.recordfiledatAssegna_(riga, ris, "Nome_Relazione") = 1 Then
 
                         If ris <> "Relaz_Non_Presente" Then
-                            iret = 1
-                            Return iret
+                            Return 1
 
                         Else
-                            iret = 0
-                            Return iret
+                            Return 0
 
                         End If
 
