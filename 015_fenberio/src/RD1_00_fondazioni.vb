@@ -906,7 +906,7 @@ Public Class RD1_00_fondazioni
                 c1 = MsgBox("Relazione già esistente. Sovrascrivere?", MsgBoxStyle.YesNo, "Salva Relazione Materiali")
                 ' 6 is the value MsgBox returns for Yes. Answering No leaves the old report, the
                 ' saved options and ritorno untouched.
-                If c1 = 6 Then
+                If c1 = vbYes Then
                     If RD1_34_disattivaclick = 1 Then Exit Sub
                     Lb_generazione_fond.Show()
                     Pb_generazione_fond.Show()

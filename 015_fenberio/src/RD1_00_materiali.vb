@@ -564,7 +564,7 @@ Public Class RD1_00_materiali
                                MsgBoxStyle.YesNo, "Salva Relazione Materiali")
                 ' 6 is the Yes result of MsgBox. On No, nothing is generated, copied or saved, and
                 ' ritorno keeps the caller's value.
-                If esito = 6 Then   'si-ok   
+                If esito = vbYes Then   'si-ok   
                     'CICLO BASE DELLE DUE IF
                     If RD1_34_disattivaclick = 1 Then Exit Sub
                     Lb_generazione_mat.Show()
