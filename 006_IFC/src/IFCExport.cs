@@ -154,7 +154,7 @@ namespace IFC
 		{
 			// The lap length is the larger of a fixed length and a multiple of the diameter. For
 			// example, with the defaults and dia=1.6, max(80, 60*1.6=96) gives 96.
-			double lripre =Math.Max(lripr_cm,(double)(lripr_phi * dia));
+			double lripre =Math.Max(lripr_cm,lripr_phi * dia);
 			
 			return Arroto(lunasta+lripre);
 		}
@@ -163,28 +163,28 @@ namespace IFC
 		                            ref double lorizz, ref double lvertinf)
 		{
 			// Normale alla faccia: lorizz
-			lorizz = Math.Max(lorfondaz_cm,(double)(lorfondaz_phi * dia));
+			lorizz = Math.Max(lorfondaz_cm,lorfondaz_phi * dia);
 			
 			// Parallela alla faccia: lunvert
 			// parti da lunferro in faccia : 
 			lvertinf = hsezinf - copriflong;
 
-			double lripre =Math.Max(lripr_cm,(double)(lripr_phi * dia));
+			double lripre =Math.Max(lripr_cm,lripr_phi * dia);
 		
 			return Arroto(lorizz+lvertinf+lripre);
 		}
 		
 		public double LinfCambioArroto(double lunasta,double dia,double hsez,ref double linf)
 		{
-			linf = Math.Max(linfcambio_cm,(double)(linfcambio_phi * dia))+hsez;
+			linf = Math.Max(linfcambio_cm,linfcambio_phi * dia)+hsez;
 			
-			double lripre =Math.Max(lripr_cm,(double)(lripr_phi * dia));
+			double lripre =Math.Max(lripr_cm,lripr_phi * dia);
 			
 			return Arroto(lripre+linf);
 		}
 		public double LorCambioArroto(double lunasta,double dia,ref double lor)
 		{
-			lor = Math.Max(lorcambio_cm,(double)(lorcambio_phi*dia));
+			lor = Math.Max(lorcambio_cm,lorcambio_phi*dia);
 			// The full bar is rounded first, and lor then takes up the extra rounding. For
 			// example, with lunasta=300, lor=50 and cover 3.5: Arroto(346.5)=350, so lor becomes
 			// 53.5.
@@ -195,7 +195,7 @@ namespace IFC
 		
 		public double LunSommArroto(double lunasta,double dia,ref double lor)
 		{
-			lor = Math.Max(lorsomm_cm,(double)(lorsomm_phi*dia));
+			lor = Math.Max(lorsomm_cm,lorsomm_phi*dia);
 			double lar=Arroto(lunasta+lor-copriflong);
 			lor = lar -(lunasta-copriflong);
 			return lar;
