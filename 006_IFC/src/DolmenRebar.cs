@@ -942,7 +942,7 @@ namespace IFC
 
 			//fondazione
 			if(iptsz[0]>=0)
-				Pilastro.HFond = asezio[(int)iptsz[0]];
+				Pilastro.HFond = asezio[iptsz[0]];
 			else
 				Pilastro.HFond = HF;
 
@@ -975,7 +975,7 @@ namespace IFC
 				else if (Pilastro.punsezio[j] != Pilastro.punsezio[j-1])
 				{
 					for (t=0; t<FerriLong[j].Length; t++)
-						FerriLong[j][t].GenAxeCambioInf(ddx, LongRebarRules, lstAst[j], asezio[(int)iptsz[j]]);
+						FerriLong[j][t].GenAxeCambioInf(ddx, LongRebarRules, lstAst[j], asezio[iptsz[j]]);
 				}
 				else
 				{
