@@ -65,7 +65,7 @@ namespace TALVIVIK
 		public bool InPianoOrizz(double toll,ref double zm)
 		{
 			double[][] cors = Coords();
-			zm = (double)cors[0][2];
+			zm = cors[0][2];
 			for(int i = 1; i < numlat; i++)
 			{
 				if(Math.Abs(zm - cors[i][2]) > toll)
@@ -579,7 +579,7 @@ namespace TALVIVIK
 					double[][] cord = igus.Coords();
 					for(int ilat = 0;ilat < nlat;ilat++)
 						for(int j=0;j<2;j++)
-							perzloc[j] += (double)cord[ilat][j];
+							perzloc[j] += cord[ilat][j];
 				}//foreach
 				for(int j=0;j<2;j++)
 					perzloc[j] /= (double)numelem;
