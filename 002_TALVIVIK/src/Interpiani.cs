@@ -128,14 +128,14 @@ namespace TALVIVIK
 			if ( MyGeomUtil.Distanza(contipia[1], contipia[2]) >= tollmia ) {
 				supmed[ip] = new double[3];
 				for( int id = 0; id < 3; id++ ) {
-					supmed[ip][id] = (double)contipia[2][id];
+					supmed[ip][id] = contipia[2][id];
 				}
 				ip++;
 			}
 			if ( MyGeomUtil.Distanza(contipia[0], contipia[3]) >= tollmia ) {
 				supmed[ip] = new double[3];
 				for( int id = 0; id < 3; id++ ) {
-					supmed[ip][id] = (double)contipia[3][id];
+					supmed[ip][id] = contipia[3][id];
 				}
 			}
 			if ( Math.Abs( eccentricita ) > 0.1 ) {
