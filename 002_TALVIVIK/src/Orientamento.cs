@@ -18,7 +18,7 @@ namespace TALVIVIK
 		}
 		
 		public double Gradi() { return angolo; }
-		public double Rad() { return angolo * 3.141592653589793/180; }
+		public double Rad() { return angolo * Math.PI/180; }
 		
 		public bool Uguale( ITipo scheda2 )
 		{
