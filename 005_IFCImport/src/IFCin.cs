@@ -2042,7 +2042,7 @@ namespace IFCImport
                                                 {
                                                     if (construct.SweptSolidToDolbeam((SweptSolid)SSS.solido, TrasfRule, SSS.rifloc, SSS.cartrasf, ref asteno))
                                                     {
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "asta A" + (asteno).ToString());
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "asta A" + (asteno).ToString());
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2051,7 +2051,7 @@ namespace IFCImport
                                                 {
                                                     if (construct.BRepSolidToDolbeam((BrepSolid)SSS.solido, TrasfRule, SSS.rifloc, SSS.cartrasf, ref asteno))
                                                     {
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2067,7 +2067,7 @@ namespace IFCImport
                                                         SSS.solido.GeometryTransform(TrasfRule, SSS.rifloc, SSS.cartrasf);
                                                         if (construct.AddGeometry(SSS.solido, ref elestruct.colore, colfound))
                                                         {
-                                                            TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "wireframe");
+                                                            TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "wireframe");
                                                             OnTranslated(e);
                                                             done = true;
                                                         }
@@ -2081,7 +2081,7 @@ namespace IFCImport
                                                 {
                                                     if (construct.SweptSolidToDolbeam((SweptSolid)SSS, TrasfRule, null, null, ref asteno))
                                                     {
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2093,7 +2093,7 @@ namespace IFCImport
                                                         SSS.GeometryTransform(TrasfRule, null, null);
                                                         if (construct.AddGeometry(SSS, ref elestruct.colore, colfound))
                                                         {
-                                                            TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "wireframe");
+                                                            TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "wireframe");
                                                             OnTranslated(e);
                                                             done = true;
                                                         }
@@ -2107,7 +2107,7 @@ namespace IFCImport
                                                 {
                                                     if (construct.SweptSolidToDolbeam(SSS, TrasfRule, null, null, ref asteno))
                                                     {
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "asta A");
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "asta A");
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2116,7 +2116,7 @@ namespace IFCImport
                                                             SSS.GeometryTransform(TrasfRule, null, null);
                                                         if (construct.AddGeometry(SSS, ref elestruct.colore, colfound))
                                                         {
-                                                            TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "wireframe");
+                                                            TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "wireframe");
                                                             OnTranslated(e);
                                                             done = true;
                                                         }
@@ -2130,7 +2130,7 @@ namespace IFCImport
                                                 {
                                                     if (construct.BRepSolidToDolbeam(SSS, TrasfRule, null, null, ref asteno))
                                                     {
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "asta A" +(asteno).ToString());
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2138,7 +2138,7 @@ namespace IFCImport
                                                     {
                                                         SSS.GeometryTransform(TrasfRule, null, null);
                                                         construct.AddGeometry(SSS, ref elestruct.colore, colfound);
-                                                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), "wireframe");
+                                                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), "wireframe");
                                                         OnTranslated(e);
                                                         done = true;
                                                     }
@@ -2153,7 +2153,7 @@ namespace IFCImport
                     // each element that reaches this point raises at least one event.
                     if (!done)
                     {
-                        TranslationEventArgs e = new TranslationEventArgs((int)IfcStructElements.IndexOf(elestruct), " ");
+                        TranslationEventArgs e = new TranslationEventArgs(IfcStructElements.IndexOf(elestruct), " ");
                         OnTranslated(e);
                     }
                 }
