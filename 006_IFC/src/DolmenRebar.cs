@@ -494,7 +494,7 @@ namespace IFC
 					// arrays are created here.
 					if(p.Contains("[nroast]"))
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						nAste = Int16.Parse(tokens[0]);
 
 						Pilastro = new PilGeometry(nAste);
@@ -524,7 +524,7 @@ namespace IFC
 					#region [nomi nodi aste del piano]
 					else if(p.Contains("[NomeNodoIni_piano"))
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						// Pilastro.nodini and punsezio come from PilGeometry and are indexed by
 						// member.
@@ -536,7 +536,7 @@ namespace IFC
 					#region [*] luci delle aste											 
 					else if(p.Contains("[lunast_ast"))
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						lstAst[k] = Double.Parse(tokens[0]);
 					}
@@ -545,7 +545,7 @@ namespace IFC
 					#region [*]sez fi asta
 					else if(p.Contains("[punsez_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						Pilastro.punsezio[k] = Int16.Parse(tokens[0]);
 					}
@@ -553,7 +553,7 @@ namespace IFC
 					#region [lunghezza cridial]
 					else if(p.Contains("[luncri_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						m = Int16.Parse(tokens[3]);
 						// m selects the base length (0) or the top length (1).
@@ -563,7 +563,7 @@ namespace IFC
 					#region [punteggiatura cridial]
 					else if(p.Contains("[punStT_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						m = Int16.Parse(tokens[3]);
 						p8t[k][m] = Int16.Parse(tokens[0]);
@@ -572,7 +572,7 @@ namespace IFC
 					#region [diametro staffe]
 					else if(p.Contains("[diaStC_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						m = Int16.Parse(tokens[3]);
 						// Index m selects base (0), centre (1) or top (2) stirrups, and the
@@ -583,7 +583,7 @@ namespace IFC
 					#region [passo staffe-mm]
 					else if(p.Contains("[pasStC_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						m = Int16.Parse(tokens[3]);
 						pasastpc[k][m] = Double.Parse(tokens[0]);
@@ -592,7 +592,7 @@ namespace IFC
 					#region [psetra_stt]
 					else if(p.Contains("[psetra_stt")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						iptsz[k] = Int16.Parse(tokens[0]); //punteggiatura stalla attraversata
 					}
@@ -600,7 +600,7 @@ namespace IFC
 					#region [dxtra_stt]
 					else if(p.Contains("[dxtra_stt")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);
 						diast[k] = Double.Parse(tokens[0]); //Diametro stella
 					}
@@ -610,7 +610,7 @@ namespace IFC
 					#region [* spepli]
 					else if(p.Contains("[spepli]")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);//fondazione
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);//fondazione
 						HF = Double.Parse(tokens[0]);
 					}
 					#endregion
@@ -618,7 +618,7 @@ namespace IFC
 					#region [nroStT]
 					else if(p.Contains("[nroStT]")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						ntipost = Int16.Parse(tokens[0]);
 
 						// "[nroStT]" must come before the fT1 keys that fill these arrays.
@@ -629,7 +629,7 @@ namespace IFC
 					#region [fT1_nroPzz_stt]
 					else if(p.Contains("[fT1_nroPzz_stt")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k  = Int16.Parse(tokens[2]);
 						nt = Int16.Parse(tokens[0]);
 
@@ -640,7 +640,7 @@ namespace IFC
 					#region [fT1_tipPez_ast_pzz]
 					else if(p.Contains("[fT1_tipPez_ast_pzz")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						// When the first token is still the key, the line carries no type name,
 						// and the indices sit one place earlier.
 						if(tokens[0].Contains("[fT1_tipPez_ast_pzz"))//definita con prima priorità
@@ -666,7 +666,7 @@ namespace IFC
 					#region [fT1_nroVeS_ast_pzz]
 					else if(p.Contains("[fT1_nroVeS_ast_pzz")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]);//Asta
 						l = Int16.Parse(tokens[3]);//Numero Pezzi Staffa Tipo
 						nmaxtop = Int16.Parse(tokens[0]);
@@ -682,7 +682,7 @@ namespace IFC
 					#region [fT1_Zstf_ast_pzz_ves]"
 					else if(p.Contains("[fT1_Zstf_ast_pzz_ves")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]); //Asta
 						l = Int16.Parse(tokens[3]); //Numero Pezzi Staffa Tipo
 						m = Int16.Parse(tokens[4]); //Vertice Staffa Attuale
@@ -693,7 +693,7 @@ namespace IFC
 					#region [fT1_Ystf_ast_pzz_ves]
 					else if(p.Contains("[fT1_Ystf_ast_pzz_ves")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]); //Asta
 						l = Int16.Parse(tokens[3]); //Numero Pezzi Staffa Tipo
 						m = Int16.Parse(tokens[4]); //Vertice Staffa Attuale
@@ -704,7 +704,7 @@ namespace IFC
 					#region [fT1_Rstf_ast_pzz_ves]
 					else if(p.Contains("[fT1_Rstf_ast_pzz_ves")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						k = Int16.Parse(tokens[2]); //Asta
 						l = Int16.Parse(tokens[3]); //Numero Pezzi Staffa Tipo
 						m = Int16.Parse(tokens[4]); //Vertice Staffa Attuale
@@ -716,7 +716,7 @@ namespace IFC
 					#region [pi3_nrosez]
 					else if(p.Contains("[pi3_nrosez]")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						nt = Int16.Parse(tokens[0]);
 						// "[pi3_nrosez]" must come before the section keys. Every section height
 						// starts at zero.
@@ -733,7 +733,7 @@ namespace IFC
 					else if(p.Contains("[se2_nroCon_sez"))  
 					{
 						string[] tokens;
-						tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						short nz = Int16.Parse(tokens[0]);
 						zpys[j] = new double[nz][][];
@@ -743,7 +743,7 @@ namespace IFC
 					else  if(p.Contains("[se2_tipo_sez"))
 					{
 						//type of encoding : ha a capo (possibile modifica di trc non invocare)
-						string[] tokens= (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens= MyStringUtil.DecodeTRCSubStrings(p);
 						// The section index is read from the token after the key, because this
 						// line can carry its type and key in varying places.
 						j = 0;
@@ -767,7 +767,7 @@ namespace IFC
 					#region [se2_NroVer_sez_con]
 					else if(p.Contains("[se2_NroVer_sez_con")) //precede sono info preliminari
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]); //sezione
 						k = Int16.Parse(tokens[3]); //contorno
 						// Each vertex holds local z and y.
@@ -781,7 +781,7 @@ namespace IFC
 					#region [se2_Zver_sez_con_ver]  sezione, contorno, vertice
 					else if(p.Contains("[se2_Zver_sez_con_ver"))   
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]); //sezione
 						k = Int16.Parse(tokens[3]); //contorno
 						m = Int16.Parse(tokens[4]); //vertice
@@ -791,7 +791,7 @@ namespace IFC
 					#region [se2_Yver_sez_con_ver]
 					else if(p.Contains("[se2_Yver_sez_con_ver")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]); //sezione
 						k = Int16.Parse(tokens[3]); //contorno
 						m = Int16.Parse(tokens[4]); //vertice
@@ -801,7 +801,7 @@ namespace IFC
 					#region [fse_nrofer_ast]  asta
 					else if(p.Contains("[fse_nrofer_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						nt = Int16.Parse(tokens[0]);
 						
@@ -815,7 +815,7 @@ namespace IFC
 					#region [fse_Zfer_ast]	asta, ferro
 					else if(p.Contains("[fse_Zfer_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						k = Int16.Parse(tokens[3]);
 						FerriLong[j][k].coords[0]= Double.Parse(tokens[0]);
@@ -824,7 +824,7 @@ namespace IFC
 					#region [fse_Yfer_ast]
 					else if(p.Contains("[fse_Yfer_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						k = Int16.Parse(tokens[3]);
 						FerriLong[j][k].coords[1]=Double.Parse(tokens[0]);
@@ -833,7 +833,7 @@ namespace IFC
 					#region [fse_Dfer_ast]
 					else if(p.Contains("[fse_Dfer_ast")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						k = Int16.Parse(tokens[3]);
 						FerriLong[j][k].Dia = Double.Parse(tokens[0]);
@@ -1064,7 +1064,7 @@ namespace IFC
 					// the bar keys.
 					if(p.Contains("[NumeroAste]"))
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						nAste = Int16.Parse(tokens[0]);
 
 						TraveContinua = new TrcGeometry(nAste);
@@ -1075,19 +1075,19 @@ namespace IFC
 					}
 					else if (p.Contains("[nodo3dIni_ast"))  
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						TraveContinua.nodini[j] = Int16.Parse(tokens[0]);
 					}
 					else if (p.Contains("[PuntSezAsta_ast"))  //asezio---
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						TraveContinua.punsezio[j] = Int16.Parse(tokens[0]);//type index
 					}
 					else if (p.Contains("[LunghAstaTeo_ast"))  //lunghezza asta
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						j = Int16.Parse(tokens[2]);
 						lstAst[j] = Double.Parse(tokens[0]);//lunghezza Teorica 
 					}
@@ -1103,7 +1103,7 @@ namespace IFC
 					}
 					else if(p.Contains("[NroFer]"))
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						nFer = Int16.Parse(tokens[0]);// N FERRI
 						// FERRI LONG -----------------------------------
 						ferrilong = new TrcLongRebar[nFer];
@@ -1143,14 +1143,14 @@ namespace IFC
 					}
 					else if(p.Contains("[Z_fer_ver")) //FERRI
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						m    = Int16.Parse(tokens[2]);//barra
 						t = Int16.Parse(tokens[3]);//vertice
 						xzF[m][t][0] = Double.Parse(tokens[0]);
 					}
 					else if(p.Contains("[Y_fer_ver"))//FERRI
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						m    = Int16.Parse(tokens[2]);//barra
 						t = Int16.Parse(tokens[3]);//vertice
 						xzF[m][t][1] = Double.Parse(tokens[0]);
@@ -1159,7 +1159,7 @@ namespace IFC
 					// STAFFE 
 					else if(p.Contains("[NroCamStaffe_ast"))  //cst
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 
 						if (StaStart)
 						{
@@ -1175,7 +1175,7 @@ namespace IFC
 					//loop over sta
 					else if(p.Contains("_ast_cst"))  //cst
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 
 				
 						// A higher field index means the previous field is complete and is stored
@@ -1202,7 +1202,7 @@ namespace IFC
 					#region [NroPezzi_sti]
 					else if(p.Contains("[NroStaffeTipo]"))  //campi staffe
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						// d4 is reset here. Within the stirrup keys it is reused as the type
 						// index.
 						if (StaStart)
@@ -1216,13 +1216,13 @@ namespace IFC
 					}
 					else if(p.Contains("[NroPezzi_sti"))//num pezzi     
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						d4 = Int16.Parse(tokens[2]);//assi travata
 						pezsez[d4]= new double[(int)Int16.Parse(tokens[0])][][];//NusmeroPezzi
 					}
 					else if(p.Contains("[NroVer_sti_pez"))//vertici espliciti in i-1  -->coordinate left for us
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						d4 = Int16.Parse(tokens[2]);//travael
 						k  = Int16.Parse(tokens[3]);//pezi
 						nt = Int16.Parse(tokens[0]);//n vertici
@@ -1234,7 +1234,7 @@ namespace IFC
 					}
 					else if(p.Contains("[Z_sti_pez_ver")) 
 					{
-						string[] tokens = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tokens = MyStringUtil.DecodeTRCSubStrings(p);
 						d4    = Int16.Parse(tokens[2]);//trave
 						k    = Int16.Parse(tokens[3]);//pezi
 						t = Int16.Parse(tokens[4]);//vertici
@@ -1245,7 +1245,7 @@ namespace IFC
 					}
 					else if(p.Contains("[Y_sti_pez_ver"))  
 					{
-						string[] tk = (string[])MyStringUtil.DecodeTRCSubStrings(p);
+						string[] tk = MyStringUtil.DecodeTRCSubStrings(p);
 						d4    = Int16.Parse(tk[2]);//trave
 						k    = Int16.Parse(tk[3]);//pezi
 						t    = Int16.Parse(tk[4]);//vertici							
