@@ -38,9 +38,8 @@ namespace IFCImport
             if (IFCin.DecodeIfcCampi(sr, inpline, tipocampi, ref madreOID, ref retcampi))
             {
 
-                IfcCartesianTransformationOperator2D lin = new IfcCartesianTransformationOperator2D(madreOID,
+                return new IfcCartesianTransformationOperator2D(madreOID,
                     (int)retcampi[0], (int)retcampi[1], (int)retcampi[2], (double)retcampi[3]);
-                return lin;
             }
             // A line that does not decode gives null, not a partial object.
             return null;
@@ -77,9 +76,8 @@ namespace IFCImport
             if (IFCin.DecodeIfcCampi(sr, inpline, tipocampi, ref madreOID, ref retcampi))
             {
 
-                IfcCartesianTransformationOperator3D lin = new IfcCartesianTransformationOperator3D(madreOID,
+                return new IfcCartesianTransformationOperator3D(madreOID,
                     (int)retcampi[0], (int)retcampi[1], (int)retcampi[2], (double)retcampi[3], (int)retcampi[4]);
-                return lin;
             }
             return null;
 
@@ -109,10 +107,9 @@ namespace IFCImport
             campo[] tipocampi = { campo.OID, campo.OID, campo.OID, campo.valore, campo.OID,campo.valore,campo.valore};
             if (IFCin.DecodeIfcCampi(sr, inpline, tipocampi, ref madreOID, ref retcampi))
             {
-                IfcCartesianTransformationOperator3DNonUniform lin = new IfcCartesianTransformationOperator3DNonUniform(madreOID,
+                return new IfcCartesianTransformationOperator3DNonUniform(madreOID,
                     (int)retcampi[0], (int)retcampi[1], (int)retcampi[2], (double)retcampi[3], (int)retcampi[4],
                     (double)retcampi[5], (double)retcampi[6]);
-                return lin;
             }
             return null;
 
@@ -143,9 +140,8 @@ namespace IFCImport
             if (IFCin.DecodeIfcCampi(sr, inpline, tipocampi, ref madreOID, ref retcampi))
             {
 
-                IfcGeometricRepresentationContext lin = new IfcGeometricRepresentationContext(madreOID,
+                return new IfcGeometricRepresentationContext(madreOID,
                     (int)retcampi[2], (int)retcampi[4]);
-                return lin;
             }
             return null;
 
@@ -177,9 +173,8 @@ namespace IFCImport
             if (IFCin.DecodeIfcCampi(sr, inpline, tipocampi, ref madreOID, ref retcampi))
             {
 
-                IfcGeometricRepresentationSubContext lin = new IfcGeometricRepresentationSubContext(madreOID,
+                return new IfcGeometricRepresentationSubContext(madreOID,
                     (int)retcampi[2], (int)retcampi[4]);
-                return lin;
             }
             return null;
 

@@ -40,8 +40,7 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcArbitraryClosedProfileDef x = new IfcArbitraryClosedProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2]);
-                return x;
+                return new IfcArbitraryClosedProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2]);
             }
             else
                 return null;

@@ -48,9 +48,8 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcArbitraryProfileDefWithVoids x = new IfcArbitraryProfileDefWithVoids(myOID, (string) vv[0], (string) vv[1], 
+                return new IfcArbitraryProfileDefWithVoids(myOID, (string) vv[0], (string) vv[1], 
                     (int) vv[2], (ArrayList)vv[3]);
-                return x;
             }
             else
                 return null;

@@ -44,8 +44,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcAxis2Placement2D mIfca2p = new IfcAxis2Placement2D(locOI, (int)prov[0], (int)prov[1]);
-				return mIfca2p;
+				return new IfcAxis2Placement2D(locOI, (int)prov[0], (int)prov[1]);
 			}
 			else
 				return null;

@@ -38,8 +38,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcAxis2Placement3D mIfca3p = new IfcAxis2Placement3D(locOI, (int)prov[0], (int)prov[1], (int)prov[2]);
-				return mIfca3p;
+				return new IfcAxis2Placement3D(locOI, (int)prov[0], (int)prov[1], (int)prov[2]);
 			}
 			else
 				return null;

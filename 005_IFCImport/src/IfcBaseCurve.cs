@@ -50,8 +50,7 @@ namespace IFCImport
             {
                 // Field order follows the campo list above, so index 0 is the OID and index 1 the
                 // radius.
-                IfcCircle derivata = new IfcCircle(myOID, (int)campiout[0], (double)campiout[1]);
-                return derivata;
+                return new IfcCircle(myOID, (int)campiout[0], (double)campiout[1]);
             }
             else
             {

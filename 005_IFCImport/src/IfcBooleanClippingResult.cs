@@ -44,8 +44,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcBooleanClippingResult mIfcbcr = new IfcBooleanClippingResult(locOI, (string)prov[0], (int)prov[1], (int)prov[2]);
-				return mIfcbcr;
+				return new IfcBooleanClippingResult(locOI, (string)prov[0], (int)prov[1], (int)prov[2]);
 			}
 			else
 				return null;

@@ -115,9 +115,8 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcCShapeProfileDef x = new IfcCShapeProfileDef(myOID, (string)vv[0], (string)vv[1],  (int)vv[2],
+                return new IfcCShapeProfileDef(myOID, (string)vv[0], (string)vv[1],  (int)vv[2],
                     (double)vv[3], (double)vv[4], (double)vv[5], (double)vv[6], (double)vv[7]);
-                return x;
             }
             else
                 return null;

@@ -57,8 +57,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcCartesianPoint mIfcp = new IfcCartesianPoint(locOI, (ArrayList)prov[0]);
-				return mIfcp;
+				return new IfcCartesianPoint(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

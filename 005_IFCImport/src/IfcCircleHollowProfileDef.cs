@@ -53,8 +53,7 @@ namespace IFCImport
 
 			if (IFCin.DecodeIfcCampi(sr,inpline,cs,ref  myOID,ref campiout))
 				{
-				IfcCircleHollowProfileDef derivata = new IfcCircleHollowProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4]);
-				return derivata;
+				return new IfcCircleHollowProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4]);
 				}
 			else return null;
 			}

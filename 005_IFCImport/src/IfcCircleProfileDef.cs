@@ -34,8 +34,7 @@ namespace IFCImport
 
 			if (IFCin.DecodeIfcCampi(sr,inpline,cs,ref  myOID,ref campiout))
 				{
-				IfcCircleProfileDef derivata = new IfcCircleProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3]);
-				return derivata;
+				return new IfcCircleProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3]);
 				}
 			else return null;
 		}

@@ -38,8 +38,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcCompositeCurve mIfccc = new IfcCompositeCurve(locOI, (ArrayList)prov[0]);
-				return mIfccc;
+				return new IfcCompositeCurve(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

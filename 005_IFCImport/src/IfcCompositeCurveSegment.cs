@@ -37,8 +37,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcCompositeCurveSegment mIfccs = new IfcCompositeCurveSegment(locOI, (string)prov[1], (int)prov[2]);
-				return mIfccs;
+				return new IfcCompositeCurveSegment(locOI, (string)prov[1], (int)prov[2]);
 			}
 			else
 				return null;

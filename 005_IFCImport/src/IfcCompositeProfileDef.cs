@@ -50,9 +50,8 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcCompositeProfileDef x = new IfcCompositeProfileDef(myOID, (string)vv[0], (string)vv[1],
+                return new IfcCompositeProfileDef(myOID, (string)vv[0], (string)vv[1],
                     (ArrayList) vv[2]);
-                return x;
             }
             else
                 return null;

@@ -47,8 +47,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcConversionBasedUnit mIfcu = new IfcConversionBasedUnit(locOI, (int)prov[0], (string)prov[1], (int)prov[3]);
-				return mIfcu;
+				return new IfcConversionBasedUnit(locOI, (int)prov[0], (string)prov[1], (int)prov[3]);
 			}
 			else
 				return null;

@@ -71,9 +71,8 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcDerivedProfileDef x = new IfcDerivedProfileDef(myOID, (string) vv[0], (string) vv[1],
+                return new IfcDerivedProfileDef(myOID, (string) vv[0], (string) vv[1],
                     (int) vv[2], (int) vv[3]);
-                return x;
             }
             else
                 return null;

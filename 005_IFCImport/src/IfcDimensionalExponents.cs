@@ -36,8 +36,7 @@ namespace IFCImport
 			
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi, ref locOI, ref prov) )
 			{
-				IfcDimensionalExponents mIfcde = new IfcDimensionalExponents(locOI, (ArrayList)prov[0]);
-				return mIfcde;
+				return new IfcDimensionalExponents(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

@@ -38,8 +38,7 @@ namespace IFCImport
 			
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi, ref locOI, ref prov) )
 			{
-				IfcDirection mIfcdi = new IfcDirection(locOI, (ArrayList)prov[0]);
-				return mIfcdi;
+				return new IfcDirection(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

@@ -61,8 +61,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcExtrudedAreaSolid mIfcead = new IfcExtrudedAreaSolid(locOI, (int)prov[0], (int)prov[1], (int)prov[2], (double)prov[3]);
-				return mIfcead;
+				return new IfcExtrudedAreaSolid(locOI, (int)prov[0], (int)prov[1], (int)prov[2], (double)prov[3]);
 			}
 			else
 				return null;

@@ -38,9 +38,8 @@ namespace IFCImport
             {
                 return null;
             }
-            Sezione s = new SezioneADoppioT(pmat, moltl * this.overallwidth, moltl * this.overalldepth, 
+            return new SezioneADoppioT(pmat, moltl * this.overallwidth, moltl * this.overalldepth, 
                     moltl * this.overallwidth, moltl * this.flangethickness, moltl * this.webthickness, moltl * this.flangethickness);
-            return s;
         }
 
         public override double Base(double moltl)
@@ -83,9 +82,8 @@ namespace IFCImport
 				    },
                     ref myOID, ref vv))
             {
-                IfcIShapeProfileDef x = new IfcIShapeProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2], (double)vv[3],
+                return new IfcIShapeProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2], (double)vv[3],
                     (double)vv[4], (double)vv[5], (double)vv[6], (double)vv[7]);
-                return x;
             }
             else
                 return null;

@@ -205,9 +205,8 @@ namespace IFCImport
 
             if (IFCin.DecodeIfcCampi(sr, inpline, campi, ref myOID, ref vv))
             {
-                IfcLShapeProfileDef x = new IfcLShapeProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2],
+                return new IfcLShapeProfileDef(myOID, (string)vv[0], (string)vv[1], (int)vv[2],
                     (double)vv[3], (double)vv[4], (double)vv[5], (double)vv[6], (double)vv[7], (double)vv[8]);
-                return x;
             }
             else
                 return null;

@@ -37,8 +37,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcLocalPlacement mIfclp = new IfcLocalPlacement(locOI, (int)prov[0], (int)prov[1]);
-				return mIfclp;
+				return new IfcLocalPlacement(locOI, (int)prov[0], (int)prov[1]);
 			}
 			else
 				return null;

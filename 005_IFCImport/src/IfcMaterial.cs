@@ -32,8 +32,7 @@ namespace IFCImport
 			
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi, ref locOI, ref prov) )
 			{
-				IfcMaterial mIfcme = new IfcMaterial(locOI, (string)prov[0]);
-				return mIfcme;
+				return new IfcMaterial(locOI, (string)prov[0]);
 			}
 			else
 				return null;

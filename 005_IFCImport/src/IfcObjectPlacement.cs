@@ -30,8 +30,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcObjectPlacement mIfcop = new IfcObjectPlacement(locOI, (int)prov[0], (int)prov[1]);
-				return mIfcop;
+				return new IfcObjectPlacement(locOI, (int)prov[0], (int)prov[1]);
 				
 				}
 			else

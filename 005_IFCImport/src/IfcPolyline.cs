@@ -35,8 +35,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                  ref locOI, ref prov) )
 			{
-				IfcPolyline mIfcpl = new IfcPolyline(locOI, (ArrayList)prov[0]);
-				return mIfcpl;
+				return new IfcPolyline(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

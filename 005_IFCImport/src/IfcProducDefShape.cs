@@ -44,8 +44,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcProducDefShape mIfcpds = new IfcProducDefShape(locOI, (ArrayList)prov[2]);
-				return mIfcpds;
+				return new IfcProducDefShape(locOI, (ArrayList)prov[2]);
 			}
 			else
 				return null;

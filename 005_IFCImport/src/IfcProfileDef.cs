@@ -15,8 +15,7 @@ namespace IFCImport
 		/// </summary>
 		public virtual double[][][][] Shape()
 		{
-			double[][][][] sp=null;
-			return sp;
+			return null;
 		}
 	}
 

@@ -125,8 +125,7 @@ namespace IFCImport
 
 			if (IFCin.DecodeIfcCampi(sr,inpline,cs,ref  myOID,ref campiout))
 				{
-				IfcRectangleHollowProfileDef derivata = new IfcRectangleHollowProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4],(double)campiout[5],(double)campiout[6],(double)campiout[7]);
-				return derivata;
+				return new IfcRectangleHollowProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4],(double)campiout[5],(double)campiout[6],(double)campiout[7]);
 				}
 			else return null;
 		}

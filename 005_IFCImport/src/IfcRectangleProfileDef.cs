@@ -63,8 +63,7 @@ namespace IFCImport
 
 			if (IFCin.DecodeIfcCampi(sr,inpline,cs,ref  myOID,ref campiout))
 				{
-				IfcRectangleProfileDef derivata = new IfcRectangleProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4]);
-				return derivata;
+				return new IfcRectangleProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4]);
 				}
 			else return null;
 			}

@@ -42,8 +42,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcRelMatAss mIfcrma = new IfcRelMatAss(locOI, (ArrayList)prov[4], (int)prov[5]);
-				return mIfcrma;
+				return new IfcRelMatAss(locOI, (ArrayList)prov[4], (int)prov[5]);
 			}
 			else
 				return null;

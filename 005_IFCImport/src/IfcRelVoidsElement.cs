@@ -37,8 +37,7 @@ namespace IFCImport
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi,
 			                         ref locOI, ref prov) )
 			{
-				IfcRelVoidsElement mIfcrve = new IfcRelVoidsElement(locOI, (string)prov[0], (int)prov[4], (int)prov[5]);
-				return mIfcrve;
+				return new IfcRelVoidsElement(locOI, (string)prov[0], (int)prov[4], (int)prov[5]);
 			}
 			else
 				return null;

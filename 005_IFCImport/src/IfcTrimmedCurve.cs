@@ -70,9 +70,8 @@ namespace IFCImport
                 if (IFCin.DecodeIfcCampi(sr, inpline, camchiave, ref indfinale, ref risultati)) {
                     // Only the first OID of each trim-point list is kept.
                     ArrayList pnt1add = (ArrayList)risultati[1]; ArrayList pnt2add = (ArrayList)risultati[2];
-                    IfcTrimmedCurve myC = new IfcTrimmedCurve(indfinale, (int) risultati[0], (int) pnt1add[0], 
+                    return new IfcTrimmedCurve(indfinale, (int) risultati[0], (int) pnt1add[0], 
                         (int) pnt2add[0], cclock);
-                    return myC;
                 }
             }
             // Null when the line has neither marker or the fields fail to decode.

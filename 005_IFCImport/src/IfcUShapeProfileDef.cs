@@ -152,8 +152,7 @@ namespace IFCImport
 
 			if (IFCin.DecodeIfcCampi(sr,inpline,cs,ref  myOID,ref campiout))
 				{
-				IfcUShapeProfileDef derivata = new IfcUShapeProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4],(double)campiout[5],(double)campiout[6],(double)campiout[7],(double)campiout[8],(double)campiout[9]);
-				return derivata;
+				return new IfcUShapeProfileDef(myOID,(string)campiout[0],(string)campiout[1],  (int)campiout[2], (double)campiout[3],(double)campiout[4],(double)campiout[5],(double)campiout[6],(double)campiout[7],(double)campiout[8],(double)campiout[9]);
 				}
 			else return null;
 			}

@@ -42,8 +42,7 @@ namespace IFCImport
 			
 			if( IFCin.DecodeIfcCampi(sr, inpline, tipi, ref locOI, ref prov) )
 			{
-				IfcUnitAssignment mIfcua = new IfcUnitAssignment(locOI, (ArrayList)prov[0]);
-				return mIfcua;
+				return new IfcUnitAssignment(locOI, (ArrayList)prov[0]);
 			}
 			else
 				return null;

@@ -56,9 +56,8 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcShapeRepresentation sr1 = new IfcShapeRepresentation(pntenum, (int)al[0],
+				return new IfcShapeRepresentation(pntenum, (int)al[0],
 							(string)al[1], (string)al[2], (System.Collections.ArrayList)al[3]);
-				return sr1;
 			} else {
 				return null;
 			}
@@ -79,8 +78,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcFacetedBrep iface = new IfcFacetedBrep(pntenum, (int)al[0]);
-				return iface;
+				return new IfcFacetedBrep(pntenum, (int)al[0]);
 			} else {
 				return null;
 			}
@@ -105,8 +103,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcClosedShell sr1 = new IfcClosedShell(pntenum, (System.Collections.ArrayList)al[0]);
-				return sr1;
+				return new IfcClosedShell(pntenum, (System.Collections.ArrayList)al[0]);
 			} else {
 				return null;
 			}
@@ -131,8 +128,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcFace sr1 = new IfcFace(pntenum, (System.Collections.ArrayList)al[0]);
-				return sr1;
+				return new IfcFace(pntenum, (System.Collections.ArrayList)al[0]);
 			} else {
 				return null;
 			}
@@ -165,8 +161,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcFaceBound sr1 = new IfcFaceBound(pntenum, (int)al[0], (string)al[1]);
-				return sr1;
+				return new IfcFaceBound(pntenum, (int)al[0], (string)al[1]);
 			} else {
 				return null;
 			}
@@ -191,8 +186,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcPolyLoop sr1 = new IfcPolyLoop(pntenum, (System.Collections.ArrayList)al[0]);
-				return sr1;
+				return new IfcPolyLoop(pntenum, (System.Collections.ArrayList)al[0]);
 			} else {
 				return null;
 			}
@@ -214,8 +208,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcMappedItem sr1 = new IfcMappedItem(pntenum, (int)al[0], (int)al[1]);
-				return sr1;
+				return new IfcMappedItem(pntenum, (int)al[0], (int)al[1]);
 			} else {
 				return null;
 			}
@@ -238,8 +231,7 @@ namespace IFCImport {
 			int pntenum = 0;
 
 			if(IFCin.DecodeIfcCampi(sr, inpline, campi, ref pntenum, ref al)) {
-				IfcRepresentationMap sr1 = new IfcRepresentationMap(pntenum, (int)al[0], (int)al[1]);
-				return sr1;
+				return new IfcRepresentationMap(pntenum, (int)al[0], (int)al[1]);
 			} else {
 				return null;
 			}
