@@ -730,8 +730,7 @@ namespace IFCImport
                 IfcCartesianTransformationOperator3DNonUniform nonuni = (IfcCartesianTransformationOperator3DNonUniform)ctrasf3D;
                 return new CartesianTranformation3D(trasfrul, nonuni.scalefact, nonuni.scala2, nonuni.scala3);
             }
-            CartesianTranformation3D crasf3D = new CartesianTranformation3D(trasfrul, ctrasf3D.scalefact);
-            return crasf3D;
+            return new CartesianTranformation3D(trasfrul, ctrasf3D.scalefact);
         }
         private CartesianTranformation2D ExpandCartesianTransformation2D(int trasfOID)
         {
@@ -773,8 +772,7 @@ namespace IFCImport
                     }
                 }
             }
-            CartesianTranformation2D crasf2D = new CartesianTranformation2D(trasfrul, ctrasf2D.scalefact);
-            return crasf2D;
+            return new CartesianTranformation2D(trasfrul, ctrasf2D.scalefact);
         }
 
         /// <summary>
@@ -843,8 +841,7 @@ namespace IFCImport
                     {
                         solido = ExpandClippedSolid(iele, rep.DescriShape(), moltlen, moltang);
                     }
-                    MappedSolid content = new MappedSolid(solido, trasf, rifloc);
-                    return content;
+                    return new MappedSolid(solido, trasf, rifloc);
                 }
             }
             return null;
@@ -883,8 +880,7 @@ namespace IFCImport
                     if (facce[i][j] == null) return null;
                 }
             }
-            BrepSolid solido = new BrepSolid(iele, facce);
-            return solido;
+            return new BrepSolid(iele, facce);
         }
         /// <summary>
         /// Accepts only 2D input, judged by the first point, and pads each point with z = 0.
@@ -1068,8 +1064,7 @@ namespace IFCImport
                 cambiorif = TrasfRif3D(sysrif3D);
 
             }
-            SweptSolid cont = new SweptSolid(iele, proflistacont, direzione, lunghez, cambiorif);
-            return cont;
+            return new SweptSolid(iele, proflistacont, direzione, lunghez, cambiorif);
         }
 
         #endregion
