@@ -82,8 +82,7 @@ public double ProgrIni(int ia, Aste[] elaste)
 }
 		public Elecont1D Copy()
 		{
-			Elecont1D newele = new Elecont1D(tipele, nomeID, nomedescri, nomaste);
-			return newele;
+			return new Elecont1D(tipele, nomeID, nomedescri, nomaste);
 		}
 /// <summary>
 /// non mi piace, ma mi serve
