@@ -112,8 +112,7 @@ namespace TALVIVIK
 		public double[] P1()	//Restituisce le coord del primo pto del guscio
 		{
 			int ico		= coords[0];
-			double[] co = (double[])coordsglo[ico].Clone();
-			return co;
+			return (double[])coordsglo[ico].Clone();
 		}
 		public void Piano(ref double[][] punpia)
 		{
