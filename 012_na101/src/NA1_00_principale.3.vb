@@ -428,7 +428,7 @@ Partial Public Class NA1_00_principale
     Private Sub fm1_calcola()
         Dim P_ritorno As Integer
 
-        ' With no loads the check is not started. Style 48 shows the exclamation icon.
+        ' With no loads the check is not started.
         If NA1_32_sol(0).Numero = 0 Then
             Call MsgBox("Sollecitazioni assenti", MsgBoxStyle.Exclamation, "CALCOLO")
             Exit Sub
@@ -750,8 +750,7 @@ Partial Public Class NA1_00_principale
         End If
         '----------------------------------------
         If Dir(nomeSalva) <> "" Or Dir(nomeGrb) <> "" Or Dir(nomeTxt) <> "" Then
-            ' Style 4 shows Yes and No buttons. One prompt covers all three files, and a single
-            ' existing file is enough to trigger it. The return value 7 is No.
+            ' One prompt covers all three files, and a single existing file is enough to trigger it.
             ritorno = MsgBox("Uno o piu' file sono esistenti." & Chr(13) & "Vuoi sostituirli ?", MsgBoxStyle.YesNo, "SALVA TUTTO")
             '---------------------------------------------------------
             If ritorno = MsgBoxResult.No Then Exit Sub
@@ -772,7 +771,7 @@ Partial Public Class NA1_00_principale
         If P_destinazione = 0 Then Exit Sub
         '----------------------------
         messaggio = "File salvati: " & Chr(13) & Chr(10) & nomeSalva & Chr(13) & Chr(10) & nomeGrb & Chr(13) & Chr(10) & nomeTxt
-        ' Style 64 shows the information icon. The list is shown only when all three saves left
+        ' The list is shown only when all three saves left
         ' P_destinazione non-zero.
         Call MsgBox(messaggio, MsgBoxStyle.Information, "SALVA TUTTO")
     End Sub

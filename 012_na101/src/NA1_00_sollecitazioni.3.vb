@@ -209,7 +209,6 @@ Partial Public Class NA1_00_sollecitazioni
         ' Only a call with dadove = 1 asks for confirmation. Other callers, such as the 3D member
         ' rebuild, clear without asking.
         If dadove = 1 Then
-            ' 4 shows Yes/No buttons, and 7 is the value returned for No.
             If MsgBox("Sei sicuro di voler rimuovere tutti i sestetti?", MsgBoxStyle.YesNo, "RIMUOVI TUTTO") = MsgBoxResult.No Then
                 Exit Sub
             End If
@@ -253,7 +252,7 @@ Partial Public Class NA1_00_sollecitazioni
     End Sub
     '
     Private Sub BT_cancellanodi_c_Click(sender As Object, e As System.EventArgs) Handles BT_cancellanodi_c.Click
-        ' Answering No (7) keeps the nodes. On Yes only the node count is reset.
+        ' Answering No keeps the nodes. On Yes only the node count is reset.
         If MsgBox("Sei sucuro di voler rimuovere tutti i sestetti?", MsgBoxStyle.YesNo, "RIMUOVI TUTTO") = MsgBoxResult.No Then
             Exit Sub
         End If

@@ -904,7 +904,7 @@ Public Class RD1_00_fondazioni
                 fs.Dispose()
                 fs = Nothing
                 c1 = MsgBox("Relazione già esistente. Sovrascrivere?", MsgBoxStyle.YesNo, "Salva Relazione Materiali")
-                ' 6 is the value MsgBox returns for Yes. Answering No leaves the old report, the
+                ' Answering No leaves the old report, the
                 ' saved options and ritorno untouched.
                 If c1 = vbYes Then
                     If RD1_34_disattivaclick = 1 Then Exit Sub

@@ -562,7 +562,7 @@ Public Class RD1_00_materiali
                 fsControllo = Nothing
                 esito = MsgBox("Relazione già esistente. Sovrascrivere?", _
                                MsgBoxStyle.YesNo, "Salva Relazione Materiali")
-                ' 6 is the Yes result of MsgBox. On No, nothing is generated, copied or saved, and
+                ' On No, nothing is generated, copied or saved, and
                 ' ritorno keeps the caller's value.
                 If esito = vbYes Then   'si-ok   
                     'CICLO BASE DELLE DUE IF

@@ -24,7 +24,7 @@ Partial Public Class RD1_00_tabulati
                 fs = Nothing
                 verificato = True
                 Dim esito As Integer = MsgBox("Relazione già esistente. Sovrascrivere?", MsgBoxStyle.YesNo, "Salva Relazione Tabulati di calcolo")
-                ' 6 is the Yes result of MsgBox. Any other answer leaves the file untouched and
+                ' Any other answer leaves the file untouched and
                 ' generates nothing.
                 If esito = vbYes Then
                     If RD1_02_Module1.RD1_34_disattivaclick = 1 Then Exit Sub
