@@ -737,7 +737,7 @@ Partial Class ArmaturaTrasversale
         Me.c_intcls_cc.Location = New System.Drawing.Point(28, 38)
         Me.c_intcls_cc.Name = "c_intcls_cc"
         Me.c_intcls_cc.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.adimensionale, MideVan.UMis.TipoDimensione.generica, 1.0R)
-        Me.c_intcls_cc.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.solo_interi, 2, 6, (-2), 0)
+        Me.c_intcls_cc.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.ArrSmart, 2, 6, (-2), 0)
         Me.c_intcls_cc.Size = New System.Drawing.Size(40, 20)
         Me.c_intcls_cc.TabIndex = 67
         '
@@ -747,7 +747,7 @@ Partial Class ArmaturaTrasversale
         Me.c_intcls_mc.Location = New System.Drawing.Point(96, 38)
         Me.c_intcls_mc.Name = "c_intcls_mc"
         Me.c_intcls_mc.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.adimensionale, MideVan.UMis.TipoDimensione.generica, 1.0R)
-        Me.c_intcls_mc.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.solo_interi, 2, 6, (-2), 0)
+        Me.c_intcls_mc.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.ArrSmart, 2, 6, (-2), 0)
         Me.c_intcls_mc.Size = New System.Drawing.Size(40, 20)
         Me.c_intcls_mc.TabIndex = 66
         '
@@ -757,7 +757,7 @@ Partial Class ArmaturaTrasversale
         Me.c_intcls_ct.Location = New System.Drawing.Point(182, 38)
         Me.c_intcls_ct.Name = "c_intcls_ct"
         Me.c_intcls_ct.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.adimensionale, MideVan.UMis.TipoDimensione.generica, 1.0R)
-        Me.c_intcls_ct.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.solo_interi, 2, 6, (-2), 0)
+        Me.c_intcls_ct.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.ArrSmart, 2, 6, (-2), 0)
         Me.c_intcls_ct.Size = New System.Drawing.Size(40, 20)
         Me.c_intcls_ct.TabIndex = 65
         '
@@ -767,7 +767,7 @@ Partial Class ArmaturaTrasversale
         Me.c_intcls_mt.Location = New System.Drawing.Point(251, 38)
         Me.c_intcls_mt.Name = "c_intcls_mt"
         Me.c_intcls_mt.NumGrandezza = New MideVan.UMisGrandezza("", MideVan.UMis.Dimensione.adimensionale, MideVan.UMis.TipoDimensione.generica, 1.0R)
-        Me.c_intcls_mt.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.solo_interi, 2, 6, (-2), 0)
+        Me.c_intcls_mt.NumOpzioni = New MideVan.UMis.OpzTestoNumero(MideVan.UMis.OpzTestoNumero.MetodoArrotondamento.ArrSmart, 2, 6, (-2), 0)
         Me.c_intcls_mt.Size = New System.Drawing.Size(40, 20)
         Me.c_intcls_mt.TabIndex = 64
         '

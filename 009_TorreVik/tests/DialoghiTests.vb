@@ -112,6 +112,22 @@ Public Class DialoghiTests
     End Sub
 
     ''' <summary>
+    ''' I coefficienti di scabrezza dell'interfaccia (c e mu, a compressione e a trazione) si mostrano
+    ''' coi loro decimali, non arrotondati all'intero.
+    ''' </summary>
+    <Fact>
+    Public Sub CoefficientiInterfaccia_SiMostranoCoiDecimali()
+        Avvio()
+        fe_stf_intcls_cc = 0.45 : fe_stf_intcls_mc = 0.7 : fe_stf_intcls_ct = 0.025 : fe_stf_intcls_mt = 0.5
+        Using f As New ArmaturaTrasversale
+            f.Show()
+            Assert.Equal({0.45.ToString(), 0.7.ToString(), 0.025.ToString(), 0.5.ToString()},
+                         {f.c_intcls_cc.Text, f.c_intcls_mc.Text, f.c_intcls_ct.Text, f.c_intcls_mt.Text})
+        End Using
+        Assert.Equal(0.45, fe_stf_intcls_cc)
+    End Sub
+
+    ''' <summary>
     ''' Il suggerimento d'armatura (Arm_cmq, dal dialogo delle staffe) da' per ogni sezione del fusto
     ''' l'area richiesta dai casi SLU: As = M / (0.9 d fyd), con d = 30 cm del fusto.
     ''' </summary>
