@@ -56,7 +56,7 @@ Module SchemiFerri
 
     ' Modulo che esegue la lettura dello schema ferri
     ' deve essere passato il nome del file con estensione
-    Public Sub sf3_esegui(nomfil As String, ritorno As Integer, Optional solointroduzione As Integer = 0)
+    Public Sub sf3_esegui(nomfil As String, ByRef ritorno As Integer, Optional solointroduzione As Integer = 0)
         ' Runs the script in nomfil. Counters and applicability are reset on every call, and lines
         ' run top to bottom unless sf3_righeOK marks them 0. "end" stops the run. With
         ' solointroduzione = 1 only the part before "fineintroduzione:" runs. The part after it is
@@ -375,7 +375,7 @@ NumeroArgomentoErrato:
     End Sub
     ' m) Fe_012_sf3_funzione
     ' Funzione che puo' essere utilizzata all'interno di un assegnazione sf3_variabile
-    Public Sub sf3_funzione(testo As String, nind As Integer, vind() As Integer, ByVal ritorno As Integer)
+    Public Sub sf3_funzione(testo As String, nind As Integer, vind() As Integer, ByRef ritorno As Integer)
         ' Maps a function call to its value using the indices sf3_CercaMatrice has already read
         ' into vind. The name is the text before the first "(". The result goes to
         ' sf2_funzioneReturn because this is a Sub.

@@ -98,4 +98,32 @@ Public Class SchemiTests
         Assert.Equal(1.4, fe1_diamet(0), 9)
     End Sub
 
+    ''' <summary>
+    ''' Una riga che l'interprete non conosce, o un file che manca, fermano lo script e il chiamante
+    ''' riceve l'esito 0 (il messaggio dell'errore si chiude da se').
+    ''' </summary>
+    <Fact>
+    Public Sub Interprete_ErroreArrivaAlChiamante()
+        Avvio()
+        Dim f As String = Path.Combine(m_dir, "errato.dbs")
+        File.WriteAllLines(f, {"call nome_schema(errato)", "fineintroduzione:", "riga sconosciuta"})
+        Dim chiudi As EventHandler = Sub()
+                                         For Each m As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                                             If m.Modal Then m.Close()
+                                         Next
+                                     End Sub
+        Dim esito, esitoFile As Integer
+        AddHandler Windows.Forms.Application.Idle, chiudi
+        Try
+            esito = 1
+            SchemiFerri.sf3_esegui(f, esito, 0)
+            esitoFile = 1
+            SchemiFerri.sf3_esegui(Path.Combine(m_dir, "mancante.dbs"), esitoFile, 1)
+        Finally
+            RemoveHandler Windows.Forms.Application.Idle, chiudi
+        End Try
+        Assert.Equal(0, esito)
+        Assert.Equal(0, esitoFile)
+    End Sub
+
 End Class
