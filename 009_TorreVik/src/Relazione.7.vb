@@ -79,7 +79,7 @@ Partial Module Relazione
         ep.ACapo()
         ep.Inserisci(lin_txt_("- Attrito terreno terreno / Ø' = ", "- soil-soil friction / Ø' = ", "- angle de frottement sol-sol / Ø' = ", lc) & FEM_temp_AttrTT.ToString)
         ep.ACapo()
-        ep.Inserisci(lin_txt_("- Aderenza terreno terreno / c' = ", "- soil-soil adhesion / c' = ", "- adhérence sol-sol / c' = ", lc) & FEM_temp_AdeMT.ToString)
+        ep.Inserisci(lin_txt_("- Aderenza terreno terreno / c' = ", "- soil-soil adhesion / c' = ", "- adhérence sol-sol / c' = ", lc) & FEM_temp_AdeTT.ToString)
         ' The warning is printed only when the worst sliding surface was not searched. Nothing is
         ' added when it was.
         If Not FEM_temp_scivPegg Then

@@ -218,6 +218,21 @@ Public Class MuroTests
         Assert.Contains("Risultante delle spinte", File.ReadAllText(f))
     End Sub
 
+    ''' <summary>Il capitolo del metodo di calcolo scrive l'aderenza terreno-terreno data, non quella muro-terreno.</summary>
+    <Fact>
+    Public Sub RelazioneMetodo_AderenzaTerrenoTerreno()
+        Avvio()
+        Calcola()
+        FEM_temp_AdeMT = 0.25 : FEM_temp_AdeTT = 0.75
+        Dim rl As New RelRelazione
+        Relazione.Cap_MetodoCalcolo(rl, "it", g_dp.UnitaMisura)
+        Dim f As String = Path.Combine(m_dir, "metodo.html")
+        Rel.GeneraHtml(rl, f)
+        Dim testo As String = File.ReadAllText(f)
+        Assert.Contains("Aderenza muro terreno / c&#39; = " & 0.25.ToString, testo)
+        Assert.Contains("Aderenza terreno terreno / c&#39; = " & 0.75.ToString, testo)
+    End Sub
+
     ''' <summary>Dopo il calcolo la relazione di calcolo intera (con le piante dei conci) si scrive in RTF.</summary>
     <Fact>
     Public Sub RelazioneIntera_DopoIlCalcolo_SiScriveInRtf()
