@@ -604,10 +604,10 @@ Module ModuloCalcolo
 
             If csm_ter = False Then
                 ' Pressure at depth i·h/10 is (presp + depth·delta_d)·Pc_cr + Pr_cr; the undrained
-                ' branch below adds 2·TRF1_ter_su to the vertical pressure instead of using Pc_cr.
+                ' branch below adds 2·su_ter to the vertical pressure instead of using Pc_cr.
                 pd_s(i) = (presp + ESG1_dent_alt / 10 * i * delta_d) * Pc_cr + Pr_cr
             Else
-                pd_s(i) = (presp + ESG1_dent_alt / 10 * i * delta_d) + 2 * TRF1_ter_su(TRF1_str_punter(itf))
+                pd_s(i) = (presp + ESG1_dent_alt / 10 * i * delta_d) + 2 * su_ter
             End If
 
             ' Moment of ten strips about the top of the key: force pd_s(i)·(h/10)·ESG1_intmod_val,

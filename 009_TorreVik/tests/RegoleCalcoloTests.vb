@@ -47,6 +47,30 @@ Public Class RegoleCalcoloTests
         Assert.Equal(0.78904, m2 / m1, 5)
     End Sub
 
+    ''' <summary>
+    ''' Dente in argilla con la resistenza non drenata: nel caso A2 (M2) la su entra nella spinta
+    ''' passiva divisa per gamma su 1.4. Il suo contributo al momento e' 2 su / 1.4 su dieci strisce
+    ''' di h / 10 con braccio i h / 10: 2 su / 1.4 (h / 10)^2 45 per il modulo.
+    ''' </summary>
+    <Fact>
+    Public Sub DenteNonDrenatoNelCasoM2_SuRidottaDalSuoFattore()
+        Avvio()
+        ESG1_dent_si = True : ESG1_dent_alt = 40 : ESG1_dent_bas = 30
+        AggiornaGeometriaMuro()
+        AggiornaTerrenoProfili()
+        CAS1_num += 1
+        ImpostaCasoSluA2(CAS1_num - 1, "GEO", "SLU A2+M2+R2", NormativaUsata.NTC)
+        Calcola()
+        NOR_NTC_M2_su = 1.4
+        TRF1_ter_tipo(0) = Tipo_Ter.coesivo : TRF1_ter_su_si(0) = True
+        Dim m0, m1 As Double
+        TRF1_ter_su(0) = 0
+        ModuloCalcolo.MomNorm_Dente(CAS1_num - 1, m0, 0)
+        TRF1_ter_su(0) = 0.5
+        ModuloCalcolo.MomNorm_Dente(CAS1_num - 1, m1, 0)
+        Assert.Equal(2 * 0.5 / 1.4 * 4 ^ 2 * 45 * ESG1_intmod_val, m1 - m0, 6)
+    End Sub
+
     ''' <summary>Un palo ad elica continua nel caso SLU (NTC, R3) ha il suo fattore di base 1.30, non quello del palo infisso (1.15).</summary>
     <Fact>
     Public Sub PaloElicaContinua_FattoreDiBaseR3()
