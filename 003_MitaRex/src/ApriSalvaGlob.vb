@@ -506,6 +506,8 @@ Module ApriSalvaGlob
         SalvaValore("im2_shp_zd_cod", db.im2_shp_zd_cod)
         SalvaValore("im2_shp_zd_impdat", db.im2_shp_zd_impdat)
         SalvaValore("im2_shp_zd_svudat", db.im2_shp_zd_svudat)
+        SalvaValore("im2_shp_zd_att", db.im2_shp_zd_att)
+        SalvaValore("im2_shp_zd_tip", db.im2_shp_zd_tip)
         SalvaValore("im2_shp_zd_r", db.im2_shp_zd_r)
         SalvaValore("im2_shp_zd_r_c", db.im2_shp_zd_r_c)
         SalvaValore("im2_shp_zd_t", db.im2_shp_zd_t)

@@ -110,6 +110,8 @@ Public Class LavoroTests
     db.ba2_fsb_dp(0) = 1.3
     ' rilevato a 50 cm e vallo a 100 cm dall'asse tracciato; blocco di calcestruzzo di Kar con N 1.2
     db.rp3_aggiungi_rilevato() : db.rp2_rda(0) = 50 : db.rp2_fda(0) = 100 : db.rp2_dkc_n = 1.2
+    ' campi attiva e tipo delle zone di distacco per l'importazione da shapefile
+    db.im2_shp_zd_att = "attiva" : db.im2_shp_zd_tip = "tipo"
     Dim nf As String = Path.Combine(m_dir, "prova.gms")
     ApriSalvaGlob.file_salva(nf)
 
@@ -123,6 +125,7 @@ Public Class LavoroTests
     Assert.Equal(500.0, db.se2_l2d_yver(0, 0))
     Assert.Equal(1.3, db.ba2_fsb_dp(0))
     Assert.Equal(50.0, db.rp2_rda(0)) : Assert.Equal(100.0, db.rp2_fda(0)) : Assert.Equal(1.2, db.rp2_dkc_n)
+    Assert.Equal("attiva", db.im2_shp_zd_att) : Assert.Equal("tipo", db.im2_shp_zd_tip)
   End Sub
 
   <Fact>
