@@ -57,6 +57,23 @@ Partial Public Class LavoroTests
     Assert.Equal(11000.0 * 19000.0, Enumerable.Range(0, db.ve2_nind \ 3).Sum(area), 3)
   End Sub
 
+  ''' <summary>Un montante inserito fra due montanti sul versante ricorda il triangolo su cui sta e prende la quota media.</summary>
+  <Fact>
+  Public Sub Barriera_InserisciMontante_TriangoloEAltezza()
+    Dim db As DBGeoMassi = Module1.g_db
+    Assert.True(ImportaEsportaGlob.ApriFileAsc(db, VersanteAsc()))
+    ZonaInAlto(db)
+    db.ba3_aggiungi_barriera() : db.ba2_npt(0) = 0
+    db.ba3_aggiungi_punto(0, 3000, 10000) : db.ba3_aggiungi_punto(0, 7000, 10000)
+    Dim x, y, z As Double
+    Assert.True(db.ba3_base_barriera_(0, 0, x, y, z) AndAlso db.ba3_base_barriera_(0, 1, x, y, z))
+    Assert.Equal(0, db.db3_inserisci_punto_barriera(0, 1, True))
+    Dim it As Integer
+    Assert.True(db.ve3_interseca_versante_(5000, 10000, z, it))
+    Assert.Equal(it, db.ba2_ti(0, 1))
+    Assert.Equal(400.0, db.ba2_hi(0, 1), 6)
+  End Sub
+
   ' ogni lato ha il triangolo oltre di esso (e quel lato rimanda indietro) o -1 sul bordo
   Private Sub AdiacenzaCoerente(ByVal db As DBGeoMassi)
     For it As Integer = 0 To db.ve2_nind \ 3 - 1
