@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 Imports p_gest.gest
 Imports na101
@@ -62,6 +63,40 @@ Public Class NodoTests
             Next
         End With
         NA1_02_Module1.NA1_50_sol_punmax(0)
+    End Sub
+
+    <Fact>
+    Public Sub NuovoSestettoRifiutatoEAnnullato()
+        AvviaDopoChiave()
+        Dim n As Integer = NA1_02_Module1.NA1_32_sol(1).Numero
+        Dim passo As Integer
+        Dim t As New Timer With {.Interval = 200}
+
+        ' "Aggiungi": a letter in N, OK (refused with a message), then Annulla
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Modal Then Continue For
+                                   Dim ed As NA1_00_sol_modifica = TryCast(f, NA1_00_sol_modifica)
+                                   If ed Is Nothing Then
+                                       f.Close()
+                                       passo = 2
+                                   ElseIf passo = 0 Then
+                                       ed.TB_nr_c.Text = "x"
+                                       ed.BeginInvoke(New Action(AddressOf ed.OK_c.PerformClick))
+                                       passo = 1
+                                   ElseIf passo = 2 Then
+                                       ed.BeginInvoke(New Action(AddressOf ed.annulla_c.PerformClick))
+                                       passo = 3
+                                   End If
+                               Next
+                           End Sub
+        NA1_02_Module1.NA1_34_solMod_punses = n
+        t.Start()
+        Global.na101.My.MyProject.Forms.NA1_00_sol_modifica.ShowDialog()
+        t.Dispose()
+        Assert.Equal(3, passo)
+        Assert.Equal(0, NA1_02_Module1.NA1_34_solMod_ritorno)
+        Assert.Equal(n, NA1_02_Module1.NA1_32_sol(1).Numero)
     End Sub
 
     <Fact>
