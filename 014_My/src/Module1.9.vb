@@ -450,7 +450,7 @@ Partial Module Module1
         ' stress over its allowable against steel stress over its allowable. For example, concrete
         ' 120 of 150 (0.80) against steel 3000 of 3600 (0.83) selects the steel point punsolAc.
         If tver.ToLower = "rara" Then
-            strAcc = po2_epsMaxAccCampo_(punast, puncam, punsolAc, tver)
+            strAcc = mt1.m86_SigmaAcciaioDaEpsilonTA_(po2_epsMaxAccCampo_(punast, puncam, punsolAc, tver))
             tmpSigCls = mt1.m86_SigmaClsDaEpsilonTA_(Em_max_acc, 0)
             If Math.Abs(tmpSigCls / mt1.m82_SammClsRara_) < strAcc / mt1.m82_SammAccRara_ Then
                 punsol = punsolAc

@@ -58,6 +58,23 @@ Partial Public Class PilastroTests
     End Sub
 
     <Fact>
+    Public Sub EsercizioRaraStampaIlPuntoDellAcciaioPiuSfruttato()
+        ' un secondo caso rara (il 5) a trazione: l'acciaio vi e' sfruttato piu' del cls nel caso 2
+        Dim ritorno As Integer = 1
+        ArmaEVerifica(-15000, 0)
+        Caso("rara", 20000, 0, 0, 0)
+        pc2_splitta_infagg()
+        Pr.verificaTutto(ritorno)
+        Assert.Equal(1, ritorno)
+        Using ms As New MemoryStream, sw As New StreamWriter(ms)
+            relazEsercizioCampo(sw, 0, 0, "rara")
+            sw.Flush()
+            Assert.StartsWith(" 1 ", Encoding.UTF8.GetString(ms.ToArray))
+            Assert.Contains("|  5- 1|", Encoding.UTF8.GetString(ms.ToArray))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SchemaSostituisceUnNomeDentroUnAltro()
         ' d = 12.5 e dz = 10, con d sostituito per primo
         sf2_var_numero = 2
