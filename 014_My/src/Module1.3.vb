@@ -107,10 +107,9 @@ Partial Module Module1
         For punsol = 0 To po1_nrosol - 1
             ' Each solution has three points, 0 to 2.
             For puncam = 0 To 2
-                ' This fails only when both flags are false for a point, so one satisfied check is
-                ' enough here. po2_verPFDasta_ and po2_verPFDpunsol_ instead require both flags to
-                ' be true.
-                If Not po1_veri_defocls(punsol, puncam) And Not po1_veri_defoacc(punsol, puncam) Then
+                ' This fails when either flag is false for a point, as in po2_verPFDasta_ and
+                ' po2_verPFDpunsol_.
+                If Not po1_veri_defocls(punsol, puncam) Or Not po1_veri_defoacc(punsol, puncam) Then
                     po2_vertuttopfd_ = False : Exit Function
                 End If
             Next puncam

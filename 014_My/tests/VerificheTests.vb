@@ -75,6 +75,21 @@ Partial Public Class PilastroTests
     End Sub
 
     <Fact>
+    Public Sub DeformazioniVerificateSoloSeLoSonoEntrambe()
+        PilastroDiProva(-15000)
+        For punsol As Integer = 0 To po1_nrosol - 1
+            For puncam As Integer = 0 To 2
+                po1_veri_defocls(punsol, puncam) = True
+                po1_veri_defoacc(punsol, puncam) = True
+            Next
+        Next
+        Assert.True(po2_vertuttopfd_())
+        ' un punto con l'acciaio oltre il limite e il cls entro
+        po1_veri_defoacc(1, 2) = False
+        Assert.False(po2_vertuttopfd_())
+    End Sub
+
+    <Fact>
     Public Sub SchemaSostituisceUnNomeDentroUnAltro()
         ' d = 12.5 e dz = 10, con d sostituito per primo
         sf2_var_numero = 2
