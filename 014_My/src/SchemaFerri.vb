@@ -888,34 +888,36 @@ err1:
         ritorno = 1
         ris = 0
 
+        ' Two-character operators are searched first, otherwise ">=" would be read as "=" with
+        ' "a>" on the left. Only the first operator found is used.
         t1 = InStr(testo, ">=")
         If t1 > 0 Then
             t2 = t1 + 1
             ris = 1
-        End If
-        '
-        t1 = InStr(testo, "<=")
-        If t1 > 0 Then
-            t2 = t1 + 1
-            ris = 2
-        End If
-        '
-        t1 = InStr(testo, ">")
-        If t1 > 0 Then
-            t2 = t1
-            ris = 3
-        End If
-        '
-        t1 = InStr(testo, "<")
-        If t1 > 0 Then
-            t2 = t1
-            ris = 4
-        End If
-        '
-        t1 = InStr(testo, "=")
-        If t1 > 0 Then
-            t2 = t1
-            ris = 5
+        Else
+            t1 = InStr(testo, "<=")
+            If t1 > 0 Then
+                t2 = t1 + 1
+                ris = 2
+            Else
+                t1 = InStr(testo, ">")
+                If t1 > 0 Then
+                    t2 = t1
+                    ris = 3
+                Else
+                    t1 = InStr(testo, "<")
+                    If t1 > 0 Then
+                        t2 = t1
+                        ris = 4
+                    Else
+                        t1 = InStr(testo, "=")
+                        If t1 > 0 Then
+                            t2 = t1
+                            ris = 5
+                        End If
+                    End If
+                End If
+            End If
         End If
         '
         If ris = 0 Or t2 > Len(testo) - 1 Or t1 < 2 Then

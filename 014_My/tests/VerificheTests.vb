@@ -90,6 +90,19 @@ Partial Public Class PilastroTests
     End Sub
 
     <Fact>
+    Public Sub SchemaConfrontaColMaggioreEColMinore()
+        Dim ritorno As Integer
+        Using ChiudeMessaggi()
+            Assert.Equal(1, sf3_valutatest_("3>2", ritorno))
+            Assert.Equal(1, ritorno)
+            Assert.Equal(0, sf3_valutatest_("2>=3", ritorno))
+            Assert.Equal(1, sf3_valutatest_("3<=3", ritorno))
+            Assert.Equal(0, sf3_valutatest_("3<2", ritorno))
+            Assert.Equal(1, ritorno)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SchemaSostituisceUnNomeDentroUnAltro()
         ' d = 12.5 e dz = 10, con d sostituito per primo
         sf2_var_numero = 2
