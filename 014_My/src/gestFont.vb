@@ -210,16 +210,19 @@ Partial Public Class gestFont
     End Sub
 
     Private Sub ok_c_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ok_c.Click
-        ' Only the first dqf.nroslt rows are copied back. Hidden rows are never read.
-        For i As Integer = 0 To dqf.nroslt - 1
-            ' The pct box shows a 1-based position and dqf.pctslt stores it 0-based, so a
-            ' displayed 3 is stored as 2. Val of an empty box gives 0, which is stored as -1.
-            dqf.pctslt(i) = Val(cpct_(i).Text) - 1
-            dqf.altslt(i) = Val(caltezza_(i).Text)
-            dqf.colslt(i) = Val(ccolint_(i).Text)
-            dqf.grsslt(i) = cgrass_(i).Checked
-            dqf.desslt(i) = cdescri_(i).Text
-        Next i
+        ' Only the first dqf.nroslt rows are copied back. Hidden rows are never read. With more
+        ' styles than rows the panel was never filled, so nothing is copied.
+        If dqf.nroslt <= GFnumerorighe Then
+            For i As Integer = 0 To dqf.nroslt - 1
+                ' The pct box shows a 1-based position and dqf.pctslt stores it 0-based, so a
+                ' displayed 3 is stored as 2. Val of an empty box gives 0, which is stored as -1.
+                dqf.pctslt(i) = Val(cpct_(i).Text) - 1
+                dqf.altslt(i) = Val(caltezza_(i).Text)
+                dqf.colslt(i) = Val(ccolint_(i).Text)
+                dqf.grsslt(i) = cgrass_(i).Checked
+                dqf.desslt(i) = cdescri_(i).Text
+            Next i
+        End If
         ' Saving runs after dqf has been updated, so the saved styles include this dialog's edits.
         If (salva_c.Checked) Then
             Dim resSalva As Integer

@@ -33,6 +33,27 @@ Partial Public Class PilastroTests
     End Sub
 
     <Fact>
+    Public Sub StiliTestoRestanoSeIlPannelloNonLiMostra()
+        ' piu' stili delle quattro righe: il pannello resta vuoto e OK non li cambia
+        Avvio()
+        Assert.True(dqf.nroslt > 4)
+        Dim alt(dqf.nroslt - 1) As Double, des(dqf.nroslt - 1) As String
+        Array.Copy(dqf.altslt, alt, dqf.nroslt)
+        Array.Copy(dqf.desslt, des, dqf.nroslt)
+        Using ChiudeMessaggi()
+            Using f As New gestFont
+                f.salva_c.Checked = False
+                f.Show()
+                f.ok_c.PerformClick()
+            End Using
+        End Using
+        For k As Integer = 0 To dqf.nroslt - 1
+            Assert.Equal(alt(k), dqf.altslt(k))
+            Assert.Equal(des(k), dqf.desslt(k))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SchedaInstabilitaNonSiAggiornaAMetaConUnaCasellaVuota()
         Avvio()
         infoperformModale0 = 0
