@@ -48,6 +48,17 @@ namespace MideVan.Shp
    }
   }
 
+  /// <summary>
+  /// The width as given, before the cap: the bytes the field takes in a record read from a file.
+  /// </summary>
+  internal byte StoredWidth
+  {
+   get
+   {
+    return m_w;
+   }
+  }
+
   private byte m_d;
   internal byte Decimals
   {

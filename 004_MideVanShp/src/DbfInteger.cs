@@ -49,6 +49,17 @@ namespace MideVan.Shp
     m_w = value;
    }
   }
+
+  /// <summary>
+  /// The width as given, before the cap: the bytes the field takes in a record read from a file.
+  /// </summary>
+  internal byte StoredWidth
+  {
+   get
+   {
+    return m_w;
+   }
+  }
   #endregion Properties
 
   internal override DBaseFieldType FieldType

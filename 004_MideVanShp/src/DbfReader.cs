@@ -126,12 +126,12 @@ namespace MideVan.Shp
                         break;
 
                     case DBaseFieldType.Integer:
-                        record[k] = ReadIntegerRecord(Convert.ToByte(h.Fields[k].ByteLength)) ?? 0;
+                        record[k] = ReadIntegerRecord(((DbfInteger)h.Fields[k]).StoredWidth) ?? 0;
                         break;
 
                     case DBaseFieldType.Double:
                         DbfDouble dbl = h.Fields[k] as DbfDouble;
-                        record[k] = ReadDoubleRecord(Convert.ToByte(h.Fields[k].ByteLength), dbl.Decimals) ?? 0d;
+                        record[k] = ReadDoubleRecord(dbl.StoredWidth, dbl.Decimals) ?? 0d;
                         break;
 
                     case DBaseFieldType.Logical:

@@ -1,5 +1,7 @@
 using System;
+using System.Collections.Generic;
 using System.IO;
+using System.Text;
 using MideVan;
 using Xunit;
 
@@ -82,6 +84,35 @@ namespace MideVanShp.Tests
             Assert.Equal(new G3dPunto(7, 8, 9), pts[0].Item1);
             Assert.Equal("p1", pts[0].Item2[0]);
             Assert.Empty(lr.RecuperaPolygonZ());
+        }
+
+        [Fact]
+        public void CampiNumericiPiuLarghiDi19SiLeggonoPerIntero()
+        {
+            ScriviShp sw = new ScriviShp();
+            sw.AggiungiCampoString("id", 5);
+            sw.AggiungiPointZ(new G3dPunto(1, 2, 3), "abc");
+            string fn = Path.Combine(m_dir, "larghi");
+            sw.Salva(fn);
+            // The table as other programs write it: an integer of width 20 and a real of width 24 with
+            // 15 decimals before the text field.
+            var dbf = new List<byte> { 3, 126, 1, 1, 1, 0, 0, 0, 129, 0, 50, 0 };
+            dbf.AddRange(new byte[20]);
+            foreach (var c in new[] { Tuple.Create("n", 'N', 20, 0), Tuple.Create("v", 'N', 24, 15), Tuple.Create("id", 'C', 5, 0) })
+            {
+                dbf.AddRange(Encoding.ASCII.GetBytes(c.Item1.PadRight(11, '\0') + c.Item2 + "\0\0\0\0"));
+                dbf.Add((byte)c.Item3);
+                dbf.Add((byte)c.Item4);
+                dbf.AddRange(new byte[14]);
+            }
+            dbf.Add(0x0D);
+            dbf.AddRange(Encoding.ASCII.GetBytes(" " + "12345".PadLeft(20) + "1.500000000000000".PadLeft(24) + "abc  "));
+            dbf.Add(0x1A);
+            File.WriteAllBytes(fn + ".dbf", dbf.ToArray());
+
+            LeggiShp lr = new LeggiShp();
+            lr.Leggi(fn, true, true);
+            Assert.Equal(new object[] { 12345, 1.5, "abc" }, lr.RecuperaPointZ()[0].Item2);
         }
 
         [Fact]
