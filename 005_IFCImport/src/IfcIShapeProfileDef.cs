@@ -53,12 +53,12 @@ namespace IFCImport
 
         public double SpessAla
         {
-            get { return webthickness; }
+            get { return flangethickness; }
         }
 
         public double SpessAnima
         {
-            get { return flangethickness; }
+            get { return webthickness; }
         }
 
         public double Raggio

@@ -279,12 +279,8 @@ namespace IFCImport {
 		public override double Altezza(double moltl) {
 			return overalldepth * moltl;
 		}
-		/// <summary>
-		/// SpessAla returns the web thickness and SpessAnima returns the flange thickness; callers
-		/// depend on that mapping as written.
-		/// </summary>
-		public double SpessAla { get { return webthickness; } }
-		public double SpessAnima { get { return flangethickness; } }
+		public double SpessAla { get { return flangethickness; } }
+		public double SpessAnima { get { return webthickness; } }
 		public double Raggio { get { return filletradius; } }
 
 		public static IfcIShapeProfileDef DecodeLine(System.IO.StreamReader sr, string inpline) {
