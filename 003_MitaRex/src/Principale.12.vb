@@ -521,9 +521,9 @@ Partial Public Class Principale
 
     Friend Sub ProgImportaAsc()
         OFChiudiTutti()
-        ' After every terrain import, contours, release zones, barriers, boe and selections are
-        ' emptied and results cleared. This happens unconditionally, whatever the import call did.
-        ImportaEsporta.ApriFileAsc(g_db, c_aprifile)
+        ' After a terrain import, contours, release zones, barriers, boe and selections are
+        ' emptied and results cleared. A cancelled or failed import leaves the project as it was.
+        If Not ImportaEsporta.ApriFileAsc(g_db, c_aprifile) Then Return
         g_db.db3_svuota_isoipse()
         g_db.db3_svuota_zonedistacco()
         g_db.db3_svuota_barriere()
@@ -539,7 +539,7 @@ Partial Public Class Principale
 
     Friend Sub ProgImportaStlAsc()
         OFChiudiTutti()
-        ImportaEsporta.ApriFileStLAsc(g_db, c_aprifile)
+        If Not ImportaEsporta.ApriFileStLAsc(g_db, c_aprifile) Then Return
         g_db.db3_svuota_isoipse()
         g_db.db3_svuota_zonedistacco()
         g_db.db3_svuota_barriere()
@@ -554,7 +554,7 @@ Partial Public Class Principale
 
     Friend Sub ProgImportaStlBin()
         OFChiudiTutti()
-        ImportaEsporta.ApriFileStLBin(g_db, c_aprifile)
+        If Not ImportaEsporta.ApriFileStLBin(g_db, c_aprifile) Then Return
         g_db.db3_svuota_isoipse()
         g_db.db3_svuota_zonedistacco()
         g_db.db3_svuota_barriere()
@@ -569,7 +569,7 @@ Partial Public Class Principale
 
     Friend Sub ProgImportaXyz()
         OFChiudiTutti()
-        ImportaEsporta.ApriFileXyz(g_db, c_aprifile)
+        If Not ImportaEsporta.ApriFileXyz(g_db, c_aprifile) Then Return
         g_db.db3_svuota_isoipse()
         g_db.db3_svuota_zonedistacco()
         g_db.db3_svuota_barriere()

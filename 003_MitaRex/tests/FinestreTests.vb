@@ -72,6 +72,22 @@ Partial Public Class LavoroTests
     Assert.Equal(ncene, db.es2_shp_ncene)
   End Sub
 
+  ''' <summary>Dati > terreno ASC con la scelta del file annullata: la zona di distacco resta.</summary>
+  <Fact>
+  Public Sub ImportaTerreno_SceltaAnnullata_LasciaLeZone()
+    Dim h As EventHandler = Nothing
+    h = Sub(s, e)
+          For Each f As Form In Application.OpenForms
+            If f.Modal Then RemoveHandler Application.Idle, h : f.Close() : Return
+          Next
+        End Sub
+    Using prc As New Principale
+      AddHandler Application.Idle, h
+      prc.ProgImportaAsc()
+    End Using
+    Assert.Equal(1, Module1.g_db.zd2_nro)
+  End Sub
+
   ''' <summary>Apre la finestra come il menu, vi fa la modifica e la chiude come il bottone di chiusura del titolo.</summary>
   Private Shared Sub ChiudiDalTitolo(ByVal f As Form, ByVal modifica As Action)
     Dim h As EventHandler = Nothing
