@@ -841,7 +841,7 @@ err1:
                         End If
                     Next cico
                     '
-                    If tesel = -1 Then                                                          'ricerca di ENDIF
+                    If tesel = 0 Then                                                           'ricerca di ENDIF
                         MsgBox("Ciclo IF THEN: non e' stato trovato l'ENDIF di chiusura..", vbExclamation, SF1TITOLO)
                         GoTo err1
                     End If
@@ -928,6 +928,7 @@ err1:
         End If
         '
         v1 = sf3_valutaespressione_(Left(testo, t1 - 1), ritorno)                       'valuta elemento precedente
+        If ritorno = 0 Then Exit Function
         v2 = sf3_valutaespressione_(Right(testo, Len(testo) - t2), ritorno)        'valuta elemento successivo
         '
         If ris = 1 Then
@@ -976,7 +977,7 @@ err1:
         ritorno = 1
         sin = Trim(LCase(testo))
         '-- valori trigonometrici
-        Call sostituisci_stringa(sin, "math.pi", Math.PI, 0, 0, 0, 0)
+        Call sostituisci_stringa(sin, "math.pi", Math.PI.ToString(System.Globalization.CultureInfo.InvariantCulture), 0, 0, 0, 0)
 
         '--------------
         Call sf3_SostituzioneVariabiliUtente(sin, ritorno)          '(...)
@@ -1014,7 +1015,7 @@ err1:
                     Call sf3_risolvifunzione(sin, i2, q, ritorno)           'cerca e risolve una funzione
                     If ritorno = 0 Then Exit Function
                     '
-                    sin = Left(sin, i2 - 1) & q & Right(sin, Len(sin) - ef)               'ricostruisce il testo originario
+                    sin = Left(sin, i2 - 1) & q.ToString(System.Globalization.CultureInfo.InvariantCulture) & Right(sin, Len(sin) - ef)               'ricostruisce il testo originario
                 End If
                 '
             End If
@@ -1266,37 +1267,37 @@ ErrValEsp:
                 ' The last argument picks the vertex set as listed above: 0 normal, 1 shifted, 2
                 ' flush. The index in cer(0) comes from Val, so it must be a plain number once
                 ' user variables are substituted.
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 0)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 0).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '-------------------------------------------
             Call sf3_CercaMatrice(testo, 1, "yverN", 1, iv, cer, sef, nmm, nmp, ema, ritorno)
             If ritorno = 0 Then Exit Sub
             If sef = 1 Then                                                 'ricerca coordinate passante per filo copriferro
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 0)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 0).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '---------------------------------
             Call sf3_CercaMatrice(testo, 1, "zverS", 1, iv, cer, sef, nmm, nmp, ema, ritorno)
             If ritorno = 0 Then Exit Sub
             If sef = 1 Then                                                 'ricerca coordinate passante per filo copriferro
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 1)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 1).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '----------------------------------
             Call sf3_CercaMatrice(testo, 1, "yverS", 1, iv, cer, sef, nmm, nmp, ema, ritorno)
             If ritorno = 0 Then Exit Sub
             If sef = 1 Then                                                 'ricerca coordinate passante per filo copriferro
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 1)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 1).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '----------------------------------
             Call sf3_CercaMatrice(testo, 1, "zverF", 1, iv, cer, sef, nmm, nmp, ema, ritorno)
             If ritorno = 0 Then Exit Sub
             If sef = 1 Then                                                 'ricerca coordinate passante per filo copriferro
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 2)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_zvertCopriferro_(pi3(J), 0, cer(0), 2).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '----------------------------------
             Call sf3_CercaMatrice(testo, 1, "yverF", 1, iv, cer, sef, nmm, nmp, ema, ritorno)
             If ritorno = 0 Then Exit Sub
             If sef = 1 Then                                                 'ricerca coordinate passante per filo copriferro
-                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, CStr(SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 2)))
+                Call sf3_SostituisciTestoDaIndici(testo, nmp, ema, SezioniGenerali.sg3_yvertCopriferro_(pi3(J), 0, cer(0), 2).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End If
             '----------------------------------
         Loop
@@ -1379,7 +1380,7 @@ ErrNum1:
                                         ByRef ritorno As Integer)
         Dim ie As Integer
         For ie = 0 To sf2_var_numero - 1
-            Call sf3_SostituzioneSingolaVariabileSecca(testo, sf2_var_nome(ie), sf2_var_valore(ie))
+            Call sf3_SostituzioneSingolaVariabileSecca(testo, sf2_var_nome(ie), sf2_var_valore(ie).ToString(System.Globalization.CultureInfo.InvariantCulture))
         Next
     End Sub
     '----------------------------------------------------------------------------------------------------------------------

@@ -103,6 +103,51 @@ Partial Public Class PilastroTests
     End Sub
 
     <Fact>
+    Public Sub SchemaTestColPrimoMembroErratoRestaInErrore()
+        Dim ritorno As Integer
+        ' parentesi aperta e non chiusa nel primo membro
+        Avvio()
+        Using ChiudeMessaggi()
+            sf3_valutatest_("(2>1", ritorno)
+        End Using
+        Assert.Equal(0, ritorno)
+    End Sub
+
+    <Fact>
+    Public Sub SchemaIfSenzaEndIfSiFerma()
+        Dim nomfil As String = Path.GetTempFileName()
+        Dim ritorno As Integer
+        PilastroDiProva(-15000)
+        ' IF senza END IF: la riga non si esegue e lo schema si ferma
+        File.WriteAllLines(nomfil, {"dim a", "if a = 1 then", "a = 5"})
+        Using ChiudeMessaggi()
+            sf3_esegui(nomfil, 0, 1, 0, ritorno)
+        End Using
+        File.Delete(nomfil)
+        Assert.Equal(0, ritorno)
+        Assert.Equal(0.0, sf2_var_valore(0))
+    End Sub
+
+    <Fact>
+    Public Sub SchemaConLaVirgolaDecimaleNonTroncaIValori()
+        Dim cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim ritorno As Integer
+        PilastroDiProva(-15000)
+        ' parentesi, variabili e pi greco entrano nel testo col punto decimale anche in italiano
+        sf2_var_numero = 1
+        sf2_var_nome(0) = "d" : sf2_var_valore(0) = 12.5
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Assert.Equal(5.0, sf3_valutaespressione_("(5/2)*2", ritorno), 6)
+            Assert.Equal(25.0, sf3_valutaespressione_("d*2", ritorno), 6)
+            Assert.Equal(Math.PI, sf3_valutaespressione_("math.pi", ritorno), 6)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+            sf2_var_numero = 0
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SchemaSostituisceUnNomeDentroUnAltro()
         ' d = 12.5 e dz = 10, con d sostituito per primo
         sf2_var_numero = 2
