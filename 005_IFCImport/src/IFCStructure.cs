@@ -127,8 +127,23 @@ namespace IFCImport
             // Text outside the outer parentheses is cut away, leaving only the argument list.
             string line1 = Lui.ShiftTo('(', Line);
             string line = Lui.CloseRight(')', line1);
-            // All spaces are removed, including those inside quoted strings.
-            line = Lui.Escludi(line, ' '); 
+            // Spaces are removed outside quoted strings only. Inside one, a doubled quote is one
+            // apostrophe of the text, kept as '\u0001' until the string is stored, so that the
+            // quote split below does not cut the string there.
+            System.Text.StringBuilder testo = new System.Text.StringBuilder();
+            bool inapici = false;
+            for (int c = 0; c < line.Length; c++)
+            {
+                if (inapici && line[c] == '\'' && c + 1 < line.Length && line[c + 1] == '\'')
+                {
+                    testo.Append('\u0001');
+                    c++;
+                    continue;
+                }
+                if (line[c] == '\'') inapici = !inapici;
+                if (inapici || line[c] != ' ') testo.Append(line[c]);
+            }
+            line = testo.ToString();
             char[] split = { ',' };
             char[] pfra = { '\'' };
             string resto;
@@ -268,9 +283,9 @@ namespace IFCImport
                 }
                 else
                 {
-                    // A quoted string is stored as is; the comma that opens the next piece is
-                    // stripped, and a next piece made of only that comma is skipped.
-                    ifcvalues.Add(parole[i]);
+                    // A quoted string is stored with its apostrophes put back; the comma that opens
+                    // the next piece is stripped, and a next piece made of only that comma is skipped.
+                    ifcvalues.Add(parole[i].Replace('\u0001', '\''));
                     if (i < parole.Length - 1)
                     {
                         string temp = parole[i + 1].TrimStart(',');

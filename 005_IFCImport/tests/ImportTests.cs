@@ -112,6 +112,15 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
+	public void NomeConSpaziEApostrofo()
+	{
+		// The column's name holds a blank and a doubled quote, which stands for one apostrophe.
+		string[] r = Traduci(f => { }, Modello.Replace("'P1'", "'Pilastro d''angolo'")).Replace("\r", "").Split('\n');
+		Assert.Equal("3              [coordinate]", r[1]);
+		Assert.Contains(r, x => x.EndsWith("   U_Pilastro d'angolo"));
+	}
+
+	[Fact]
 	public void PilastroAFacceConIfcFaceBound()
 	{
 		// The 300 x 300 column of the model as a faceted solid whose six faces have plain bounds.
