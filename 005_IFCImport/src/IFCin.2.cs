@@ -966,8 +966,7 @@ namespace IFCImport
             {
                 IfcParametricProfileDef parametrico = (IfcParametricProfileDef)profilo;
                 if (!parametrico.CreaContoSezXY(moltlen,moltang,ref contoprof)) return false;
-                // Without a position the method continues to the final return false even though
-                // the contour was built.
+                // Without a position the contour stays in the profile's own frame.
                 if (parametrico.RifOID != -1)
                 {
                     ele = FindInArray(parametrico.RifOID, IfcAxis2Rif2Ds);
@@ -975,8 +974,8 @@ namespace IFCImport
                     IfcAxis2Placement2D sysrif2D = (IfcAxis2Placement2D)ele;
                     double[][] pos = TrasfRif2D(sysrif2D);
                     Pos2DSez(pos, ref contoprof);
-                    return true;
                 }
+                return true;
             }
             else if (profilo is IfcDerivedProfileDef)
             {
@@ -984,10 +983,10 @@ namespace IFCImport
                 ele = FindInArray(deri.ParentOID, IfcClosedProfiles);
                 if (ele == null) return false;
                 IfcProfileDef prof1 = (IfcProfileDef)ele;
-                // The returned bool is ignored; with a missing parent contoprof stays as it was,
-                // and the operator is applied to it anyway.
-                ExpandProfile(prof1, moltlen, moltang, ref contoprof);
+                // A parent that cannot be expanded, or a missing operator, fails the profile.
+                if (!ExpandProfile(prof1, moltlen, moltang, ref contoprof)) return false;
                 CartesianTranformation2D trasf = ExpandCartesianTransformation2D(deri.cartrasfOID);
+                if (trasf == null) return false;
                 trasf.ApplyToProfile(ref contoprof);
                 return true;
             }

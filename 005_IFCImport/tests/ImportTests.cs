@@ -197,6 +197,26 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
+	public void RettangoloSenzaPosizione()
+	{
+		// The column's rectangle has no position, so it stays on the profile's own origin.
+		string[] r = Traduci(f => { }, Modello.Replace("'300x300',#21,", "'300x300',$,")).Replace("\r", "").Split('\n');
+		Assert.Equal(new[] { "0   0   0", "0   0   300", "400   0   300" }, new[] { r[2], r[3], r[4] });
+	}
+
+	[Fact]
+	public void ProfiloDerivatoDaContornoNonLetto()
+	{
+		// The column's profile derives from one bounded by a circle, an outline the import does not
+		// read: the column is left out and the beam is still written.
+		string modello = Modello.Replace("#22=IFCRECTANGLEPROFILEDEF(.AREA.,'300x300',#21,300.,300.);",
+			"#27=IFCCIRCLE(#21,150.);\n#28=IFCARBITRARYCLOSEDPROFILEDEF(.AREA.,'tondo',#27);\n"
+			+ "#29=IFCCARTESIANTRANSFORMATIONOPERATOR2D($,$,#20,1.);\n#22=IFCDERIVEDPROFILEDEF(.AREA.,'P',#28,#29,$);");
+		string[] r = Traduci(f => { }, modello).Replace("\r", "").Split('\n');
+		Assert.Equal(new[] { "2              [coordinate]", "0   0   300", "400   0   300" }, new[] { r[1], r[2], r[3] });
+	}
+
+	[Fact]
 	public void TipoNonSceltoNonScritto()
 	{
 		string[] r = Traduci(f => f.SelectType(ifcObj.ifcColumn, false)).Replace("\r", "").Split('\n');
