@@ -154,7 +154,23 @@ namespace IFCImport
             linOID = LineOID(Line);
             othen = MyStringUtil.ShiftTo('(', Line);
             othen = MyStringUtil.CloseRight(')', othen);
-            othen = MyStringUtil.Escludi(othen, ' ');
+            // Spaces are removed outside quoted strings only. Inside one, a doubled apostrophe is
+            // one apostrophe of the text, kept as '\u0001' until the string is stored, so that the
+            // split on the apostrophe below does not cut the string there.
+            System.Text.StringBuilder testo = new System.Text.StringBuilder();
+            bool inapici = false;
+            for (int c = 0; c < othen.Length; c++)
+            {
+                if (inapici && othen[c] == '\'' && c + 1 < othen.Length && othen[c + 1] == '\'')
+                {
+                    testo.Append('\u0001');
+                    c++;
+                    continue;
+                }
+                if (othen[c] == '\'') inapici = !inapici;
+                if (inapici || othen[c] != ' ') testo.Append(othen[c]);
+            }
+            othen = testo.ToString();
 
             ifcvalues.Clear();
             int fromanz = campitem.Length;
@@ -281,8 +297,9 @@ namespace IFCImport
                 else
                 {
                     // Any other untyped entry is stored as the string as it stands; for a quoted
-                    // field that is its text without the apostrophes.
-                    ifcvalues.Add(parole[i]);
+                    // field that is its text without the enclosing apostrophes, with the doubled
+                    // ones inside put back as one.
+                    ifcvalues.Add(parole[i].Replace('\u0001', '\''));
                     // The entry after a quoted string starts with the separating comma, which is
                     // trimmed off. When nothing else remains, that entry is skipped so it is not
                     // read as an extra field.
@@ -1283,6 +1300,7 @@ namespace IFCImport
                 // factors; the 2D position then moves it.
                 if (!profpara.CreaContoSezXY(moltlen, moltang, ref contoprof))
                     return false;
+                // Without a position the contour stays in the profile's own frame.
                 if (profpara.RifOID != -1)
                 {
                     ifcy = FindInArray(profpara.RifOID, IfcAxis2Rif2Ds);
@@ -1291,8 +1309,8 @@ namespace IFCImport
                     IfcAxis2Placement2D rifloc2D = (IfcAxis2Placement2D)ifcy;
                     double[][] rifloc = TrasfRif2D(rifloc2D);
                     Pos2DSez(rifloc, ref contoprof);
-                    return true;
                 }
+                return true;
             }
             #endregion
             #region ifcderivedprofiledef
@@ -1305,8 +1323,12 @@ namespace IFCImport
                 if (ifcy == null)
                     return false;
                 IfcProfileDef profiloparente = (IfcProfileDef)ifcy;
-                ExpandProfile(profiloparente, moltlen, moltang, ref contoprof);
+                // A parent that cannot be expanded, or a missing operator, fails the profile.
+                if (!ExpandProfile(profiloparente, moltlen, moltang, ref contoprof))
+                    return false;
                 CartesianTranformation2D trapro = ExpandCartesianTransformation2D(profder.cartrasfOID);
+                if (trapro == null)
+                    return false;
                 trapro.ApplyToProfile(ref contoprof);
                 return true;
             }
