@@ -129,7 +129,8 @@ namespace IFCImport
             string line = Lui.CloseRight(')', line1);
             // Spaces are removed outside quoted strings only. Inside one, a doubled quote is one
             // apostrophe of the text, kept as '\u0001' until the string is stored, so that the
-            // quote split below does not cut the string there.
+            // quote split below does not cut the string there; a '$' is kept as '\u0002', so that
+            // a string starting with it is not read as an unset value.
             System.Text.StringBuilder testo = new System.Text.StringBuilder();
             bool inapici = false;
             for (int c = 0; c < line.Length; c++)
@@ -141,7 +142,8 @@ namespace IFCImport
                     continue;
                 }
                 if (line[c] == '\'') inapici = !inapici;
-                if (inapici || line[c] != ' ') testo.Append(line[c]);
+                if (inapici && line[c] == '$') testo.Append('\u0002');
+                else if (inapici || line[c] != ' ') testo.Append(line[c]);
             }
             line = testo.ToString();
             char[] split = { ',' };
@@ -283,9 +285,9 @@ namespace IFCImport
                 }
                 else
                 {
-                    // A quoted string is stored with its apostrophes put back; the comma that opens
-                    // the next piece is stripped, and a next piece made of only that comma is skipped.
-                    ifcvalues.Add(parole[i].Replace('\u0001', '\''));
+                    // A quoted string is stored with its apostrophes and '$' put back; the comma that
+                    // opens the next piece is stripped, and a next piece made of only that comma is skipped.
+                    ifcvalues.Add(parole[i].Replace('\u0001', '\'').Replace('\u0002', '$'));
                     if (i < parole.Length - 1)
                     {
                         string temp = parole[i + 1].TrimStart(',');

@@ -112,10 +112,12 @@ END-ISO-10303-21;
 	}
 
 	[Fact]
-	public void NomeConSpaziEApostrofo()
+	public void TestiTraApiciLettiInteri()
 	{
-		// The column's name holds a blank and a doubled quote, which stands for one apostrophe.
-		string[] r = Traduci(f => { }, Modello.Replace("'P1'", "'Pilastro d''angolo'")).Replace("\r", "").Split('\n');
+		// The column's name holds a blank and a doubled quote, which stands for one apostrophe,
+		// and its GlobalId starts with '$', a character of the GlobalId alphabet.
+		string[] r = Traduci(f => { }, Modello.Replace("'P1'", "'Pilastro d''angolo'")
+			.Replace("'2O2Fr$t4X7Zf8NOew3FLOH'", "'$O2Fr2t4X7Zf8NOew3FLOH'")).Replace("\r", "").Split('\n');
 		Assert.Equal("3              [coordinate]", r[1]);
 		Assert.Contains(r, x => x.EndsWith("   U_Pilastro d'angolo"));
 	}
