@@ -156,7 +156,8 @@ namespace IFCImport
             othen = MyStringUtil.CloseRight(')', othen);
             // Spaces are removed outside quoted strings only. Inside one, a doubled apostrophe is
             // one apostrophe of the text, kept as '\u0001' until the string is stored, so that the
-            // split on the apostrophe below does not cut the string there.
+            // split on the apostrophe below does not cut the string there; a '$' is kept as
+            // '\u0002', so that a string starting with it is not read as an unset value.
             System.Text.StringBuilder testo = new System.Text.StringBuilder();
             bool inapici = false;
             for (int c = 0; c < othen.Length; c++)
@@ -168,7 +169,8 @@ namespace IFCImport
                     continue;
                 }
                 if (othen[c] == '\'') inapici = !inapici;
-                if (inapici || othen[c] != ' ') testo.Append(othen[c]);
+                if (inapici && othen[c] == '$') testo.Append('\u0002');
+                else if (inapici || othen[c] != ' ') testo.Append(othen[c]);
             }
             othen = testo.ToString();
 
@@ -298,8 +300,8 @@ namespace IFCImport
                 {
                     // Any other untyped entry is stored as the string as it stands; for a quoted
                     // field that is its text without the enclosing apostrophes, with the doubled
-                    // ones inside put back as one.
-                    ifcvalues.Add(parole[i].Replace('\u0001', '\''));
+                    // ones inside put back as one, and its '$' put back.
+                    ifcvalues.Add(parole[i].Replace('\u0001', '\'').Replace('\u0002', '$'));
                     // The entry after a quoted string starts with the separating comma, which is
                     // trimmed off. When nothing else remains, that entry is skipped so it is not
                     // read as an extra field.
