@@ -352,7 +352,8 @@ Public Class Menu_Vis
         Dim p As G2dPunto = m_prc.cad_principale.CadPuntoRealeDaForm(sez.X, sez.Y)
 
         ' Horizontal lines through the section height are cut against the valley and mountain
-        ' profiles. Point 0 of each result is used below.
+        ' profiles. Point 0 of each result is used below; a height that misses either profile
+        ' (the mouse off the wall) draws no marker.
         If Not zc = -1 Then
             poldb_prfV_muro.Interseca(New G2dPunto(0, zc), New G2dVettore(1, 0), o_int, False)
             poldb_prfM_muro.Interseca(New G2dPunto(0, zc), New G2dVettore(1, 0), m_int, False)
@@ -370,16 +371,18 @@ Public Class Menu_Vis
         m_prc.cad_principale.CadLivelli.Attiva("Temporaneo")
         m_prc.cad_principale.CadSvuotaLivelloAttivo()
 
-        'crea retta
-        Dim tr_retta As CadStileTratto = New CadStileTratto
-        tr_retta = m_prc.cad_principale.CadStili.AggiungiStileTratto(0.05, True)
-        tr_retta.Tratto.Tratteggio = New Single() {0.1, 0.1}
-        m_prc.cad_principale.CadAggiungiRetta(o_int.Punto(0), New G2dVettore(1, 0), "", Color.Black)
-        'crea croce
-        Dim tr_croce As CadStileTratto = New CadStileTratto
-        tr_croce = m_prc.cad_principale.CadStili.AggiungiStileTratto(0.1, True)
-        ' The red segment runs from one face to the other and overshoots each by 20.
-        m_prc.cad_principale.CadAggiungiSegmento(o_int.Punto(0).Traslato(-20, 0), m_int.Punto(0).Traslato(20, 0), "", Color.Red)
+        If o_int.Numero > 0 AndAlso m_int.Numero > 0 Then
+            'crea retta
+            Dim tr_retta As CadStileTratto = New CadStileTratto
+            tr_retta = m_prc.cad_principale.CadStili.AggiungiStileTratto(0.05, True)
+            tr_retta.Tratto.Tratteggio = New Single() {0.1, 0.1}
+            m_prc.cad_principale.CadAggiungiRetta(o_int.Punto(0), New G2dVettore(1, 0), "", Color.Black)
+            'crea croce
+            Dim tr_croce As CadStileTratto = New CadStileTratto
+            tr_croce = m_prc.cad_principale.CadStili.AggiungiStileTratto(0.1, True)
+            ' The red segment runs from one face to the other and overshoots each by 20.
+            m_prc.cad_principale.CadAggiungiSegmento(o_int.Punto(0).Traslato(-20, 0), m_int.Punto(0).Traslato(20, 0), "", Color.Red)
+        End If
         'dis
         m_prc.cad_principale.CadSospendiDisegno = False
 

@@ -59,6 +59,33 @@ Public Class RisultatiTests
     End Sub
 
     ''' <summary>
+    ''' La sezione del fusto si apre dal bottone della barra degli strumenti, col puntatore sul
+    ''' bottone e quindi fuori dai profili del muro: la sezione si disegna senza il segno della quota
+    ''' sul disegno principale.
+    ''' </summary>
+    <Fact>
+    Public Sub SezioneFusto_DalBottone_SiApre()
+        Dim prc As Principale = Analizzata()
+        ' un errore in un evento di una finestra arriva qui invece che al dialogo degli errori
+        Dim errore As Exception = Nothing
+        Dim th As Threading.ThreadExceptionEventHandler = Sub(s, e) errore = e.Exception
+        AddHandler Application.ThreadException, th
+        Try
+            Dim b As Drawing.Rectangle = prc.bt_visualizza.Bounds
+            Cursor.Position = prc.ToolStrip1.PointToScreen(New Drawing.Point(b.X + b.Width \ 2, b.Y + b.Height \ 2))
+            prc.bt_visualizza.PerformClick()
+            Assert.Null(errore)
+            Dim mv As Menu_Vis = prc.OwnedForms.OfType(Of Menu_Vis)().Single()
+            Assert.True(mv.Visible)
+            Assert.True(mv.cad.CadDisegno.Elementi.Count > 0)
+            Assert.Equal(0, Elementi(prc, "Temporaneo"))
+        Finally
+            RemoveHandler Application.ThreadException, th
+            Chiudi(prc)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Con la maglia dei centri data nel suo dialogo, il bottone della stabilita' globale dei
     ''' risultati disegna le superfici di scorrimento.
     ''' </summary>
