@@ -393,13 +393,13 @@ NumeroArgomentoErrato:
         Select Case nomfun
             Case "cp3_fx_"
                 ' prendi il valore da cp3_fx(numerosezione, indicepunto, indicepunto, indicexyz):=valore
-                sf2_funzioneReturn = cp3_fx_(vind(0), vind(1), vind(2), vind(3))
+                sf2_funzioneReturn = Str(cp3_fx_(vind(0), vind(1), vind(2), vind(3)))
             Case "cp4_fx_"
                 ' prendi il valore da cp4_fx(numerosezione, indicepunto, indicepunto, indicexyz):=valore
-                sf2_funzioneReturn = cp4_fx_(vind(0), vind(1), vind(2), vind(3))
+                sf2_funzioneReturn = Str(cp4_fx_(vind(0), vind(1), vind(2), vind(3)))
             Case "cp4_fz_"
                 ' prendi il valore da cp4_fz(numerosezione, indicepunto, indicepunto, indicexyz):=valore
-                sf2_funzioneReturn = cp4_fz_(vind(0), vind(1), vind(2), vind(3))
+                sf2_funzioneReturn = Str(cp4_fz_(vind(0), vind(1), vind(2), vind(3)))
             Case Else
                 GoTo Errore
         End Select
@@ -540,6 +540,7 @@ EsciDaVedi:
             Return 0
         End If
         valo1 = sf3_valutaespressione_(Left(testo, co1 - 1), ritorno)
+        If ritorno = 0 Then Return 0
         valo2 = sf3_valutaespressione_(Right(testo, Len(testo) - punfin), ritorno)
         ' Every comparison allows SF1NULLO of slack. With uni = 20.00000005, "uni>=20" and
         ' "uni=20" give 1, while "uni>20" gives 0.
@@ -635,7 +636,7 @@ Errore:
         mess = Trim(LCase(testo))
         ' elimina math.pi ne sostituisce il valore
         ricer = "math.pi"
-        sosti = Math.PI
+        sosti = Str(Math.PI)
         Call sostituisci_stringa(mess, ricer, sosti, 0, 0, 0)
         ' Aggiunge le variabili utente prima di quelle di sistema
         sf3_SostituzioneVariabiliUtente(mess, ritorno)
@@ -673,7 +674,9 @@ Errore:
             ' together, so "math.sqrt(16)" becomes "4".
             Call sf3_risolvifunzione(mess, ptini, valoreparentesi, ritorno)
             If ritorno = 0 Then Return (0)
-            mess = Left(mess, ptini - 1) & valoreparentesi & Right(mess, Len(mess) - ptfin)
+            ' Str, like every value put back into the text here, writes the point that Val reads,
+            ' whatever the system's decimal separator.
+            mess = Left(mess, ptini - 1) & Str(valoreparentesi) & Right(mess, Len(mess) - ptfin)
         Next pun
 
         ' ora dovrebbe aver trattato tutte le parentesi e valutare cio' che rimane
@@ -693,7 +696,7 @@ Errore:
     Public Sub sf3_SostituzioneVariabiliUtente(ByRef testo As String, ByRef ritorno As Integer)
         Dim pun As Integer
         For pun = 0 To sf2_var_numero - 1
-            sf3_SostituzioneSingolaVariabileSecca(testo, sf2_var_nome(pun), sf2_var_valore(pun))
+            sf3_SostituzioneSingolaVariabileSecca(testo, sf2_var_nome(pun), Str(sf2_var_valore(pun)))
         Next pun
     End Sub
     ' Fe_009_SostituzioneSingolaVariabileSecca
@@ -860,9 +863,9 @@ numeroerrato:
         Dim vit(6) As Integer
         Dim trovatomat As Integer
         sf3_SostituzioneSingolaVariabileSecca(testo, "numeroconci", ESG1_elev_conc_num)
-        sf3_SostituzioneSingolaVariabileSecca(testo, "interassemodulo", ESG1_intmod_val)
+        sf3_SostituzioneSingolaVariabileSecca(testo, "interassemodulo", Str(ESG1_intmod_val))
         ' diametrocorrente is the diameter of the open bar, at index fe1_nrofor.
-        sf3_SostituzioneSingolaVariabileSecca(testo, "diametrocorrente", fe1_diamet(fe1_nrofor))
+        sf3_SostituzioneSingolaVariabileSecca(testo, "diametrocorrente", Str(fe1_diamet(fe1_nrofor)))
         '------------------------------------------------------------------------------------
         ' Forma e larghezza della sezione superiore e inferiore
         ' Continua la ricerca fino a che non esistono piu' variabili da sostituire
@@ -886,86 +889,86 @@ numeroerrato:
             sf3_CercaMatrice(testo, 1, "LarghezzaMuroSuperiore", 1, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, CStr(se3_qs_rett_b_(ESG1_elev_punSez_sup(vit(0)), 0)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(se3_qs_rett_b_(ESG1_elev_punSez_sup(vit(0)), 0)))
             End If
             '
             sf3_CercaMatrice(testo, 1, "LarghezzaMuroInferiore", 1, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, CStr(se3_qs_rett_b_(ESG1_elev_punSez_inf(vit(0)), 0)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(se3_qs_rett_b_(ESG1_elev_punSez_inf(vit(0)), 0)))
             End If
             '------------------------
             ' sostituisce le matrici cp1 con il valore corrispondente
             sf3_CercaMatrice(testo, 1, "cp1_cx", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_cx(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_cx(vit(0), vit(1), vit(2), vit(3))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp1_cy", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_cy(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_cy(vit(0), vit(1), vit(2), vit(3))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp1_cz", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_cz(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_cz(vit(0), vit(1), vit(2), vit(3))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp1_fx", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_fx(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_fx(vit(0), vit(1), vit(2), vit(3))))
             End If
 
             sf3_CercaMatrice(testo, 1, "cp1_fy", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_fy(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_fy(vit(0), vit(1), vit(2), vit(3))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp1_fz", 4, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp1_fz(vit(0), vit(1), vit(2), vit(3)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp1_fz(vit(0), vit(1), vit(2), vit(3))))
             End If
             ' -------------------------------------------------------------------
             sf3_CercaMatrice(testo, 1, "cp2_cx", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_cx(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_cx(vit(0), vit(1))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp2_cy", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_cy(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_cy(vit(0), vit(1))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp2_cz", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_cz(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_cz(vit(0), vit(1))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp2_fx", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_fx(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_fx(vit(0), vit(1))))
             End If
 
             sf3_CercaMatrice(testo, 1, "cp2_fy", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_fy(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_fy(vit(0), vit(1))))
             End If
             '
             sf3_CercaMatrice(testo, 1, "cp2_fz", 2, nit, vit, co2, trovatomat, puninizio, punfine, ritorno)
             If ritorno = 0 Then Exit Sub
             If co2 = 1 Then
-                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, cp2_fz(vit(0), vit(1)))
+                sf3_SostituisciTestoDaIndici(testo, puninizio, punfine, Str(cp2_fz(vit(0), vit(1))))
             End If
             '  --------------------------------------------------------------------------------
             ' Gestione delle funzioni che ritornano un valore, essendo probabile il loop

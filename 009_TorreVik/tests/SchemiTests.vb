@@ -99,6 +99,33 @@ Public Class SchemiTests
     End Sub
 
     ''' <summary>
+    ''' Su un sistema con la virgola decimale i valori con decimali che l'interprete rimette nel
+    ''' testo (una parentesi, una variabile, il diametro corrente di 14 mm) restano col punto che
+    ''' legge.
+    ''' </summary>
+    <Fact>
+    Public Sub Interprete_DecimaliConLaVirgolaDelSistema()
+        Avvio()
+        Dim f As String = Path.Combine(m_dir, "decimali.dbs")
+        File.WriteAllLines(f, {"call nome_schema(decimali)",
+                               "fineintroduzione:",
+                               "dim a, b",
+                               "call inizio_ferro()",
+                               "a = (1/4)+2",
+                               "b = a+diametrocorrente",
+                               "call chiudi_ferro()"})
+        Dim cultura As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            SchemiFerri.sf3_esegui(f, 0, 0)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
+        Assert.Equal(2.25, sf2_var_valore(SchemiFerri.sf3_punvar_("a")), 9)
+        Assert.Equal(3.65, sf2_var_valore(SchemiFerri.sf3_punvar_("b")), 9)
+    End Sub
+
+    ''' <summary>
     ''' Una riga che l'interprete non conosce, o un file che manca, fermano lo script e il chiamante
     ''' riceve l'esito 0 (il messaggio dell'errore si chiude da se').
     ''' </summary>
@@ -124,6 +151,30 @@ Public Class SchemiTests
         End Try
         Assert.Equal(0, esito)
         Assert.Equal(0, esitoFile)
+    End Sub
+
+    ''' <summary>
+    ''' Un test il cui lato sinistro non si valuta (una parentesi non chiusa) ferma lo script come
+    ''' ogni errore, anche se il lato destro si valuta.
+    ''' </summary>
+    <Fact>
+    Public Sub Interprete_ErroreNelTestArrivaAlChiamante()
+        Avvio()
+        Dim f As String = Path.Combine(m_dir, "test_errato.dbs")
+        File.WriteAllLines(f, {"call nome_schema(errato)", "fineintroduzione:", "if (1 > 0 then", "end if"})
+        Dim chiudi As EventHandler = Sub()
+                                         For Each m As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                                             If m.Modal Then m.Close()
+                                         Next
+                                     End Sub
+        Dim esito As Integer = 1
+        AddHandler Windows.Forms.Application.Idle, chiudi
+        Try
+            SchemiFerri.sf3_esegui(f, esito, 0)
+        Finally
+            RemoveHandler Windows.Forms.Application.Idle, chiudi
+        End Try
+        Assert.Equal(0, esito)
     End Sub
 
 End Class
